@@ -1,0 +1,53 @@
+Partial Class DynamicDatabase_C
+    Inherits BaseForm
+
+    Friend WithEvents CheckBox_TP3_48 As CheckBox
+    Friend WithEvents CheckBox_TP3_51 As CheckBox
+    Friend WithEvents CheckBox_TP3_49 As CheckBox
+    Friend WithEvents CheckBox_TP3_50 As CheckBox
+    Friend WithEvents GroupBox_TP3_2 As DMGroupBox
+    Friend WithEvents ListBox_TP3_1 As DMListBox
+    Friend WithEvents CheckBox_TP1_1 As DMCheckBox
+    Friend WithEvents Test1MenuItem As ToolStripMenuItem
+    Friend WithEvents Test2MenuItem As ToolStripMenuItem
+    Friend WithEvents Label_TP1_1 As DMLabel
+    Friend WithEvents TextBox_TP1_1 As MyTextBox_C
+    Friend WithEvents Button_TP3_3 As DMButton
+    Friend WithEvents Button_TP3_1 As DMButton
+    Friend WithEvents TabPage9 As TabPage
+    Friend WithEvents TabPage10 As TabPage
+    Friend WithEvents TabPage12 As TabPage
+    Friend WithEvents MyDataGridView_C_TP9_1 As MyDataGridView_C
+    Friend WithEvents MyDataGridView_C_TP10_1 As MyDataGridView_C
+    Friend WithEvents TextBox_TP12_3 As MyTextBox_C
+    Friend WithEvents TextBox_TP12_2 As MyTextBox_C
+    Friend WithEvents TextBox_TP12_1 As MyTextBox_C
+    Friend WithEvents Label_TP12_2 As DMLabel
+    Friend WithEvents Label_TP12_4 As DMLabel
+    Friend WithEvents Label_TP12_3 As DMLabel
+    Friend WithEvents MyDataGridView_C_TP11_1 As MyDataGridView_C
+    Friend WithEvents ComboBox_TP11_1 As DMComboBox
+    Friend WithEvents Label_TP11_1 As DMLabel
+    Friend WithEvents GroupBox_TP1_1 As DMGroupBox
+    Friend WithEvents CheckBox_TP1_11 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_10 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_9 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_8 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_7 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_6 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_5 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_4 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_3 As DMCheckBox
+    Friend WithEvents CheckBox_TP1_2 As DMCheckBox
+    Friend WithEvents TabPage13 As TabPage
+    Friend WithEvents ComboBox_TP13_8 As DMComboBox
+    Friend WithEvents Label_TP13_8 As DMLabel
+    Friend WithEvents ComboBox_TP13_7 As DMComboBox
+    Friend WithEvents Label_TP13_7 As DMLabel
+    Friend WithEvents ComboBox_TP13_6 As DMComboBox
+    Friend WithEvents Label_TP13_6 As DMLabel
+    Friend WithEvents ComboBox_TP13_5 As DMComboBox
+    Friend WithEvents Label_TP13_5 As DMLabel
+    Friend WithEvents ComboBox_TP13_4 As DMComboBox
+    Friend WithEvents Label_TP13_4 As DMLabel
+End Class

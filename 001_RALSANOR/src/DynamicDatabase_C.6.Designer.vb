@@ -1,0 +1,52 @@
+Partial Class DynamicDatabase_C
+    Inherits BaseForm
+
+    Friend WithEvents ComboBox_TP13_3 As DMComboBox
+    Friend WithEvents Label_TP13_3 As DMLabel
+    Friend WithEvents ComboBox_TP13_2 As DMComboBox
+    Friend WithEvents Label_TP13_2 As DMLabel
+    Friend WithEvents ComboBox_TP13_1 As DMComboBox
+    Friend WithEvents Label_TP13_1 As DMLabel
+    Friend WithEvents TabPage14 As System.Windows.Forms.TabPage
+    Friend WithEvents MyDataGridView_C_TP14_1 As MyDataGridView_C
+    Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
+    Friend WithEvents MyDataGridView_C_TP15_1 As MyDataGridView_C
+    Friend WithEvents ComboBox_TP12_1 As DMComboBox
+    Friend WithEvents Label_TP12_1 As DMLabel
+    Friend WithEvents MyDataGridView_C_TP12_1 As MyDataGridView_C
+    Friend WithEvents Button_TP12_4 As DMButton
+    Friend WithEvents Button_TP12_3 As DMButton
+    Friend WithEvents ToolStripSeparator3 As DMToolStripSeparator
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuStrip2 As DMMenuStrip
+    Friend WithEvents AddMenuItemFavLevel0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMenuItemSysLevel1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMenuItemDepLevel2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddMenuItemSiteLevel2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportDMAMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportRRMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label2 As DMLabel
+    Friend WithEvents FindReplaceMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateTextTagsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SortMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatisticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CloseMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As DMToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As DMToolStripSeparator
+    Friend WithEvents ScannerReadMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScannerWriteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As DMToolStripSeparator
+    Friend WithEvents FindDuplicatesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip2 As DMContextMenuStrip
+    Friend WithEvents Button_TP12_1 As DMButton
+    Friend WithEvents CheckBox_TP1_12 As DMCheckBox
+    Friend WithEvents Label_TP1_5 As DMLabel
+    Friend WithEvents FTPScannerReadMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FTPScannerWriteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As DMToolStripSeparator
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As DMToolStripSeparator
+End Class

@@ -1,0 +1,139 @@
+Option Compare Text
+Imports System.Windows.Forms
+
+Public Class FTPReadWriteProfile
+
+    ''' <summary>
+    ''' Data is comma separated as owner handle, X, Y, Width and Height; with fewer fields the
+    ''' indexing throws. The function never returns a value.
+    ''' </summary>
+    Public Shared Function FTPRead(Data As String) As String
+
+        Dim FiledData = Data.Split(","c)
+        Dim hWndNewOwner = New IntPtr(CLng(FiledData(0)))
+        Dim X = CInt(FiledData(1))
+        Dim Y = CInt(FiledData(2))
+        Dim Width = CInt(FiledData(3))
+        Dim Height = CInt(FiledData(4))
+
+        fMain.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        Dim oFrmFTP_C As New FrmFTP_C
+        oFrmFTP_C.Tag = "FTP Read Profile From The Scanner"
+        oFrmFTP_C.TopMost = True
+        oFrmFTP_C.StartPosition = FormStartPosition.Manual
+        ' This centres the dialog in the given rectangle. For example, X 100, Width 800 and a
+        ' dialog 300 wide give Left 100 + 400 - 150 = 350.
+        oFrmFTP_C.Left = ((Width / 2) - (oFrmFTP_C.Width / 2)) + X
+        oFrmFTP_C.Top = ((Height / 2) - (oFrmFTP_C.Height / 2)) + Y
+
+        Dim fTPError As String = String.Empty
+        ' The transfer only happens on OK; otherwise only the cursor is restored.
+        If oFrmFTP_C.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim ErrorMessage As String = String.Empty
+            Dim ProfileBuffer As String
+            Dim DiscoveryBuffer As String
+            Try
+                ProfileBuffer = String.Empty
+                DiscoveryBuffer = String.Empty
+                ' The discovery file is read only when profile.cfg exists; a missing profile
+                ' produces an error message instead.
+                If oFrmFTP_C IsNot Nothing AndAlso oFrmFTP_C.FileExists("/profile.cfg", fTPError) Then
+                    ProfileBuffer = oFrmFTP_C.ReadFile("/profile.cfg", fTPError)
+                    If oFrmFTP_C.FileExists("/discvery.cfg", fTPError) Then
+                        DiscoveryBuffer = oFrmFTP_C.ReadFile("/discvery.cfg", fTPError)
+                    End If
+                    Dim TextBuffer As String = String.Empty
+                    ' Each file is framed by START/END markers, and an empty file adds no section,
+                    ' so an empty TextBuffer can be sent.
+                    If ProfileBuffer <> String.Empty Then TextBuffer += "START PROFILE" & ProfileBuffer & "END PROFILE"
+                    If DiscoveryBuffer <> String.Empty Then TextBuffer += "START DISCOVERY" & DiscoveryBuffer & "END DISCOVERY"
+                    SendMessageToProfileEditor("Profile Editor FTP Read Sendback", TextBuffer)
+                Else
+                    ErrorMessage = "FTP error reading from the scanner" & vbCr & vbCr & "/profile.cfg not found"
+                End If
+            Catch ex As Exception
+                ErrorMessage = "FTP error reading from the scanner" & vbCr & vbCr & ex.ToString
+            End Try
+            ' This is checked after the Try, so a text in fTPError replaces any exception message.
+            If Not String.IsNullOrEmpty(fTPError) Then
+                ErrorMessage = "FTP error reading from the scanner" & vbCr & vbCr & fTPError
+            End If
+            If ErrorMessage <> String.Empty Then
+                SendMessageToProfileEditor("Profile Editor FTP Read Error Sendback", ErrorMessage)
+            End If
+        End If
+
+        oFrmFTP_C.Dispose()
+        oFrmFTP_C = Nothing
+
+        fMain.Cursor = Cursors.Arrow
+    End Function
+
+    Public Shared Function FTPWrite(Data As String) As String
+        Dim FiledData = Data.Split(","c)
+        Dim hWndNewOwner = New IntPtr(CLng(FiledData(0)))
+        Dim X = CInt(FiledData(1))
+        Dim Y = CInt(FiledData(2))
+        Dim Width = CInt(FiledData(3))
+        Dim Height = CInt(FiledData(4))
+        Dim Buffer As String = FiledData(5)
+
+        fMain.Cursor = Cursors.WaitCursor
+        Application.DoEvents()
+
+        Dim oFrmFTP_C As New FrmFTP_C
+        oFrmFTP_C.Tag = "FTP Write Profile To The Scanner"
+        oFrmFTP_C.TopMost = True
+        oFrmFTP_C.StartPosition = FormStartPosition.Manual
+        oFrmFTP_C.Left = ((Width / 2) - (oFrmFTP_C.Width / 2)) + X
+        oFrmFTP_C.Top = ((Height / 2) - (oFrmFTP_C.Height / 2)) + Y
+        Dim fTPError As String = String.Empty
+        If oFrmFTP_C.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Dim ErrorMessage As String = String.Empty
+            Try
+                Dim StartProfileIndex As Integer = Buffer.IndexOf("START PROFILE")
+                If StartProfileIndex > -1 Then
+                    Dim EndProfileIndex As Integer = Buffer.IndexOf("END PROFILE")
+                    ' 13 is the length of "START PROFILE". A missing end marker gives -1 and a
+                    ' negative length, so nothing is written. For example, START at 0 and END at
+                    ' 20 give Substring(13, 7).
+                    If EndProfileIndex - StartProfileIndex - 13 > -1 Then
+                        oFrmFTP_C.WriteFiles("/profile.cfg", Buffer.Substring(StartProfileIndex + 13, EndProfileIndex - StartProfileIndex - 13), fTPError)
+                    End If
+                End If
+                ' 15 is the length of "START DISCOVERY".
+                StartProfileIndex = Buffer.IndexOf("START DISCOVERY")
+                If StartProfileIndex > -1 Then
+                    Dim EndProfileIndex As Integer = Buffer.IndexOf("END DISCOVERY")
+                    If EndProfileIndex - StartProfileIndex - 15 > -1 Then
+                        oFrmFTP_C.WriteFiles("/discvery.cfg", Buffer.Substring(StartProfileIndex + 15, EndProfileIndex - StartProfileIndex - 15), fTPError)
+                    End If
+                End If
+                ' The finished message is sent even when fTPError is set; the error message
+                ' follows it.
+                SendMessageToProfileEditor("Profile Editor FTP Write Sendback", "Finished FTP writing to the scanner")
+
+            Catch ex As Exception
+                ErrorMessage = "FTP error writting to the scanner" & vbCr & vbCr & ex.ToString
+            End Try
+            If Not String.IsNullOrEmpty(fTPError) Then
+                ErrorMessage = "FTP error writting to the scanner" & vbCr & vbCr & fTPError
+            End If
+            If ErrorMessage <> String.Empty Then
+                SendMessageToProfileEditor("Profile Editor FTP Write Error Sendback", ErrorMessage)
+            End If
+        End If
+        If oFrmFTP_C IsNot Nothing Then
+            ' This runs whether or not the dialog returned OK.
+            If ScannerMode = ScannerModeEnum.BCD396XT Then SendToScannerOneTime("EFM,UNIDEN" & vbCr)
+        End If
+        oFrmFTP_C.Dispose()
+        oFrmFTP_C = Nothing
+
+        fMain.Cursor = Cursors.Arrow
+    End Function
+
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class FrmColorSelector_C
+    Inherits BaseForm
+
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents A1_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A6_Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents A6_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A6_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A1_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A1_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A1_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A6_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents FG_ColorPicker As ColorPicker
+    Friend WithEvents BG_ColorPicker As ColorPicker
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents A6_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A1_Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents A7_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A2_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A7_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A2_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A2_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A7_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A2_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A2_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A7_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A7_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A4_Button4 As System.Windows.Forms.Button
+    Friend WithEvents A3_Button4 As System.Windows.Forms.Button
+    Friend WithEvents A4_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A3_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A4_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A3_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A3_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A4_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A3_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A3_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A4_Button2 As System.Windows.Forms.Button
+    Friend WithEvents A4_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A5_Button4 As System.Windows.Forms.Button
+    Friend WithEvents A5_Button3 As System.Windows.Forms.Button
+    Friend WithEvents A5_DisplayColorSelector As DisplayColorSelector
+    Friend WithEvents A5_Label1 As System.Windows.Forms.Label
+    Friend WithEvents A5_Button1 As System.Windows.Forms.Button
+    Friend WithEvents A5_Button2 As System.Windows.Forms.Button
+End Class

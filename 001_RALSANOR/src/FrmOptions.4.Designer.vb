@@ -1,0 +1,4 @@
+Partial Class FrmOptions
+    Inherits BaseForm
+
+End Class

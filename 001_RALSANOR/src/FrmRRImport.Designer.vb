@@ -1,0 +1,67 @@
+Partial Class FrmRRImport
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents Button111 As System.Windows.Forms.Button
+    Public WithEvents Button121 As System.Windows.Forms.Button
+    Public WithEvents Button181 As System.Windows.Forms.Button
+    Public WithEvents ComboBox181 As System.Windows.Forms.ComboBox
+    Public WithEvents Button171 As System.Windows.Forms.Button
+    Public WithEvents Label171 As System.Windows.Forms.Label
+    Public WithEvents ComboBox171 As System.Windows.Forms.ComboBox
+    Public WithEvents Button151 As System.Windows.Forms.Button
+    Public WithEvents Button131 As System.Windows.Forms.Button
+    Public WithEvents Label131 As System.Windows.Forms.Label
+    Public WithEvents ComboBox131 As System.Windows.Forms.ComboBox
+    Public WithEvents Label151 As System.Windows.Forms.Label
+    Public WithEvents ComboBox151 As System.Windows.Forms.ComboBox
+    Public WithEvents Label121 As System.Windows.Forms.Label
+    Public WithEvents Label111 As System.Windows.Forms.Label
+    Public WithEvents ComboBox121 As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox111 As System.Windows.Forms.ComboBox
+    Public WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents Button1 As System.Windows.Forms.Button
+    Public WithEvents Label4002 As System.Windows.Forms.Label
+    Public WithEvents Label4001 As System.Windows.Forms.Label
+    Public WithEvents TextBox4002 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox4001 As System.Windows.Forms.TextBox
+    Public WithEvents Label4003 As System.Windows.Forms.Label
+    Public WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Public WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Public WithEvents Label510 As System.Windows.Forms.Label
+    Public WithEvents Label509 As System.Windows.Forms.Label
+    Public WithEvents TextBox511 As System.Windows.Forms.TextBox
+    Public WithEvents ComboBox506 As System.Windows.Forms.ComboBox
+    Public WithEvents ComboBox504 As System.Windows.Forms.ComboBox
+    Public WithEvents Label503 As System.Windows.Forms.Label
+    Public WithEvents Label505 As System.Windows.Forms.Label
+    Public WithEvents Label501 As System.Windows.Forms.Label
+    Public WithEvents TextBox502 As System.Windows.Forms.TextBox
+    Public WithEvents Button512 As System.Windows.Forms.Button
+    Public WithEvents Button11 As System.Windows.Forms.Button
+    Public WithEvents Button12 As System.Windows.Forms.Button
+    Public WithEvents TreeView1 As MyTreeView_B
+    Public WithEvents Button10 As System.Windows.Forms.Button
+    Public WithEvents Button9 As System.Windows.Forms.Button
+    Public WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents Label428 As System.Windows.Forms.Label
+    Public WithEvents Button421 As System.Windows.Forms.Button
+    Public WithEvents Label442 As System.Windows.Forms.Label
+    Public WithEvents Label448 As System.Windows.Forms.Label
+    Public WithEvents Label426 As System.Windows.Forms.Label
+    Public WithEvents Label441 As System.Windows.Forms.Label
+    Public WithEvents Label422 As System.Windows.Forms.Label
+    Public WithEvents Label421 As System.Windows.Forms.Label
+    Public WithEvents Label401 As System.Windows.Forms.Label
+    Public WithEvents Label406 As System.Windows.Forms.Label
+    Public WithEvents Label404 As System.Windows.Forms.Label
+    Public WithEvents Label402 As System.Windows.Forms.Label
+    Public WithEvents Label446 As System.Windows.Forms.Label
+    Public WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Public WithEvents Button14 As System.Windows.Forms.Button
+    Public WithEvents Label4004 As System.Windows.Forms.Label
+    Public WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents TextBox101 As System.Windows.Forms.TextBox
+#End Region 
+End Class

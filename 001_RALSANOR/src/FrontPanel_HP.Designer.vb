@@ -1,0 +1,612 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class FrontPanel_HP
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.ScannerButton23 = New Button_Type_2()
+        Me.ScannerButton22 = New Button_Type_2()
+        Me.ScannerButton21 = New Button_Type_2()
+        Me.ScannerButton20 = New Button_Type_2()
+        Me.ScannerButton19 = New Button_Type_2()
+        Me.ScannerButton18 = New Button_Type_2()
+        Me.ScannerButton17 = New Button_Type_2()
+        Me.ScannerButton1 = New Button_Type_2()
+        Me.ScannerKnob3 = New KnobType3()
+        Me.ScannerKnob2 = New KnobType2()
+        Me.ScannerKnob1 = New KnobType2()
+        Me.ScannerButton4 = New Button_Type_2()
+        Me.ScannerButton3 = New Button_Type_2()
+        Me.ScannerButton2 = New Button_Type_2()
+        Me.ScannerButton16 = New Button_Type_2()
+        Me.ScannerButton15 = New Button_Type_2()
+        Me.ScannerButton14 = New Button_Type_2()
+        Me.ScannerButton13 = New Button_Type_2()
+        Me.ScannerButton9 = New Button_Type_2()
+        Me.ScannerButton10 = New Button_Type_2()
+        Me.ScannerButton11 = New Button_Type_2()
+        Me.ScannerButton12 = New Button_Type_2()
+        Me.ScannerButton8 = New Button_Type_2()
+        Me.ScannerButton7 = New Button_Type_2()
+        Me.ScannerButton6 = New Button_Type_2()
+        Me.ScannerButton5 = New Button_Type_2()
+        Me.BareFrontPanel_HP1 = New BareFrontPanel_HP()
+        Me.SuspendLayout()
+        '
+        'ScannerButton23
+        '
+        Me.ScannerButton23.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton23.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton23.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton23.ButtonSpecialText = 0
+        Me.ScannerButton23.ButtonSpecialTextString = ""
+        Me.ScannerButton23.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton23.ButtonText = "MENU"
+        Me.ScannerButton23.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton23.DrawRectangle = False
+        Me.ScannerButton23.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton23.Location = New System.Drawing.Point(253, 344)
+        Me.ScannerButton23.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton23.MouseDown1 = False
+        Me.ScannerButton23.Name = "ScannerButton23"
+        Me.ScannerButton23.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton23.TabIndex = 27
+        '
+        'ScannerButton22
+        '
+        Me.ScannerButton22.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton22.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton22.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton22.ButtonSpecialText = 0
+        Me.ScannerButton22.ButtonSpecialTextString = ""
+        Me.ScannerButton22.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton22.ButtonText = "FUNC"
+        Me.ScannerButton22.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton22.DrawRectangle = False
+        Me.ScannerButton22.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton22.Location = New System.Drawing.Point(253, 309)
+        Me.ScannerButton22.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton22.MouseDown1 = False
+        Me.ScannerButton22.Name = "ScannerButton22"
+        Me.ScannerButton22.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton22.TabIndex = 26
+        '
+        'ScannerButton21
+        '
+        Me.ScannerButton21.BackColor = System.Drawing.Color.DimGray
+        Me.ScannerButton21.ButtonColor = System.Drawing.Color.WhiteSmoke
+        Me.ScannerButton21.ButtonInvertColor = System.Drawing.Color.Silver
+        Me.ScannerButton21.ButtonSpecialText = 0
+        Me.ScannerButton21.ButtonSpecialTextString = ""
+        Me.ScannerButton21.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton21.ButtonText = "CHANNEL"
+        Me.ScannerButton21.ButtonTextColor = System.Drawing.Color.Black
+        Me.ScannerButton21.DrawRectangle = False
+        Me.ScannerButton21.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton21.ForeColor = System.Drawing.Color.Black
+        Me.ScannerButton21.Location = New System.Drawing.Point(159, 449)
+        Me.ScannerButton21.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton21.MouseDown1 = False
+        Me.ScannerButton21.Name = "ScannerButton21"
+        Me.ScannerButton21.Size = New System.Drawing.Size(60, 24)
+        Me.ScannerButton21.TabIndex = 6
+        '
+        'ScannerButton20
+        '
+        Me.ScannerButton20.BackColor = System.Drawing.Color.DimGray
+        Me.ScannerButton20.ButtonColor = System.Drawing.Color.WhiteSmoke
+        Me.ScannerButton20.ButtonInvertColor = System.Drawing.Color.Silver
+        Me.ScannerButton20.ButtonSpecialText = 0
+        Me.ScannerButton20.ButtonSpecialTextString = ""
+        Me.ScannerButton20.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton20.ButtonText = "DEPT"
+        Me.ScannerButton20.ButtonTextColor = System.Drawing.Color.Black
+        Me.ScannerButton20.DrawRectangle = False
+        Me.ScannerButton20.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton20.ForeColor = System.Drawing.Color.Black
+        Me.ScannerButton20.Location = New System.Drawing.Point(91, 449)
+        Me.ScannerButton20.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton20.MouseDown1 = False
+        Me.ScannerButton20.Name = "ScannerButton20"
+        Me.ScannerButton20.Size = New System.Drawing.Size(60, 24)
+        Me.ScannerButton20.TabIndex = 5
+        '
+        'ScannerButton19
+        '
+        Me.ScannerButton19.BackColor = System.Drawing.Color.DimGray
+        Me.ScannerButton19.ButtonColor = System.Drawing.Color.WhiteSmoke
+        Me.ScannerButton19.ButtonInvertColor = System.Drawing.Color.Silver
+        Me.ScannerButton19.ButtonSpecialText = 0
+        Me.ScannerButton19.ButtonSpecialTextString = ""
+        Me.ScannerButton19.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton19.ButtonText = "SYSTEM"
+        Me.ScannerButton19.ButtonTextColor = System.Drawing.Color.Black
+        Me.ScannerButton19.DrawRectangle = False
+        Me.ScannerButton19.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton19.ForeColor = System.Drawing.Color.Black
+        Me.ScannerButton19.Location = New System.Drawing.Point(23, 449)
+        Me.ScannerButton19.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton19.MouseDown1 = False
+        Me.ScannerButton19.Name = "ScannerButton19"
+        Me.ScannerButton19.Size = New System.Drawing.Size(60, 24)
+        Me.ScannerButton19.TabIndex = 4
+        '
+        'ScannerButton18
+        '
+        Me.ScannerButton18.BackColor = System.Drawing.Color.DimGray
+        Me.ScannerButton18.ButtonColor = System.Drawing.Color.WhiteSmoke
+        Me.ScannerButton18.ButtonInvertColor = System.Drawing.Color.Silver
+        Me.ScannerButton18.ButtonSpecialText = 0
+        Me.ScannerButton18.ButtonSpecialTextString = ""
+        Me.ScannerButton18.ButtonStyle = Button_Type_2.Style.Style1
+        Me.ScannerButton18.ButtonText = "REPLAY"
+        Me.ScannerButton18.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton18.DrawRectangle = True
+        Me.ScannerButton18.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton18.ForeColor = System.Drawing.Color.White
+        Me.ScannerButton18.Location = New System.Drawing.Point(76, 458)
+        Me.ScannerButton18.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton18.MouseDown1 = False
+        Me.ScannerButton18.Name = "ScannerButton18"
+        Me.ScannerButton18.Size = New System.Drawing.Size(60, 20)
+        Me.ScannerButton18.TabIndex = 3
+        '
+        'ScannerButton17
+        '
+        Me.ScannerButton17.BackColor = System.Drawing.Color.DimGray
+        Me.ScannerButton17.ButtonColor = System.Drawing.Color.WhiteSmoke
+        Me.ScannerButton17.ButtonInvertColor = System.Drawing.Color.Silver
+        Me.ScannerButton17.ButtonSpecialText = 0
+        Me.ScannerButton17.ButtonSpecialTextString = ""
+        Me.ScannerButton17.ButtonStyle = Button_Type_2.Style.Style1
+        Me.ScannerButton17.ButtonText = "AVOID"
+        Me.ScannerButton17.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton17.DrawRectangle = True
+        Me.ScannerButton17.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton17.ForeColor = System.Drawing.Color.White
+        Me.ScannerButton17.Location = New System.Drawing.Point(12, 458)
+        Me.ScannerButton17.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton17.MouseDown1 = False
+        Me.ScannerButton17.Name = "ScannerButton17"
+        Me.ScannerButton17.Size = New System.Drawing.Size(60, 20)
+        Me.ScannerButton17.TabIndex = 2
+        '
+        'ScannerButton1
+        '
+        Me.ScannerButton1.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton1.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton1.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton1.ButtonSpecialText = 0
+        Me.ScannerButton1.ButtonSpecialTextString = ""
+        Me.ScannerButton1.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton1.ButtonText = "ZIP"
+        Me.ScannerButton1.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton1.DrawRectangle = False
+        Me.ScannerButton1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton1.Location = New System.Drawing.Point(25, 309)
+        Me.ScannerButton1.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton1.MouseDown1 = False
+        Me.ScannerButton1.Name = "ScannerButton1"
+        Me.ScannerButton1.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton1.TabIndex = 7
+        '
+        'ScannerKnob3
+        '
+        Me.ScannerKnob3.AlertColor = System.Drawing.Color.Empty
+        Me.ScannerKnob3.BackColor = System.Drawing.Color.Black
+        Me.ScannerKnob3.KeyColor = System.Drawing.Color.Lime
+        Me.ScannerKnob3.KnobPressed = False
+        Me.ScannerKnob3.Location = New System.Drawing.Point(251, 386)
+        Me.ScannerKnob3.Name = "ScannerKnob3"
+        Me.ScannerKnob3.SetFocus = False
+        Me.ScannerKnob3.Size = New System.Drawing.Size(46, 46)
+        Me.ScannerKnob3.TabIndex = 1
+        Me.ScannerKnob3.Value = 0
+        '
+        'ScannerKnob2
+        '
+        Me.ScannerKnob2.BackColor = System.Drawing.Color.Gray
+        Me.ScannerKnob2.Increment = 11
+        Me.ScannerKnob2.KeyColor = System.Drawing.Color.Lime
+        Me.ScannerKnob2.KnobPressed = False
+        Me.ScannerKnob2.Location = New System.Drawing.Point(268, 442)
+        Me.ScannerKnob2.MaxValue = 341
+        Me.ScannerKnob2.MinValue = 22
+        Me.ScannerKnob2.Name = "ScannerKnob2"
+        Me.ScannerKnob2.SetFocus = False
+        Me.ScannerKnob2.Size = New System.Drawing.Size(35, 35)
+        Me.ScannerKnob2.TabIndex = 24
+        Me.ScannerKnob2.Value = -2
+        Me.ScannerKnob2.Value1 = -2
+        '
+        'ScannerKnob1
+        '
+        Me.ScannerKnob1.BackColor = System.Drawing.Color.Gray
+        Me.ScannerKnob1.Increment = 16
+        Me.ScannerKnob1.KeyColor = System.Drawing.Color.Lime
+        Me.ScannerKnob1.KnobPressed = False
+        Me.ScannerKnob1.Location = New System.Drawing.Point(226, 442)
+        Me.ScannerKnob1.MaxValue = 330
+        Me.ScannerKnob1.MinValue = 30
+        Me.ScannerKnob1.Name = "ScannerKnob1"
+        Me.ScannerKnob1.SetFocus = False
+        Me.ScannerKnob1.Size = New System.Drawing.Size(35, 35)
+        Me.ScannerKnob1.TabIndex = 23
+        Me.ScannerKnob1.Value = -2
+        Me.ScannerKnob1.Value1 = -2
+        '
+        'ScannerButton4
+        '
+        Me.ScannerButton4.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton4.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton4.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton4.ButtonSpecialText = 0
+        Me.ScannerButton4.ButtonSpecialTextString = ""
+        Me.ScannerButton4.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton4.ButtonText = "MENU"
+        Me.ScannerButton4.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton4.DrawRectangle = False
+        Me.ScannerButton4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton4.Location = New System.Drawing.Point(25, 414)
+        Me.ScannerButton4.Margin = New System.Windows.Forms.Padding(4)
+        Me.ScannerButton4.MouseDown1 = False
+        Me.ScannerButton4.Name = "ScannerButton4"
+        Me.ScannerButton4.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton4.TabIndex = 10
+        '
+        'ScannerButton3
+        '
+        Me.ScannerButton3.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton3.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton3.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton3.ButtonSpecialText = 0
+        Me.ScannerButton3.ButtonSpecialTextString = ""
+        Me.ScannerButton3.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton3.ButtonText = "RANG"
+        Me.ScannerButton3.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton3.DrawRectangle = False
+        Me.ScannerButton3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton3.Location = New System.Drawing.Point(25, 379)
+        Me.ScannerButton3.Margin = New System.Windows.Forms.Padding(4)
+        Me.ScannerButton3.MouseDown1 = False
+        Me.ScannerButton3.Name = "ScannerButton3"
+        Me.ScannerButton3.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton3.TabIndex = 9
+        '
+        'ScannerButton2
+        '
+        Me.ScannerButton2.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton2.ButtonColor = System.Drawing.Color.DimGray
+        Me.ScannerButton2.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton2.ButtonSpecialText = 0
+        Me.ScannerButton2.ButtonSpecialTextString = ""
+        Me.ScannerButton2.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton2.ButtonText = "SERV"
+        Me.ScannerButton2.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton2.DrawRectangle = False
+        Me.ScannerButton2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton2.Location = New System.Drawing.Point(25, 344)
+        Me.ScannerButton2.Margin = New System.Windows.Forms.Padding(4)
+        Me.ScannerButton2.MouseDown1 = False
+        Me.ScannerButton2.Name = "ScannerButton2"
+        Me.ScannerButton2.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton2.TabIndex = 8
+        '
+        'ScannerButton16
+        '
+        Me.ScannerButton16.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton16.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton16.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton16.ButtonSpecialText = 0
+        Me.ScannerButton16.ButtonSpecialTextString = ""
+        Me.ScannerButton16.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton16.ButtonText = "E"
+        Me.ScannerButton16.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton16.DrawRectangle = False
+        Me.ScannerButton16.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton16.Location = New System.Drawing.Point(196, 414)
+        Me.ScannerButton16.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton16.MouseDown1 = False
+        Me.ScannerButton16.Name = "ScannerButton16"
+        Me.ScannerButton16.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton16.TabIndex = 22
+        '
+        'ScannerButton15
+        '
+        Me.ScannerButton15.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton15.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton15.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton15.ButtonSpecialText = 0
+        Me.ScannerButton15.ButtonSpecialTextString = ""
+        Me.ScannerButton15.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton15.ButtonText = "9"
+        Me.ScannerButton15.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton15.DrawRectangle = False
+        Me.ScannerButton15.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton15.Location = New System.Drawing.Point(196, 379)
+        Me.ScannerButton15.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton15.MouseDown1 = False
+        Me.ScannerButton15.Name = "ScannerButton15"
+        Me.ScannerButton15.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton15.TabIndex = 19
+        '
+        'ScannerButton14
+        '
+        Me.ScannerButton14.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton14.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton14.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton14.ButtonSpecialText = 0
+        Me.ScannerButton14.ButtonSpecialTextString = ""
+        Me.ScannerButton14.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton14.ButtonText = "6"
+        Me.ScannerButton14.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton14.DrawRectangle = False
+        Me.ScannerButton14.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton14.Location = New System.Drawing.Point(196, 344)
+        Me.ScannerButton14.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton14.MouseDown1 = False
+        Me.ScannerButton14.Name = "ScannerButton14"
+        Me.ScannerButton14.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton14.TabIndex = 16
+        '
+        'ScannerButton13
+        '
+        Me.ScannerButton13.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton13.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton13.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton13.ButtonSpecialText = 0
+        Me.ScannerButton13.ButtonSpecialTextString = ""
+        Me.ScannerButton13.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton13.ButtonText = "3"
+        Me.ScannerButton13.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton13.DrawRectangle = False
+        Me.ScannerButton13.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton13.Location = New System.Drawing.Point(196, 309)
+        Me.ScannerButton13.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton13.MouseDown1 = False
+        Me.ScannerButton13.Name = "ScannerButton13"
+        Me.ScannerButton13.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton13.TabIndex = 13
+        '
+        'ScannerButton9
+        '
+        Me.ScannerButton9.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton9.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton9.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton9.ButtonSpecialText = 0
+        Me.ScannerButton9.ButtonSpecialTextString = ""
+        Me.ScannerButton9.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton9.ButtonText = "2"
+        Me.ScannerButton9.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton9.DrawRectangle = False
+        Me.ScannerButton9.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton9.Location = New System.Drawing.Point(139, 309)
+        Me.ScannerButton9.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton9.MouseDown1 = False
+        Me.ScannerButton9.Name = "ScannerButton9"
+        Me.ScannerButton9.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton9.TabIndex = 12
+        '
+        'ScannerButton10
+        '
+        Me.ScannerButton10.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton10.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton10.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton10.ButtonSpecialText = 0
+        Me.ScannerButton10.ButtonSpecialTextString = ""
+        Me.ScannerButton10.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton10.ButtonText = "5"
+        Me.ScannerButton10.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton10.DrawRectangle = False
+        Me.ScannerButton10.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton10.Location = New System.Drawing.Point(139, 344)
+        Me.ScannerButton10.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton10.MouseDown1 = False
+        Me.ScannerButton10.Name = "ScannerButton10"
+        Me.ScannerButton10.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton10.TabIndex = 15
+        '
+        'ScannerButton11
+        '
+        Me.ScannerButton11.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton11.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton11.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton11.ButtonSpecialText = 0
+        Me.ScannerButton11.ButtonSpecialTextString = ""
+        Me.ScannerButton11.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton11.ButtonText = "8"
+        Me.ScannerButton11.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton11.DrawRectangle = False
+        Me.ScannerButton11.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton11.Location = New System.Drawing.Point(139, 379)
+        Me.ScannerButton11.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton11.MouseDown1 = False
+        Me.ScannerButton11.Name = "ScannerButton11"
+        Me.ScannerButton11.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton11.TabIndex = 18
+        '
+        'ScannerButton12
+        '
+        Me.ScannerButton12.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton12.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton12.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton12.ButtonSpecialText = 0
+        Me.ScannerButton12.ButtonSpecialTextString = ""
+        Me.ScannerButton12.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton12.ButtonText = "0"
+        Me.ScannerButton12.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton12.DrawRectangle = False
+        Me.ScannerButton12.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton12.Location = New System.Drawing.Point(139, 414)
+        Me.ScannerButton12.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton12.MouseDown1 = False
+        Me.ScannerButton12.Name = "ScannerButton12"
+        Me.ScannerButton12.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton12.TabIndex = 21
+        '
+        'ScannerButton8
+        '
+        Me.ScannerButton8.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton8.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton8.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton8.ButtonSpecialText = 0
+        Me.ScannerButton8.ButtonSpecialTextString = ""
+        Me.ScannerButton8.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton8.ButtonText = "."
+        Me.ScannerButton8.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton8.DrawRectangle = False
+        Me.ScannerButton8.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton8.Location = New System.Drawing.Point(82, 414)
+        Me.ScannerButton8.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton8.MouseDown1 = False
+        Me.ScannerButton8.Name = "ScannerButton8"
+        Me.ScannerButton8.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton8.TabIndex = 20
+        '
+        'ScannerButton7
+        '
+        Me.ScannerButton7.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton7.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton7.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton7.ButtonSpecialText = 0
+        Me.ScannerButton7.ButtonSpecialTextString = ""
+        Me.ScannerButton7.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton7.ButtonText = "7"
+        Me.ScannerButton7.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton7.DrawRectangle = False
+        Me.ScannerButton7.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton7.Location = New System.Drawing.Point(82, 379)
+        Me.ScannerButton7.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton7.MouseDown1 = False
+        Me.ScannerButton7.Name = "ScannerButton7"
+        Me.ScannerButton7.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton7.TabIndex = 17
+        '
+        'ScannerButton6
+        '
+        Me.ScannerButton6.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton6.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton6.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton6.ButtonSpecialText = 0
+        Me.ScannerButton6.ButtonSpecialTextString = ""
+        Me.ScannerButton6.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton6.ButtonText = "4"
+        Me.ScannerButton6.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton6.DrawRectangle = False
+        Me.ScannerButton6.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton6.Location = New System.Drawing.Point(82, 344)
+        Me.ScannerButton6.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton6.MouseDown1 = False
+        Me.ScannerButton6.Name = "ScannerButton6"
+        Me.ScannerButton6.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton6.TabIndex = 14
+        '
+        'ScannerButton5
+        '
+        Me.ScannerButton5.BackColor = System.Drawing.Color.Gray
+        Me.ScannerButton5.ButtonColor = System.Drawing.Color.DarkGray
+        Me.ScannerButton5.ButtonInvertColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ScannerButton5.ButtonSpecialText = 0
+        Me.ScannerButton5.ButtonSpecialTextString = ""
+        Me.ScannerButton5.ButtonStyle = Button_Type_2.Style.Style2
+        Me.ScannerButton5.ButtonText = "1"
+        Me.ScannerButton5.ButtonTextColor = System.Drawing.Color.White
+        Me.ScannerButton5.DrawRectangle = False
+        Me.ScannerButton5.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ScannerButton5.Location = New System.Drawing.Point(82, 309)
+        Me.ScannerButton5.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.ScannerButton5.MouseDown1 = False
+        Me.ScannerButton5.Name = "ScannerButton5"
+        Me.ScannerButton5.Size = New System.Drawing.Size(48, 28)
+        Me.ScannerButton5.TabIndex = 11
+        '
+        'BareFrontPanel_HP1
+        '
+        Me.BareFrontPanel_HP1.AutoSize = True
+        Me.BareFrontPanel_HP1.BackColor = System.Drawing.Color.Transparent
+        Me.BareFrontPanel_HP1.Location = New System.Drawing.Point(0, 0)
+        Me.BareFrontPanel_HP1.Name = "BareFrontPanel_HP1"
+        Me.BareFrontPanel_HP1.Size = New System.Drawing.Size(1056, 498)
+        Me.BareFrontPanel_HP1.TabIndex = 0
+        '
+        'FrontPanel_HP
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.BackColor = System.Drawing.Color.Transparent
+        Me.Controls.Add(Me.ScannerButton23)
+        Me.Controls.Add(Me.ScannerButton22)
+        Me.Controls.Add(Me.ScannerButton21)
+        Me.Controls.Add(Me.ScannerButton20)
+        Me.Controls.Add(Me.ScannerButton19)
+        Me.Controls.Add(Me.ScannerButton18)
+        Me.Controls.Add(Me.ScannerButton17)
+        Me.Controls.Add(Me.ScannerButton1)
+        Me.Controls.Add(Me.ScannerKnob3)
+        Me.Controls.Add(Me.ScannerKnob2)
+        Me.Controls.Add(Me.ScannerKnob1)
+        Me.Controls.Add(Me.ScannerButton4)
+        Me.Controls.Add(Me.ScannerButton3)
+        Me.Controls.Add(Me.ScannerButton2)
+        Me.Controls.Add(Me.ScannerButton16)
+        Me.Controls.Add(Me.ScannerButton15)
+        Me.Controls.Add(Me.ScannerButton14)
+        Me.Controls.Add(Me.ScannerButton13)
+        Me.Controls.Add(Me.ScannerButton9)
+        Me.Controls.Add(Me.ScannerButton10)
+        Me.Controls.Add(Me.ScannerButton11)
+        Me.Controls.Add(Me.ScannerButton12)
+        Me.Controls.Add(Me.ScannerButton8)
+        Me.Controls.Add(Me.ScannerButton7)
+        Me.Controls.Add(Me.ScannerButton6)
+        Me.Controls.Add(Me.ScannerButton5)
+        Me.Controls.Add(Me.BareFrontPanel_HP1)
+        Me.Name = "FrontPanel_HP"
+        Me.Size = New System.Drawing.Size(800, 600)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Public WithEvents ScannerKnob3 As KnobType3
+    Public WithEvents ScannerKnob2 As KnobType2
+    Public WithEvents ScannerKnob1 As KnobType2
+    Public WithEvents ScannerButton17 As Button_Type_2
+    Public WithEvents ScannerButton18 As Button_Type_2
+    Public WithEvents ScannerButton19 As Button_Type_2
+    Public WithEvents ScannerButton20 As Button_Type_2
+    Public WithEvents ScannerButton21 As Button_Type_2
+    Public WithEvents ScannerButton16 As Button_Type_2
+    Public WithEvents ScannerButton15 As Button_Type_2
+    Public WithEvents ScannerButton14 As Button_Type_2
+    Public WithEvents ScannerButton13 As Button_Type_2
+    Public WithEvents ScannerButton9 As Button_Type_2
+    Public WithEvents ScannerButton10 As Button_Type_2
+    Public WithEvents ScannerButton11 As Button_Type_2
+    Public WithEvents ScannerButton12 As Button_Type_2
+    Public WithEvents ScannerButton8 As Button_Type_2
+    Public WithEvents ScannerButton7 As Button_Type_2
+    Public WithEvents ScannerButton6 As Button_Type_2
+    Public WithEvents ScannerButton5 As Button_Type_2
+    Public WithEvents ScannerButton1 As Button_Type_2
+    Public WithEvents ScannerButton2 As Button_Type_2
+    Public WithEvents ScannerButton3 As Button_Type_2
+    Public WithEvents ScannerButton4 As Button_Type_2
+    Public WithEvents BareFrontPanel_HP1 As BareFrontPanel_HP
+    Public WithEvents ScannerButton22 As Button_Type_2
+    Public WithEvents ScannerButton23 As Button_Type_2
+End Class

@@ -1,0 +1,34 @@
+Partial Class KnobType3
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If components IsNot Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        SuspendLayout()
+        ' 
+        ' KnobType3
+        ' 
+        AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        BackColor = System.Drawing.Color.Transparent
+        Name = "KnobType3"
+        Size = New System.Drawing.Size(100, 100)
+        ResumeLayout(False)
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class FrmProfileEditor
+    Inherits BaseForm
+
+End Class
