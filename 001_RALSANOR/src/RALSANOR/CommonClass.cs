@@ -13,7 +13,7 @@ using System.Runtime.InteropServices.ComTypes;
 using System.Security.Policy;
 using System.Windows.Forms;
 using System.Xml.Serialization;
-using static RALSANOR.allclassfile;
+using RALSANOR.allclassfile;
 
 namespace RALSANOR
 {

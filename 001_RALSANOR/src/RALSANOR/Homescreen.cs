@@ -6,7 +6,7 @@ using System.IO.Ports;
 using System.Management;
 using System.Runtime.InteropServices.ComTypes;
 using System.Windows.Forms;
-using static RALSANOR.allclassfile;
+using RALSANOR.allclassfile;
 
 namespace RALSANOR
 {
@@ -64,7 +64,7 @@ namespace RALSANOR
 
         private void hmcmrabtn_Click(object sender, EventArgs e)
         {
-            adminForm.OpenChildForm(new screen(adminForm, null, null));
+            adminForm.OpenChildForm(new camera(adminForm, null));
         }
 
         private void hmsundtohbtn_Click(object sender, EventArgs e)

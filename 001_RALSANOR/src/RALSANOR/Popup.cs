@@ -1,7 +1,7 @@
 using System;
 using System.Diagnostics;
 using System.Windows.Forms;
-using static RALSANOR.allclassfile;
+using RALSANOR.allclassfile;
 
 namespace RALSANOR
 {

@@ -34,6 +34,12 @@ namespace RALSANOR
                 // list is filled. Its errors are caught inside it and never reach this catch
                 // block.
                 InitializeAsync();
+                // Opened on its own rather than in the analyzer's popup chain, where LoadCamera
+                // starts it, the preview starts here so that Capture has a frame to take.
+                if (_popup == null)
+                {
+                    StartCamera();
+                }
             }
             catch (Exception ex)
             {

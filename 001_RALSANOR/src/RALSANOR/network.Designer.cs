@@ -209,6 +209,7 @@ namespace RALSANOR
             this.drpstats.Name = "drpstats";
             this.drpstats.Size = new System.Drawing.Size(281, 24);
             this.drpstats.TabIndex = 36;
+            this.drpstats.SelectedIndexChanged += new System.EventHandler(this.drpstats_SelectedIndexChanged);
             // 
             // label2
             // 

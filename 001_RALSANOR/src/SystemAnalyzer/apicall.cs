@@ -9,7 +9,7 @@ namespace SystemAnalyzer
 {
     public static class apicall
     {
-        private static readonly string apiUrl = "https://erp-service.example/erpapi/api/CallEntry/filalmstr/";
+        private static string apiUrl => PROSCAN.Properties.Settings.Default.StatusUrl;
 
         public static async Task<ApiResponse> LoadStatusAsync(string frmnm, string frmtyp, string brid, string Compid, int sbtyp, string status = "")
         {

@@ -1,0 +1,120 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Windows.Forms;
+using Xunit;
+
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
+namespace RALSANOR.Tests
+{
+    /// <summary>
+    /// Starts the web API stand-in (stubs/ralsanor-api) on a free loopback port and points the
+    /// program's URL settings at it.
+    /// </summary>
+    public sealed class ApiServer : IDisposable
+    {
+        private readonly Process server;
+
+        public ApiServer()
+        {
+            string dir = AppDomain.CurrentDomain.BaseDirectory;
+            while (!File.Exists(Path.Combine(dir, "stubs", "ralsanor-api", "server.py")))
+            {
+                dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar));
+            }
+            server = Process.Start(new ProcessStartInfo("python3", "\"" + Path.Combine(dir, "stubs", "ralsanor-api", "server.py") + "\" --port 0")
+            {
+                UseShellExecute = false,
+                RedirectStandardOutput = true
+            });
+            string baseUrl = server.StandardOutput.ReadLine().Replace("listening on ", "");
+            PROSCAN.Properties.Settings.Default["LoginUrl"] = baseUrl + "erpapi/api/Login/userlogin/";
+            PROSCAN.Properties.Settings.Default["StatusUrl"] = baseUrl + "erpapi/api/CallEntry/filalmstr/";
+        }
+
+        public void Dispose()
+        {
+            server.Kill();
+            server.Dispose();
+        }
+
+        private static readonly System.Collections.Concurrent.BlockingCollection<Action> uiWork = new System.Collections.Concurrent.BlockingCollection<Action>();
+
+        /// <summary>
+        /// Runs a test body on the one UI thread that all tests share, with the WinForms
+        /// synchronisation context that the program's awaits return to; WinForms under Mono
+        /// serves that context from the first thread that uses it.
+        /// </summary>
+        public static void OnUiThread(Action body)
+        {
+            lock (uiWork)
+            {
+                if (uiThread == null)
+                {
+                    uiThread = new System.Threading.Thread(() =>
+                    {
+                        System.Threading.SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
+                        while (true)
+                        {
+                            Action next;
+                            if (uiWork.TryTake(out next, 10))
+                            {
+                                next();
+                            }
+                            Application.DoEvents();
+                        }
+                    }) { IsBackground = true };
+                    uiThread.SetApartmentState(System.Threading.ApartmentState.STA);
+                    uiThread.Start();
+                }
+            }
+            Exception failure = null;
+            var done = new System.Threading.ManualResetEventSlim();
+            uiWork.Add(() =>
+            {
+                try
+                {
+                    body();
+                }
+                catch (Exception ex)
+                {
+                    failure = ex;
+                }
+                done.Set();
+            });
+            done.Wait();
+            if (failure != null)
+            {
+                throw new Exception(failure.Message, failure);
+            }
+        }
+
+        private static System.Threading.Thread uiThread;
+
+        /// <summary>
+        /// Runs the calling thread's message loop until the condition holds, as the program's own
+        /// loop would between events.
+        /// </summary>
+        public static void PumpUntil(Func<bool> condition, int seconds = 20)
+        {
+            var watch = Stopwatch.StartNew();
+            while (!condition())
+            {
+                Assert.True(watch.Elapsed.TotalSeconds < seconds, "timed out");
+                Application.DoEvents();
+                System.Threading.Thread.Sleep(10);
+            }
+        }
+
+        public static T Field<T>(object owner, string name)
+        {
+            return (T)owner.GetType().GetField(name, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(owner);
+        }
+    }
+
+    [CollectionDefinition("api")]
+    public class ApiCollection : ICollectionFixture<ApiServer>
+    {
+    }
+}
