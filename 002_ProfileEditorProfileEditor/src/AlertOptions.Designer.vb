@@ -22,12 +22,12 @@ Partial Class AlertOptions
     'コード エディターを使って変更しないでください。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.button2 = New Dialogs.DMButton()
-        Me.button1 = New Dialogs.DMButton()
-        Me.ComboBox2 = New Dialogs.DMComboBox()
-        Me.ComboBox1 = New Dialogs.DMComboBox()
-        Me.Label2 = New Dialogs.DMLabel()
-        Me.Label1 = New Dialogs.DMLabel()
+        Me.button2 = New DMButton()
+        Me.button1 = New DMButton()
+        Me.ComboBox2 = New DMComboBox()
+        Me.ComboBox1 = New DMComboBox()
+        Me.Label2 = New DMLabel()
+        Me.Label1 = New DMLabel()
         Me.SuspendLayout()
         '
         'button2
@@ -111,10 +111,10 @@ Partial Class AlertOptions
         Me.PerformLayout()
 
     End Sub
-    Private WithEvents button2 As Dialogs.DMButton
-    Private WithEvents button1 As Dialogs.DMButton
-    Public WithEvents ComboBox2 As Dialogs.DMComboBox
-    Public WithEvents ComboBox1 As Dialogs.DMComboBox
-    Public WithEvents Label2 As Dialogs.DMLabel
-    Public WithEvents Label1 As Dialogs.DMLabel
+    Private WithEvents button2 As DMButton
+    Private WithEvents button1 As DMButton
+    Public WithEvents ComboBox2 As DMComboBox
+    Public WithEvents ComboBox1 As DMComboBox
+    Public WithEvents Label2 As DMLabel
+    Public WithEvents Label1 As DMLabel
 End Class

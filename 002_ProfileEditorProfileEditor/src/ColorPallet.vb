@@ -70,7 +70,7 @@ Public Class ColorPallet
 
     Public Sub SetItemColor(ByVal Color As Color)
         Dim ColorName As String
-        ColorName = ColorItemList.FindByDispl2(Color).Item(1).ToString
+        ColorName = ColorItemList.FindByDispl2(Color)(1).ToString
         GroupBox1.Text = _TitleStart & " Color : " & ColorName & "   (" & Color.R & "," & Color.G & "," & Color.B & ")"
         MarkSelectedColor(ColorName)
     End Sub

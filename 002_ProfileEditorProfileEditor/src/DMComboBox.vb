@@ -111,7 +111,7 @@ Public Class DMComboBox
 
                 ' Applies the current mode at once, then follows later switches.
                 DmMain_DarkModeChangeEvent()
-                AddHandler Main.dmMain.DarkModeChangeEvent, New FrmProfileEditor.DarkModeChangeEventEventHandler(AddressOf DmMain_DarkModeChangeEvent)
+                AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
             End If
         End If
     End Sub

@@ -62,7 +62,7 @@ Public Class DMDataGrid
                 End If
 
                 DmMain_DarkModeChangeEvent()
-                AddHandler Main.dmMain.DarkModeChangeEvent, New FrmProfileEditor.DarkModeChangeEventEventHandler(AddressOf DmMain_DarkModeChangeEvent)
+                AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
 
             End If
         End If

@@ -82,7 +82,7 @@ Public Class DMDataGridView
                 vs = CType(GetType(DataGridView).GetProperty("VerticalScrollBar", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).GetValue(Me), VScrollBar)
 
                 DmMain_DarkModeChangeEvent()
-                AddHandler Main.dmMain.DarkModeChangeEvent, New FrmProfileEditor.DarkModeChangeEventEventHandler(AddressOf DmMain_DarkModeChangeEvent)
+                AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
 
                 ' Fills the square where both scroll bars meet. Example: client 300x200 with 17 px
                 ' bars fills 17x17 at (282,182).

@@ -235,7 +235,7 @@ Public Class DataGridView_CustomWF
       .SortMode = DataGridViewColumnSortMode.NotSortable
       ' The combo shows only the display text, column 1 of the table. WriteValueHpdb maps it
       ' back to the stored key.
-      For Each Item In ModulationItems1.Table
+      For Each Item As String() In ModulationItems1.Table
         .Items.Add(Item(1))
       Next
     End With
@@ -248,7 +248,7 @@ Public Class DataGridView_CustomWF
       .FlatStyle = FlatStyle.Flat
       .Width = 75
       .SortMode = DataGridViewColumnSortMode.NotSortable
-      For Each Item In StepsItems1.Table
+      For Each Item As String() In StepsItems1.Table
         .Items.Add(Item(1))
       Next
     End With
@@ -261,7 +261,7 @@ Public Class DataGridView_CustomWF
       .FlatStyle = FlatStyle.Flat
       .Width = 100
       .SortMode = DataGridViewColumnSortMode.NotSortable
-      For Each Item In SpanItems1.Table
+      For Each Item As String() In SpanItems1.Table
         .Items.Add(Item(1))
       Next
     End With

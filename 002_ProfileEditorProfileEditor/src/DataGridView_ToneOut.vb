@@ -91,7 +91,7 @@ Public Class DataGridView_ToneOut
     Private Class AnalogAGC
         Inherits Paramaters_CheckBox
         Sub New()
-            CommandTag = "LimitSearch"
+            CommandTag = "ToneOut"
             HpdbIndex = 10
             DefaultHpdb = "Off"
         End Sub

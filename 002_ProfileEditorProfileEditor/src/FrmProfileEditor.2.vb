@@ -90,7 +90,7 @@ Partial Public Class FrmProfileEditor
 
         'Set GLOBAL variable - Root of Scanner DB
         Select Case _RadioType
-            Case RadioType.BCDx36HP, RadioType.BCD436HP
+            Case RadioType.BCDx36HP, RadioType.BCD436HP, RadioType.BCD536HP
                 sdRoot = "BCDx36HP"
             Case RadioType.UBCD3600XLT, RadioType.SDS100
                 sdRoot = "ubcdx36"

@@ -1,63 +1,63 @@
 Partial Class FrmProfileEditor
     Inherits BaseForm
 
-    Friend WithEvents Button3 As Profile_Editor.DMButton
-    Friend WithEvents Button2 As Profile_Editor.DMButton
-    Friend WithEvents Button1 As Profile_Editor.DMButton
-    Friend WithEvents Button6 As Profile_Editor.DMButton
-    Friend WithEvents Button5 As Profile_Editor.DMButton
-    Friend WithEvents Button4 As Profile_Editor.DMButton
-    Friend WithEvents Button7 As Profile_Editor.DMButton
-    Friend WithEvents Button8 As Profile_Editor.DMButton
-    Friend WithEvents Button9 As Profile_Editor.DMButton
-    Friend WithEvents Button10 As Profile_Editor.DMButton
-    Friend WithEvents Button13 As Profile_Editor.DMButton
-    Friend WithEvents Button14 As Profile_Editor.DMButton
-    Friend WithEvents Button11 As Profile_Editor.DMButton
-    Friend WithEvents Button12 As Profile_Editor.DMButton
+    Friend WithEvents Button3 As DMButton
+    Friend WithEvents Button2 As DMButton
+    Friend WithEvents Button1 As DMButton
+    Friend WithEvents Button6 As DMButton
+    Friend WithEvents Button5 As DMButton
+    Friend WithEvents Button4 As DMButton
+    Friend WithEvents Button7 As DMButton
+    Friend WithEvents Button8 As DMButton
+    Friend WithEvents Button9 As DMButton
+    Friend WithEvents Button10 As DMButton
+    Friend WithEvents Button13 As DMButton
+    Friend WithEvents Button14 As DMButton
+    Friend WithEvents Button11 As DMButton
+    Friend WithEvents Button12 As DMButton
     Friend WithEvents tabPage_Waterfall As System.Windows.Forms.TabPage
     Friend WithEvents tabPage_WF_Custom As System.Windows.Forms.TabPage
-    Private WithEvents groupBox32 As Profile_Editor.DMGroupBox
-    Private WithEvents label85 As Profile_Editor.DMLabel
-    Private WithEvents label86 As Profile_Editor.DMLabel
-    Private WithEvents comboBox_swfMarkerPosition As Profile_Editor.ComboBox_PF
-    Private WithEvents comboBox_swfMarkerWidth As Profile_Editor.ComboBox_PF
-    Private WithEvents groupBox30 As Profile_Editor.DMGroupBox
-    Private WithEvents label73 As Profile_Editor.DMLabel
-    Private WithEvents Label63 As Profile_Editor.DMLabel
-    Private WithEvents Label64 As Profile_Editor.DMLabel
-    Private WithEvents Label70 As Profile_Editor.DMLabel
-    Private WithEvents Label71 As Profile_Editor.DMLabel
-    Private WithEvents textBox_swfFrequency As Profile_Editor.TextBox_PF
-    Private WithEvents comboBox_swfModulation As Profile_Editor.ComboBox_PF
-    Private WithEvents comboBox_swfStep As Profile_Editor.ComboBox_PF
-    Private WithEvents comboBox_swfSpan As Profile_Editor.ComboBox_PF
-    Private WithEvents groupBox22 As Profile_Editor.DMGroupBox
-    Private WithEvents comboBox_swfRF_Gain As Profile_Editor.ComboBox_PF
-    Private WithEvents label74 As Profile_Editor.DMLabel
-    Private WithEvents button_swfColors As Profile_Editor.DMButton
-    Private WithEvents groupBox31 As Profile_Editor.DMGroupBox
-    Private WithEvents label78 As Profile_Editor.DMLabel
-    Private WithEvents label81 As Profile_Editor.DMLabel
-    Private WithEvents comboBox_swfMaxHold As Profile_Editor.ComboBox_PF
-    Private WithEvents comboBox_swfMaxHoldTime As Profile_Editor.ComboBox_PF
-    Private WithEvents GroupBox26 As Profile_Editor.DMGroupBox
-    Private WithEvents label72 As Profile_Editor.DMLabel
-    Private WithEvents Label75 As Profile_Editor.DMLabel
-    Private WithEvents comboBox_swf_fftDisp As Profile_Editor.ComboBox_PF
-    Private WithEvents comboBox_swf_fftType As Profile_Editor.ComboBox_PF
+    Private WithEvents groupBox32 As DMGroupBox
+    Private WithEvents label85 As DMLabel
+    Private WithEvents label86 As DMLabel
+    Private WithEvents comboBox_swfMarkerPosition As ComboBox_PF
+    Private WithEvents comboBox_swfMarkerWidth As ComboBox_PF
+    Private WithEvents groupBox30 As DMGroupBox
+    Private WithEvents label73 As DMLabel
+    Private WithEvents Label63 As DMLabel
+    Private WithEvents Label64 As DMLabel
+    Private WithEvents Label70 As DMLabel
+    Private WithEvents Label71 As DMLabel
+    Private WithEvents textBox_swfFrequency As TextBox_PF
+    Private WithEvents comboBox_swfModulation As ComboBox_PF
+    Private WithEvents comboBox_swfStep As ComboBox_PF
+    Private WithEvents comboBox_swfSpan As ComboBox_PF
+    Private WithEvents groupBox22 As DMGroupBox
+    Private WithEvents comboBox_swfRF_Gain As ComboBox_PF
+    Private WithEvents label74 As DMLabel
+    Private WithEvents button_swfColors As DMButton
+    Private WithEvents groupBox31 As DMGroupBox
+    Private WithEvents label78 As DMLabel
+    Private WithEvents label81 As DMLabel
+    Private WithEvents comboBox_swfMaxHold As ComboBox_PF
+    Private WithEvents comboBox_swfMaxHoldTime As ComboBox_PF
+    Private WithEvents GroupBox26 As DMGroupBox
+    Private WithEvents label72 As DMLabel
+    Private WithEvents Label75 As DMLabel
+    Private WithEvents comboBox_swf_fftDisp As ComboBox_PF
+    Private WithEvents comboBox_swf_fftType As ComboBox_PF
     Friend WithEvents tabPageColorSortTest As System.Windows.Forms.TabPage
-    Friend WithEvents DGV_CustomWF As Profile_Editor.DataGridView_CustomWF
-    Friend WithEvents Button15 As Profile_Editor.DMButton
+    Friend WithEvents DGV_CustomWF As DataGridView_CustomWF
+    Friend WithEvents Button15 As DMButton
     Friend WithEvents NewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripSeparator1 As Profile_Editor.DMToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As DMToolStripSeparator
     Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SaveAsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Private WithEvents ChangeFolder_Button As Profile_Editor.DMButton
-    Public WithEvents TextBoxFavoritesFolder As Profile_Editor.DMTextBox
-    Private WithEvents Label76 As Profile_Editor.DMLabel
-    Friend WithEvents Label82 As Profile_Editor.DMLabel
+    Private WithEvents ChangeFolder_Button As DMButton
+    Public WithEvents TextBoxFavoritesFolder As DMTextBox
+    Private WithEvents Label76 As DMLabel
+    Friend WithEvents Label82 As DMLabel
     Friend WithEvents ToolStripSeparator2 As DMToolStripSeparator
     Friend WithEvents MruToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MruToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem

@@ -87,7 +87,7 @@ Public Class FrmSelectProfile
             For Each Profile As String In AllCfg
                 ' A profile is the folder holding profile.cfg, e.g. C:\P\A\profile.cfg becomes
                 ' C:\P\A.
-                Profile = Profile.Replace("\profile.cfg", String.Empty)
+                Profile = IO.Path.GetDirectoryName(Profile)
                 ListBox.Items.Add(Profile)
             Next
             Dim initIndex As Integer = -1

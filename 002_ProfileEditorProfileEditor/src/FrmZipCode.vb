@@ -29,7 +29,7 @@ Public Class FrmZipCode
     End Function
     Private Function GetLocationUs(zip As String, ByRef lat As Decimal, ByRef lon As Decimal) As Boolean
         If LoadZip("Profile_Editor.ZipListUs.txt") = False Then Return False
-        For Each Location In ZipList
+        For Each Location As ZipCodeClass In ZipList
             If Location.ZipCode = zip Then lat = Location.Latitude : lon = Location.Longitude : Return True
         Next
         Message(Me, "Zip Code not found")
@@ -39,7 +39,7 @@ Public Class FrmZipCode
         If LoadZip("Profile_Editor.ZipListCa.txt") = False Then Return False
         Dim ZipCode = zip.ToUpper
         If ZipCode.Length > 3 Then ZipCode = ZipCode.Remove(3)
-        For Each Location In ZipList
+        For Each Location As ZipCodeClass In ZipList
             If Location.ZipCode = ZipCode Then lat = Location.Latitude : lon = Location.Longitude : Return True
         Next
         Message(Me, "Postal Code not found")

@@ -41,7 +41,7 @@ End Class
 Public Class RelayDurationItems : Inherits Paramaters_ComboBox
 
 	Sub New() 'Relay Duration
-		CommandTag = "GlobalSetting"
+		CommandTag = "RecordingOption"
 		HpdbIndex = 1
 		DefaultHpdb = "0"
 

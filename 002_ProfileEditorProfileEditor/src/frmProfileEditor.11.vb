@@ -22,4 +22,5 @@ Partial Public Class FrmProfileEditor
     Friend WithEvents LocationLabel As DMLabel
     Private WithEvents DmLabel5 As DMLabel
     Private WithEvents DmLabel6 As DMLabel
+    Private WithEvents object_b75fe8f5_6274_4853_b35f_79a2146468b9 As DMLabel
 End Class

@@ -1,0 +1,23 @@
+Public Class DarkModeTests
+
+    <Fact>
+    Public Sub DarkModeRecoloursTheWindowAndScannerTypeReinitialises()
+        Using e As New Editor()
+            Dim Light As Drawing.Color = e.Form.BackColor
+            e.Form.DarkModeToolStripMenuItem.Checked = True
+            Assert.True(Main.IsDarkMode)
+            Assert.Equal(DMColors.Background, e.Form.BackColor)
+            Assert.Equal(DMColors.Text, e.Form.TextBoxFavoritesFolder.ForeColor)
+            e.Form.DarkModeToolStripMenuItem.Checked = False
+            Assert.Equal(Light, e.Form.BackColor)
+
+            Assert.DoesNotContain(e.Form.tabPage_Waterfall, e.Form.tabControl1.TabPages.Cast(Of TabPage))
+            e.ChooseModel("SDS200")
+            Assert.Equal(Main.RadioType.SDS200, Main._RadioType)
+            Assert.Contains(e.Form.tabPage_Waterfall, e.Form.tabControl1.TabPages.Cast(Of TabPage))
+            Assert.Contains("Backlight", Main.PfList.First(Function(l) l.Split(ControlChars.Tab)(0) = "Backlight"))
+            Assert.Equal("Auto", Main.PfList.First(Function(l) l.StartsWith("Backlight" & vbTab)).Split(ControlChars.Tab)(12))
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,47 @@
+Public Class LocationTests
+
+    Private Shared Sub EnterZip(e As Editor, Zip As String)
+        Editor.Answer(Of FrmZipCode)(Sub(d)
+                                         Editor.Find(Of TextBox)(d, "textBox1").Text = Zip
+                                         Editor.Find(Of Button)(d, "button1").PerformClick()
+                                     End Sub)
+        Editor.Press(e.Form.EnterZip_Button)
+    End Sub
+
+    <Fact>
+    Public Sub ZipFillsTheLocationAndPoiAppendRecallRemove()
+        Using e As New Editor()
+            EnterZip(e, "90210")
+            Assert.Equal({"CurrentLocation", "34.090100", "-118.406500"}, e.Line("CurrentLocation").Split(ControlChars.Tab).Take(3))
+
+            Editor.Answer(Of FrmPoiName)(Sub(d)
+                                             d.FileNameTextBox.Text = "Home"
+                                             Editor.Find(Of Button)(d, "button1").PerformClick()
+                                         End Sub)
+            Editor.Press(e.Form.AppendPoi_Button)
+            Assert.StartsWith("InterestingLocation" & vbTab & "Home" & vbTab & "34.090100" & vbTab & "-118.406500", e.Line("InterestingLocation"))
+
+            EnterZip(e, "M5V")
+            Assert.StartsWith("CurrentLocation" & vbTab & "43.642600", e.Line("CurrentLocation"))
+            e.Form.DGV_Poi.Rows(0).Selected = True
+            Editor.Press(e.Form.RecallPoi_Button)
+            Assert.StartsWith("CurrentLocation" & vbTab & "34.090100", e.Line("CurrentLocation"))
+
+            Editor.Press(e.Form.RemovePoi_Button)
+            Assert.DoesNotContain(Main.PfList, Function(l) l.StartsWith("InterestingLocation"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MapPageServesTheCurrentLocation()
+        Using e As New Editor()
+            EnterZip(e, "10001")
+            Editor.Answer(Of MyMessageBoxForm)(Sub(m) m.AcceptButton.PerformClick())
+            Editor.Press(e.Form.GoogleMapCurrentLocationButton)
+            Dim Url As String = CType(Main.GoogleMaps1._Server, Net.HttpListener).Prefixes.First
+            Dim Page As String = New Net.WebClient().DownloadString(Url)
+            Assert.Contains("add('Current Location',40.7506,-73.9972,", Page)
+        End Using
+    End Sub
+
+End Class
