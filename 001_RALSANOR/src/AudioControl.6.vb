@@ -3,6 +3,9 @@ Option Compare Text
 Partial Public Class AudioControl
     Inherits System.Windows.Forms.UserControl
 
+    ''' <summary>The channel mode the scanner-over-IP server last named: Mono or Stereo.</summary>
+    Private _Channels As String = String.Empty
+
     Private Sub TrackBar501_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar501.ValueChanged
         ' Copies the test-tab slider to the left input slider of the service under test and stores
         ' that level. An unmatched service name only updates the test label.

@@ -61,11 +61,11 @@ Public Class BaseForm
             Else
                 Me.BackColor = DMColors.Background
                 Me.ForeColor = DMColors.Text
-                If Not String.IsNullOrEmpty(DMFont) Then Me.Font = New Drawing.Font(DMFont, Me.Font.Size)
+                If Not String.IsNullOrEmpty(DarkMode.DMFont) Then Me.Font = New Drawing.Font(DarkMode.DMFont, Me.Font.Size)
             End If
         End If
         ' This runs even when no saved entry is found.
-        ApplySystemDarkTheme(Me, IsDarkMode)
+        DarkMode.ApplySystemDarkTheme(Me, IsDarkMode)
         Me.Invalidate()
     End Sub
 

@@ -830,4 +830,19 @@ Public Class Button_Type_2
         Style4
     End Enum
 
+    ''' <summary>Adds the outline of Rect to Path.</summary>
+    Private Shared Sub GetGraphicPathRectangle(ByVal Path As GraphicsPath, ByVal Rect As Rectangle)
+        Path.AddRectangle(Rect)
+    End Sub
+
+    ''' <summary>Adds the outline of Rect with corners of the given Radius to Path.</summary>
+    Private Shared Sub GetGraphicPathRoundedRectangle(ByVal Path As GraphicsPath, ByVal Rect As Rectangle, ByVal Radius As Integer)
+        Dim d As Integer = Radius * 2
+        Path.AddArc(Rect.X, Rect.Y, d, d, 180, 90)
+        Path.AddArc(Rect.Right - d, Rect.Y, d, d, 270, 90)
+        Path.AddArc(Rect.Right - d, Rect.Bottom - d, d, d, 0, 90)
+        Path.AddArc(Rect.X, Rect.Bottom - d, d, d, 90, 90)
+        Path.CloseFigure()
+    End Sub
+
 End Class

@@ -18,6 +18,9 @@ Imports ProScan1
 
 Module Common_PS_RF
 
+    ''' <summary>The line breaks that text is split on: CR LF, CR or LF.</summary>
+    Public ReadOnly CrLfStringSplit As String() = {vbCrLf, vbCr, vbLf}
+
     ''' <summary>
     ''' A Nothing message shows nothing. The local project path prefix is hidden unless ShowFullPath
     ''' is set, and the box is always shown on the UI thread.
@@ -1041,5 +1044,39 @@ Module Common_PS_RF
         Dim Result = HTTPUploadString(PSS.a17("ppsus_oio/esirtnmgoncopww/sthh.esirtnmsus_oio/r.asr.w/:pt"), "data=" & InStr, System.Text.Encoding.UTF8)
         Test.d(Result)
     End Sub
+
+
+    <Runtime.InteropServices.DllImport("user32.dll", CharSet:=Runtime.InteropServices.CharSet.Auto)>
+    Private Function GetWindowTextLength(hWnd As IntPtr) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("user32.dll", CharSet:=Runtime.InteropServices.CharSet.Auto)>
+    Private Function GetWindowText(hWnd As IntPtr, lpString As String, nMaxCount As Integer) As Integer
+    End Function
+
+    <Runtime.InteropServices.DllImport("user32.dll")>
+    Private Function IsWindowVisible(hWnd As IntPtr) As Boolean
+    End Function
+
+    <Runtime.InteropServices.DllImport("shell32.dll")>
+    Private Function SHGetKnownFolderPath(<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStruct)> rfid As Guid, dwFlags As UInteger, hToken As IntPtr, ByRef pszPath As IntPtr) As Integer
+    End Function
+
+    ''' <summary>
+    ''' The state that a bug report needs: the program and system versions, the scanner, the memory
+    ''' in use and the open windows.
+    ''' </summary>
+    Private Function GenerateBugReport() As String
+        Dim sb As New StringBuilder
+        sb.AppendLine("Version: " & VersionNumber)
+        sb.AppendLine("OS: " & Environment.OSVersion.VersionString & If(Environment.Is64BitProcess, " 64-bit", " 32-bit"))
+        sb.AppendLine("Scanner: " & _RadioType.ToString & " on " & CommPort)
+        sb.AppendLine("Working Set: " & Environment.WorkingSet.ToString("N0"))
+        sb.AppendLine("Managed Memory: " & GC.GetTotalMemory(False).ToString("N0"))
+        For Each f As Form In Application.OpenForms
+            sb.AppendLine("Form: " & f.Name & " - " & f.Text)
+        Next
+        Return sb.ToString
+    End Function
 
 End Module

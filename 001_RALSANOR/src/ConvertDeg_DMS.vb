@@ -148,6 +148,19 @@ Module ConvertDEG_DMS
     End Function
 
     ''' <summary>
+    '''     Convert the decimal degrees to the degrees minutes seconds with the hemisphere letter
+    '''     after them: N or S for a latitude, E or W for a longitude.
+    ''' </summary>
+    Public Function ConvertDEGtoDMS2(DecimalDegreee As String, Latitude As Boolean) As String
+        Dim DMS As String = ConvertDEGtoDMS2(DecimalDegreee)
+        Dim Negative As Boolean = DMS.StartsWith("-")
+        If Latitude Then
+            Return DMS.TrimStart("-"c) & If(Negative, "S", "N")
+        End If
+        Return DMS.TrimStart("-"c) & If(Negative, "W", "E")
+    End Function
+
+    ''' <summary>
     '''     Convert the decimal degrees to the degrees minutes seconds
     ''' </summary>
     ''' <param name="DecimalDegreee">string</param>

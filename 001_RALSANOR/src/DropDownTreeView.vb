@@ -16,6 +16,15 @@ Public Class DropDownTreeView
     ''' </summary>
     Private Const COMBO_WIDTH As Integer = 64
 
+    Private Const WM_LBUTTONDBLCLK As Integer = &H203
+    Private Const WM_VSCROLL As Integer = &H115
+    Private Const WM_MOUSEWHEEL As Integer = &H20A
+    Private Const WS_HSCROLL As Integer = &H100000
+    Private Const WS_VSCROLL As Integer = &H200000
+    Private Const TVS_NOHSCROLL As Int32 = &H8000
+    Private Const SB_VERT As Integer = 1
+    Private Const GWL_STYLE As Integer = -16
+
     ''' <summary>
     ''' Drawing sets this and OnMouseDown reads it, so a click is tested against the layout of the
     ''' last painted row.

@@ -373,13 +373,13 @@ Partial Public Class DynamicDatabase_A
         ' it and opens a fresh one, so it starts from the current data. Show(Me) makes it an
         ' owned, modeless window.
         If FrmFindReplace1 Is Nothing OrElse FrmFindReplace1.IsDisposed Then
-            FrmFindReplace1 = New FrmFindReplace_A_B
+            FrmFindReplace1 = New FrmFindReplace
             FrmFindReplace1.Show(Me)
         Else
             FrmFindReplace1.Close()
             FrmFindReplace1.Dispose()
             FrmFindReplace1 = Nothing 'Set the variable to Nothing directly each time
-            FrmFindReplace1 = New FrmFindReplace_A_B
+            FrmFindReplace1 = New FrmFindReplace
             FrmFindReplace1.Show(Me)
         End If
 

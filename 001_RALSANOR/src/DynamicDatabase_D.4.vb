@@ -422,7 +422,7 @@ Partial Public Class DynamicDatabase_D
                         End If
                     Next
                 Next
-                DLULCleanup()
+                DLULCleanup(False)
 
             Case "Download"
                 DLULPrepare(2)
@@ -438,7 +438,7 @@ Partial Public Class DynamicDatabase_D
                         End If
                     Next
                 Next
-                DLULCleanup()
+                DLULCleanup(False)
                 ' Downloaded lines are gathered for all rows first and processed only after
                 ' cleanup.
                 ProcessChannels(TempList, False)

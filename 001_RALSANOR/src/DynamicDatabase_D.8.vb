@@ -9,12 +9,6 @@ Partial Public Class DynamicDatabase_D
     ''' </summary>
     Public ChannelsPerBank As Integer
 
-    ''' <summary>
-    ''' One row per channel, with channel n in row n-1. Imports overwrite rows in place and never
-    ''' add rows.
-    ''' </summary>
-    Public Overridable Property DtConvFreqs As DataTable
-
 #Region "Imports"
 
     ''' <summary>

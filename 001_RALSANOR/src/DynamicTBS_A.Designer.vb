@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class DynamicTBS_A
     Inherits System.Windows.Forms.UserControl
 

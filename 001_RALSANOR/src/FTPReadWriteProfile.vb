@@ -136,4 +136,27 @@ Public Class FTPReadWriteProfile
     End Function
 
 
+
+    ''' <summary>
+    ''' Sends a result to the running profile editor by WM_COPYDATA, in the form its
+    ''' InstancesChannels.ReceiveFromProScan reads: ",From," in code page 28591, the bytes 1 2 3 4,
+    ''' then Message serialized with BinaryFormatter.
+    ''' </summary>
+    Private Shared Sub SendMessageToProfileEditor(From As String, Message As String)
+        Dim Editor As Process = Process.GetProcessesByName("ProfileEditor").FirstOrDefault(Function(p) p.MainWindowHandle <> IntPtr.Zero)
+        If Editor Is Nothing Then Exit Sub
+        Dim Serialized As Byte()
+        Using ms As New IO.MemoryStream
+            Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            bf.Serialize(ms, Message)
+            Serialized = ms.ToArray
+        End Using
+        Dim Data As Byte() = CombineBytes(CombineBytes(Text.Encoding.GetEncoding(28591).GetBytes("," & From & ","), New Byte() {1, 2, 3, 4}), Serialized)
+        Dim Ptr As IntPtr = Runtime.InteropServices.Marshal.AllocCoTaskMem(Data.Length)
+        Runtime.InteropServices.Marshal.Copy(Data, 0, Ptr, Data.Length)
+        Dim cds As New Native.COPYDATASTRUCT With {.dwData = IntPtr.Zero, .cbData = Data.Length, .lpData = Ptr}
+        Native.SendMessage(Editor.MainWindowHandle, &H4A, IntPtr.Zero, cds)
+        Runtime.InteropServices.Marshal.FreeCoTaskMem(Ptr)
+    End Sub
+
 End Class

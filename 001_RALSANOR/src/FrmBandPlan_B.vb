@@ -31,7 +31,7 @@ Public Class FrmBandPlan_B
         If data Is Nothing OrElse Not data.Length = 26 Then
             ' Built-in defaults replace malformed input only while the mode radio buttons are
             ' hidden.
-            If Not RadioButton1.Visible Then data = DMADefaults_B.GetMCPDefaults2().Split(CChar(","))
+            If Not RadioButton1.Visible Then data = DMADefaults.GetMCPDefaults2().Split(CChar(","))
         End If
         ' The items must be added before any combo Text is set. A DropDownList combo only accepts
         ' text that matches an item, so an unmatched spacing leaves it empty and the 25.0K default

@@ -364,4 +364,14 @@ Partial Class FrmColorSelector_C
 
     End Sub
 
+    ''' <summary>
+    ''' Lets the user pick the folder that holds the Sentinel profile.cfg; Folder keeps its value
+    ''' when the choice is cancelled.
+    ''' </summary>
+    Private Sub Select_profile_cfg_Folder(ByRef Folder As String)
+        Using Dialog As New FolderBrowserDialog With {.Description = "Select The Sentinel profile.cfg Folder", .SelectedPath = Folder}
+            If Dialog.ShowDialog(Me) = DialogResult.OK Then Folder = Dialog.SelectedPath.TrimEnd("\"c, "/"c) & IO.Path.DirectorySeparatorChar
+        End Using
+    End Sub
+
 End Class

@@ -328,4 +328,36 @@ Public Class FrmCopyMove_A
         ' by IsNumericStr on OK.
         e.Handled = TextBoxNumbersOnly(e)
     End Sub
+
+    ''' <summary>
+    ''' Empties one class-1 row: Type 1 a channel, 2 a search bank, 3 a trunk list item, with the
+    ''' values a new database gives it.
+    ''' </summary>
+    Friend Shared Sub DeleteRow(ByVal Row As DataRow, ByVal Type As Integer)
+        General.DeleteRows_A(False, New ArrayList From {Row.Table.Rows.IndexOf(Row)}, Type * 3)
+    End Sub
+
+    ''' <summary>
+    ''' Clears the row selection of the class-1 grids: Type 1 the channel banks, 2 the search
+    ''' banks, 3 the trunk list banks.
+    ''' </summary>
+    Friend Shared Sub DataGridUnselect(ByVal Type As Integer)
+        If DynDB_A Is Nothing Then Exit Sub
+        Dim Grids As New List(Of DataGrid)
+        With DynDB_A
+            Select Case Type
+                Case 1 : Grids.AddRange({ .DataGrid11, .DataGrid12, .DataGrid13, .DataGrid14, .DataGrid15, .DataGrid16, .DataGrid17, .DataGrid18, .DataGrid19, .DataGrid20, .DataGrid21})
+                Case 2 : Grids.Add(.DataGrid3)
+                Case 3 : Grids.AddRange({ .DataGrid31, .DataGrid32, .DataGrid33, .DataGrid34, .DataGrid35, .DataGrid36, .DataGrid37, .DataGrid38, .DataGrid39, .DataGrid40, .DataGrid41})
+            End Select
+        End With
+        For Each Grid As DataGrid In Grids
+            If Grid.DataSource Is Nothing Then Continue For
+            Dim Count As Integer = CType(Grid.BindingContext(Grid.DataSource, Grid.DataMember), CurrencyManager).Count
+            For i As Integer = 0 To Count - 1
+                Grid.UnSelect(i)
+            Next
+        Next
+    End Sub
+
 End Class

@@ -235,6 +235,33 @@ Partial Public Class FrmDLUL_A
             Return String.Empty
         End If
     End Function
+
+    ''' <summary>
+    ''' True when the report shows the option as TrueValue ("ON", "DETECT", "AFS", ...).
+    ''' </summary>
+    Private Function ValidateVar(ByVal str1 As String, ByVal TrueValue As String) As Boolean
+        Return str1.Trim.ToUpper = TrueValue
+    End Function
+
+    ''' <summary>
+    ''' The I-Call setting as ConvertULTrunk matches it: "ON", "OFF" or "ONLY", else empty.
+    ''' </summary>
+    Private Function ValidationICall(ByVal str1 As String) As String
+        str1 = str1.Trim.ToUpper
+        If str1 = "ON" OrElse str1 = "OFF" OrElse str1 = "ONLY" Then Return str1
+        Return String.Empty
+    End Function
+
+    ''' <summary>
+    ''' The tone command for a channel's stored tone: "CS" and the CTCSS frequency in whole Hz as
+    ''' three digits (the form the download reads back), "DS" and a DCS code, or "CS000" for none.
+    ''' </summary>
+    Private Function ULToneCodeConversion_A(ByVal Tone As String) As String
+        Dim s As String = General.ImportValidationToneConversion_A(Tone)
+        If s = "OFF" Then Return "CS000"
+        If s.Contains(".") Then Return "CS" & CInt(Math.Floor(Val(s))).ToString("000")
+        Return "DS" & s
+    End Function
 #End Region
 
 

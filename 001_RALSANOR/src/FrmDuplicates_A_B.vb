@@ -1018,4 +1018,13 @@ Partial Public Class FrmDuplicates_A_B
 			Next
 		Next
 	End Sub
+
+	Private Shared Sub DeleteRow(ByVal Row As DataRow, ByVal Type As Integer)
+		FrmCopyMove_A.DeleteRow(Row, Type)
+	End Sub
+
+	Private Shared Sub DataGridUnselect(ByVal Type As Integer)
+		FrmCopyMove_A.DataGridUnselect(Type)
+	End Sub
+
 End Class

@@ -9,7 +9,7 @@ Partial Public Class FrmFindReplace
     ''' click goes to the Else branch and only requests cancellation. Option Compare Text makes
     ''' these text checks case-insensitive.
     ''' </summary>
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         ' A Static local in an instance method lives once per form instance. It stops a second run
         ' from starting before the first has cleared it at the end.
         Static Button2IsRunning As Boolean
@@ -80,7 +80,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Find && Select All "
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         Static Button3IsRunning As Boolean
         ' The label is compared with "&&" because a single "&" in a Windows Forms button text is a
         ' mnemonic marker.
@@ -138,7 +138,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Find && Replace All "
-    Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button4.Click
         Static Button4IsRunning As Boolean
         Dim Found As Boolean
         If Button4.Text = "Find && Replace All" Then
@@ -207,7 +207,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Find && Delete All "
-    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
         Static Button5IsRunning As Boolean
         Dim Found As Boolean
         If Button5.Text = "Find && Delete All" Then
@@ -287,7 +287,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Replace Selected Rows "
-    Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button6.Click
         Static Button6IsRunning As Boolean
         ' Either label is accepted because the text depends on From. It is restored to the
         ' matching label after the run.
@@ -456,7 +456,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Delete Selected Rows "
-    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
         Static Button7IsRunning As Boolean
         If Button7.Text = "Delete Rows Selected" OrElse Button7.Text = "Delete Node Selected" Then
             If (From = 1 OrElse From = 2 OrElse From = 3 OrElse From = 4) AndAlso DBOpen = False Then
@@ -536,7 +536,7 @@ Partial Public Class FrmFindReplace
 #End Region
 
 #Region " Close "
-    Private Sub Button8_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button8_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
         ' The flag is set before Close so an operation still running can see it. DoEvents
         ' processes pending messages before the form closes.
         CancelFlag = True

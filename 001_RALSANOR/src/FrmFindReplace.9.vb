@@ -344,4 +344,500 @@ Partial Public Class FrmFindReplace
         End Select
     End Sub
 
+    ''' <summary>
+    ''' What a search run does with the entries it finds.
+    ''' </summary>
+    Public Enum GridOperation As Integer
+        FindNext = 0
+        FindPrevious = 1
+        SelectAll = 2
+        ReplaceAll = 3
+        DeleteAll = 4
+    End Enum
+
+    ''' <summary>
+    ''' The record kinds of the BCD396T / BR330T layout, numbered as TypeData.
+    ''' </summary>
+    Private Enum eSearchFindReplaceType As Integer
+        Status = 1
+        ConventionalGroups = 2
+        ConventionalChannels = 3
+        GeneralSettings = 4
+        Fleetmap = 5
+        TRIN = 6
+        TriConGroups = 7
+        TrunkFQ = 8
+    End Enum
+
+    ''' <summary>
+    ''' The balloon that shows a found or replaced value; it is the one Load creates.
+    ''' </summary>
+    Private ReadOnly Property ToolTip As CBalloonToolTip
+        Get
+            If Main.ToolTip1 Is Nothing Then Main.ToolTip1 = New CBalloonToolTip
+            Return Main.ToolTip1
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Picks From from the page shown in the main window: the database page (the DMA tree, or the
+    ''' class-1 channel, search or trunk tab) or the page holding one of the four log grids.
+    ''' </summary>
+    Private Sub GetFrom()
+        From = 0
+        Dim Page As TabPage = fMain.TabControl1.SelectedTab
+        If Page Is Nothing Then Exit Sub
+        If Page Is fMain.TabPage11 Then
+            If DynDB_B IsNot Nothing Then
+                From = 1
+            ElseIf DynDB_A IsNot Nothing Then
+                With DynDB_A
+                    If .TabControl2.SelectedTab Is .TabPage23 Then
+                        From = 3
+                    ElseIf .TabControl2.SelectedTab Is .TabPage24 Then
+                        From = 4
+                    Else
+                        From = 2
+                    End If
+                End With
+            End If
+            Exit Sub
+        End If
+        Dim Grids() As DataGridView = {fMain.DataGridView6, fMain.DataGridView9, fMain.DataGridView16, fMain.DataGridView17}
+        For i As Integer = 0 To Grids.Length - 1
+            If Grids(i) IsNot Nothing AndAlso Page.Contains(Grids(i)) Then From = i + 5
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The choices offered for a parameter entered from a list; Nothing for free text.
+    ''' </summary>
+    Private Function ParameterChoices(Parameter As String) As String()
+        Dim Numbers = Function(First As String, Prefix As String, Last As Integer) (New String() {First}).Concat(Enumerable.Range(1, Last).Select(Function(i) Prefix & i)).ToArray
+        Select Case Parameter
+            Case "Quick Key", "Startup Key" : Return (New String() {"None"}).Concat(Enumerable.Range(0, 100).Select(Function(i) i.ToString)).ToArray
+            Case "Number Tag" : Return (New String() {"None"}).Concat(Enumerable.Range(0, 1000).Select(Function(i) i.ToString)).ToArray
+            Case "Hold Time", "Delay" : Return New String() {"0 Sec.", "1 Sec.", "2 Sec.", "3 Sec.", "4 Sec.", "5 Sec.", "10 Sec.", "30 Sec.", "-5 Sec.", "-10 Sec."}
+            Case "Range" : Return New String() {".5 Mile", "1 Mile", "3 Miles", "5 Miles", "10 Miles", "20 Miles", "30 Miles", "50 Miles"}
+            Case "P25 Mode" : Return New String() {"Auto", "Manual", "Default"}
+            Case "P25 Level" : Return Enumerable.Range(0, 15).Select(Function(i) i.ToString).ToArray
+            Case "ID Scan / Search" : Return New String() {"ID Scan", "ID Search"}
+            Case "Emerg. Alert", "Alert Tone" : Return Numbers("Off", "Alert ", 9)
+            Case "Emerg. Alert Level", "Alert Level" : Return Numbers("Auto", "Level ", 15)
+            Case "I-Call" : Return New String() {"Off", "On", "Only"}
+            Case "EDACS ID Format" : Return New String() {"Decimal", "AFS"}
+            Case "End Code" : Return New String() {"Ignore", "Analog", "Analog & Digital"}
+            Case "Modulation" : Return New String() {"Auto", "AM", "FM", "NFM", "WFM", "FMB"}
+            Case "Audio Type" : Return New String() {"All", "Analog Only", "Digital Only"}
+            Case "Alert Color", "Emerg. Color" : Return New String() {"Off", "Blue", "Red", "Magenta", "Green", "Cyan", "Yellow", "White"}
+            Case "Alert Light", "Emerg. Light" : Return New String() {"On", "Slow Blink", "Fast Blink"}
+            Case "Volume Offset" : Return New String() {"-3", "-2", "-1", "0", "1", "2", "3"}
+            Case "TDMA Slot" : Return New String() {"Any", "1", "2"}
+            Case "Record"
+                ' A system's record setting is a choice; a channel's is on or off.
+                If From = 1 AndAlso (TypeData = 1 OrElse TypeData = 4) Then Return New String() {"Off", "Marked Channels", "All Channels"}
+        End Select
+        Return Nothing
+    End Function
+
+    Private Shared ReadOnly CheckParameters() As String = {"Lockout", "Data Skip", "GPS Enable", "Tone L/O", "Attenuation", "Attenuate", "Priority", "Status Bit",
+        "Control Ch. Only", "Digital End Code", "Priority ID Scan", "AGC Analog", "AGC Digital", "Private / Protect", "Record", "Beep", "Trunk", "Pri"}
+
+    ''' <summary>
+    ''' Decides how the chosen parameter is entered: TypeEditControl 1 as text, 2 from a list (its
+    ''' list number in TypeComboBox), 3 as checked / unchecked; and fills the two lists.
+    ''' </summary>
+    Private Sub SetType()
+        Dim Parameter As String = ComboBox3.Text
+        Dim Choices() As String = ParameterChoices(Parameter)
+        Dim IsCheck As Boolean = CheckParameters.Contains(Parameter)
+        If From >= 2 Then
+            ' The class-1 tables and the log grids say through their column type.
+            Dim Column As String = ColumnName()
+            Dim Table As DataTable = Nothing
+            Select Case From
+                Case 2 : Table = GDVChannels_A.Table
+                Case 3 : Table = GDVSearch_A.Table
+                Case 4 : Table = GDVTrunkListBank_A.Table
+            End Select
+            If Table IsNot Nothing AndAlso Table.Columns.Contains(Column) Then
+                IsCheck = Table.Columns(Column).DataType Is GetType(Boolean)
+            ElseIf From >= 5 Then
+                Dim Grid As DataGridView = LogGrid()
+                IsCheck = Grid IsNot Nothing AndAlso Grid.Columns.Contains(Column) AndAlso TypeOf Grid.Columns(Column) Is DataGridViewCheckBoxColumn
+            End If
+            Choices = Nothing
+        End If
+        If IsCheck AndAlso Choices Is Nothing Then
+            TypeEditControl = 3
+            Choices = New String() {"Checked", "Unchecked"}
+        ElseIf Choices IsNot Nothing Then
+            TypeEditControl = 2
+        Else
+            TypeEditControl = 1
+        End If
+        TypeComboBox = If(Choices Is Nothing, 0, String.Join(",", Choices).GetHashCode)
+        ComboBox4.Items.Clear()
+        ComboBox5.Items.Clear()
+        If Choices IsNot Nothing Then
+            ComboBox4.Items.AddRange(Choices)
+            ComboBox5.Items.AddRange(Choices)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the text boxes or the lists for the entry kind, and the text-only options.
+    ''' </summary>
+    Private Sub SetVisibles()
+        Dim IsText As Boolean = TypeEditControl = 1
+        TextBoxFR1.Visible = IsText
+        TextBoxFR2.Visible = IsText
+        ComboBox4.Visible = Not IsText
+        ComboBox5.Visible = Not IsText
+        CheckBox1.Visible = IsText
+        CheckBox5.Visible = IsText
+        CheckBox6.Visible = IsText
+        Label7.Visible = IsText AndAlso Not CheckBox5.Checked
+        CheckBox6.Enabled = IsText AndAlso CheckBox5.Checked
+        ComboBox4.Enabled = Not CheckBox2.Checked
+    End Sub
+
+    ''' <summary>
+    ''' While one button runs, every other button and the choices are locked; Close stays usable.
+    ''' </summary>
+    Private Sub DisableEnableButtons(Running As Integer, Enable As Boolean)
+        Dim Buttons() As Button = {Button1, Button2, Button3, Button4, Button5, Button6, Button7}
+        For i As Integer = 0 To Buttons.Length - 1
+            If i + 1 <> Running Then Buttons(i).Enabled = Enable
+        Next
+        ComboBox1.Enabled = Enable : ComboBox2.Enabled = Enable : ComboBox3.Enabled = Enable
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' The value searched for as the user entered it.
+    ''' </summary>
+    Private Function GetFindValue() As String
+        Return If(TypeEditControl = 1, TextBoxFR1.Text, ComboBox4.Text)
+    End Function
+
+    Private Function GetReplaceValue() As String
+        Return If(TypeEditControl = 1, TextBoxFR2.Text, ComboBox5.Text)
+    End Function
+
+    ''' <summary>
+    ''' A value as the matching and replacing code takes it: checked / unchecked become 1 / 0.
+    ''' </summary>
+    Private Function Stored(Value As String) As String
+        If TypeEditControl = 3 Then Return If(Value = "Checked", "1", "0")
+        Return Value
+    End Function
+
+    ''' <summary>
+    ''' The column of the chosen parameter (class-1 tables and log grids).
+    ''' </summary>
+    Private Function ColumnName() As String
+        Dim Item As MyList = TryCast(ComboBox3.SelectedItem, MyList)
+        Return If(Item Is Nothing, ComboBox3.Text, Item.HiddenData)
+    End Function
+
+    Private Function LogGrid() As DataGridView
+        Select Case From
+            Case 5 : Return fMain.DataGridView6
+            Case 6 : Return fMain.DataGridView9
+            Case 7 : Return fMain.DataGridView16
+            Case 8 : Return fMain.DataGridView17
+        End Select
+        Return Nothing
+    End Function
+
+#Region " DMA database tree "
+
+    ''' <summary>
+    ''' The records of the systems in scope (all, or the one chosen), in tree order, each with the
+    ''' type of its system.
+    ''' </summary>
+    Private Function TreeNodesInScope() As List(Of KeyValuePair(Of TreeNode, String))
+        Dim List As New List(Of KeyValuePair(Of TreeNode, String))
+        For Each System As TreeNode In DynDB_B.TreeView101.Nodes
+            If ComboBox1.SelectedIndex > 0 AndAlso System.Text <> SelecteSystemName Then Continue For
+            Dim SystemType As String = System.Tag.ToString.Split(","c)(2)
+            List.Add(New KeyValuePair(Of TreeNode, String)(System, SystemType))
+            For Each Child As TreeNode In System.Nodes
+                List.Add(New KeyValuePair(Of TreeNode, String)(Child, SystemType))
+                For Each Leaf As TreeNode In Child.Nodes
+                    List.Add(New KeyValuePair(Of TreeNode, String)(Leaf, SystemType))
+                Next
+            Next
+        Next
+        Return List
+    End Function
+
+    ''' <summary>
+    ''' True when the record is of the chosen kind and its field matches, by the layout of the
+    ''' scanner model.
+    ''' </summary>
+    Private Function MatchTreeRecord(Record As String, FindValue As String, SystemType As String) As Boolean
+        Try
+            Select Case _RadioType
+                Case RadioType.BCD396T, RadioType.BR330T
+                    Return GetMatchFrom_396_330(Record, ComboBox3.Text, FindValue, SystemType <> "CNV", SystemType)
+                Case RadioType.BCD996T, RadioType.BCT15
+                    Return GetMatchFrom_996_15(Record, ComboBox3.Text, FindValue, SystemType)
+                Case Else
+                    Return GetMatchFrom_XT(Record, ComboBox3.Text, FindValue, SystemType)
+            End Select
+        Catch ex As IndexOutOfRangeException
+            ' A record too short for the field does not match.
+            Return False
+        End Try
+    End Function
+
+    Private Sub Find_ReplaceAll_DeleteAll_Data_B(Operation As GridOperation, ByRef Found As Boolean)
+        If DynDB_B Is Nothing Then Exit Sub
+        Dim FindValue As String = Stored(GetFindValue())
+        Dim Tree As MyTreeView_B = DynDB_B.TreeView101
+        Dim Nodes As List(Of KeyValuePair(Of TreeNode, String)) = TreeNodesInScope()
+        Dim Matches As New List(Of TreeNode)
+        For Each Pair As KeyValuePair(Of TreeNode, String) In Nodes
+            If MatchTreeRecord(Pair.Key.Tag.ToString, FindValue, Pair.Value) Then Matches.Add(Pair.Key)
+        Next
+        Dim Order As List(Of TreeNode) = Nodes.Select(Function(p) p.Key).ToList
+        Dim Current As Integer = If(Tree.SelectedNode Is Nothing, -1, Order.IndexOf(Tree.SelectedNode))
+        Select Case Operation
+            Case GridOperation.FindNext
+                Dim NextNode As TreeNode = Matches.FirstOrDefault(Function(n) Order.IndexOf(n) > Current)
+                If NextNode IsNot Nothing Then Found = True : Tree.SelectedNode = NextNode : NextNode.EnsureVisible()
+            Case GridOperation.FindPrevious
+                If Current = -1 Then Current = Order.Count
+                Dim PreviousNode As TreeNode = Matches.LastOrDefault(Function(n) Order.IndexOf(n) < Current)
+                If PreviousNode IsNot Nothing Then Found = True : Tree.SelectedNode = PreviousNode : PreviousNode.EnsureVisible()
+            Case GridOperation.ReplaceAll
+                For Each n As TreeNode In Matches
+                    If CancelFlag Then Exit For
+                    Found = True
+                    ' Channels are changed through their row, so the node is selected first.
+                    Tree.SelectedNode = n
+                    Replace_Data_B1(False, n, ComboBox3.Text, GetFindValue(), Stored(GetReplaceValue()))
+                    Application.DoEvents()
+                Next
+            Case GridOperation.DeleteAll
+                Tree.ClearSelectedNodes()
+                For Each n As TreeNode In Matches
+                    Found = True
+                    n.Remove()
+                Next
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the chosen parameter in the selected nodes of the chosen kind.
+    ''' </summary>
+    Private Sub Replace_Data_B()
+        If DynDB_B Is Nothing Then Exit Sub
+        If Not DynDB_B.TreeView101.IsSelectedNodes Then
+            Message(Me, "Select At Least One Node")
+            Exit Sub
+        End If
+        For Each n As TreeNode In New List(Of TreeNode)(DynDB_B.TreeView101.SelectedNodes)
+            Dim System As TreeNode = n
+            While System.Parent IsNot Nothing
+                System = System.Parent
+            End While
+            ' Only nodes of the chosen kind are changed: a check that finds everything says so.
+            Dim All As Boolean = CheckBox2.Checked
+            CheckBox2.Checked = True
+            Dim OfKind As Boolean = MatchTreeRecord(n.Tag.ToString, Stored(GetFindValue()), System.Tag.ToString.Split(","c)(2))
+            CheckBox2.Checked = All
+            If OfKind Then Replace_Data_B1(True, n, ComboBox3.Text, GetFindValue(), Stored(GetReplaceValue()))
+        Next
+    End Sub
+
+#End Region
+
+#Region " Class-1 database grids and log grids "
+
+    ''' <summary>
+    ''' The grids searched for a class-1 table: every bank, or the bank chosen.
+    ''' </summary>
+    Private Function DataAGrids(Kind As Integer) As List(Of MyDataGrid_A)
+        Dim Grids As New List(Of MyDataGrid_A)
+        With DynDB_A
+            Select Case Kind
+                Case 1
+                    Dim All() As MyDataGrid_A = {.DataGrid11, .DataGrid12, .DataGrid13, .DataGrid14, .DataGrid15, .DataGrid16, .DataGrid17, .DataGrid18, .DataGrid19, .DataGrid20, .DataGrid21}
+                    If ComboBox1.SelectedIndex > 0 Then Grids.Add(All(ComboBox1.SelectedIndex - 1)) Else Grids.AddRange(All)
+                Case 2
+                    Grids.Add(.DataGrid3)
+                Case 3
+                    Dim All() As MyDataGrid_A = {.DataGrid31, .DataGrid32, .DataGrid33, .DataGrid34, .DataGrid35, .DataGrid36, .DataGrid37, .DataGrid38, .DataGrid39, .DataGrid40, .DataGrid41}
+                    If ComboBox1.SelectedIndex > 0 Then Grids.Add(All(ComboBox1.SelectedIndex - 1)) Else Grids.AddRange(All)
+            End Select
+        End With
+        Return Grids
+    End Function
+
+    Private Shared Function GridRows(Grid As DataGrid) As IList
+        If Grid.DataSource Is Nothing Then Return New ArrayList
+        Return CType(Grid.BindingContext(Grid.DataSource, Grid.DataMember), CurrencyManager).List
+    End Function
+
+    ''' <summary>
+    ''' Writes a value into a row's column, turned into the column's type.
+    ''' </summary>
+    Private Shared Sub SetRowValue(Row As DataRowView, Column As String, Value As String)
+        Dim Type As Type = Row.Row.Table.Columns(Column).DataType
+        If Type Is GetType(Boolean) Then
+            Row(Column) = Value = "1" OrElse Value = "True"
+        ElseIf Type Is GetType(Decimal) Then
+            Row(Column) = CDec(Val(FormatFreq2(Value)))
+        Else
+            Row(Column) = Value
+        End If
+        Row.EndEdit()
+    End Sub
+
+    Private Sub Find_SelectAll_ReplaceAll_DeleteAll_Data_A(Kind As Integer, Operation As GridOperation, ByRef Found As Boolean)
+        If DynDB_A Is Nothing Then Exit Sub
+        Dim Column As String = ColumnName()
+        Dim FindValue As String = Stored(GetFindValue())
+        ' Every row in scope as grid and row number, in the order the banks show them.
+        Dim Hits As New List(Of KeyValuePair(Of MyDataGrid_A, Integer))
+        Dim Order As New List(Of KeyValuePair(Of MyDataGrid_A, Integer))
+        For Each Grid As MyDataGrid_A In DataAGrids(Kind)
+            Dim Rows As IList = GridRows(Grid)
+            For i As Integer = 0 To Rows.Count - 1
+                Dim Pair As New KeyValuePair(Of MyDataGrid_A, Integer)(Grid, i)
+                Order.Add(Pair)
+                If GetMatchFrom_DataA(CType(Rows(i), DataRowView)(Column).ToString, ComboBox3.Text, FindValue) Then Hits.Add(Pair)
+            Next
+        Next
+        Found = Hits.Count > 0
+        Select Case Operation
+            Case GridOperation.FindNext, GridOperation.FindPrevious
+                Dim Current As Integer = Order.FindIndex(Function(p) p.Value = p.Key.CurrentRowIndex AndAlso p.Key.IsSelected(p.Value))
+                Dim Target As KeyValuePair(Of MyDataGrid_A, Integer)
+                If Operation = GridOperation.FindNext Then
+                    Target = Hits.FirstOrDefault(Function(p) Order.IndexOf(p) > Current)
+                Else
+                    If Current = -1 Then Current = Order.Count
+                    Target = Hits.LastOrDefault(Function(p) Order.IndexOf(p) < Current)
+                End If
+                Found = Target.Key IsNot Nothing
+                If Found Then ShowGridRow(Target.Key, Target.Value, True)
+            Case GridOperation.SelectAll
+                For Each Pair As KeyValuePair(Of MyDataGrid_A, Integer) In Hits
+                    ShowGridRow(Pair.Key, Pair.Value, False)
+                Next
+            Case GridOperation.ReplaceAll
+                Dim Value As String = Stored(GetReplaceValue())
+                For Each Pair As KeyValuePair(Of MyDataGrid_A, Integer) In Hits
+                    If CancelFlag Then Exit For
+                    SetRowValue(CType(GridRows(Pair.Key)(Pair.Value), DataRowView), Column, Value)
+                Next
+            Case GridOperation.DeleteAll
+                For Each Pair As KeyValuePair(Of MyDataGrid_A, Integer) In Hits
+                    ShowGridRow(Pair.Key, Pair.Value, False)
+                Next
+                If Found Then DynDB_A.MoveCopyDeleteRows(True, Kind * 3, ComboBox1.SelectedIndex)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Brings a class-1 grid's bank to the front and selects one of its rows; Only clears the
+    ''' other selections first.
+    ''' </summary>
+    Private Sub ShowGridRow(Grid As MyDataGrid_A, Row As Integer, Only As Boolean)
+        Dim Page As TabPage = TryCast(Grid.Parent, TabPage)
+        If Page IsNot Nothing AndAlso TypeOf Page.Parent Is TabControl Then CType(Page.Parent, TabControl).SelectedTab = Page
+        If Only Then
+            For i As Integer = 0 To GridRows(Grid).Count - 1
+                Grid.UnSelect(i)
+            Next
+        End If
+        Grid.CurrentRowIndex = Row
+        Grid.Select(Row)
+    End Sub
+
+    Private Function IsDataGridRowSelected(Grid As DataGrid) As Boolean
+        For i As Integer = 0 To GridRows(Grid).Count - 1
+            If Grid.IsSelected(i) Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Replaces the chosen column in the selected rows of a class-1 grid.
+    ''' </summary>
+    Private Sub Replace_Data_A(Grid As DataGrid)
+        Dim Rows As IList = GridRows(Grid)
+        For i As Integer = 0 To Rows.Count - 1
+            If Grid.IsSelected(i) Then SetRowValue(CType(Rows(i), DataRowView), ColumnName(), Stored(GetReplaceValue()))
+        Next
+    End Sub
+
+    Private Sub Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(Grid As DataGridView, Kind As Integer, Operation As GridOperation, ByRef Found As Boolean)
+        Dim Column As String = ColumnName()
+        If Grid Is Nothing OrElse Not Grid.Columns.Contains(Column) Then Exit Sub
+        Dim FindValue As String = Stored(GetFindValue())
+        Dim Hits As New List(Of Integer)
+        For Each Row As DataGridViewRow In Grid.Rows
+            If Row.IsNewRow Then Continue For
+            If GetMatchFrom_LoggingRecording(If(Row.Cells(Column).Value, String.Empty).ToString, ComboBox3.Text, FindValue) Then Hits.Add(Row.Index)
+        Next
+        Found = Hits.Count > 0
+        Dim Current As Integer = If(Grid.CurrentRow Is Nothing, -1, Grid.CurrentRow.Index)
+        Select Case Operation
+            Case GridOperation.FindNext, GridOperation.FindPrevious
+                Dim Target As Integer = -1
+                If Operation = GridOperation.FindNext Then
+                    Target = If(Hits.Any(Function(i) i > Current), Hits.First(Function(i) i > Current), -1)
+                Else
+                    If Current = -1 Then Current = Grid.Rows.Count
+                    Target = If(Hits.Any(Function(i) i < Current), Hits.Last(Function(i) i < Current), -1)
+                End If
+                Found = Target > -1
+                If Found Then
+                    Grid.ClearSelection()
+                    Grid.CurrentCell = Grid.Rows(Target).Cells(Column)
+                    Grid.Rows(Target).Selected = True
+                End If
+            Case GridOperation.SelectAll, GridOperation.DeleteAll
+                Grid.ClearSelection()
+                For Each i As Integer In Hits
+                    Grid.Rows(i).Selected = True
+                Next
+                If Operation = GridOperation.DeleteAll AndAlso Found Then
+                    Select Case Kind
+                        Case 1 : fMain.DeleteHistoryRowsSelected(True)
+                        Case 2 : fMain.DeleteRecordFilesSelected(True)
+                        Case 3 : fMain.DeleteUIDRowsSelected(True)
+                        Case 4 : fMain.DeleteFTORowsSelected(True)
+                    End Select
+                End If
+            Case GridOperation.ReplaceAll
+                For Each i As Integer In Hits
+                    Grid.Rows(i).Cells(Column).Value = If(TypeEditControl = 3, CObj(Stored(GetReplaceValue()) = "1"), GetReplaceValue())
+                Next
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the chosen column in the selected rows of a log grid.
+    ''' </summary>
+    Private Sub Replace_Logging_Recording(Grid As DataGridView)
+        Dim Column As String = ColumnName()
+        If Grid Is Nothing OrElse Not Grid.Columns.Contains(Column) Then Exit Sub
+        If Grid.SelectedRows.Count = 0 Then
+            Message(Me, "Select At Least One Row")
+            Exit Sub
+        End If
+        For Each Row As DataGridViewRow In Grid.SelectedRows
+            Row.Cells(Column).Value = If(TypeEditControl = 3, CObj(Stored(GetReplaceValue()) = "1"), GetReplaceValue())
+        Next
+    End Sub
+
+#End Region
+
+
 End Class

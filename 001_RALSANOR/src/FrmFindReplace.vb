@@ -404,7 +404,7 @@ Partial Public Class FrmFindReplace
 
     End Sub
 
-    Private Sub FrmFindReplace_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmFindReplace_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetFormIcon(Me)
         ' This replaces the designer's client size of 644x279 with a fixed outer size of 660x308.
         Me.Size = New System.Drawing.Size(ME_WIDTH, ME_HEIGHT)
@@ -516,7 +516,7 @@ Partial Public Class FrmFindReplace
         Main.ToolTip1 = New CBalloonToolTip
     End Sub
 
-    Private Sub FrmFindReplace_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub FrmFindReplace_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Set the same flag the Cancel button sets, so closing the form also asks a running find
         ' to stop.
         CancelFlag = True
@@ -538,7 +538,7 @@ Partial Public Class FrmFindReplace
         If Main.ToolTip1 IsNot Nothing Then Main.ToolTip1.Destroy()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         'build list
         Select Case From
             Case 1
@@ -606,7 +606,7 @@ Partial Public Class FrmFindReplace
         End Select
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         Select Case From
             Case 1
                 ' These strings must match the items added in ComboBox1_SelectedIndexChanged
@@ -669,7 +669,7 @@ Partial Public Class FrmFindReplace
         End Select
     End Sub
 
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         ' Save the texts first, because SetType and SetVisibles may change which list the combos
         ' show.
         Dim T4 As String = ComboBox4.Text
@@ -692,12 +692,12 @@ Partial Public Class FrmFindReplace
         TextBoxFR1.Focus()
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         ' Find All needs no value to match, so the value combo is disabled.
         ComboBox4.Enabled = Not CheckBox2.Checked
     End Sub
 
-    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
         ' The wildcard hint applies only to text entry when a full match is being made.
         If TypeEditControl = 1 AndAlso Not CheckBox5.Checked Then
             Label7.Visible = True
@@ -717,7 +717,7 @@ Partial Public Class FrmFindReplace
     ''' Guards against a second search starting while one is still in progress.
     ''' </summary>
     Private bu As Boolean
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim FoundFlag As Boolean
         ' Button1 doubles as Cancel while a search runs, and its caption decides which action this
         ' click means.

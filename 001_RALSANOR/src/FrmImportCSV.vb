@@ -262,7 +262,7 @@ Public Class FrmImportCSV
             End If
 
         Catch ex As Exception
-            Message(ex.ToString)
+            Message(Me, ex.ToString)
         End Try
 
     End Sub

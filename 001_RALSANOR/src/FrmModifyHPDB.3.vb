@@ -238,7 +238,7 @@ Partial Public Class FrmModifyHPDB
     ''' On Error Resume Next makes a failing step continue with the next statement, so the button is
     ''' re-enabled and the cursor reset even after an error.
     ''' </summary>
-    Private Sub ButtonTT1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonTT1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonTT1.Click
         If TreeView1.Nodes.Count = 0 Then Exit Sub
 
         On Error Resume Next
@@ -429,7 +429,7 @@ Partial Public Class FrmModifyHPDB
     ''' Indices 0 and 2 enable the dependent controls and 1 and 3 disable them. Any other index
     ''' leaves them as they are.
     ''' </summary>
-    Private Sub ComboBoxCP1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxCP1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxCP1.SelectedIndexChanged
         'Enables or disables the verbose FOs and the verbose options
         If ComboBoxCP1.SelectedIndex = 0 OrElse ComboBoxCP1.SelectedIndex = 2 Then
             CheckBoxCP2.Enabled = True
@@ -447,7 +447,7 @@ Partial Public Class FrmModifyHPDB
             ComboBoxCP6.Enabled = False
         End If
     End Sub
-    Private Sub ButtonCP1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonCP1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCP1.Click
         ' Goes on only if at least one enabled box is checked. A disabled box counts as unchecked
         ' even when ticked.
         If (Not CheckBoxCP1.Enabled OrElse Not CheckBoxCP1.Checked) AndAlso (Not CheckBoxCP2.Enabled OrElse Not CheckBoxCP2.Checked) AndAlso (Not CheckBoxCP3.Enabled OrElse Not CheckBoxCP3.Checked) AndAlso (Not CheckBoxCP11.Enabled OrElse Not CheckBoxCP11.Checked) AndAlso (Not CheckBoxCP4.Enabled OrElse Not CheckBoxCP4.Checked) AndAlso (Not CheckBoxCP5.Enabled OrElse Not CheckBoxCP5.Checked) AndAlso (Not CheckBoxCP6.Enabled OrElse Not CheckBoxCP6.Checked) AndAlso (Not CheckBoxCP7.Enabled OrElse Not CheckBoxCP7.Checked) AndAlso (Not CheckBoxCP8.Enabled OrElse Not CheckBoxCP8.Checked) AndAlso (Not CheckBoxCP9.Enabled OrElse Not CheckBoxCP9.Checked) AndAlso (Not CheckBoxCP10.Enabled OrElse Not CheckBoxCP10.Checked) Then Exit Sub

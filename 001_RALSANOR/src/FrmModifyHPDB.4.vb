@@ -273,7 +273,7 @@ Partial Public Class FrmModifyHPDB
     ''' SetupParams clears the field list, so the old field name is saved first. If that name is not
     ''' in the new list, the first field is chosen.
     ''' </summary>
-    Private Sub ComboBoxFR1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxFR1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxFR1.SelectedIndexChanged
         Dim previousField As String = ComboBoxFR2.Text
         SetupParams()
         If previousField <> String.Empty Then ComboBoxFR2.Text = previousField
@@ -284,7 +284,7 @@ Partial Public Class FrmModifyHPDB
     ''' The find and replace texts are saved before SetTypeandVisible and put back afterwards. If a
     ''' combo has no selection after that, it falls back to its first item.
     ''' </summary>
-    Private Sub ComboBoxFR2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxFR2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxFR2.SelectedIndexChanged
         Dim previousFind As String = ComboBoxFR3.Text
         Dim previousReplace As String = ComboBoxFR4.Text
         SetTypeandVisible()

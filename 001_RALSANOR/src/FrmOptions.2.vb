@@ -950,4 +950,20 @@ Partial Public Class FrmOptions
 
         Main.fMain.Cursor = Cursors.Arrow
     End Sub
+
+    ''' <summary>
+    ''' The activity border colour list shows the colour the display draws its activity border in.
+    ''' </summary>
+    Private Sub FillActivityDisplay()
+        Me.ComboBox3.Text = Main.VirtualScanner1.Display1.DisplayActiveBorderColor.ToString.Replace("Color [", "").Replace("]", "")
+    End Sub
+
+    ''' <summary>
+    ''' The lyrics tag text and its two time options apply only while the MP3 lyrics tags are on.
+    ''' </summary>
+    Private Sub CheckBox43_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox43.CheckedChanged
+        Me.TextBox7.Enabled = Me.CheckBox43.Checked
+        Me.CheckBox44.Enabled = Me.CheckBox43.Checked
+        Me.CheckBox45.Enabled = Me.CheckBox43.Checked
+    End Sub
 End Class

@@ -369,19 +369,19 @@ Partial Public Class FrmRRDBChanges_B_C
 
         Dim foundDiferences As Boolean = False
         ' Only the top three levels are scanned, and the scan stops at the first node that is not
-        ' Same.
+        ' Regular (the same in both trees).
         For Each node As DropDownTreeNode In TreeViewCombined.Nodes
             If foundDiferences Then Exit For
 
-            If node.Type <> DropDownTreeNode.NodeType.Same Then foundDiferences = True
+            If node.Type <> DropDownTreeNode.NodeType.Regular Then foundDiferences = True
             For Each node1 As DropDownTreeNode In node.Nodes
                 If foundDiferences Then Exit For
 
-                If node1.Type <> DropDownTreeNode.NodeType.Same Then foundDiferences = True
+                If node1.Type <> DropDownTreeNode.NodeType.Regular Then foundDiferences = True
                 For Each node2 As DropDownTreeNode In node1.Nodes
                     If foundDiferences Then Exit For
 
-                    If node2.Type <> DropDownTreeNode.NodeType.Same Then foundDiferences = True
+                    If node2.Type <> DropDownTreeNode.NodeType.Regular Then foundDiferences = True
                 Next node2
             Next node1
         Next node

@@ -194,4 +194,12 @@ Friend Class FrmVirtualScanner
         Common_MouseWheel(e)
     End Sub
 
+    ''' <summary>
+    ''' The display handles the wheel itself (knob, zoom, menu) once it has the focus, so the
+    ''' window hands the focus to it.
+    ''' </summary>
+    Private Sub Common_MouseWheel(ByVal e As MouseEventArgs)
+        If VirtualScanner1.Display1 IsNot Nothing AndAlso Not VirtualScanner1.Display1.Focused Then VirtualScanner1.Display1.Focus()
+    End Sub
+
 End Class

@@ -277,7 +277,7 @@ Partial Class FrmVirtualScannerSizable
                             Sub()
                                 Thread.Sleep(1500)
                                 If _KnobLongPress Then
-                                    Test.d(k1.Name & ",KnobHold", New Object() {})
+                                    Test.d(k1.Name & ",KnobHold")
                                     VirtualScanner1.KnobHold(k1.Name)
                                 End If
                             End Sub)
@@ -292,7 +292,7 @@ Partial Class FrmVirtualScannerSizable
                             Sub()
                                 Thread.Sleep(1500)
                                 If _KnobLongPress Then
-                                    Test.d(k2.Name & ",KnobHold", New Object() {})
+                                    Test.d(k2.Name & ",KnobHold")
                                     VirtualScanner1.KnobHold(k2.Name)
                                 End If
                             End Sub)

@@ -1,5 +1,5 @@
 Public Class GridColumns
-    Sub New(Name As String, HeaderText As String, Count As Integer, ScannerTypeVisible As Boolean)
+    Sub New(Name As String, HeaderText As String, Count As Integer, Optional ScannerTypeVisible As Boolean = True)
         _Name = Name
         _HeaderText = HeaderText
         _Count = Count

@@ -4,7 +4,7 @@ Imports ProScan.Helper
 Imports System.Drawing.Drawing2D
 
 #Region "No Select TreeView"
-Class NoSelectTreeView
+Public Class NoSelectTreeView
     Inherits DMTreeView
     ''' <summary>
     ''' Entries are late-bound, so an object without AddLinkedTreeView or RecieveWndProc fails at

@@ -1,4 +1,4 @@
-Imports NAudio_1_7_3.Wave
+Imports NAudio.Wave
 Imports System.IO
 
 Public Class PlayMP3_C
@@ -8,7 +8,7 @@ Public Class PlayMP3_C
         File.Delete(tempfile)
         File.WriteAllBytes(tempfile, MP3Bytes)
 
-        Dim waveOutDevice As IWavePlayer = New WaveOut
+        Dim waveOutDevice As IWavePlayer = New NAudio.Wave.WaveOut
         Dim audioFileReader = New AudioFileReader(tempfile)
         waveOutDevice.Init(audioFileReader)
         waveOutDevice.Play()

@@ -7,6 +7,12 @@ Imports System.Drawing
 ''' one.
 ''' </summary>
 Public Class ProgramData
+    Private _Icon As Icon
+    Private _ProcessName As String
+    Private _WindowTitle As String
+    Private _Filename As String
+    Private _Handle As String
+
     Sub New(Icon As Icon, ProcessName As String, WindowTitle As String, Filename As String, Handle As String)
         _Icon = Icon
         _ProcessName = ProcessName

@@ -590,4 +590,22 @@ Module RRDBChangesCommonRoutines
     End If
   End Function
 #End Region
+  ''' <summary>The text up to the first line break.</summary>
+  Private Function GetFirstLine(Text As String) As String
+    Dim Index As Integer = Text.IndexOfAny({ControlChars.Cr, ControlChars.Lf})
+    Return If(Index < 0, Text, Text.Substring(0, Index))
+  End Function
+
+  ''' <summary>
+  ''' The key of a name that may repeat: the name the first time, then the name with "#" and
+  ''' its count (name#2, name#3, ...). Names counts the names met so far.
+  ''' </summary>
+  Private Function DuplicateNameHelper(Name As String, Names As Dictionary(Of String, Integer)) As String
+    Dim Count As Integer
+    Names.TryGetValue(Name, Count)
+    Count += 1
+    Names(Name) = Count
+    Return If(Count = 1, Name, Name & "#" & Count)
+  End Function
+
 End Module

@@ -197,7 +197,7 @@ Partial Module RadioSpecific
                                   "the File menu then go to New or Open"
                     DB_Fav_Msg2 = vbCr & vbCr & "File Must Be Imported Using The Favorites Editor -> File -> Import Menu"
                     DB_Fav_Msg3 = "Loading Favorites  .  .  ."
-                ' Class 4 sets up the same way as class 3 and then also calls GetColors(False),
+                ' Class 4 sets up the same way as class 3 and then also reads the Sentinel display colours,
                 ' which no other class does.
                 Case RadioType.SDS100, RadioType.SDS100E, RadioType.SDS150, RadioType.SDS200,
                      RadioType.SDS200E, RadioType.USDS100, RadioType.UBCD3600XLT,
@@ -235,7 +235,7 @@ Partial Module RadioSpecific
                                   "the File menu then go to New or Open"
                     DB_Fav_Msg2 = vbCr & vbCr & "File Must Be Imported Using The Favorites Editor -> File -> Import Menu"
                     DB_Fav_Msg3 = "Loading Favorites  .  .  ."
-                    GetColors(False)
+                    General.ReadSDSProfileColors(False)
                 Case RadioType.UBC125XLT, RadioType.BCD160DN, RadioType.BCD260DN, RadioType.UBCD160DN,
                      RadioType.UBCD260DN, RadioType.BC125AT, RadioType.UBC126AT
                     ' Class 5 uses the favorites-editor item, relabelled, as its database editor.
@@ -359,6 +359,11 @@ Partial Module RadioSpecific
             list.Add(tb.Name)
         Next
         Return list
+    End Function
+
+    ''' <summary>The position of Name in List, or -1 when it is not there.</summary>
+    Private Function FindInList(List As List(Of String), Name As String) As Integer
+        Return List.IndexOf(Name)
     End Function
 
 End Module

@@ -21,6 +21,8 @@ Public Class RecorderUID
     Private _FinishPlay As Boolean
     Private _CancelallPlays As Boolean
 
+    ''' <summary>Hits of each unit ID this session: "UID,system,count" entries.</summary>
+    Private UIDHitsList As New List(Of String)
     Private _TimerRecord As New System.Timers.Timer
     Private _TimerPlay As New System.Windows.Forms.Timer
 

@@ -389,4 +389,13 @@ Module SerialPortSendReceive
         buffer = strTemp & vbCr & strDigTemp & vbCr
     End Sub
 
+
+    ''' <summary>
+    ''' Sends Command, one or more CR-terminated commands, once and outside the poll, and returns
+    ''' the reply.
+    ''' </summary>
+    Public Function SendToScannerOneTime(ByVal Command As String) As String
+        Return SerialPortSendReceiveDLUL(Command, False)
+    End Function
+
 End Module

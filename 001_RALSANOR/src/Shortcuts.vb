@@ -1061,4 +1061,77 @@ Friend Module Shortcuts
 
 #End Region
 
+#Region "Scanner access"
+
+	<Runtime.InteropServices.DllImport("user32.dll")>
+	Private Function RegisterHotKey(hWnd As IntPtr, id As Integer, fsModifiers As Integer, vk As Integer) As Integer
+	End Function
+
+	<Runtime.InteropServices.DllImport("user32.dll")>
+	Private Function UnregisterHotKey(hWnd As IntPtr, id As Integer) As Integer
+	End Function
+
+	''' <summary>
+	''' Holds the poll while a shortcut sends its own commands.
+	''' </summary>
+	Private Sub SendToScannerMultipleTimesStart()
+		fMain.TimerPoll.Stop()
+	End Sub
+
+	''' <summary>
+	''' Sends one command of a shortcut and returns the scanner's reply.
+	''' </summary>
+	Private Function SendToScannerMultipleTimes(Command As String) As String
+		Return fMain.TxrxSerialPortDLULModes(Command)
+	End Function
+
+	''' <summary>
+	''' Goes back to polling once a shortcut has sent all its commands.
+	''' </summary>
+	Private Sub SendToScannerMultipleTimesEnd()
+		fMain.TimerPollStart()
+	End Sub
+
+	''' <summary>
+	''' The text after Label in Data, where Label starts Data or a line of it: the text starts Offset
+	''' characters after the CR before Label and runs for Length characters or to the end of the line.
+	''' </summary>
+	Private Function GetData(Data As String, Label As String, Offset As Integer, Optional Length As Integer = -1) As String
+		If Data Is Nothing Then Return String.Empty
+		Dim Start As Integer = -1
+		If Not Data.StartsWith(Label) Then
+			Start = Data.IndexOf(vbCr & Label)
+			If Start = -1 Then Return String.Empty
+		End If
+		Start += Offset
+		If Start >= Data.Length Then Return String.Empty
+		Dim EndOfLine As Integer = Data.IndexOf(vbCr, Start)
+		If EndOfLine = -1 Then EndOfLine = Data.Length
+		If Length >= 0 Then EndOfLine = Math.Min(EndOfLine, Start + Length)
+		Return Data.Substring(Start, EndOfLine - Start)
+	End Function
+
+	''' <summary>
+	''' The menu item the scanner shows as selected: the display line marked with ">" or "*", without
+	''' the mark, else the line below the menu title.
+	''' </summary>
+	Private Function GetScannerSelectedMenuItem(Display As String) As String
+		Dim Lines As String() = Display.Split(New Char() {CChar(vbCr), CChar(vbLf)}, StringSplitOptions.RemoveEmptyEntries)
+		For Each Line As String In Lines
+			If Line.TrimStart.StartsWith(">") OrElse Line.TrimStart.StartsWith("*") Then Return Line.TrimStart.Substring(1).Trim
+		Next
+		If Lines.Length > 1 Then Return Lines(1).Trim
+		If Lines.Length = 1 Then Return Lines(0).Trim
+		Return String.Empty
+	End Function
+
+	''' <summary>
+	''' Text with every character outside printable ASCII removed.
+	''' </summary>
+	Private Function CleanASCII(Text As String) As String
+		Return New String(Text.Where(Function(c) AscW(c) >= 32 AndAlso AscW(c) <= 126).ToArray)
+	End Function
+
+#End Region
+
 End Module

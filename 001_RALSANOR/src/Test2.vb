@@ -83,7 +83,7 @@ Public Module Test2
                                               Dim datacommands() As String = filecontents.Split(New String() {"START"}, StringSplitOptions.RemoveEmptyEntries)
                                               Dim runs As Integer = 0
                                               Do
-                                                  For Each data In datacommands
+                                                  For Each data As String In datacommands
 
                                                       If ProgramClosing Then Exit Sub
 

@@ -670,4 +670,10 @@ Public Class VirtualScanner
         End If
     End Sub
 
+    ''' <summary>The main window handles of the other running instances of this program.</summary>
+    Private Function GetProcesses1() As List(Of IntPtr)
+        Dim Current As Process = Process.GetCurrentProcess
+        Return Process.GetProcessesByName(Current.ProcessName).Where(Function(p) p.Id <> Current.Id AndAlso p.MainWindowHandle <> IntPtr.Zero).Select(Function(p) p.MainWindowHandle).ToList
+    End Function
+
 End Class

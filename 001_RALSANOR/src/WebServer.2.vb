@@ -15,7 +15,6 @@ Imports System.Net.Http.Headers
 Partial Public Class WebServer
     Implements IDisposable
 
-    Private Const METADATAINTERVAL As Integer = 1_000
 
     Private ReadOnly _WebSocketLevels As New System.Runtime.CompilerServices.ConditionalWeakTable(Of WebServer_UserConnection, Object)
 
@@ -462,5 +461,39 @@ Partial Public Class WebServer
         Return sb
     End Function
 
+
+
+    ''' <summary>
+    ''' Text with the comma-separated elements at the given positions left out. AddTrailingComma
+    ''' puts a comma after the last element that is kept.
+    ''' </summary>
+    Private Shared Function RemoveElementFromString(ByVal Text As String, ByVal Positions As Integer(), ByVal AddTrailingComma As Boolean) As String
+        Dim Kept As IEnumerable(Of String) = Text.Split(","c).Where(Function(p, i) Not Positions.Contains(i))
+        Return String.Join(",", Kept) & If(AddTrailingComma, ",", String.Empty)
+    End Function
+
+    ''' <summary>
+    ''' A front-panel control pressed on the web page: "name" or "\?control=name", with the name of
+    ''' the virtual scanner's control. Only a visitor whose Levels hold scanner control (4) may press.
+    ''' </summary>
+    Private Sub ProcessControl(ByVal Data As String, ByVal Levels As Integer)
+        If (Levels And 4) = 0 Then Exit Sub
+        Dim Name As String = Data.Replace("\?control=", String.Empty).Split(","c)(0).Trim
+        If Name = String.Empty Then Exit Sub
+        Main.fMain.BeginInvoke(Sub()
+                                   Main.VirtualScanner1.ButtonMouseDown(Name)
+                                   Main.VirtualScanner1.ButtonMouseUp(Name)
+                               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Closes the client connection whose Instance is given as "n" or "\?disconnect=n".
+    ''' </summary>
+    Private Sub ProcessDisconnect(ByVal Data As String)
+        Dim Instance As ULong
+        If Not ULong.TryParse(Data.Replace("\?disconnect=", String.Empty).Trim, Instance) Then Exit Sub
+        Dim Connection As WebServer_UserConnection = Nothing
+        If _ClientConnections IsNot Nothing AndAlso _ClientConnections.TryGetValue(Instance, Connection) Then OnConnectionClose(Connection)
+    End Sub
 
 End Class

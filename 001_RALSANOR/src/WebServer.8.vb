@@ -339,7 +339,7 @@ Public Class WebServer_UserConnection
         If WebServer.InstanceCount >= ULong.MaxValue Then
             WebServer.InstanceCount = 0
         End If
-        WebServer.InstanceCount += 1
+        WebServer.InstanceCount += 1UL
         _Instance = WebServer.InstanceCount
         _TCPClient = TCPClient1
         _StartTime = Now

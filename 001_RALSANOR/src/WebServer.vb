@@ -185,7 +185,7 @@ Partial Public Class WebServer
         '     which could have unexpected consequences.
         ' If the code needs to start a thread that uses the invariant culture by default, it can change
         '      it's culture to CultureInfo.InvariantCulture so that new threads in the thread are created with the invariant culture by default
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
         Dim ClientConnection As Net.Sockets.TcpClient
 
@@ -262,7 +262,7 @@ Partial Public Class WebServer
         '   it can change its culture to CultureInfo.InvariantCulture so that new threads
         '   in the thread are created with the invariant culture by default.
         '  Might fix issue with crash in error 51
-        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
 
         Try
             If _ClientConnections.ContainsKey(cUserConnection.Instance) = False Then
@@ -476,5 +476,26 @@ Partial Public Class WebServer
         Next
 
     End Sub
+
+    ''' <summary>
+    ''' Wraps Data in one unmasked server-to-client WebSocket frame: binary (opcode 2) for the media
+    ''' player's audio, text (opcode 1) otherwise, with the 7-bit, 16-bit or 64-bit length form.
+    ''' </summary>
+    Public Shared Function EncodeMessageToSend(ByVal Data As Byte(), ByVal MediaPlayer As Boolean) As Byte()
+        Dim Header As New List(Of Byte) From {CByte(If(MediaPlayer, &H82, &H81))}
+        If Data.Length < 126 Then
+            Header.Add(CByte(Data.Length))
+        ElseIf Data.Length <= UShort.MaxValue Then
+            Header.Add(126)
+            Header.Add(CByte(Data.Length >> 8))
+            Header.Add(CByte(Data.Length And &HFF))
+        Else
+            Header.Add(127)
+            For Shift As Integer = 56 To 0 Step -8
+                Header.Add(CByte((CLng(Data.Length) >> Shift) And &HFF))
+            Next
+        End If
+        Return Header.Concat(Data).ToArray
+    End Function
 
 End Class

@@ -201,7 +201,7 @@ Partial Public Class FrmFindReplace
                         ' keeps the new value while the three DMS boxes keep the old ones.
                         DDB_B.TextBox112.Text = ReplaceValue
                         DDB_B.SaveControlData(DDB_B.TextBox112, Node)
-                        Dim C2 As String() = General.ConvertDEGtoDMS1(ReplaceValue)
+                        Dim C2 As String() = General.ConvertDEGtoDMS1(ReplaceValue, True)
                         DDB_B.TextBox112_1.Text = C2(0)
                         DDB_B.TextBox112_2.Text = C2(1)
                         DDB_B.TextBox112_3.Text = C2(2)
@@ -213,7 +213,7 @@ Partial Public Class FrmFindReplace
                     If (NodeLevel = 0) Or (NodeLevel = 1) Then
                         DDB_B.TextBox113.Text = ReplaceValue
                         DDB_B.SaveControlData(DDB_B.TextBox113, Node)
-                        Dim C2 As String() = General.ConvertDEGtoDMS1(ReplaceValue)
+                        Dim C2 As String() = General.ConvertDEGtoDMS1(ReplaceValue, False)
                         DDB_B.TextBox113_1.Text = C2(0)
                         DDB_B.TextBox113_2.Text = C2(1)
                         DDB_B.TextBox113_3.Text = C2(2)
@@ -444,7 +444,7 @@ Partial Public Class FrmFindReplace
                         ' current grid row. This requires a current row. If there is none, the
                         ' exception comes after the value was already written, so the change stays
                         ' and no tooltip shows.
-                        DDB_B.DataGridView101.Me_DataBindingComplete1(DDB_B.DataGridView101.CurrentRow.Index)
+                        DDB_B.DataGridView101.Me_DataBindingComplete1(DDB_B.DataGridView101.CurrentRow.Index, String.Empty, String.Empty)
                         If (DisplayToolTip = True) Then ToolTipShow("Replaced")
                     End If
 
@@ -487,7 +487,7 @@ Partial Public Class FrmFindReplace
                 Case "Alert Color"
                     If (NodeLevel = 2) Then
                         DDB_B.FindReplaceModifyRow(TypeData, "AlertColor", ReplaceValue)
-                        DDB_B.DataGridView101.Me_DataBindingComplete1(DDB_B.DataGridView101.CurrentRow.Index)
+                        DDB_B.DataGridView101.Me_DataBindingComplete1(DDB_B.DataGridView101.CurrentRow.Index, String.Empty, String.Empty)
                         If (DisplayToolTip = True) Then ToolTipShow("Replaced")
                     End If
 

@@ -200,5 +200,20 @@ Namespace Theme
             PaintText.Dispose()
         End Sub
 
+        ''' <summary>Blend laid over Base at Opacity percent.</summary>
+        Private Shared Function OpacityMix(ByVal Blend As Color, ByVal Base As Color, ByVal Opacity As Integer) As Color
+            Dim o As Double = Opacity / 100
+            Return Color.FromArgb(CInt(Blend.R * o + Base.R * (1 - o)), CInt(Blend.G * o + Base.G * (1 - o)), CInt(Blend.B * o + Base.B * (1 - o)))
+        End Function
+
+        ''' <summary>The overlay blend of Blend on Base, laid over Base at Opacity percent.</summary>
+        Private Shared Function OverlayMix(ByVal Blend As Color, ByVal Base As Color, ByVal Opacity As Integer) As Color
+            Dim Overlay As Func(Of Integer, Integer, Integer) = Function(a, b) If(b < 128, 2 * a * b \ 255, 255 - 2 * (255 - a) * (255 - b) \ 255)
+            Return OpacityMix(Color.FromArgb(Overlay(Blend.R, Base.R), Overlay(Blend.G, Base.G), Overlay(Blend.B, Base.B)), Base, Opacity)
+        End Function
+
+        Private Shared Function InvertColor(ByVal Value As Color) As Color
+            Return Color.FromArgb(255 - Value.R, 255 - Value.G, 255 - Value.B)
+        End Function
     End Class
 End Namespace

@@ -1,0 +1,79 @@
+Option Compare Text
+
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' Encodes the recorder's 16-bit PCM blocks to MP3 while they arrive and hands each encoded piece
+''' to the open recording files (FileRecord1, FileRecordUID1). The encoding is done by ffmpeg's
+''' LAME encoder running beside the program, fed through a pipe; if ffmpeg cannot be started the
+''' constructor throws and the recorder reports it.
+''' </summary>
+Public Class ConvertPCMToMP3
+    Implements IDisposable
+
+    Private _Encoder As Process
+    Private _Reader As Thread
+    Private _Disposed As Boolean
+
+    ''' <summary>
+    ''' Channels is "Stereo" or anything else for mono; BitRate is in kbit/s. VolumeHigh doubles the
+    ''' level before encoding. Options is reserved (0).
+    ''' </summary>
+    Public Sub New(Quality As MP3ConversionQuality, Channels As String, SamplesPerSec As Integer, BitRate As Integer, Options As Integer)
+        Dim ChannelCount As Integer = If(Channels = "Stereo", 2, 1)
+        Dim Info As New ProcessStartInfo("ffmpeg", String.Format(Globalization.CultureInfo.InvariantCulture,
+            "-hide_banner -loglevel error -f s16le -ar {0} -ac {1} -i pipe:0 {3}-c:a libmp3lame -b:a {2}k -f mp3 pipe:1",
+            SamplesPerSec, ChannelCount, BitRate, If(Quality = MP3ConversionQuality.VolumeHigh, "-af volume=2 ", String.Empty)))
+        Info.UseShellExecute = False
+        Info.RedirectStandardInput = True
+        Info.RedirectStandardOutput = True
+        Info.RedirectStandardError = False
+        Info.CreateNoWindow = True
+        _Encoder = Process.Start(Info)
+        _Reader = New Thread(AddressOf ReadEncoded) With {.IsBackground = True, .Name = "MP3 encoder"}
+        _Reader.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Queues one block of samples (interleaved left/right in stereo) for encoding.
+    ''' </summary>
+    Public Sub mp3Encode(Buffer() As Short)
+        If _Disposed OrElse Buffer Is Nothing OrElse Buffer.Length = 0 Then Exit Sub
+        Dim Bytes(Buffer.Length * 2 - 1) As Byte
+        System.Buffer.BlockCopy(Buffer, 0, Bytes, 0, Bytes.Length)
+        _Encoder.StandardInput.BaseStream.Write(Bytes, 0, Bytes.Length)
+        _Encoder.StandardInput.BaseStream.Flush()
+    End Sub
+
+    Private Sub ReadEncoded()
+        Dim Output As Stream = _Encoder.StandardOutput.BaseStream
+        Dim Block(8191) As Byte
+        Try
+            Do
+                Dim Count As Integer = Output.Read(Block, 0, Block.Length)
+                If Count <= 0 Then Exit Do
+                Dim Piece(Count - 1) As Byte
+                Array.Copy(Block, Piece, Count)
+                If FileRecord1 IsNot Nothing Then FileRecord1.AudioMP3(Piece)
+                If FileRecordUID1 IsNot Nothing Then FileRecordUID1.AudioMP3(Piece)
+            Loop
+        Catch ex As Exception
+            ' The pipe closes when the encoder is stopped.
+        End Try
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _Disposed Then Exit Sub
+        _Disposed = True
+        Try
+            ' Closing the input lets the encoder flush its last frames before it exits.
+            _Encoder.StandardInput.Close()
+            If Not _Encoder.WaitForExit(2000) Then _Encoder.Kill()
+            _Reader.Join(2000)
+        Catch ex As Exception
+        End Try
+        _Encoder.Dispose()
+    End Sub
+
+End Class

@@ -1,0 +1,672 @@
+Option Compare Text
+
+Imports System.IO
+Imports System.Text
+
+''' <summary>
+''' The favorites file and its tree: every node's Tag is one tab-separated record of the file
+''' (F-List, Conventional/Trunk, C-Group/T-Group/Site, C-Freq/TGID/T-Freq/UnitIds), its Text the
+''' record's name. The grids show the records under the selected node.
+''' </summary>
+Partial Public Class DynamicDatabase_C
+
+    Private Shared ReadOnly SystemTypes As String() = {"Conventional", "Trunk"}
+    Private Shared ReadOnly GroupTypes As String() = {"C-Group", "T-Group", "Site"}
+    Private Shared ReadOnly ChannelTypes As String() = {"C-Freq", "TGID", "T-Freq", "UnitIds"}
+
+#Region "Record layout"
+
+    ''' <summary>
+    ''' The fields of a record type, one Object() a field: caption, index in the record,
+    ''' conversion (as ExportConvertValues reads it), 1 when shown without all values, alignment
+    ''' (1 left, 2 right) and the grid column name.
+    ''' </summary>
+    Private Function LookupTable(ByVal Type As String, ByVal SystemType As String) As ArrayList
+        Dim Fields As String
+        Select Case Type
+            Case "F-List" : Fields = "Name:1:0:1:1|Monitor:4:0:1:1|Quick Key:5:0:1:2|Number Tag:6:0:1:2"
+            Case "Conventional" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|System Type:6:0:1:1|Quick Key:7:0:1:2|Number Tag:8:0:1:2|Hold Time:9:0:0:2|Analog AGC:10:0:0:1|" &
+                "Digital AGC:11:0:0:1|Digital Waiting Time:12:0:0:2|Digital Threshold Mode:13:0:0:1|Digital Threshold Level:14:0:0:2"
+            Case "Trunk" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|System Type:6:0:1:1|ID Search:7:0:0:1|Emergency Alert:8:0:0:1|S Bit:10:0:0:1|NAC:11:0:0:1|Quick Key:12:0:1:2|" &
+                "Number Tag:13:0:1:2|Hold Time:14:0:0:2|Analog AGC:15:0:0:1|Digital AGC:16:0:0:1|End Code:17:0:0:1|Priority ID Scan:18:0:0:1|Emergency Alert Light:19:0:0:1|TGID Format:21:0:0:1"
+            Case "C-Group", "T-Group" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Quick Key:9:0:1:2|Filter:10:0:0:1"
+            Case "Site" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Modulation:8:0:0:1|Band Type:9:0:0:1|Attenuator:12:0:0:1|" &
+                "Digital Waiting Time:13:0:0:2|Digital Threshold Mode:14:0:0:1|Digital Threshold Level:15:0:0:2|Quick Key:16:0:1:2|NAC:17:0:0:1|Filter:18:0:0:1"
+            Case "C-Freq" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Frequency:5:0:1:2|Modulation:6:0:1:1|Tone:7:3:1:1|Service Type:8:0:1:1|Attenuator:9:0:0:1|Delay:10:2:0:2|" &
+                "Volume Offset:11:0:0:2|Alert Tone:12:0:0:1|Alert Light:14:0:0:1|Number Tag:16:0:0:2|Priority:17:0:0:1"
+            Case "TGID" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|TGID:5:0:1:2|Audio Type:6:0:1:1|Service Type:7:0:1:1|Delay:8:2:0:2|Volume Offset:9:0:0:2|Alert Tone:10:0:0:1|" &
+                "Alert Light:12:0:0:1|Number Tag:14:0:0:2|Priority:15:0:0:1|TDMA Slot:16:0:0:2"
+            Case "T-Freq" : Fields = "Avoid:4:0:1:1|Frequency:5:0:1:2|LCN:6:0:1:2|Color Code:7:0:1:2"
+            Case "UnitIds" : Fields = "Name:3:0:1:1|Unit ID:4:0:1:2|Alert Tone:5:0:0:1|Alert Light:7:0:0:1"
+            Case Else : Return New ArrayList
+        End Select
+        Dim List As New ArrayList
+        For Each Field As String In Fields.Split("|"c)
+            Dim p() As String = Field.Split(":"c)
+            List.Add(New Object() {p(0), CInt(p(1)), CInt(p(2)), CInt(p(3)), CInt(p(4)), p(0).Replace(" ", String.Empty)})
+        Next
+        Return List
+    End Function
+
+    Private Shared Function RecordType(ByVal Node As TreeNode) As String
+        If Node Is Nothing OrElse Node.Tag Is Nothing Then Return String.Empty
+        Return Node.Tag.ToString.Split(vbTab(0))(0)
+    End Function
+
+    Private Shared Function NewRecord(ByVal ParamArray Fields() As String) As String
+        Return String.Join(vbTab, Fields)
+    End Function
+
+    Private Shared Function NewNode(ByVal Record As String) As TreeNode
+        Dim f() As String = Record.Split(vbTab(0))
+        Dim Name As String = If(f(0) = "F-List", If(f.Length > 1, f(1), String.Empty), If(f.Length > 3, f(3), String.Empty))
+        If f(0) = "T-Freq" AndAlso f.Length > 5 Then Name = FormatFreq1_C(f(5))
+        Return New TreeNode(Name) With {.Tag = Record}
+    End Function
+
+#End Region
+
+#Region "Tables and grids"
+
+    Private Function SetupTable(ByVal Type As String) As DataTable
+        Dim Table As New DataTable(Type)
+        For Each Field As Object() In LookupTable(Type, String.Empty)
+            Table.Columns.Add(CStr(Field(5)), GetType(String))
+        Next
+        Table.Columns.Add("NodeHashCode", GetType(String))
+        Return Table
+    End Function
+
+    Private Shared Sub FormatGrid(ByVal Grid As DataGridView, ByVal Source As BindingSource)
+        Grid.AutoGenerateColumns = True
+        Grid.DataSource = Source
+        If Grid.Columns.Contains("NodeHashCode") Then Grid.Columns("NodeHashCode").Visible = False
+    End Sub
+
+    Private Sub SetupMisc()
+        FileHeader = {"TargetModel" & vbTab & sdRoot, "FormatVersion" & vbTab & "1.00"}
+        Label2.Text = DB_Fav_Msg1
+    End Sub
+
+    Private Sub SetupSystemsTable()
+        DtSystems = SetupTable("Trunk")
+        BsSystems = New BindingSource With {.DataSource = DtSystems}
+    End Sub
+
+    Private Sub FormatSystemsGrid()
+        FormatGrid(MyDataGridView_C_TP1_1, BsSystems)
+    End Sub
+
+    Private Sub SetupDepartmentsTable()
+        DtDepartments = SetupTable("C-Group")
+        BsDepartments = New BindingSource With {.DataSource = DtDepartments}
+    End Sub
+
+    Private Sub FormatDepartmentsGrid()
+        FormatGrid(MyDataGridView_C_TP4_1, BsDepartments)
+    End Sub
+
+    Private Sub SetupSitesTable()
+        DtSites = SetupTable("Site")
+        BsSites = New BindingSource With {.DataSource = DtSites}
+    End Sub
+
+    Private Sub FormatSitesGrid()
+        FormatGrid(MyDataGridView_C_TP5_1, BsSites)
+    End Sub
+
+    Private Sub SetupUnitIDsTable()
+        DtUnitIDs = SetupTable("UnitIds")
+        BsUnitIDs = New BindingSource With {.DataSource = DtUnitIDs}
+    End Sub
+
+    Private Sub FormatUnitIDsGrid()
+        FormatGrid(MyDataGridView_C_TP6_1, BsUnitIDs)
+    End Sub
+
+    Private Sub SetupConvFrequenciesTable()
+        DtConvFreqs = SetupTable("C-Freq")
+        BsConvFreqs = New BindingSource With {.DataSource = DtConvFreqs}
+    End Sub
+
+    Private Sub FormatConvFrequenciesGrid()
+        FormatGrid(MyDataGridView_C_TP14_1, BsConvFreqs)
+    End Sub
+
+    Private Sub SetupTrunkingFrequenciesTable()
+        DtTrunkingFreqs = SetupTable("T-Freq")
+        BsTrunkingFreqs = New BindingSource With {.DataSource = DtTrunkingFreqs}
+    End Sub
+
+    Private Sub FormatTrunkingFrequenciesGrid()
+        FormatGrid(MyDataGridView_C_TP9_1, BsTrunkingFreqs)
+    End Sub
+
+    Private Sub SetupTGIDChannelsTable()
+        DtTGIDChannels = SetupTable("TGID")
+        BsTGIDChannels = New BindingSource With {.DataSource = DtTGIDChannels}
+    End Sub
+
+    Private Sub FormatTGIDChannelsGrid()
+        FormatGrid(MyDataGridView_C_TP15_1, BsTGIDChannels)
+    End Sub
+
+    ''' <summary>The P25 band plan of a site: 16 plans (0 to F) of base frequency and spacing.</summary>
+    Private Sub FormatP25BandPlanGrid()
+        FormatBandPlanGrid(MyDataGridView_C_TP10_1, {"Plan", "Frequency", "Spacing"}, 16)
+    End Sub
+
+    ''' <summary>The Motorola band plan of a site: 6 plans of lower, upper, spacing and offset.</summary>
+    Private Sub FormatMotorolaBandPlanGrid()
+        FormatBandPlanGrid(MyDataGridView_C_TP11_1, {"Plan", "Lower", "Upper", "Spacing", "Offset"}, 6)
+    End Sub
+
+    Private Shared Sub FormatBandPlanGrid(ByVal Grid As DataGridView, ByVal Columns As String(), ByVal Rows As Integer)
+        Grid.Columns.Clear()
+        For Each Name As String In Columns
+            Grid.Columns.Add(Name, Name)
+        Next
+        For i As Integer = 0 To Rows - 1
+            Grid.Rows.Add(Hex(i))
+        Next
+    End Sub
+
+    Private Sub FormatLocationGrid()
+        MyDataGridView_C_TP12_1.Columns.Clear()
+        For Each Name As String In {"Latitude", "Longitude", "Range"}
+            MyDataGridView_C_TP12_1.Columns.Add(Name, Name)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the records under a node in the grid of their type, and selects that grid's tab.
+    ''' </summary>
+    Private Sub UpdateGrid(ByVal Node As TreeNode)
+        If Node Is Nothing Then Exit Sub
+        Dim Children As IEnumerable(Of TreeNode) = Node.Nodes.Cast(Of TreeNode)
+        If Node.Nodes.Count = 0 AndAlso Node.Parent IsNot Nothing Then Children = Node.Parent.Nodes.Cast(Of TreeNode)
+        Dim Type As String = RecordType(Children.FirstOrDefault)
+        Dim Table As DataTable
+        Select Case Type
+            Case "Conventional", "Trunk" : Table = DtSystems
+            Case "C-Group", "T-Group" : Table = DtDepartments
+            Case "Site" : Table = DtSites
+            Case "UnitIds" : Table = DtUnitIDs
+            Case "C-Freq" : Table = DtConvFreqs
+            Case "T-Freq" : Table = DtTrunkingFreqs
+            Case "TGID" : Table = DtTGIDChannels
+            Case Else : Exit Sub
+        End Select
+        If Table Is Nothing Then Exit Sub
+        Table.Rows.Clear()
+        For Each Child As TreeNode In Children
+            Dim f() As String = Child.Tag.ToString.Split(vbTab(0))
+            Dim Row As DataRow = Table.NewRow
+            For Each Field As Object() In LookupTable(f(0), String.Empty)
+                If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = f(CInt(Field(1)))
+            Next
+            Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
+            Table.Rows.Add(Row)
+        Next
+    End Sub
+
+    ''' <summary>Ends the edits of the grids so the tables hold what is shown.</summary>
+    Public Sub FinishEdits()
+        For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1,
+                                          MyDataGridView_C_TP10_1, MyDataGridView_C_TP11_1, MyDataGridView_C_TP12_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
+            If Grid IsNot Nothing Then Grid.EndEdit()
+        Next
+    End Sub
+
+#End Region
+
+#Region "File"
+
+    ''' <summary>
+    ''' Reads a favorites file into the tree: the header lines, then one node a record, each
+    ''' under the last node of the level above it.
+    ''' </summary>
+    Private Sub ReadFavorites(ByVal FileName As String)
+        TreeView101.Nodes.Clear()
+        DBOpen = False
+        If String.IsNullOrEmpty(FileName) OrElse Not File.Exists(FileName) Then
+            Controls_DB_Close()
+            Exit Sub
+        End If
+        Dim Header As New List(Of String)
+        Dim Records As New List(Of String)
+        For Each Line As String In File.ReadAllLines(FileName)
+            If Line.Trim = String.Empty Then Continue For
+            Dim Type As String = Line.Split(vbTab(0))(0)
+            If Type = "F-List" OrElse SystemTypes.Contains(Type) OrElse GroupTypes.Contains(Type) OrElse ChannelTypes.Contains(Type) Then
+                Records.Add(Line)
+            Else
+                Header.Add(Line)
+            End If
+        Next
+        If Header.Count > 0 Then FileHeader = Header.ToArray
+        TreeView101.BeginUpdate()
+        AdddNodes(TreeView101.Nodes, Records)
+        TreeView101.EndUpdate()
+        DBOpen = True
+        Label2.Visible = False
+        fMain.StatusBarDatabase()
+    End Sub
+
+    ''' <summary>The file: the header lines, then every node's record, parents before children.</summary>
+    Private Function GetFavoritesText() As String
+        Dim sb As New StringBuilder
+        If FileHeader IsNot Nothing Then
+            For Each Line As String In FileHeader
+                sb.AppendLine(Line)
+            Next
+        End If
+        Dim Walk As Action(Of TreeNodeCollection) = Nothing
+        Walk = Sub(Nodes As TreeNodeCollection)
+                   For Each Node As TreeNode In Nodes
+                       sb.AppendLine(Node.Tag.ToString)
+                       Walk(Node.Nodes)
+                   Next
+               End Sub
+        Walk(TreeView101.Nodes)
+        Return sb.ToString
+    End Function
+
+    Private Function GetDBHashCode_C() As Long
+        Return GetFavoritesText.GetHashCode
+    End Function
+
+    ''' <summary>
+    ''' Closes the file; with unsaved changes it first asks to save them. Returns True when the
+    ''' user cancels.
+    ''' </summary>
+    Private Function CloseDBFile() As Boolean
+        FinishEdits()
+        If DBOpen AndAlso GetDBHashCode_C() <> DBHashCode Then
+            Select Case MessageBox.Show(Me, "Save the changes to " & DBFile_C & "?", Text, MessageBoxButtons.YesNoCancel)
+                Case DialogResult.Cancel : Return True
+                Case DialogResult.Yes : File.WriteAllText(DBFile_C, GetFavoritesText)
+            End Select
+        End If
+        TreeView101.Nodes.Clear()
+        DBOpen = False
+        Controls_DB_Close()
+        fMain.StatusBarDatabase()
+        Return False
+    End Function
+
+    ''' <summary>The closed state: the message over the empty tree, no grids.</summary>
+    Private Sub Controls_DB_Close()
+        Label2.Text = DB_Fav_Msg1
+        Label2.Visible = True
+        For Each Table As DataTable In {DtSystems, DtDepartments, DtSites, DtUnitIDs, DtConvFreqs, DtTrunkingFreqs, DtTGIDChannels}
+            If Table IsNot Nothing Then Table.Rows.Clear()
+        Next
+        UpdateCaption()
+    End Sub
+
+    ''' <summary>The title: the file and a star while it holds unsaved changes.</summary>
+    Private Sub UpdateCaption(Optional ByVal BypassGetHashCode As Boolean = False)
+        Dim Changed As Boolean = DBOpen AndAlso Not BypassGetHashCode AndAlso GetDBHashCode_C() <> DBHashCode
+        Text = "Favorites Editor" & If(DBOpen, " - " & DBFile_C, String.Empty) & If(Changed, " *", String.Empty)
+    End Sub
+
+    ''' <summary>Puts the file at the top of the recent files list (five at most).</summary>
+    Private Sub AddToMRU_C(ByVal FileName As String)
+        If String.IsNullOrEmpty(FileName) OrElse Not File.Exists(FileName) Then Exit Sub
+        MRUList_C.Remove(FileName)
+        MRUList_C.Insert(0, FileName)
+        Do While MRUList_C.Count > 5
+            MRUList_C.RemoveAt(MRUList_C.Count - 1)
+        Loop
+        SetMRUMenu_C()
+    End Sub
+
+    ''' <summary>
+    ''' Forgets the RadioReference systems that an earlier file brought in; the systems of the new
+    ''' file are taken from its records when it is compared.
+    ''' </summary>
+    Private Sub OldRRDBImportList()
+        DeleteAfterAddTable = New List(Of TreeNode)
+    End Sub
+
+#End Region
+
+#Region "Nodes"
+
+    ''' <summary>
+    ''' Adds records (as a favorites file holds them) under Nodes: a system under the last list,
+    ''' a group or site under the last system, a channel under the last group or site.
+    ''' </summary>
+    Private Sub AdddNodes(ByVal Nodes As TreeNodeCollection, ByVal Records As List(Of String))
+        Dim Lists As TreeNodeCollection = Nodes
+        Dim Systems As TreeNodeCollection = Nodes
+        Dim Groups As TreeNodeCollection = Nodes
+        Dim Channels As TreeNodeCollection = Nodes
+        For Each Record As String In Records
+            Dim Node As TreeNode = NewNode(Record)
+            Dim Type As String = RecordType(Node)
+            If Type = "F-List" Then
+                Lists.Add(Node)
+                Systems = Node.Nodes
+            ElseIf SystemTypes.Contains(Type) Then
+                Systems.Add(Node)
+                Groups = Node.Nodes
+            ElseIf GroupTypes.Contains(Type) Then
+                Groups.Add(Node)
+                Channels = Node.Nodes
+            ElseIf ChannelTypes.Contains(Type) Then
+                Channels.Add(Node)
+            End If
+        Next
+    End Sub
+
+    Private Function FindNodeByTag(ByVal Nodes As TreeNodeCollection, ByVal Tag As String) As TreeNode
+        For Each Node As TreeNode In Nodes
+            If Node.Tag IsNot Nothing AndAlso Node.Tag.ToString = Tag Then Return Node
+            Dim Found As TreeNode = FindNodeByTag(Node.Nodes, Tag)
+            If Found IsNot Nothing Then Return Found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>A name no favorites list has yet: Name, or Name 2, Name 3 ...</summary>
+    Private Function GetNewNodeName_C(ByVal Name As String) As String
+        Dim Names As New HashSet(Of String)(TreeView101.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text), StringComparer.OrdinalIgnoreCase)
+        Dim NewName As String = Name
+        Dim i As Integer = 1
+        Do While Names.Contains(NewName)
+            i += 1
+            NewName = Name & " " & i
+        Loop
+        Return NewName
+    End Function
+
+    ''' <summary>
+    ''' A new node: the type's default record with the given fields (index, value) put in where
+    ''' a value is given.
+    ''' </summary>
+    Private Shared Function NewDefaultNode(ByVal Defaults As String, ByVal ParamArray Fields() As Object) As TreeNode
+        Dim f() As String = Defaults.Split(vbTab(0))
+        For i As Integer = 0 To Fields.Length - 2 Step 2
+            Dim Value As String = CStr(Fields(i + 1))
+            If Not String.IsNullOrEmpty(Value) Then f(CInt(Fields(i))) = Value
+        Next
+        Return NewNode(String.Join(vbTab, f))
+    End Function
+
+    Public Function GetFListDefaults_C() As String
+        Return NewRecord("F-List", String.Empty, String.Empty, "Off", "On", "Off", "Off")
+    End Function
+
+    Public Function GetSystemConvDefaults_C() As String
+        Return NewRecord("Conventional", String.Empty, String.Empty, String.Empty, "Off", String.Empty, "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8")
+    End Function
+
+    Public Function GetSystemTrunkDefaults_C() As String
+        Return NewRecord("Trunk", String.Empty, String.Empty, String.Empty, "Off", String.Empty, "P25Standard", "Off", "Off", "Auto", "Ignore", "Srch", "Off", "Off", "0",
+                         "Off", "Off", "Analog", "On", "Off", "On", String.Empty)
+    End Function
+
+    Public Function GetCGroupDefaults_C() As String
+        Return NewRecord("C-Group", String.Empty, String.Empty, String.Empty, "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off", "Global")
+    End Function
+
+    Public Function GetTGroupDefaults_C() As String
+        Return NewRecord("T-Group", String.Empty, String.Empty, String.Empty, "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off")
+    End Function
+
+    Public Function GetSiteDefaults_C() As String
+        Return NewRecord("Site", String.Empty, String.Empty, String.Empty, "Off", "00.000000N", "000.000000W", "0.0", "AUTO", "Standard", "Wide", "Circle", "Off", "400",
+                         "Manual", "8", "Off", "Srch", "Global")
+    End Function
+
+    Public Function GetCFreqDefaults_C() As String
+        Return NewRecord("C-Freq", String.Empty, String.Empty, String.Empty, "Off", "0", "AUTO", String.Empty, "21", "Off", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off")
+    End Function
+
+    Public Function GetTFreqDefaults_C() As String
+        Return NewRecord("T-Freq", String.Empty, String.Empty, String.Empty, "Off", "0", "0", "Srch")
+    End Function
+
+    Public Function GetTGIDDefaults_C() As String
+        Return NewRecord("TGID", String.Empty, String.Empty, String.Empty, "Off", "0", "ALL", "21", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off", "Any")
+    End Function
+
+    Public Function GetUIDDefaults_C() As String
+        Return NewRecord("UnitIds", String.Empty, String.Empty, String.Empty, "0", "Off", "Auto", "Off", "On")
+    End Function
+
+    Private Function AddNodeFList(ByVal Name As String) As TreeNode
+        Return NewDefaultNode(GetFListDefaults_C, 1, Name)
+    End Function
+
+    Public Function AddNodeTrunk(ByVal Name As String, ByVal SystemType As String, ByVal IDSearch As String, ByVal TGIDFormat As String) As TreeNode
+        Return NewDefaultNode(GetSystemTrunkDefaults_C, 3, Name, 6, SystemType, 7, IDSearch, 21, TGIDFormat)
+    End Function
+
+    Public Function AddNodeSite(ByVal Name As String, ByVal Latitude As String, ByVal Longitude As String, ByVal Range As String, ByVal Modulation As String, ByVal BandType As String, ByVal NAC As String) As TreeNode
+        Return NewDefaultNode(GetSiteDefaults_C, 3, Name, 5, Latitude, 6, Longitude, 7, Range, 8, Modulation, 9, BandType, 17, NAC)
+    End Function
+
+    Public Function AddNodeTGroup(ByVal Name As String, ByVal Latitude As String, ByVal Longitude As String, ByVal Range As String) As TreeNode
+        Return NewDefaultNode(GetTGroupDefaults_C, 3, Name, 5, Latitude, 6, Longitude, 7, Range)
+    End Function
+
+    Private Function AddNodeCFreq(ByVal Name As String, ByVal Frequency As String, ByVal Tone As String, ByVal Modulation As String, ByVal ServiceType As String, ByVal NumberTag As String) As TreeNode
+        Return NewDefaultNode(GetCFreqDefaults_C, 3, Name, 5, Frequency, 6, Modulation, 7, Tone, 8, ServiceType, 16, NumberTag)
+    End Function
+
+    Public Function AddNodeTFreq(ByVal Frequency As String, ByVal LCN As String, ByVal ColorCode As String, ByVal Reserve As String) As TreeNode
+        Return NewDefaultNode(GetTFreqDefaults_C, 3, Reserve, 5, Frequency, 6, LCN, 7, ColorCode)
+    End Function
+
+    Public Function AddNodeTGID(ByVal Name As String, ByVal TGID As String, ByVal AudioType As String, ByVal TDMASlot As String, ByVal ServiceType As String, ByVal NumberTag As String) As TreeNode
+        Return NewDefaultNode(GetTGIDDefaults_C, 3, Name, 5, TGID, 6, AudioType, 7, ServiceType, 14, NumberTag, 16, TDMASlot)
+    End Function
+
+    Private Function AddNodeUID(ByVal Name As String, ByVal UnitID As String) As TreeNode
+        Return NewDefaultNode(GetUIDDefaults_C, 3, Name, 4, UnitID)
+    End Function
+
+    ''' <summary>A tab-separated record with the field at Pos replaced.</summary>
+    Public Function ReplaceArray_C(ByVal ArrayString As String, ByVal Pos As Integer, ByVal ReplaceElement As String) As String
+        Dim f() As String = ArrayString.Split(vbTab(0))
+        If Pos >= 0 AndAlso Pos < f.Length Then f(Pos) = ReplaceElement
+        Return String.Join(vbTab, f)
+    End Function
+
+    ''' <summary>The system node that a node stands in (level 1), or Nothing above it.</summary>
+    Private Shared Function SystemNodeOf(ByVal Node As TreeNode) As TreeNode
+        Do While Node IsNot Nothing AndAlso Node.Level > 1
+            Node = Node.Parent
+        Loop
+        If Node Is Nothing OrElse Node.Level <> 1 Then Return Nothing
+        Return Node
+    End Function
+
+    ''' <summary>The system type (field 6) of the system that a node stands in.</summary>
+    Public Function GetSystemType_C(ByVal Node As TreeNode) As String
+        Dim Sys As TreeNode = SystemNodeOf(Node)
+        If Sys Is Nothing Then Return String.Empty
+        Dim f() As String = Sys.Tag.ToString.Split(vbTab(0))
+        Return If(f.Length > 6, f(6), String.Empty)
+    End Function
+
+    ''' <summary>"Favorite • System" for the favorites list and system that a node stands in.</summary>
+    Public Function GetFavoriteSystemName(ByVal Node As TreeNode) As String
+        Dim Sys As TreeNode = SystemNodeOf(Node)
+        If Sys Is Nothing Then Return String.Empty
+        Return Sys.Parent.Text & " " & Chr(149) & " " & Sys.Text
+    End Function
+
+    ''' <summary>
+    ''' Fills a list with "ALL FAVORITES", then for each favorites list "List • ALL SYSTEMS" and
+    ''' "List • System" for each of its systems.
+    ''' </summary>
+    Public Sub GetDatabaseSystemsWithSystemName(ByVal Box As ComboBox)
+        Box.Items.Clear()
+        Box.Items.Add("ALL FAVORITES")
+        For Each List As TreeNode In TreeView101.Nodes
+            Box.Items.Add(List.Text & " " & Chr(149) & " ALL SYSTEMS")
+            For Each Sys As TreeNode In List.Nodes
+                Box.Items.Add(List.Text & " " & Chr(149) & " " & Sys.Text)
+            Next
+        Next
+        Box.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' Sets the system type of the selected system to NewType. Only a change within the same
+    ''' kind of system (conventional or trunked) is made.
+    ''' </summary>
+    Public Function ChangeSystemType(ByVal OldType As String, ByVal NewType As String) As Boolean
+        Dim Sys As TreeNode = SystemNodeOf(TreeView101.SelectedNode)
+        If Sys Is Nothing Then Return False
+        If (OldType = "Conventional") <> (NewType = "Conventional") Then Return False
+        Sys.Tag = ReplaceArray_C(Sys.Tag.ToString, 6, NewType)
+        Return True
+    End Function
+
+    ''' <summary>Deletes the selected node, after asking when Prompt is True.</summary>
+    Public Sub DeleteNodes(ByVal Prompt As Boolean)
+        Dim Node As TreeNode = TreeView101.SelectedNode
+        If Node Is Nothing Then Exit Sub
+        If Prompt AndAlso MessageBox.Show(Me, "Delete " & Node.Text & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
+        Node.Remove()
+        UpdateCaption()
+    End Sub
+
+#End Region
+
+#Region "Imports"
+
+    ''' <summary>The favorites list to import into: the one with NodeHashCode, else a new one.</summary>
+    Private Function ImportTarget(ByVal FavoriteList As String, ByVal NodeHashCode As String) As TreeNode
+        Dim Target As TreeNode = Nothing
+        If Not String.IsNullOrEmpty(NodeHashCode) Then Target = General.FindNodeByHashCode(TreeView101.Nodes, NodeHashCode)
+        If Target Is Nothing Then
+            Target = AddNodeFList(GetNewNodeName_C(If(String.IsNullOrEmpty(FavoriteList), "Favorite Import", FavoriteList)))
+            TreeView101.Nodes.Add(Target)
+        End If
+        Return Target
+    End Function
+
+    ''' <summary>
+    ''' Imports the records that the RadioReference screens hand over. Records already in the
+    ''' favorites file format are added as they are.
+    ''' </summary>
+    Public Sub ImportRR(ByVal NodeList As List(Of String), ByVal FavoriteList As String, ByVal NodeHashCode As String, ByVal Tree As TreeView, ByVal Level As Integer, ByVal SelectAdded As Boolean)
+        If NodeList Is Nothing OrElse NodeList.Count = 0 Then Exit Sub
+        Dim Target As TreeNode = ImportTarget(FavoriteList, NodeHashCode)
+        AdddNodes(Target.Nodes, NodeList)
+        If SelectAdded OrElse Tree.SelectedNode Is Nothing Then Tree.SelectedNode = Target
+    End Sub
+
+    ''' <summary>
+    ''' Adds log rows (Name, Frequency or TGID, Tone, ...) as channels of a new conventional or
+    ''' trunked system of the favorites list.
+    ''' </summary>
+    Private Sub ImportLogRows(ByVal Rows As ArrayList, ByVal FavoriteList As String, ByVal NodeHashCode As String, ByVal SystemName As String)
+        If Rows Is Nothing OrElse Rows.Count = 0 Then Exit Sub
+        Dim Target As TreeNode = ImportTarget(FavoriteList, NodeHashCode)
+        Dim Conv As TreeNode = Nothing, ConvGroup As TreeNode = Nothing, Trunk As TreeNode = Nothing, TrunkGroup As TreeNode = Nothing
+        For Each Row As String In Rows
+            Dim f() As String = Row.Split({vbTab, ","}, StringSplitOptions.None)
+            If f.Length < 2 Then Continue For
+            Dim Name As String = f(0).Trim, FreqTGID As String = f(1).Trim
+            If FreqTGID.Contains(".") Then
+                If Conv Is Nothing Then
+                    Conv = NewNode(NewRecord("Conventional", String.Empty, String.Empty, SystemName, "Off", String.Empty, "Conventional", "Off", "Off"))
+                    ConvGroup = NewNode(NewRecord("C-Group", String.Empty, String.Empty, SystemName, "Off", "0", "0", "0", "Circle", "Off", "Global"))
+                    Conv.Nodes.Add(ConvGroup)
+                    Target.Nodes.Add(Conv)
+                End If
+                ConvGroup.Nodes.Add(AddNodeCFreq(Name, FormatFreq4_C(FreqTGID), If(f.Length > 2, f(2).Trim, String.Empty), String.Empty, String.Empty, String.Empty))
+            ElseIf FreqTGID <> String.Empty Then
+                If Trunk Is Nothing Then
+                    Trunk = NewNode(NewRecord("Trunk", String.Empty, String.Empty, SystemName, "Off", String.Empty, "P25Standard", "Off"))
+                    TrunkGroup = NewNode(NewRecord("T-Group", String.Empty, String.Empty, SystemName, "Off", "0", "0", "0", "Circle", "Off"))
+                    Trunk.Nodes.Add(TrunkGroup)
+                    Target.Nodes.Add(Trunk)
+                End If
+                TrunkGroup.Nodes.Add(AddNodeTGID(Name, FreqTGID, String.Empty, String.Empty, String.Empty, String.Empty))
+            End If
+        Next
+    End Sub
+
+    Private Sub ImportHistoryLog(ByVal Rows As ArrayList, ByVal FavoriteList As String, ByVal NodeHashCode As String)
+        ImportLogRows(Rows, FavoriteList, NodeHashCode, "History Log")
+    End Sub
+
+    Private Sub ImportUIDLog(ByVal Rows As ArrayList, ByVal FavoriteList As String, ByVal NodeHashCode As String)
+        ImportLogRows(Rows, FavoriteList, NodeHashCode, "UID Log")
+    End Sub
+
+    Private Sub ImportFTOLog(ByVal Rows As ArrayList, ByVal FavoriteList As String, ByVal NodeHashCode As String)
+        ImportLogRows(Rows, FavoriteList, NodeHashCode, "FTO Log")
+    End Sub
+
+#End Region
+
+#Region "Statistics"
+
+    ''' <summary>
+    ''' Counts of the tree: favorites, conventional and trunked systems, groups, sites, channels,
+    ''' TGIDs, trunk frequencies, avoided channels and unit IDs (ten counts, in that order).
+    ''' </summary>
+    Private Function EnumerateTreeViewGetStats() As Integer()
+        Dim Stats(9) As Integer
+        Dim Walk As Action(Of TreeNodeCollection) = Nothing
+        Walk = Sub(Nodes As TreeNodeCollection)
+                   For Each Node As TreeNode In Nodes
+                       Dim f() As String = Node.Tag.ToString.Split(vbTab(0))
+                       Select Case f(0)
+                           Case "F-List" : Stats(0) += 1
+                           Case "Conventional" : Stats(1) += 1
+                           Case "Trunk" : Stats(2) += 1
+                           Case "C-Group", "T-Group" : Stats(3) += 1
+                           Case "Site" : Stats(4) += 1
+                           Case "C-Freq" : Stats(5) += 1
+                           Case "TGID" : Stats(6) += 1
+                           Case "T-Freq" : Stats(7) += 1
+                           Case "UnitIds" : Stats(9) += 1
+                       End Select
+                       If ChannelTypes.Contains(f(0)) AndAlso f.Length > 4 AndAlso f(4) = "On" Then Stats(8) += 1
+                       Walk(Node.Nodes)
+                   Next
+               End Sub
+        Walk(TreeView101.Nodes)
+        Return Stats
+    End Function
+
+    ''' <summary>
+    ''' The quick key names: (f, 0, 0) a favorites list, (f, s, 0) its systems, (f, s, d) their
+    ''' groups and sites.
+    ''' </summary>
+    Private Function EnumerateTreeViewGetSystemSiteKeys() As String(,,)
+        Dim F As Integer = TreeView101.Nodes.Count
+        Dim S As Integer = 0, D As Integer = 0
+        For Each List As TreeNode In TreeView101.Nodes
+            S = Math.Max(S, List.Nodes.Count)
+            For Each Sys As TreeNode In List.Nodes
+                D = Math.Max(D, Sys.Nodes.Count)
+            Next
+        Next
+        Dim Keys(Math.Max(F - 1, 0), S, D) As String
+        For fi As Integer = 0 To F - 1
+            Dim List As TreeNode = TreeView101.Nodes(fi)
+            Keys(fi, 0, 0) = List.Text
+            For si As Integer = 0 To List.Nodes.Count - 1
+                Keys(fi, si + 1, 0) = List.Nodes(si).Text
+                For di As Integer = 0 To List.Nodes(si).Nodes.Count - 1
+                    Keys(fi, si + 1, di + 1) = List.Nodes(si).Nodes(di).Text
+                Next
+            Next
+        Next
+        Return Keys
+    End Function
+
+#End Region
+
+End Class

@@ -1,0 +1,113 @@
+''' <summary>
+''' Named values that the program compares with its integer settings and states.
+''' </summary>
+Public Class Enums
+    ''' <summary>Values of Main.OperationMode.</summary>
+    Public Enum State
+        Poll = 0
+        Download = 1
+        BufferedPoll = 2
+        CommandServer = 3
+        DownloadJanus = 4
+        SOIP = 5
+        Upload = 7
+    End Enum
+End Class
+
+''' <summary>How far back the level meters and indicators average (the options 0 to 4).</summary>
+Public Enum LevelTime
+    ZeroSecond = 0
+    HalfSecond = 1
+    OneSecond = 2
+    FiveSeconds = 3
+    FiveMinutes = 4
+End Enum
+
+''' <summary>What a find/replace pass does with the rows it matches.</summary>
+Public Enum GridOperation
+    FindNext
+    FindPrevious
+    SelectAll
+    ReplaceAll
+    DeleteAll
+End Enum
+
+''' <summary>Values of Main.ScannerClass: the five scanner families.</summary>
+Public Enum ScannerClassEnum
+    ScannerClassA = 1
+    ScannerClassB = 2
+    ScannerClassC = 3
+    ScannerClassD = 4
+    ScannerClassE = 5
+End Enum
+
+''' <summary>Values of Main.ScannerMode that the transfer code tests.</summary>
+Public Enum Mode
+    DLULCtrlBar = 30
+End Enum
+
+''' <summary>Values of Main.ScannerMode that the FTP transfer tests.</summary>
+Public Enum ScannerModeEnum
+    BCD396XT = 396
+End Enum
+
+''' <summary>Values of Main.AudioFormatREC.</summary>
+Public Enum AudioQuality
+    WAV = 1
+    MP3 = 2
+End Enum
+
+''' <summary>Permission bits that FrmMain.Allow tests.</summary>
+Public Enum Enm_permissions
+    R = 1
+    RW = 2
+End Enum
+
+''' <summary>Command levels that FrmMain.Allow tests.</summary>
+Public Enum CmdLevel
+    Basic = 2
+End Enum
+
+''' <summary>Values of Main.OperationMode while a download or upload runs.</summary>
+Public Enum DLULMode
+    DL = Enums.State.Download
+    DLC = Enums.State.CommandServer
+    DLforJANUS = Enums.State.DownloadJanus
+    UL = Enums.State.Upload
+End Enum
+
+''' <summary>Codes of PlaybackProcesser.UpdateGUI.</summary>
+Public Enum NotifyCode
+    RefreshLevels = 1
+    StopPlayback = 2
+End Enum
+
+''' <summary>Spaces between the date and the time in Common_PS_RF.GetCurrentDateTime.</summary>
+Public Enum CommonDTFormat
+    DateAndTime = 1
+End Enum
+
+''' <summary>Parts of the current date and time that a caller wants.</summary>
+Public Enum CurrentDateTimeType
+    DateAndTime
+    DateOnly
+    TimeOnly
+End Enum
+
+''' <summary>Loudness of the MP3 encoder input.</summary>
+Public Enum MP3ConversionQuality
+    VolumeNormal
+    VolumeHigh
+End Enum
+
+''' <summary>Source of the audio that PlaybackProcesser.AudioIn receives.</summary>
+Public Enum PlaybackRecord
+    Radio = 0
+    Playback = 1
+End Enum
+
+''' <summary>Kinds of WebServer.ServeAudioStream.</summary>
+Public Enum SyncClass
+    StreamHTTP = 1
+    StreamHTML = 2
+End Enum

@@ -1,0 +1,727 @@
+Option Compare Text
+
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' The main window: the virtual scanner docked under the menu, the tab pages that the radio
+''' specific code fills, the status strip, and the link to the scanner (polling and the
+''' download/upload commands).
+''' </summary>
+Public Class FrmMain
+
+    Public Event DarkModeChangeEvent()
+
+    Public WithEvents WebServer1 As WebServer
+    Public WithEvents SOIP_S1 As SOIP_Server
+    Public SOIP_C1 As Object
+    Public WithEvents SourceClient1 As SourceClient
+    Public URLAudioClient1 As IDisposable
+    Public WithEvents WaveInRec As PlaybackProcesser
+    Public WithEvents WaveInSC As PlaybackProcesser
+    Public WithEvents WaveInWS As PlaybackProcesser
+    Public WithEvents WaveInSOIP As PlaybackProcesser
+    Public WithEvents PlaybackProcesser1 As PlaybackProcesser
+
+    ''' <summary>The last reply to a poll, parsed by ProcessRXData.</summary>
+    Public rxReturnPoll As String = String.Empty
+
+    ''' <summary>The command levels this program may use; it holds every level.</summary>
+    Public Permissions As Integer = -1
+
+    ''' <summary>Serial ports are opened at this rate; a UDP link ignores it.</summary>
+    Private Const CommBaudRate As Integer = 115200
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Public Sub RaiseEvent_DarkModeChangeEvent()
+        RaiseEvent DarkModeChangeEvent()
+    End Sub
+
+    ''' <summary>The scanner mode text shown in the status strip.</summary>
+    Public ReadOnly Property GetScannerModeText As String
+        Get
+            Return StatusStrip1.Items(1).Text
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' True when this program holds every bit of the command level asked for.
+    ''' </summary>
+    Public Function Allow(ByVal Level As Integer, ByVal Sender As Object) As Boolean
+        Return (Permissions And Level) = Level
+    End Function
+
+#Region "Start and close"
+
+    Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        SetFormIcon(Me)
+        If VirtualScanner1 Is Nothing Then VirtualScanner1 = New VirtualScanner
+        SuspendLayout()
+        Controls.Add(VirtualScanner1)
+        VirtualScanner1.Dock = DockStyle.Top
+        ' The last control sent to the back docks first: the menu above the virtual scanner.
+        VirtualScanner1.SendToBack()
+        MenuStrip1.SendToBack()
+        ResumeLayout()
+        TopMost = OnTop
+        SetupLogGrid(DataGridView6, GetType(HistoryData))
+        SetupLogGrid(DataGridView9, GetType(RecordingData))
+        SetupLogGrid(DataGridView16, GetType(UIDData))
+        SetupLogGrid(DataGridView17, GetType(FTOData))
+
+        SerialPortOpen()
+        Dim Model As Main.RadioType
+        If [Enum].TryParse(AskModel(), True, Model) Then _RadioType = Model
+        RS_InitRadioType()
+        CheckMenuView()
+        StatusBarDatabase()
+        TimerPollStart()
+    End Sub
+
+    Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ProgramClosing = True
+        SerialPortClose()
+    End Sub
+
+    Public Sub WindowsShutdown()
+        ProgramClosing = True
+    End Sub
+
+#End Region
+
+#Region "Scanner link"
+
+    ''' <summary>
+    ''' Opens Main.SerialPort1 on Main.CommPort: a serial port, or UDP when the name is "URL".
+    ''' "NONE" or no name leaves the port closed.
+    ''' </summary>
+    Private Sub SerialPortOpen()
+        SerialPortClose()
+        If String.IsNullOrEmpty(CommPort) OrElse CommPort = "NONE" Then
+            StatusStrip1.Items(0).Text = "Not Connected"
+            Exit Sub
+        End If
+        SerialPort1 = New MySerialPort With {.PortName = CommPort, .BaudRate = CommBaudRate, .Encoding = System.Text.Encoding.GetEncoding(28591),
+            .ReadTimeout = 500, .WriteTimeout = 500, .DtrEnable = True, .RtsEnable = True}
+        Try
+            SerialPort1.Open()
+            StatusStrip1.Items(0).Text = CommPort
+        Catch ex As Exception
+            StatusStrip1.Items(0).Text = CommPort & " - " & ex.Message
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Asks the scanner for its model with MDL. Returns the model, or empty when no scanner
+    ''' answers within 1.5 seconds.
+    ''' </summary>
+    Private Function AskModel() As String
+        If SerialPort1 Is Nothing OrElse Not SerialPort1.IsOpen Then Return String.Empty
+        Dim Reply As String = String.Empty
+        SerialPort1.ReadExisting()
+        SerialPort1.Write("MDL" & vbCr)
+        Dim sw As Stopwatch = Stopwatch.StartNew
+        Do While sw.ElapsedMilliseconds < 1500
+            Thread.Sleep(50)
+            Reply &= SerialPort1.ReadExisting
+            If Reply.Contains("MDL,") AndAlso Reply.EndsWith(vbCr) Then Exit Do
+        Loop
+        Dim x As Integer = Reply.IndexOf("MDL,")
+        If x < 0 Then Return String.Empty
+        Return Reply.Substring(x + 4).Split(CChar(vbCr))(0).Trim
+    End Function
+
+    Public Sub SerialPortClose()
+        TimerPoll.Stop()
+        If SerialPort1 IsNot Nothing Then
+            SerialPort1.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sends a download/upload command and returns the scanner's reply.
+    ''' </summary>
+    Public Function TxrxSerialPortDLULModes(ByVal SendData As String) As String
+        TimerPoll.Stop()
+        Return SerialPortSendReceiveDLUL(SendData, False)
+    End Function
+
+    ''' <summary>
+    ''' Leaves programming mode with EPG.
+    ''' </summary>
+    Public Sub TxrxSerialPortDLULModes_EPG_vbCr(ByVal FromBandScope As Boolean, ByVal ExtendedTimeout As Boolean)
+        TimerPoll.Stop()
+        SerialPortSendReceiveDLUL("EPG" & vbCr, ExtendedTimeout)
+    End Sub
+
+    ''' <summary>
+    ''' Turns a number into the key presses that type it on a class 1 scanner: a digit d is
+    ''' "KEY02 d" and the decimal point is KEY03.
+    ''' </summary>
+    Public Function InsertKey(ByVal Number As String) As String
+        Dim sb As New System.Text.StringBuilder
+        If Number Is Nothing Then Return String.Empty
+        For Each c As Char In Number
+            If Char.IsDigit(c) Then
+                sb.Append("KEY02 " & c & vbCr)
+            ElseIf c = "."c Then
+                sb.Append("KEY03" & vbCr)
+            End If
+        Next
+        Return sb.ToString
+    End Function
+
+    ''' <summary>
+    ''' Tells the clients of the scanner-over-IP server what the scanner is doing.
+    ''' </summary>
+    Public Sub TxServer(ByVal Command As String, ByVal Data As String)
+        If SOIP_S1 Is Nothing Then Exit Sub
+        SOIP_S1.SendDataClients(Command & If(String.IsNullOrEmpty(Data), String.Empty, " " & Data))
+    End Sub
+
+    Public Sub SendAudioMute()
+        If Not VirtualScanner1.Mute_CheckBox.Checked Then TxrxSerialPortDLULModes("MUN" & vbCr)
+    End Sub
+
+    Public Sub SendAudioRestore()
+        If Not VirtualScanner1.Mute_CheckBox.Checked Then TxrxSerialPortDLULModes("MUA" & vbCr)
+    End Sub
+
+    ''' <summary>
+    ''' Goes back to polling, after the start or after a download/upload.
+    ''' </summary>
+    Public Sub TimerPollStart()
+        OperationMode = 0
+        VirtualScanner1.Panel1.Enabled = True
+        TabControl1.Enabled = True
+        TimerPoll.Start()
+    End Sub
+
+    ''' <summary>
+    ''' One poll: the pending key press and the model's status queries go out, and the reply is
+    ''' parsed. The timer is stopped while the poll waits, so polls never overlap.
+    ''' </summary>
+    Private Sub TimerPoll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerPoll.Tick
+        TimerPoll.Stop()
+        If ProgramClosing Then Exit Sub
+        UpdateLogGridRows()
+        If OperationMode <> 0 AndAlso OperationMode <> 2 Then Exit Sub
+        If SerialPort1 IsNot Nothing AndAlso SerialPort1.IsOpen Then
+            RS_NormPolls()
+            Dim Reply As String = SerialPortSendReceivePoll(txPoll.ToString)
+            KeyPressedFlag = String.Empty
+            RadioResponding = Reply <> String.Empty
+            If RadioResponding Then
+                rxReturnPoll = Reply
+                ProcessRXData()
+            End If
+            StatusStrip1.Items(0).Text = CommPort & If(RadioResponding, String.Empty, " - No Reply")
+        End If
+        If Not ProgramClosing AndAlso (OperationMode = 0 OrElse OperationMode = 2) Then TimerPoll.Start()
+    End Sub
+
+    ''' <summary>
+    ''' A key held down past the timer's interval is sent as a hold.
+    ''' </summary>
+    Private Sub TimerKeyDown_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerKeyDown.Tick
+        TimerKeyDown.Stop()
+        If KeyDownType <> String.Empty Then KEYtxPoll(RS_Keypad(KeyDownType, True))
+    End Sub
+
+    Public Sub ClearScannerData()
+        rxReturnPoll = String.Empty
+        ScannerData1 = New ScannerData
+        DisplayData = String.Empty
+    End Sub
+
+    ''' <summary>
+    ''' Parses the reply to a poll (rxReturnPoll) into ScannerData1, the display and the knobs.
+    ''' </summary>
+    Public Sub ProcessRXData()
+        If String.IsNullOrEmpty(rxReturnPoll) Then Exit Sub
+        Dim Lines() As String = rxReturnPoll.Replace(vbLf, String.Empty).Split(CChar(vbCr))
+        For Each Line As String In Lines
+            If Line = String.Empty Then Continue For
+            Dim f() As String = Line.Split(","c)
+            Select Case f(0)
+                Case "STS"
+                    DisplayData = CommaParser(Line.Substring(4))
+                    VirtualScanner1.Display1.Data = DisplayData
+                Case "GLG"
+                    ScannerData1.Frequency = Field(f, 1)
+                    ScannerData1.Modulation = Field(f, 2)
+                    ScannerData1.Tone = Field(f, 4)
+                    ScannerData1.SystemName = Field(f, 5)
+                    ScannerData1.GroupName = Field(f, 6)
+                    ScannerData1.ChannelName = Field(f, 7)
+                    ScannerData1.Activity = Field(f, 8) = "1"
+                    If ScannerData1.Frequency.Contains(".") OrElse ScannerData1.Frequency = String.Empty Then
+                        ScannerData1.TalkGroup = String.Empty
+                        VirtualScanner1.FrequencyDisplay1.Value = ScannerData1.Frequency
+                    Else
+                        ScannerData1.TalkGroup = ScannerData1.Frequency
+                    End If
+                Case "VOL"
+                    SetKnob(2, Field(f, 1))
+                Case "SQL"
+                    SetKnob(1, Field(f, 1))
+                Case "PWR"
+                    ScannerData1.Rssi1 = Field(f, 1)
+                Case "GSI"
+                    Dim x As Integer = Line.IndexOf("<")
+                    If x > 0 Then ProcessGSI(Line.Substring(x))
+                Case "LCD"
+                    ' Class 1 scanners send the whole screen between brackets.
+                    Dim a As Integer = Line.IndexOf("["), b As Integer = Line.LastIndexOf("]")
+                    If a >= 0 AndAlso b > a Then
+                        DisplayData = Line.Substring(a + 1, b - a - 1)
+                        VirtualScanner1.Display1.Data = DisplayData
+                    End If
+            End Select
+        Next
+        StatusStrip1.Items(1).Text = If(ScannerData1.InfoMode <> String.Empty, ScannerData1.InfoMode.ToUpper, String.Empty)
+        DisplayCustomCaption()
+    End Sub
+
+    Private Shared Function Field(ByVal f() As String, ByVal i As Integer) As String
+        If i < f.Length Then Return f(i).Trim
+        Return String.Empty
+    End Function
+
+    ''' <summary>Sets knob 1 (squelch) or 2 (volume) of the front panel from the scanner.</summary>
+    Private Shared Sub SetKnob(ByVal Knob As Integer, ByVal Value As String)
+        If Not IsNumeric(Value) Then Exit Sub
+        Dim k As KnobType2 = Nothing
+        If VirtualScanner1.FrontPanel_DMA1 IsNot Nothing Then
+            k = If(Knob = 1, VirtualScanner1.FrontPanel_DMA1.ScannerKnob1, VirtualScanner1.FrontPanel_DMA1.ScannerKnob2)
+        End If
+        If k IsNot Nothing AndAlso k.Value <> CInt(Value) Then k.Value = CInt(Value)
+    End Sub
+
+    ''' <summary>
+    ''' The GSI reply of the HP and SDS scanners: ScannerInfo XML with the mode and what is
+    ''' received.
+    ''' </summary>
+    Private Shared Sub ProcessGSI(ByVal Xml As String)
+        Dim Info As XElement
+        Try
+            Info = XElement.Parse(Xml)
+        Catch ex As Exception
+            Exit Sub
+        End Try
+        ScannerData1.InfoMode = CStr(Info.Attribute("Mode"))
+        Dim Item = Function(Name As String) As String
+                       Dim el As XElement = Info.Element(Name)
+                       If el Is Nothing OrElse el.Attribute("Name") Is Nothing Then Return String.Empty
+                       Return el.Attribute("Name").Value
+                   End Function
+        ScannerData1.FavoriteName = Item("MonitorList")
+        ScannerData1.SystemName = Item("System")
+        ScannerData1.GroupName = Item("Department")
+        ScannerData1.ChannelName = If(Item("TGID") <> String.Empty, Item("TGID"), Item("ConvFrequency"))
+        ScannerData1.SiteName = Item("Site")
+        Dim t As XElement = Info.Element("TGID")
+        If t IsNot Nothing AndAlso t.Attribute("TGID") IsNot Nothing Then ScannerData1.TalkGroup = t.Attribute("TGID").Value
+        Dim c As XElement = Info.Element("ConvFrequency")
+        If c IsNot Nothing AndAlso c.Attribute("Freq") IsNot Nothing Then
+            ScannerData1.Frequency = c.Attribute("Freq").Value.Trim
+            VirtualScanner1.FrequencyDisplay1.Value = ScannerData1.Frequency
+        End If
+        Dim p As XElement = Info.Element("Property")
+        If p IsNot Nothing AndAlso p.Attribute("Rssi") IsNot Nothing Then ScannerData1.Rssi1 = p.Attribute("Rssi").Value
+    End Sub
+
+    ''' <summary>
+    ''' The display part of an STS reply: the display form and its text/attribute pairs, without
+    ''' the trailing status fields (squelch, mute, battery ...). The form has one digit per line.
+    ''' </summary>
+    Public Function CommaParser(ByVal Data As String) As String
+        If Data Is Nothing Then Return String.Empty
+        Data = Data.TrimEnd(CChar(vbCr))
+        Dim f() As String = Data.Split(","c)
+        Dim Count As Integer = 1 + 2 * f(0).Length
+        If f.Length <= Count Then Return Data & ","
+        Return String.Join(",", f, 0, Count) & ","
+    End Function
+
+#End Region
+
+#Region "Window"
+
+    ''' <summary>
+    ''' A log grid gets one column for each field of its row type. The recorder and unit ID
+    ''' grids show General.RecordList and General.UIDList in virtual mode.
+    ''' </summary>
+    Private Shared Sub SetupLogGrid(ByVal Grid As DataGridView, ByVal RowType As Type)
+        For Each p As Reflection.PropertyInfo In RowType.GetProperties
+            Grid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = p.Name, .HeaderText = p.Name, .Tag = p})
+        Next
+        Grid.VirtualMode = Grid.Name = "DataGridView9" OrElse Grid.Name = "DataGridView16"
+    End Sub
+
+    Private Sub LogGrid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView9.CellValueNeeded, DataGridView16.CellValueNeeded
+        Dim Grid As DataGridView = DirectCast(sender, DataGridView)
+        Dim List As IList = If(sender Is DataGridView9, CType(General.RecordList, IList), General.UIDList)
+        Dim p As Reflection.PropertyInfo = TryCast(Grid.Columns(e.ColumnIndex).Tag, Reflection.PropertyInfo)
+        If p IsNot Nothing AndAlso e.RowIndex < List.Count Then e.Value = p.GetValue(List(e.RowIndex))
+    End Sub
+
+    ''' <summary>Keeps the row counts of the virtual log grids in step with their lists.</summary>
+    Private Sub UpdateLogGridRows()
+        If DataGridView9.RowCount <> General.RecordList.Count Then DataGridView9.RowCount = General.RecordList.Count
+        If DataGridView16.RowCount <> General.UIDList.Count Then DataGridView16.RowCount = General.UIDList.Count
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the window after the virtual scanner or the view changed: the window is as wide
+    ''' as the virtual scanner, and tall enough for it and a part of the tabs.
+    ''' </summary>
+    Public Sub ReSize1(ByVal Code As Integer)
+        If VirtualScanner1 Is Nothing OrElse WindowState <> FormWindowState.Normal Then Exit Sub
+        If ViewType = 0 AndAlso VirtualScanner1.Parent Is Me Then
+            Dim MinWidth As Integer = Math.Max(VirtualScanner1.Panel1.PreferredSize.Width, 600)
+            If ClientSize.Width < MinWidth Then ClientSize = New Size(MinWidth, ClientSize.Height)
+            Dim MinHeight As Integer = MenuStrip1.Height + VirtualScanner1.Height + Panel3.Height + StatusStrip1.Height + 250
+            If ClientSize.Height < MinHeight Then ClientSize = New Size(ClientSize.Width, MinHeight)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Builds the virtual scanner again for the current model, as a change of model or layout
+    ''' in a virtual scanner window asks.
+    ''' </summary>
+    Public Sub ReloadVirtualScanner1(ByVal StartingScannerClass As Integer)
+        If InvokeRequired Then
+            BeginInvoke(Sub() ReloadVirtualScanner1(StartingScannerClass))
+            Exit Sub
+        End If
+        If FrmVirtualScannerSizable1 IsNot Nothing Then FrmVirtualScannerSizable1.Close()
+        RS_InitRadioType()
+    End Sub
+
+    ''' <summary>Keeps the positions of the virtual scanner windows for the next opening.</summary>
+    Public Sub SelLocations()
+        If FrmVirtualScanner1 IsNot Nothing AndAlso Not FrmVirtualScanner1.IsDisposed Then FrmVirtualScannerLocation = FrmVirtualScanner1.Location
+        If FrmVirtualScannerSizable1 IsNot Nothing AndAlso Not FrmVirtualScannerSizable1.IsDisposed Then
+            FrmVirtualScannerSizableLocation = FrmVirtualScannerSizable1.Location
+            FrmVirtualScannerSizableSize = FrmVirtualScannerSizable1.Size
+        End If
+    End Sub
+
+    ''' <summary>Checks the View menu item of the current view.</summary>
+    Public Sub CheckMenuView()
+        ViewNormalToolStripMenuItem.Checked = ViewType = 0
+        ViewVirtualScannerToolStripMenuItem.Checked = ViewType = 1
+        ViewVirtualScannerSizableToolStripMenuItem.Checked = ViewType = 3
+    End Sub
+
+    ''' <summary>
+    ''' Places the floating control box beside its owner, unless the user moved it.
+    ''' </summary>
+    Public Sub SetScannerControl_ABC_Location()
+        If ScannerControl1 Is Nothing OrElse ScannerControl_ABC_UserMoved Then Exit Sub
+        Dim Owner1 As Form = If(ScannerControl1.Owner, Me)
+        ScannerControl1.Location = New Point(Owner1.Right, Owner1.Top)
+    End Sub
+
+    Public Sub StatusBarDatabase()
+        Dim Text1 As String
+        Select Case ScannerClass
+            Case 1, 2
+                Text1 = If(DBOpen, "Database: " & gsDBFile, "No Database Open")
+            Case 3, 4
+                Text1 = If(DBOpen, "Favorites: " & DBFile_C, "No Favorites File Open")
+            Case 5
+                Text1 = If(DBOpen, "Database: " & DBFile_D, "No Database Open")
+            Case Else
+                Text1 = String.Empty
+        End Select
+        StatusStrip1.Items(2).Text = Text1
+    End Sub
+
+    ''' <summary>Closes the dialogs that work on the open database.</summary>
+    Public Sub CloseDataDialogs()
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If TypeOf f Is FrmFindReplace OrElse TypeOf f Is FrmCopyMove_A OrElse TypeOf f Is FrmDLUL_A OrElse TypeOf f Is FrmImport_A OrElse
+               TypeOf f Is FrmExportPrint_A OrElse TypeOf f Is FrmImportClipboard_A_B_C_D Then f.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The window title: the model and port, or the custom format of the options (%ST scanner
+    ''' type, %S system, %G group, %C channel, %F frequency).
+    ''' </summary>
+    Public Sub DisplayCustomCaption()
+        Dim Caption As String
+        If String.IsNullOrEmpty(CaptionCustomFormat) Then
+            Caption = _RadioType.ToString & " - " & If(String.IsNullOrEmpty(CommPort), "NONE", CommPort)
+        Else
+            Caption = CaptionCustomFormat.Replace("%ST", _RadioType.ToString).Replace("%S", ScannerData1.SystemName).Replace("%G", ScannerData1.GroupName) _
+                .Replace("%C", ScannerData1.ChannelName).Replace("%F", ScannerData1.Frequency)
+        End If
+        If Text <> Caption Then Text = Caption
+    End Sub
+
+    ''' <summary>
+    ''' Starts the UID recorder lookup for the models whose scanners report unit IDs.
+    ''' </summary>
+    Public Sub InitiateUIDLookup()
+        TabPage7.Enabled = ScannerClass > 1
+    End Sub
+
+    Public Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
+        Button5.Text = If(Button5.Text = "Start", "Stop", "Start")
+    End Sub
+
+    Private Shared Sub DeleteSelectedRows(ByVal Grid As DataGridView, ByVal NoPrompt As Boolean)
+        If Grid.SelectedRows.Count = 0 Then Exit Sub
+        If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & " selected rows?", "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
+        Dim List As IList = TryCast(Grid.DataSource, IList)
+        For i As Integer = Grid.Rows.Count - 1 To 0 Step -1
+            If Grid.Rows(i).Selected Then
+                If List IsNot Nothing Then List.RemoveAt(i) Else Grid.Rows.RemoveAt(i)
+            End If
+        Next
+    End Sub
+
+    Public Sub DeleteHistoryRowsSelected(ByVal NoPrompt As Boolean)
+        DeleteSelectedRows(DataGridView6, NoPrompt)
+    End Sub
+
+    Public Sub DeleteRecordFilesSelected(ByVal NoPrompt As Boolean)
+        DeleteSelectedRows(DataGridView9, NoPrompt)
+    End Sub
+
+    Public Sub DeleteUIDRowsSelected(ByVal NoPrompt As Boolean)
+        DeleteSelectedRows(DataGridView16, NoPrompt)
+    End Sub
+
+    Public Sub DeleteFTORowsSelected(ByVal NoPrompt As Boolean)
+        DeleteSelectedRows(DataGridView17, NoPrompt)
+    End Sub
+
+#End Region
+
+#Region "Menu"
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
+    Private Sub OptionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OptionsToolStripMenuItem.Click
+        Using f As New FrmOptions
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub DatabaseNewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseNewToolStripMenuItem.Click
+        If DynDB_A Is Nothing Then Exit Sub
+        Using d As New SaveFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
+            If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            gsDBFile = d.FileName
+        End Using
+        DynDB_A.CloseDBFile()
+        DynDB_A.CreateDBFile()
+        TabControl1.SelectedTab = TabPage11
+    End Sub
+
+    Private Sub DatabaseOpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseOpenToolStripMenuItem.Click
+        If DynDB_A Is Nothing Then Exit Sub
+        Using d As New OpenFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
+            If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            gsDBFile = d.FileName
+        End Using
+        DynDB_A.OpenDBFile()
+        TabControl1.SelectedTab = TabPage11
+    End Sub
+
+    Private Sub DatabaseSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseSaveToolStripMenuItem.Click
+        If DynDB_A IsNot Nothing AndAlso DBOpen Then DynDB_A.SaveDBFile()
+    End Sub
+
+    Private Sub DatabaseCloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseCloseToolStripMenuItem.Click
+        If DynDB_A IsNot Nothing AndAlso DBOpen Then DynDB_A.CloseDBFile()
+    End Sub
+
+    Private Sub ProScanNonDMAToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ProScanNonDMAToolStripMenuItem.Click
+        If DynDB_A Is Nothing Then Exit Sub
+        If Not DBOpen Then
+            Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
+            Exit Sub
+        End If
+        Using d As New OpenFileDialog With {.Filter = "Database (*.xml)|*.xml"}
+            If d.ShowDialog(Me) = DialogResult.OK Then DynDB_A.ImportXML(d.FileName, 1)
+        End Using
+    End Sub
+
+    Private Sub ImportTextToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportTextToolStripMenuItem.Click
+        Dim f As New FrmImportCSV
+        f.Show(Me)
+    End Sub
+
+    Private Sub ExportPrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportPrintToolStripMenuItem.Click
+        If Not DBOpen Then
+            Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
+            Exit Sub
+        End If
+        Dim f As New FrmExportPrint_A
+        f.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the favorites editor (classes 3 and 4) or the database editor (class 5) in its own
+    ''' window; the item stays checked while it is open.
+    ''' </summary>
+    Private Sub FavoritesEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FavoritesEditorToolStripMenuItem.Click
+        Select Case ScannerClass
+            Case 3, 4
+                If DynDB_C Is Nothing OrElse DynDB_C.IsDisposed Then DynDB_C = New DynamicDatabase_C
+                DynDB_C.Show()
+                DynDB_C.Activate()
+            Case 5
+                If DynDB_D Is Nothing OrElse DynDB_D.IsDisposed Then DynDB_D = New DynamicDatabase_D
+                DynDB_D.Show()
+                DynDB_D.Activate()
+            Case Else
+                Exit Sub
+        End Select
+        FavoritesEditorToolStripMenuItem.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' Starts the profile editor with this window's handle, the scanner type, the favorites
+    ''' file, dark mode, the mass storage seconds and the icon.
+    ''' </summary>
+    Private Sub ProfileEditorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ProfileEditorToolStripMenuItem.Click
+        Dim Exe As String = Path.Combine(Application.StartupPath, "ProfileEditor.exe")
+        If Not File.Exists(Exe) Then
+            Common_PS_RF.Message(Me, "The Profile Editor was not found: " & Exe, False)
+            Exit Sub
+        End If
+        Dim IconText As String = String.Empty
+        If Icon IsNot Nothing Then
+            Using ms As New MemoryStream
+                Icon.ToBitmap.Save(ms, Imaging.ImageFormat.Png)
+                IconText = Convert.ToBase64String(ms.ToArray)
+            End Using
+        End If
+        Dim Args As String = String.Join(" ", {Handle.ToString, _RadioType.ToString, Quote(DBFile_C), IsDarkMode.ToString, SecondsMassStorageMode.ToString, IconText})
+        Dim Start1 As New ProcessStartInfo(Exe, Args) With {.UseShellExecute = False}
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Start1 = New ProcessStartInfo("mono", Quote(Exe) & " " & Args) With {.UseShellExecute = False}
+        End If
+        Process.Start(Start1)
+    End Sub
+
+    Private Shared Function Quote(ByVal s As String) As String
+        Return """" & If(s, String.Empty) & """"
+    End Function
+
+    Private Sub ModifyHPDBToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ModifyHPDBToolStripMenuItem.Click
+        Dim f As New FrmModifyHPDB
+        f.Show(Me)
+    End Sub
+
+    Private Sub ColorSelectorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ColorSelectorToolStripMenuItem.Click
+        Dim f As New FrmColorSelector_C
+        f.Show(Me)
+    End Sub
+
+    Private Sub LocationConverterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LocationConverterToolStripMenuItem.Click
+        Dim f As New FrmLocationConverter
+        f.Show(Me)
+    End Sub
+
+    Private Sub FCCCallsignToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FCCCallsignToolStripMenuItem.Click
+        Dim f As New FrmFCCCallsign
+        f.Show(Me)
+    End Sub
+
+    Private Sub ViewNormalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewNormalToolStripMenuItem.Click
+        If FrmVirtualScanner1 IsNot Nothing AndAlso Not FrmVirtualScanner1.IsDisposed Then FrmVirtualScanner1.Close()
+        If FrmVirtualScannerSizable1 IsNot Nothing AndAlso Not FrmVirtualScannerSizable1.IsDisposed Then FrmVirtualScannerSizable1.Close()
+        ViewType = 0
+        CheckMenuView()
+    End Sub
+
+    ''' <summary>Moves the virtual scanner into its own window.</summary>
+    Private Sub ViewVirtualScannerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewVirtualScannerToolStripMenuItem.Click
+        If ViewType <> 0 Then ViewNormalToolStripMenuItem_Click(sender, e)
+        ViewType = 1
+        FrmVirtualScanner1 = New FrmVirtualScanner
+        Controls.Remove(VirtualScanner1)
+        FrmVirtualScanner1.Controls.Add(VirtualScanner1)
+        VirtualScanner1.Dock = DockStyle.Fill
+        FrmVirtualScanner1.Show()
+        CheckMenuView()
+    End Sub
+
+    Private Sub ViewVirtualScannerSizableToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewVirtualScannerSizableToolStripMenuItem.Click
+        If ViewType <> 0 Then ViewNormalToolStripMenuItem_Click(sender, e)
+        ViewType = 3
+        FrmVirtualScannerSizable1 = New FrmVirtualScannerSizable
+        FrmVirtualScannerSizable1.Show()
+        CheckMenuView()
+    End Sub
+
+    Private Sub KnobTestToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles KnobTestToolStripMenuItem.Click
+        Dim f As New FrmKnobTest
+        f.Show(Me)
+    End Sub
+
+    Private Sub SystemColorsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SystemColorsToolStripMenuItem.Click
+        Dim f As New FrmTestSystemColors
+        f.Show(Me)
+    End Sub
+
+    Private Sub Test_CheckBox6_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Test_CheckBox6.CheckedChanged
+        Test_Run_Scanner_Data(Test_CheckBox6.Checked)
+    End Sub
+
+    Private Sub Test_CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Test_CheckBox1.CheckedChanged
+        DisplayTestMode = False
+        If Test_CheckBox1.Checked Then
+            DisplaysOff()
+            DisplaysOn()
+            DisplayTestMode = True
+        End If
+    End Sub
+
+#End Region
+
+#Region "Audio"
+
+    Public Sub StartAudioREC(ByVal Restart As Boolean)
+    End Sub
+
+    Public Sub StartWaveInSC(ByVal Restart As Boolean)
+    End Sub
+
+    Public Sub StartWaveInWS(ByVal Restart As Boolean)
+    End Sub
+
+    Public Sub StartWaveInSOIP(ByVal Restart As Boolean)
+    End Sub
+
+    Public Sub CheckWaveInError()
+    End Sub
+
+    Public Sub PlaybackProcessing(ByVal Type As Integer, ByVal Samples() As Short, ByVal Channels As Integer, ByVal SampleRate As Integer, ByVal Bitrate As Integer)
+    End Sub
+
+    Public Sub StopPlaybackProcessing(ByVal Type As Integer)
+    End Sub
+
+    Public Sub TestTonePlayback()
+    End Sub
+
+    Public Function UpdateGUI(ByVal Code As Integer, ByVal Data As Object) As Object
+        Return Nothing
+    End Function
+
+#End Region
+
+End Class
