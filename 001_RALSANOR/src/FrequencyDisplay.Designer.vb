@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class FrequencyDisplay
     Inherits System.Windows.Forms.UserControl
 

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class FrmImportCSV
     Inherits System.Windows.Forms.Form
 

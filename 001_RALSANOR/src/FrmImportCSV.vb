@@ -246,9 +246,12 @@ Public Class FrmImportCSV
     Private Sub GetFileData()
 
         Dim FileName As String = "RR Mixed.txt"
-        Dim FileData() As String = File.ReadAllLines("C:\Temp1\" & FileName)
+        Using Dialog As New OpenFileDialog With {.FileName = FileName, .Filter = "Text and CSV files (*.txt;*.csv)|*.txt;*.csv|All files (*.*)|*.*"}
+            If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim FileData() As String = File.ReadAllLines(Dialog.FileName)
 
-        ProcessData(FileData)
+            ProcessData(FileData)
+        End Using
 
     End Sub
 

@@ -271,8 +271,8 @@ Public Class FrmMain
                 Case "PWR"
                     ScannerData1.Rssi1 = Field(f, 1)
                 Case "GSI"
-                    Dim x As Integer = Line.IndexOf("<")
-                    If x > 0 Then ProcessGSI(Line.Substring(x))
+                    Dim x As Integer = Line.IndexOf("<XML>,")
+                    If x > 0 Then ProcessGSI(Line.Substring(x + 6))
                 Case "LCD"
                     ' Class 1 scanners send the whole screen between brackets.
                     Dim a As Integer = Line.IndexOf("["), b As Integer = Line.LastIndexOf("]")
@@ -308,7 +308,7 @@ Public Class FrmMain
     Private Shared Sub ProcessGSI(ByVal Xml As String)
         Dim Info As XElement
         Try
-            Info = XElement.Parse(Xml)
+            Info = XDocument.Parse(Xml).Root
         Catch ex As Exception
             Exit Sub
         End Try
@@ -327,7 +327,7 @@ Public Class FrmMain
         If t IsNot Nothing AndAlso t.Attribute("TGID") IsNot Nothing Then ScannerData1.TalkGroup = t.Attribute("TGID").Value
         Dim c As XElement = Info.Element("ConvFrequency")
         If c IsNot Nothing AndAlso c.Attribute("Freq") IsNot Nothing Then
-            ScannerData1.Frequency = c.Attribute("Freq").Value.Trim
+            ScannerData1.Frequency = c.Attribute("Freq").Value.Replace("MHz", String.Empty).Trim
             VirtualScanner1.FrequencyDisplay1.Value = ScannerData1.Frequency
         End If
         Dim p As XElement = Info.Element("Property")
@@ -376,17 +376,24 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Lays out the window after the virtual scanner or the view changed: the window is as wide
-    ''' as the virtual scanner, and tall enough for it and a part of the tabs.
+    ''' Lays out the window after the virtual scanner, the view or the model changed: the window
+    ''' grows to hold the virtual scanner and the database editor of TabPage11, which is then
+    ''' fitted to its page.
     ''' </summary>
     Public Sub ReSize1(ByVal Code As Integer)
-        If VirtualScanner1 Is Nothing OrElse WindowState <> FormWindowState.Normal Then Exit Sub
-        If ViewType = 0 AndAlso VirtualScanner1.Parent Is Me Then
-            Dim MinWidth As Integer = Math.Max(VirtualScanner1.Panel1.PreferredSize.Width, 600)
-            If ClientSize.Width < MinWidth Then ClientSize = New Size(MinWidth, ClientSize.Height)
-            Dim MinHeight As Integer = MenuStrip1.Height + VirtualScanner1.Height + Panel3.Height + StatusStrip1.Height + 250
-            If ClientSize.Height < MinHeight Then ClientSize = New Size(ClientSize.Width, MinHeight)
+        If VirtualScanner1 Is Nothing OrElse WindowState = FormWindowState.Minimized Then Exit Sub
+        If WindowState = FormWindowState.Normal Then
+            Dim Content As Size = If(DynDB_A IsNot Nothing, DynDB_A.Size, New Size(600, 250))
+            Dim Top As Integer = MenuStrip1.Height + Panel3.Height + StatusStrip1.Height + TabControl1.ItemSize.Height + 12
+            If ViewType = 0 AndAlso VirtualScanner1.Parent Is Me Then Top += VirtualScanner1.Height
+            Dim Width As Integer = Math.Max(ClientSize.Width, Math.Max(Content.Width + 60, If(VirtualScanner1.Parent Is Me, VirtualScanner1.Panel1.PreferredSize.Width, 0)))
+            ClientSize = New Size(Width, Math.Max(ClientSize.Height, Top + Content.Height))
         End If
+        If DynDB_A IsNot Nothing AndAlso DynDB_A.Parent IsNot Nothing AndAlso DynDB_A.Parent Is TabPage11 Then DynDB_A.ReSize1()
+    End Sub
+
+    Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+        If DynDB_A IsNot Nothing AndAlso DynDB_A.Parent IsNot Nothing AndAlso DynDB_A.Parent Is TabPage11 AndAlso Not NoResizeFlag Then DynDB_A.ReSize1()
     End Sub
 
     ''' <summary>

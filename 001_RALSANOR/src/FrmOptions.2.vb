@@ -8,12 +8,17 @@ Imports ProScan1
 
 Partial Public Class FrmOptions
     Inherits BaseForm
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     ''' <summary>
     ''' Loads the saved settings into the controls. It enables, disables or hides options per
     ''' scanner model and builds the caption placeholder help shown on three tabs. It also fills the
     ''' colour, font, interval and hidden-column lists.
     ''' </summary>
-    Private Sub FrmOptions_Load(sender As Object, e As EventArgs)
+    Private Sub FrmOptions_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Any statement that throws is skipped and loading carries on. A saved index outside a
         ' list's range therefore leaves that control at its prior selection instead of stopping
         ' the form from opening.

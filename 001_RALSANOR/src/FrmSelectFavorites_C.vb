@@ -1,4 +1,8 @@
 Public Class FrmSelectFavorites_C
+	Public Sub New()
+		InitializeComponent()
+	End Sub
+
 	Private Sub FrmSelectFavorites_C_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		SetFormIcon(Me)
 

@@ -495,6 +495,9 @@ Public Module Main
     Public RegistrationValid As Integer = 1
     Public GoProScan As String = String.Empty
 
+    ''' <summary>Reads Shortcuts.txt again when it changes.</summary>
+    Private ShortcutsWatcher As FileSystemWatcher
+
     ''' <summary>The file in ProgramDataFilesPath that keeps the option values between runs.</summary>
     Public Const OptionsFileName As String = "Options.xml"
 
@@ -576,6 +579,13 @@ Public Module Main
                 Return False
             End If
         End If
+        ' Shortcuts.txt is read now and again whenever it is saved, so edits made through "Edit
+        ' Shortcuts" take effect while the program runs.
+        ReadShortcutsFile()
+        ShortcutsWatcher = New FileSystemWatcher(ProgramDataFilesPath, "Shortcuts.txt")
+        AddHandler ShortcutsWatcher.Changed, Sub() ReadShortcutsFile()
+        AddHandler ShortcutsWatcher.Created, Sub() ReadShortcutsFile()
+        ShortcutsWatcher.EnableRaisingEvents = True
         AddHandler fMain.Shown, Sub() ProgramFinishedLoading = True
         Return True
     End Function
@@ -627,12 +637,12 @@ Public Module Main
         Root.Save(ProgramDataFilesPath & OptionsFileName)
     End Sub
 
-    ''' <summary>Text read from a database cell: Nothing and DBNull give an empty string.</summary>
     ''' <summary>Writes a trace line, as Test.d does.</summary>
     Public Sub d(ByVal Text As String)
         Test.d(Text)
     End Sub
 
+    ''' <summary>Text read from a database cell: Nothing and DBNull give an empty string.</summary>
     Public Function DBStringNullCheck(ByVal Value As Object) As String
         If Value Is Nothing OrElse IsDBNull(Value) Then Return String.Empty
         Return CStr(Value)
