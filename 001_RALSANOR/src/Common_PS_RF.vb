@@ -225,6 +225,18 @@ Module Common_PS_RF
         Return Format(dt, MonthDayYearFormat) & Space(Spaces) & Format(dt, GetTimeFormat())
     End Function
 
+    Public Function GetCurrentDateTime(DateTimeType As CurrentDateTimeType) As String
+        Dim dt As DateTime = Now
+        Select Case DateTimeType
+            Case CurrentDateTimeType.DateOnly
+                Return Format(dt, MonthDayYearFormat)
+            Case CurrentDateTimeType.TimeOnly
+                Return Format(dt, GetTimeFormat())
+            Case Else
+                Return GetCurrentDateTime(1, dt)
+        End Select
+    End Function
+
     Public Function GetTimeFormat() As String
         Return IIf(MilitaryTime, "HH:mm:ss", "h:mm:ss tt").ToString()
     End Function

@@ -2,15 +2,17 @@
 ''' Named values that the program compares with its integer settings and states.
 ''' </summary>
 Public Class Enums
-    ''' <summary>Values of Main.OperationMode.</summary>
+    ''' <summary>Values of Main.OperationMode: polling (0, 2 buffered), a transfer on the serial port (1),
+    ''' while serving clients (3) or for JANUS (4), a scanner reached over IP (5), a transfer
+    ''' through a remote server (7).</summary>
     Public Enum State
         Poll = 0
-        Download = 1
+        SerialTransfer = 1
         BufferedPoll = 2
-        CommandServer = 3
-        DownloadJanus = 4
+        ServerTransfer = 3
+        JanusTransfer = 4
         SOIP = 5
-        Upload = 7
+        ClientTransfer = 7
     End Enum
 End Class
 
@@ -70,10 +72,10 @@ End Enum
 
 ''' <summary>Values of Main.OperationMode while a download or upload runs.</summary>
 Public Enum DLULMode
-    DL = Enums.State.Download
-    DLC = Enums.State.CommandServer
-    DLforJANUS = Enums.State.DownloadJanus
-    UL = Enums.State.Upload
+    DL = Enums.State.SerialTransfer
+    DLC = Enums.State.ServerTransfer
+    DLforJANUS = Enums.State.JanusTransfer
+    UL = Enums.State.ClientTransfer
 End Enum
 
 ''' <summary>Codes of PlaybackProcesser.UpdateGUI.</summary>

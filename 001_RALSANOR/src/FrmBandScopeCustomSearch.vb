@@ -1,6 +1,10 @@
 Option Compare Text
 
 Public Class FrmBandScopeCustomSearch
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
     Private Sub FrmBandScopeCustomSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Common_PS_RF.SetFormIcon(Me)
         ' The columns must exist before DLCustomSearchGrid runs, because Rows.Add fills cells by

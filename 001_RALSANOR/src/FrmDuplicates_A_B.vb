@@ -5,6 +5,10 @@ Imports System.Windows.Forms
 Partial Public Class FrmDuplicates_A_B
 	Inherits BaseForm
 
+	Public Sub New()
+		InitializeComponent()
+	End Sub
+
 	''' <summary>
 	''' 1 is the database tree, 2 channel banks, 3 search, 4 trunk banks. It stays 0 when GetFrom
 	''' matches none of these.

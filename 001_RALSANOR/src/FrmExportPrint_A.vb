@@ -6,6 +6,10 @@ Option Compare Text
 ''' </summary>
 Public Class FrmExportPrint_A
     Inherits BaseForm
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
     ''' <summary>
     ''' Holds the pending browser action between a print button click and DocumentCompleted; empty
     ''' means none is pending.

@@ -2,6 +2,10 @@ Option Compare Text
 
 Public Class FrmFCCCallsign
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Private Sub FrmFCCCallsign_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         SetFormIcon(Me)

@@ -58,6 +58,10 @@ Partial Public Class FrmFindReplace
     Public WithEvents TextBoxFR1 As MyTextBox
     Public WithEvents Button8 As Button
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Button8 = New System.Windows.Forms.Button()

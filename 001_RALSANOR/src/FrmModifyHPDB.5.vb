@@ -5,6 +5,125 @@ Imports System.IO
 Partial Public Class FrmModifyHPDB
     Inherits BaseForm
 
+#Region "Form and database selection"
+
+    ''' <summary>
+    ''' Starts from the HPDB folder of the program data (computer) and the Sentinel profile folder,
+    ''' lists the states of hpdb.cfg and builds the tree.
+    ''' </summary>
+    Private Sub FrmModifyHPDB_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        SetFormIcon(Me)
+        LabelSD1.Text = Path.Combine(Main.ProgramDataFilesPath, "HPDB") & Path.DirectorySeparatorChar
+        ProfileLocation = Main.SDSProfileLocation
+        LabelSP3.Text = ProfileLocation
+        RadioButtonSD1.Checked = True
+        ComboBoxTT1.SelectedIndex = 0
+        ComboBoxCP1.SelectedIndex = 0
+        ComboBoxSP1.SelectedIndex = 0
+        If ComboBoxFR1.Items.Count > 0 Then ComboBoxFR1.SelectedIndex = 0
+        SelectDatabase()
+        FormLoaded = True
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Close()
+    End Sub
+
+    ''' <summary>Takes the folder of the chosen source (computer or scanner), reads its states and rebuilds the tree.</summary>
+    Private Sub SelectDatabase()
+        HPDBLocation = If(RadioButtonSD2.Checked, LabelSD2.Text, LabelSD1.Text)
+        If HPDBLocation <> String.Empty AndAlso Not HPDBLocation.EndsWith(Path.DirectorySeparatorChar) Then HPDBLocation &= Path.DirectorySeparatorChar
+        ComboBoxSS1.Items.Clear()
+        Dim ConfigFile As String = HPDBLocation & "hpdb.cfg"
+        If File.Exists(ConfigFile) Then
+            For Each Line As String In File.ReadAllLines(ConfigFile)
+                Dim Data() As String = Line.Split(ControlChars.Tab)
+                If Data.Length > 3 AndAlso Data(0) = "StateInfo" Then ComboBoxSS1.Items.Add(New MyList(Data(3), Data(1)))
+            Next
+        End If
+        AvoidNationList = ReadAvoidFile("avoid_000000.cfg")
+        If ComboBoxSS1.Items.Count > 0 Then
+            ComboBoxSS1.SelectedIndex = 0
+        Else
+            StateID = String.Empty
+            RestoreTree()
+        End If
+    End Sub
+
+    Private Function ReadAvoidFile(FileName As String) As List(Of String)
+        Dim FullName As String = Path.Combine(ProfileLocation, FileName)
+        If ProfileLocation = String.Empty OrElse Not File.Exists(FullName) Then Return New List(Of String)
+        Return File.ReadAllLines(FullName).Where(Function(l) l.StartsWith("Avoid" & vbTab)).ToList
+    End Function
+
+    Private Sub ComboBoxSS1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxSS1.SelectedIndexChanged
+        Dim State As MyList = TryCast(ComboBoxSS1.SelectedItem, MyList)
+        StateID = If(State Is Nothing, String.Empty, State.HiddenData)
+        AvoidStateList = ReadAvoidFile(GetStateFileName().Replace("s_", "avoid_").Replace(".hpd", ".cfg"))
+        RestoreTree()
+    End Sub
+
+    Private Sub RadioButtonSD_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonSD1.CheckedChanged, RadioButtonSD2.CheckedChanged
+        If FormLoaded AndAlso CType(sender, RadioButton).Checked Then SelectDatabase()
+    End Sub
+
+    ''' <summary>Browse for the HPDB folder on the computer (ButtonSD1) or on the scanner's card (ButtonSD2).</summary>
+    Private Sub ButtonSD_Click(sender As Object, e As EventArgs) Handles ButtonSD1.Click, ButtonSD2.Click
+        Dim Target As Label = If(sender Is ButtonSD1, CType(LabelSD1, Label), LabelSD2)
+        Using Dialog As New FolderBrowserDialog With {.SelectedPath = Target.Text}
+            If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Target.Text = Dialog.SelectedPath & Path.DirectorySeparatorChar
+        End Using
+        If sender Is ButtonSD1 Then RadioButtonSD1.Checked = True Else RadioButtonSD2.Checked = True
+        SelectDatabase()
+    End Sub
+
+    Private Sub ButtonSP2_Click(sender As Object, e As EventArgs) Handles ButtonSP2.Click
+        Using Dialog As New FolderBrowserDialog With {.SelectedPath = ProfileLocation}
+            If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            ProfileLocation = Dialog.SelectedPath & Path.DirectorySeparatorChar
+        End Using
+        LabelSP3.Text = ProfileLocation
+        SelectDatabase()
+    End Sub
+
+#End Region
+
+#Region "Tree buttons"
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        SetChecked(TreeView1.Nodes, False)
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        SetChecked(TreeView1.Nodes, True)
+    End Sub
+
+    Private Sub SetChecked(Nodes As TreeNodeCollection, Checked As Boolean)
+        For Each Node As TreeNode In Nodes
+            Node.Checked = Checked
+            SetChecked(Node.Nodes, Checked)
+        Next
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        TreeView1.CollapseAll()
+    End Sub
+
+    ''' <summary>Opens the top nodes and their systems, so that departments and sites show.</summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
+        TreeView1.BeginUpdate()
+        For Each Root As TreeNode In TreeView1.Nodes
+            Root.Expand()
+            For Each Node As TreeNode In Root.Nodes
+                Node.Expand()
+            Next
+        Next
+        TreeView1.EndUpdate()
+    End Sub
+
+#End Region
+
 #Region "Tree"
 
     ''' <summary>The HPDB file of the chosen state: StateID "StateId=12" gives "s_000012.hpd".</summary>
@@ -16,9 +135,10 @@ Partial Public Class FrmModifyHPDB
 
     ''' <summary>
     ''' Builds the tree from the nationwide file and the state file in HPDBLocation: one top node a
-    ''' file, then its Conventional and Trunk systems, their groups and sites, and their channels
-    ''' and frequencies. Each node's Tag is its HPDB line, its Text the name (field 3), and its
-    ''' Name the file and the object's own id, so that a rebuilt tree has the same names.
+    ''' file (named Nationwide or after the state), then its Conventional and Trunk systems, their
+    ''' groups and sites, and their channels and frequencies. Each node's Tag is its HPDB line, its
+    ''' Text the name (field 3), and its Name the file and the object's own id, so that a rebuilt
+    ''' tree has the same names.
     ''' </summary>
     Private Sub PopulateTree()
         TreeView1.BeginUpdate()
@@ -26,7 +146,7 @@ Partial Public Class FrmModifyHPDB
         For Each FileName As String In {"s_000000.hpd", GetStateFileName()}.Distinct
             Dim FullFileName As String = HPDBLocation & FileName
             If Not File.Exists(FullFileName) Then Continue For
-            Dim Root As TreeNode = TreeView1.Nodes.Add(FileName, If(FileName = "s_000000.hpd", "Nationwide", FileName))
+            Dim Root As TreeNode = TreeView1.Nodes.Add(FileName, If(FileName = "s_000000.hpd", "Nationwide", If(ComboBoxSS1.Text <> String.Empty, ComboBoxSS1.Text, FileName)))
             Dim Parents As New Dictionary(Of String, TreeNode)
             For Each Line As String In File.ReadAllLines(FullFileName)
                 Dim Data() As String = Line.Split(ControlChars.Tab)
@@ -155,6 +275,182 @@ Partial Public Class FrmModifyHPDB
         ComboBoxFR4.Items.Clear()
         ComboBoxFR3.Items.AddRange(Values)
         ComboBoxFR4.Items.AddRange(Values)
+    End Sub
+
+    ''' <summary>The line kind of the channels that the chosen find list covers: C-Freq or TGID.</summary>
+    Private Function FindLineKind() As String
+        Return If(ComboBoxFR1.Text = "All Trunk Channels", "TGID", "C-Freq")
+    End Function
+
+    ''' <summary>
+    ''' A value as the HPDB line keeps it: a frequency typed in MHz becomes Hz, a service type
+    ''' name becomes its code; other values stay as they are.
+    ''' </summary>
+    Private Function StoredValue(Value As String) As String
+        Select Case Parameter
+            Case "Frequency"
+                If Value.Contains(".") Then Return General.FormatFreq2_C(Value)
+            Case "ServiceType"
+                Dim Code As String = General.FindValueByValueInList(General.ServiceCodes(), Value)
+                If Code <> String.Empty Then Return Code
+        End Select
+        Return Value
+    End Function
+
+    Private Function FindText() As String
+        Return StoredValue(If([Type] = 1, TextBoxFR1.Text, ComboBoxFR3.Text).Trim)
+    End Function
+
+    Private Function ReplaceText() As String
+        Return StoredValue(If([Type] = 1, TextBoxFR2.Text, ComboBoxFR4.Text).Trim)
+    End Function
+
+    ''' <summary>
+    ''' True when the node is a channel of the chosen kind (every one with Find All) whose field
+    ''' matches the find text: the whole field, or a part of it with Find Partial; * and ? are
+    ''' wildcards; Match Case compares letter case.
+    ''' </summary>
+    Private Function IsMatch(Node As TreeNode) As Boolean
+        If Node.Tag Is Nothing Then Return False
+        Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
+        If Data(0) <> FindLineKind() OrElse Position >= Data.Length Then Return False
+        If CheckBoxFR1.Checked Then Return True
+        Dim Field As String = Data(Position)
+        Dim Pattern As String = FindText()
+        If Not CheckBoxFR4.Checked Then
+            Field = Field.ToLowerInvariant
+            Pattern = Pattern.ToLowerInvariant
+        End If
+        If CheckBoxFR2.Checked Then Pattern = "*" & Pattern & "*"
+        Pattern = Pattern.Replace("[", "[[]").Replace("#", "[#]")
+        Return Field Like Pattern
+    End Function
+
+    Private Function ChannelNodes() As List(Of TreeNode)
+        Dim List As New List(Of TreeNode)
+        AddChannelNodes(TreeView1.Nodes, List)
+        Return List
+    End Function
+
+    Private Sub AddChannelNodes(Nodes As TreeNodeCollection, List As List(Of TreeNode))
+        For Each Node As TreeNode In Nodes
+            If Node.Nodes.Count = 0 Then List.Add(Node) Else AddChannelNodes(Node.Nodes, List)
+        Next
+    End Sub
+
+    ''' <summary>Selects the next (or previous) matching channel after the selected node, and shows its values.</summary>
+    Private Sub FindChannel(Forward As Boolean)
+        SetTypeandVisible()
+        Dim Nodes As List(Of TreeNode) = ChannelNodes()
+        If Not Forward Then Nodes.Reverse()
+        Dim Start As Integer = If(TreeView1.SelectedNode Is Nothing, -1, Nodes.IndexOf(TreeView1.SelectedNode))
+        For i As Integer = Start + 1 To Nodes.Count - 1
+            If IsMatch(Nodes(i)) Then
+                TreeView1.SelectedNode = Nodes(i)
+                Nodes(i).EnsureVisible()
+                ShowChannel(Nodes(i))
+                Exit Sub
+            End If
+        Next
+        Common_PS_RF.Message(Me, "Not found", False)
+    End Sub
+
+    ''' <summary>Shows the values of a channel line under the Selected / Found Channel captions.</summary>
+    Private Sub ShowChannel(Node As TreeNode)
+        Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
+        Dim Columns() As Integer = If(Data(0) = "TGID", New Integer() {3, 4, 5, -1, 6, 7, -1, 8, 10, 11, 12, 13, 9}, New Integer() {3, 4, 5, 6, 7, 8, 9, 10, 12, 13, 14, 15, 11})
+        Dim Labels() As Label = {LabelFR101, LabelFR102, LabelFR103, LabelFR104, LabelFR105, LabelFR106, LabelFR107, LabelFR108, LabelFR109, LabelFR110, LabelFR111, LabelFR112, LabelFR113}
+        For i As Integer = 0 To Labels.Length - 1
+            Labels(i).Text = If(Columns(i) >= 0 AndAlso Columns(i) < Data.Length, Data(Columns(i)), String.Empty)
+        Next
+    End Sub
+
+    Private Sub ButtonFR1_Click(sender As Object, e As EventArgs) Handles ButtonFR1.Click
+        FindChannel(False)
+    End Sub
+
+    Private Sub ButtonFR2_Click(sender As Object, e As EventArgs) Handles ButtonFR2.Click
+        FindChannel(True)
+    End Sub
+
+    ''' <summary>The field with the find text replaced: the matched part with Replace Partial, else the whole field.</summary>
+    Private Function Replaced(Field As String) As String
+        If CheckBoxFR3.Checked AndAlso FindText() <> String.Empty Then
+            Return Strings.Replace(Field, FindText().Replace("*", String.Empty).Replace("?", String.Empty), ReplaceText(), Compare:=If(CheckBoxFR4.Checked, CompareMethod.Binary, CompareMethod.Text))
+        End If
+        Return ReplaceText()
+    End Function
+
+    ''' <summary>
+    ''' Replaces the field in the given channels, in their tags and in the HPDB files (a line is
+    ''' found by its first four fields); the files are written once.
+    ''' </summary>
+    Private Sub ReplaceChannels(Nodes As List(Of TreeNode))
+        If Nodes.Count = 0 Then Exit Sub
+        For Each FileName As String In {"s_000000.hpd", GetStateFileName()}.Distinct
+            Dim FullFileName As String = HPDBLocation & FileName
+            If Not File.Exists(FullFileName) Then Continue For
+            Dim Lines() As String = File.ReadAllLines(FullFileName)
+            Dim Changed As Boolean
+            For i As Integer = 0 To Lines.Length - 1
+                Dim Data() As String = Lines(i).Split(ControlChars.Tab)
+                For Each Node As TreeNode In Nodes
+                    Dim NodeData() As String = Node.Tag.ToString.Split(ControlChars.Tab)
+                    If Data.Length > Position AndAlso NodeData.Length > 3 AndAlso Data(0) = NodeData(0) AndAlso Data(1) = NodeData(1) AndAlso Data(2) = NodeData(2) AndAlso Data(3) = NodeData(3) Then
+                        Data(Position) = Replaced(Data(Position))
+                        If DisplayTextLength > 0 AndAlso Data(Position).Length > DisplayTextLength Then Data(Position) = Data(Position).Substring(0, DisplayTextLength)
+                        Lines(i) = String.Join(vbTab, Data)
+                        Node.Tag = Lines(i)
+                        Node.Text = Data(3)
+                        Changed = True
+                        Exit For
+                    End If
+                Next
+            Next
+            If Changed Then File.WriteAllLines(FullFileName, Lines)
+        Next
+    End Sub
+
+    Private Sub ButtonFR3_Click(sender As Object, e As EventArgs) Handles ButtonFR3.Click
+        SetTypeandVisible()
+        Dim Found As List(Of TreeNode) = ChannelNodes().Where(AddressOf IsMatch).ToList
+        If CheckBoxFR9.Checked Then
+            For Each Node As TreeNode In Found
+                Node.Checked = True
+            Next
+        Else
+            ReplaceChannels(Found)
+        End If
+        Common_PS_RF.Message(Me, Found.Count & " channels found", False)
+    End Sub
+
+    Private Sub ButtonFR4_Click(sender As Object, e As EventArgs) Handles ButtonFR4.Click
+        SetTypeandVisible()
+        Dim Node As TreeNode = TreeView1.SelectedNode
+        If Node Is Nothing OrElse Not IsMatch(Node) Then Exit Sub
+        ReplaceChannels(New List(Of TreeNode) From {Node})
+        ShowChannel(Node)
+    End Sub
+
+    ''' <summary>Find All takes every channel of the chosen kind, so the find value is not used.</summary>
+    Private Sub CheckBoxFR1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxFR1.CheckedChanged
+        TextBoxFR1.Enabled = Not CheckBoxFR1.Checked
+        ComboBoxFR3.Enabled = Not CheckBoxFR1.Checked
+    End Sub
+
+    ''' <summary>Only a partial find leaves a part of the field to replace.</summary>
+    Private Sub CheckBoxFR2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxFR2.CheckedChanged
+        CheckBoxFR3.Enabled = CheckBoxFR2.Checked
+        If Not CheckBoxFR2.Checked Then CheckBoxFR3.Checked = False
+    End Sub
+
+    ''' <summary>The selected channel's values show when the Find and Replace page is opened or a channel is selected.</summary>
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
+        If TabControl1.SelectedTab Is TabPage4 AndAlso TreeView1.SelectedNode IsNot Nothing AndAlso TreeView1.SelectedNode.Nodes.Count = 0 AndAlso TreeView1.SelectedNode.Tag IsNot Nothing Then ShowChannel(TreeView1.SelectedNode)
+    End Sub
+
+    Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
+        If TabControl1.SelectedTab Is TabPage4 AndAlso e.Node.Nodes.Count = 0 AndAlso e.Node.Tag IsNot Nothing Then ShowChannel(e.Node)
     End Sub
 
 #End Region

@@ -971,4 +971,208 @@ Partial Public Class FrmOptions
         Me.CheckBox44.Enabled = Me.CheckBox43.Checked
         Me.CheckBox45.Enabled = Me.CheckBox43.Checked
     End Sub
+
+    ''' <summary>
+    ''' OK keeps the values and closes the dialog (the button's DialogResult); Apply keeps them and
+    ''' leaves it open.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click, Button2.Click
+        ApplyOptions()
+    End Sub
+
+    ''' <summary>The tab that was open is the one the dialog opens on next time, also after Cancel.</summary>
+    Private Sub FrmOptions_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Main.OptionsSelectedIndex = Me.TabControl1.SelectedIndex
+    End Sub
+
+    ''' <summary>
+    ''' Copies the controls back into Main's option values, the reverse of FrmOptions_Load, applies
+    ''' the ones the display and the grids show, and writes them to the options file.
+    ''' </summary>
+    Public Sub ApplyOptions()
+        If Not FormLoaded Then Exit Sub
+        Main.LoadDBStartUp = Me.CheckBox1.Checked
+        Main.LoadPEStartUp = Me.DmCheckBox4.Checked
+        Main.LoadHisStartUp = Me.CheckBox2.Checked
+        Main.LoadRecStartUp = Me.CheckBox4.Checked
+        Main.CheckNewerVersion = Me.CheckBox6.Checked
+        Main.SCAutoStart = Me.CheckBox27.Checked
+        Main.WSAutoStart = Me.CheckBox28.Checked
+        Main.SOIP_S_AutoStart = Me.CheckBox29.Checked
+        Main.SOIP_C_AutoStart = Me.CheckBox30.Checked
+        Main.WaitInternetConnection = Me.CheckBox35.Checked
+        Main.CheckFontSetting = Me.CheckBox31.Checked
+        Main.MinimizeStartup = IndexOr(Me.ComboBox35, Main.MinimizeStartup)
+        Main.DarkModeMode = IndexOr(Me.ComboBox45, Main.DarkModeMode)
+        Main.EmulateFonts_A = Me.CheckBox5.Checked
+        Main.CaptionCustomFormat = Me.TextBox3.Text
+        Main.HistoryLogToFile = Me.CheckBox12.Checked
+        Main.HistoryWaitForTone = Me.CheckBox16.Checked
+        Main.HistorySecondsDelete = Me.ComboBox36.Text
+        Main.RecorderWaitForTone = Me.CheckBox17.Checked
+        Main.RecordSecondsDelete = Me.ComboBox38.Text
+        Main.MilitaryTime = Me.CheckBox13.Checked
+        Main.MinimizeNotificationArea = Me.CheckBox8.Checked
+        Main.BypassScannerCheck = Me.CheckBox11.Checked
+        Main.BypassFrequencyCheck = Me.DmCheckBox3.Checked
+        Main.WriteChannelInfo = Me.CheckBox14.Checked
+        Main.RecordingAppendToTime = Me.CheckBox7.Checked
+        Main.WriteToneBegingRecording = Me.CheckBox20.Checked
+        Main.RecordingFilesDeleteRecycleBin = Me.CheckBox39.Checked
+        Main.AreYouSurePrompt = Me.CheckBox10.Checked
+        Main.DontShowClientsConnectedMessage = Me.CheckBox24.Checked
+        Main.WriteScannerDataToFile = IndexOr(Me.ComboBox37, Main.WriteScannerDataToFile)
+        Main.ShowPasswords = Me.CheckBox32.Checked
+        Main.ShowMuteIcon = Me.CheckBox34.Checked
+        Main.ShowControlsDisplayOnly = IndexOr(Me.ComboBox12, Main.ShowControlsDisplayOnly)
+        Main.MuteAllInstances = Me.CheckBox37.Checked
+        Main.UpdateScannerClock = Me.CheckBox38.Checked
+        Main.DBOpenExpandLevel = IndexOr(Me.ComboBox32, Main.DBOpenExpandLevel)
+        Main.HistoryFolder = TempHistoryFolder
+        Main.DisplayColors = IndexOr(Me.ComboBox22, Main.DisplayColors)
+        Main.MonthDayYearFormat = Me.ComboBox25.Text
+        Main.ShowScrollBars = Me.CheckBox40.Checked
+        TempShowScrollBars = Main.ShowScrollBars
+        Main.DisplayForeColor = Color.FromName(Me.ComboBox1.Text)
+        Main.DisplayBackColor = Color.FromName(Me.ComboBox2.Text)
+        Main.DisplayActiveBorderColor = Color.FromName(Me.ComboBox3.Text)
+        Main.DisplayActiveBackColor = Color.FromName(Me.ComboBox21.Text)
+        Main.DisplayActiveForeColor = Color.FromName(Me.MyColorComboBox1.Text)
+        Main.AudioScopeColor = Color.FromName(Me.ComboBox7.Text)
+        Main.KeyColor = Color.FromName(Me.ComboBox10.Text)
+        Main.BandScopeSquelchColor = Color.FromName(Me.ComboBox17.Text)
+        Main.BandScopeTextColor = Color.FromName(Me.ComboBox19.Text)
+        Main.BandScopeForeColor = Color.FromName(Me.ComboBox16.Text)
+        Main.BandScopeBackColor = Color.FromName(Me.ComboBox18.Text)
+        Main.ChangeCCLoad = Me.CheckBox25.Checked
+        Main.ChangeCCExit = IndexOr(Me.ComboBox23, Main.ChangeCCExit)
+        Main.MuteCharacteristics = IndexOr(Me.ComboBox20, Main.MuteCharacteristics)
+        Main.MouseWheelScroll = IndexOr(Me.ComboBox9, Main.MouseWheelScroll)
+        Main.HistoryGridLoop = Me.ComboBox6.Text
+        Main.HistoryAutoSort = Me.CheckBox21.Checked
+        Main.HistoryUIDColumn = IndexOr(Me.ComboBox13, Main.HistoryUIDColumn)
+        Main.RecordUIDColumn = IndexOr(Me.ComboBox26, Main.RecordUIDColumn)
+        Main.RssiMeterBars = Me.CheckBox36.Checked
+        Main.DisableLoggingHistory = Me.CheckBox46.Checked
+        Main.ResetHitCounterHistory = Me.CheckBox41.Checked
+        Main.WebhookEnable = Me.DmCheckBox2.Checked
+        Main.WebhookURL = Me.DmTextBox1.Text
+        Main.HistoryGridLogToFile = Me.CheckBox15.Checked
+        Main.UIDGridLogToFile = Me.CheckBox49.Checked
+        Main.FTOGridLogToFile = Me.CheckBox50.Checked
+        Main.RecorderGridLogToFile = Me.CheckBox51.Checked
+        Main.ToFileDelimiter = IndexOr(Me.ComboBox31, Main.ToFileDelimiter)
+        Main.ToFileCustomDelimiter = Me.TextBox10.Text
+        Main.ToFileDontPadTrailingSpaces = Me.CheckBox54.Checked
+        Main.ResetHitCounterUID = Me.CheckBox3.Checked
+        Main.FTOGridLoop = Me.ComboBox28.Text
+        Main.FTOAutoSort = Me.CheckBox33.Checked
+        Main.DisableLoggingFTO = Me.CheckBox48.Checked
+        Main.ResetHitCounterFTO = Me.CheckBox52.Checked
+        Main.RecordingOrganize = Me.TextBox1.Text
+        Main.RecordingFolder = TempRecordingFolder
+        Main.RecordCustomFormat = Me.TextBox2.Text
+        Main.RecordingUIDOrganize = Me.TextBox11.Text
+        Main.RecordingUIDFolder = TempRecordingUIDFolder
+        Main.RecordUIDCustomFormat = Me.TextBox12.Text
+        Main.RecordGridLoop = Me.ComboBox5.Text & ":" & Me.ComboBox15.Text
+        Main.RecordAutoSort = Me.CheckBox23.Checked
+        Main.RecordTime = Me.ComboBox8.Text
+        Main.PreRecordTime = Me.ComboBox11.Text
+        Main.IconType = Me.ComboBox4.Text
+        Main.ShowActivityIcon = Me.CheckBox26.Checked
+        Main.RecTagMp3TIT2Tag = Me.TextBox4.Text
+        Main.RecTagMp3TPE1Tag = Me.TextBox5.Text
+        Main.RecTagMp3TPE2Tag = Me.TextBox6.Text
+        Main.RecTagMp3LyricsOn = Me.CheckBox43.Checked
+        Main.RecTagMp3LyricsTag = Me.TextBox7.Text
+        Main.RecTagMp3PrependElapsedTime = Me.CheckBox44.Checked
+        Main.RecTagMp3EachSecTime = Me.CheckBox45.Checked
+        Main.RecTagWavINAMTag = Me.TextBox8.Text
+        Main.RecTagWavIARTTag = Me.TextBox9.Text
+        Main.UseAlertLightorServicesCodesBackColors = IndexOr(Me.ComboBox30, Main.UseAlertLightorServicesCodesBackColors)
+        Main.UseAlertLightorServicesCodesForeColors = IndexOr(Me.DmComboBox1, Main.UseAlertLightorServicesCodesForeColors)
+        CopyList_String2Elements(TempAlertColorsList, Main.AlertColorsList)
+        CopyList_String2Elements(TempServicesCodesColorsList, Main.ServicesCodesColorsList)
+        Main.WaterfallBar = Me.CheckBox9.Checked
+        Main.WaterfallTypeTest = IndexOr(Me.ComboBox39, Main.WaterfallTypeTest)
+        Main.WaterfallColors = IndexOr(Me.ComboBox40, Main.WaterfallColors)
+        Main.WaterfallLineColor = Color.FromName(Me.ComboBox41.Text)
+        Main.WaterfallPointerColor = Color.FromName(Me.ComboBox42.Text)
+        Main.WaterfallColorMode = IndexOr(Me.ComboBox43, Main.WaterfallColorMode)
+        Main.WaterfallDisplayColorChart = Me.CheckBox19.Checked
+        Main.WaterfallPointerMode = IndexOr(Me.ComboBox44, Main.WaterfallPointerMode)
+        Main.RecorderUIDLoggingOnly = Me.DmCheckBox1.Checked
+        Main.HistoryHideColumns = HideColumns(Me.CheckedListBox1, TempHistoryHideColumns)
+        Main.RecorderHideColumns = HideColumns(Me.CheckedListBox2, TempRecorderHideColumns)
+        Main.UIDHideColumns = HideColumns(Me.CheckedListBox3, TempUIDHideColumns)
+        Main.FTOHideColumns = HideColumns(Me.CheckedListBox4, TempFTOHideColumns)
+        Main.DisplayDisableMouseClick = Me.DmCheckBox5.Checked
+        Main.DisplayDisableMouseDoubleClick = Me.DmCheckBox6.Checked
+        Main.DisplayDisableMouseWheel = Me.DmCheckBox7.Checked
+        Main.HideHistoryLoggingControls = Me.DmCheckBox8.Checked
+        Main.HideFTOLoggingControls = Me.DmCheckBox9.Checked
+        Main.HideRecorderControls = Me.DmCheckBox10.Checked
+        Main.HideUIDRecorderControls = Me.DmCheckBox11.Checked
+        Main.KeysKnobsDisable = IndexOr(Me.DmComboBox2, Main.KeysKnobsDisable)
+        Main.OptionsSelectedIndex = Me.TabControl1.SelectedIndex
+        ' The display holds its own font and activity border, the ones this dialog shows.
+        If Main.VirtualScanner1 IsNot Nothing Then
+            If Me.ComboBox14.Text <> String.Empty Then Main.VirtualScanner1.Display1.SetFont = Me.ComboBox14.Text
+            Main.VirtualScanner1.Display1.DisplayActiveBorderColor = Main.DisplayActiveBorderColor
+        End If
+        If Main.fMain IsNot Nothing Then
+            Try
+                RadioSpecific.SetGridVisibles2()
+            Catch ex As Exception
+                ' A grid that lacks one of the listed columns keeps its columns as they are.
+            End Try
+        End If
+        Main.SaveOptions()
+    End Sub
+
+    ''' <summary>A list's selection, or Value when nothing is selected.</summary>
+    Private Shared Function IndexOr(List As ComboBox, Value As Integer) As Integer
+        Return If(List.SelectedIndex > -1, List.SelectedIndex, Value)
+    End Function
+
+    ''' <summary>
+    ''' The hide mask with each listed column's bit set when it is checked and cleared when not;
+    ''' the bits of columns this model does not list stay as they were.
+    ''' </summary>
+    Private Shared Function HideColumns(List As CheckedListBox, Mask As Integer) As Integer
+        For i As Integer = 0 To List.Items.Count - 1
+            Dim Column As GridColumns = CType(List.Items(i), GridColumns)
+            If List.GetItemChecked(i) Then Mask = Mask Or Column.Count Else Mask = Mask And Not Column.Count
+        Next
+        Return Mask
+    End Function
+
+    ''' <summary>The "Browse" buttons: the folders of the history log, the recordings, the UID recordings and the Sentinel profile.</summary>
+    Private Sub Button81_Click(sender As Object, e As EventArgs) Handles Button81.Click, Button4.Click, Button10.Click, Button8.Click
+        Dim Folder As String
+        If sender Is Me.Button81 Then
+            Folder = TempHistoryFolder
+        ElseIf sender Is Me.Button4 Then
+            Folder = TempRecordingFolder
+        ElseIf sender Is Me.Button10 Then
+            Folder = TempRecordingUIDFolder
+        Else
+            Folder = Main.SDSProfileLocation
+        End If
+        Using Dialog As New FolderBrowserDialog With {.Description = CType(sender, Button).Text, .SelectedPath = Folder, .ShowNewFolderButton = True}
+            If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Folder = Dialog.SelectedPath
+        End Using
+        If Not Folder.EndsWith(IO.Path.DirectorySeparatorChar) Then Folder &= IO.Path.DirectorySeparatorChar
+        If sender Is Me.Button81 Then
+            TempHistoryFolder = Folder
+        ElseIf sender Is Me.Button4 Then
+            TempRecordingFolder = Folder
+        ElseIf sender Is Me.Button10 Then
+            TempRecordingUIDFolder = Folder
+        Else
+            Main.SDSProfileLocation = Folder
+        End If
+    End Sub
 End Class

@@ -82,13 +82,14 @@ Partial Public NotInheritable Class General
 
     ''' <summary>
     ''' The Position-th word after Label in a screen read from the scanner; words are separated by
-    ''' spaces and line breaks. An empty string when Label is not there or has fewer words after it.
+    ''' spaces, line breaks and the brackets around a setting. An empty string when Label is not
+    ''' there or has fewer words after it.
     ''' </summary>
     Public Shared Function GetRadioData(Data As String, Label As String, Position As Integer) As String
         If String.IsNullOrEmpty(Data) OrElse String.IsNullOrEmpty(Label) Then Return String.Empty
         Dim Start As Integer = Data.IndexOf(Label, StringComparison.OrdinalIgnoreCase)
         If Start < 0 Then Return String.Empty
-        Dim Words() As String = Data.Substring(Start + Label.Length).Split(New Char() {" "c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim Words() As String = Data.Substring(Start + Label.Length).Split(New Char() {" "c, ControlChars.Cr, ControlChars.Lf, "["c, "]"c}, StringSplitOptions.RemoveEmptyEntries)
         If Position < 1 OrElse Position > Words.Length Then Return String.Empty
         Return Words(Position - 1)
     End Function
@@ -835,7 +836,6 @@ Partial Public NotInheritable Class General
             End Select
             Row.EndEdit()
         Next
-        If FromFrmReplaceOrFrmDuplicate Then Table.AcceptChanges()
     End Sub
 
     ''' <summary>Switches to the download/upload mode of the link the program uses: 7 through a remote server, 3 while serving clients, else 1 on the serial port.</summary>

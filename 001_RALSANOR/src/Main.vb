@@ -236,7 +236,7 @@ Public Module Main
     Public NumberTagsList As New List(Of String)
     Public OperationMode As Integer
     Public OptionsSelectedIndex As Integer
-    Public PeakListenersWS As Integer
+    Public PeakListenersWS As String = String.Empty
     Public PlaybackTestToneOn As Boolean
     Public PreRecordTime As String = "Off"
     Public ProgramClosing As Boolean
@@ -409,7 +409,7 @@ Public Module Main
     Public ThreadRunning_GetMetaData As Integer
     Public ControlBoxFullStyle As Boolean
     Public CurrentListenersSC As Integer
-    Public PeakListenersSC As Integer
+    Public PeakListenersSC As String = String.Empty
     Public DBFile_D As String = String.Empty
     Public KeyDownType As String = String.Empty
     Public MetaDataFile As String = String.Empty
@@ -586,7 +586,10 @@ Public Module Main
         AddHandler ShortcutsWatcher.Changed, Sub() ReadShortcutsFile()
         AddHandler ShortcutsWatcher.Created, Sub() ReadShortcutsFile()
         ShortcutsWatcher.EnableRaisingEvents = True
-        AddHandler fMain.Shown, Sub() ProgramFinishedLoading = True
+        AddHandler fMain.Shown, Sub()
+                                    ProgramFinishedLoading = True
+                                    RS_SetViewSize()
+                                End Sub
         Return True
     End Function
 

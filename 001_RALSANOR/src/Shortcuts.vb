@@ -1112,17 +1112,32 @@ Friend Module Shortcuts
 	End Function
 
 	''' <summary>
-	''' The menu item the scanner shows as selected: the display line marked with ">" or "*", without
-	''' the mark, else the line below the menu title.
+	''' The menu item the scanner shows as selected, the display row whose attribute field is
+	''' reverse video ("*"): from "LCD [row][attr]..." or from "form,row,attr,..." as CommaParser
+	''' leaves it. A one-row LCD text is the item itself. LCD items lose their "~" cursor and "n:"
+	''' number, so they read as the menu names in Shortcuts.txt.
 	''' </summary>
 	Private Function GetScannerSelectedMenuItem(Display As String) As String
-		Dim Lines As String() = Display.Split(New Char() {CChar(vbCr), CChar(vbLf)}, StringSplitOptions.RemoveEmptyEntries)
-		For Each Line As String In Lines
-			If Line.TrimStart.StartsWith(">") OrElse Line.TrimStart.StartsWith("*") Then Return Line.TrimStart.Substring(1).Trim
+		If String.IsNullOrEmpty(Display) Then Return String.Empty
+		Dim Rows As New List(Of String)
+		Dim Lcd As Boolean = Display.Contains("[")
+		If Lcd Then
+			For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(Display, "\[([^\]]*)\]")
+				Rows.Add(m.Groups(1).Value)
+			Next
+		Else
+			Rows.AddRange(Display.Split(","c).Skip(1))
+			Lcd = Not Display.Contains(",")
+		End If
+		Dim Item As String = String.Empty
+		If Rows.Count = 1 Then Item = Rows(0)
+		If Rows.Count = 0 Then Item = Display
+		For i As Integer = 0 To Rows.Count - 2 Step 2
+			If Rows(i + 1).Contains("*") Then Item = Rows(i)
 		Next
-		If Lines.Length > 1 Then Return Lines(1).Trim
-		If Lines.Length = 1 Then Return Lines(0).Trim
-		Return String.Empty
+		Item = Item.Trim
+		If Lcd Then Item = Text.RegularExpressions.Regex.Replace(Item, "^~?\d+:", String.Empty).Trim
+		Return Item
 	End Function
 
 	''' <summary>
