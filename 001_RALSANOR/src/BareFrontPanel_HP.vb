@@ -51,7 +51,7 @@ Public Class BareFrontPanel_HP
         Dim Model As String = If(Main._RadioType = Main.RadioType.UBCD536PT, "UBCD536PT", "BCD536HP")
         Using NameFont As New Font("Arial", 10, FontStyle.Bold Or FontStyle.Italic),
               CaptionFont As New Font("Arial", 7.5F, FontStyle.Bold)
-            g.DrawString(Model, NameFont, _sb1, 40, If(Main.VerticalMode, 185, 15))
+            g.DrawString(Model, NameFont, _sb1, 480 + xmod, 166 + ymod)
             g.DrawString("VOL", CaptionFont, _sb1, 707 + xmod, 80 + ymod)
             g.DrawString("SQ", CaptionFont, _sb1, 712 + xmod, 162 + ymod)
         End Using

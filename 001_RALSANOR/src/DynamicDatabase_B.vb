@@ -911,6 +911,13 @@ Public Class DynamicDatabase_B
     End Sub
 
     ''' <summary>
+    ''' The older RadioReference import's call: the record lines as an ArrayList.
+    ''' </summary>
+    Public Sub Import(Type As Integer, Records As ArrayList, Nodes As TreeNodeCollection, SystemName As String, GroupName As String)
+        Import(3, Nothing, Nodes, If(Records Is Nothing, Nothing, Records.Cast(Of Object).Select(Function(o) o.ToString).ToList), SystemName, GroupName)
+    End Sub
+
+    ''' <summary>
     ''' Builds the tree of a RadioReference system from its record lines into TV, for comparing it
     ''' with the database; the database itself is not changed.
     ''' </summary>
@@ -1104,7 +1111,7 @@ Public Class DynamicDatabase_B
         Get
             _ScannerSystems = New Dictionary(Of String, String)
             Dim Head As String = Send("SIH").Replace("SIH,", String.Empty)
-            For Each Tag As String In Chain("SIN", Head, 13)
+            For Each Tag As String In Chain("SIN", Head, 14)
                 _ScannerSystems(GetField(Tag, 1)) = GetField(Tag, 3)
             Next
             Return _ScannerSystems
@@ -1175,12 +1182,12 @@ Public Class DynamicDatabase_B
         For Each Index As String In Wanted
             If DLULCancelFlag Then Exit For
             Dim Lines As New List(Of String)
-            Dim SystemTag As String = Chain("SIN", Index, 13).FirstOrDefault
+            Dim SystemTag As String = Chain("SIN", Index, 14).FirstOrDefault
             If SystemTag Is Nothing Then Continue For
             Lines.Add(SystemTag)
             Count(frmDLUL.Label2)
             If GetField(SystemTag, 2) = "CNV" Then
-                For Each Group As String In Chain("GIN", GetField(SystemTag, 14), 7)
+                For Each Group As String In Chain("GIN", GetField(SystemTag, 15), 7)
                     Lines.Add(Group) : Count(frmDLUL.Label4)
                     For Each Channel As String In Chain("CIN", GetField(Group, 9), 13)
                         Lines.Add(Channel) : Count(frmDLUL.Label6)
@@ -1189,7 +1196,7 @@ Public Class DynamicDatabase_B
             Else
                 Dim Trunk As String = Send("TRN," & Index)
                 If Trunk.StartsWith("TRN,") Then Lines.Add(Trunk)
-                For Each Site As String In Chain("SIF", GetField(SystemTag, 14), 13)
+                For Each Site As String In Chain("SIF", GetField(SystemTag, 15), 13)
                     Lines.Add(Site) : Count(frmDLUL.Label4)
                     For Each Frequency As String In Chain("TFQ", GetField(Site, 15), 6)
                         Lines.Add(Frequency) : Count(frmDLUL.Label6)
@@ -1259,7 +1266,8 @@ Public Class DynamicDatabase_B
             For Each Child As TreeNode In System.Nodes
                 Dim ChildTag As String = Child.Tag.ToString
                 Dim IsSite As Boolean = RecordType(ChildTag) = "SIF"
-                Dim ChildIndex As String = Create(If(IsSite, "AST", "AGC"), SystemIndex)
+                ' Sites, channel groups and talk group groups each have their own create command.
+                Dim ChildIndex As String = Create(If(IsSite, "AST", If(GetField(ChildTag, 2) = "T", "AGT", "AGC")), SystemIndex)
                 If ChildIndex = String.Empty Then Continue For
                 Send(RecordType(ChildTag) & "," & ChildIndex & "," & SetPart(ChildTag, 3))
                 Count(frmDLUL.Label4)

@@ -72,7 +72,8 @@ Public Class FTPReadWriteProfile
     End Function
 
     Public Shared Function FTPWrite(Data As String) As String
-        Dim FiledData = Data.Split(","c)
+        ' The profile text is the sixth field and may itself hold commas.
+        Dim FiledData = Data.Split(New Char() {","c}, 6)
         Dim hWndNewOwner = New IntPtr(CLng(FiledData(0)))
         Dim X = CInt(FiledData(1))
         Dim Y = CInt(FiledData(2))
@@ -136,6 +137,37 @@ Public Class FTPReadWriteProfile
     End Function
 
 
+
+    ''' <summary>
+    ''' Reads a request the profile editor sent to the main window by WM_COPYDATA (its
+    ''' InstancesChannels.SendMessageToProScan): ",From," in code page 28591, the bytes 1 2 3 4,
+    ''' then the message serialized with BinaryFormatter. The FTP requests are carried out here.
+    ''' </summary>
+    Public Shared Sub ReceiveFromProfileEditor(LParam As IntPtr)
+        Dim cds As Native.COPYDATASTRUCT = CType(Runtime.InteropServices.Marshal.PtrToStructure(LParam, GetType(Native.COPYDATASTRUCT)), Native.COPYDATASTRUCT)
+        Dim Data(cds.cbData - 1) As Byte
+        Runtime.InteropServices.Marshal.Copy(cds.lpData, Data, 0, cds.cbData)
+        Dim Index As Integer = -1
+        For i As Integer = 0 To Data.Length - 4
+            If Data(i) = 1 AndAlso Data(i + 1) = 2 AndAlso Data(i + 2) = 3 AndAlso Data(i + 3) = 4 Then
+                Index = i
+                Exit For
+            End If
+        Next
+        If Index < 0 Then Exit Sub
+        Dim From() As String = Text.Encoding.GetEncoding(28591).GetString(Data, 0, Index).Split(","c)
+        If From.Length < 2 Then Exit Sub
+        Dim Message As String
+        Using ms As New IO.MemoryStream(Data, Index + 4, Data.Length - Index - 4)
+            Message = CStr(New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Deserialize(ms))
+        End Using
+        Select Case From(1)
+            Case "Profile Editor FTP Read"
+                FTPRead(Message)
+            Case "Profile Editor FTP Write"
+                FTPWrite(Message)
+        End Select
+    End Sub
 
     ''' <summary>
     ''' Sends a result to the running profile editor by WM_COPYDATA, in the form its

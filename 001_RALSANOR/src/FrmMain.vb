@@ -473,10 +473,12 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' Starts the UID recorder lookup for the models whose scanners report unit IDs.
+    ''' Shows the unit ID list again after the model changed: the grid reads its rows, with the
+    ''' names looked up so far, from General.UIDList.
     ''' </summary>
     Public Sub InitiateUIDLookup()
-        TabPage7.Enabled = ScannerClass > 1
+        UpdateLogGridRows()
+        DataGridView16.Invalidate()
     End Sub
 
     Public Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
@@ -725,8 +727,25 @@ Public Class FrmMain
     Public Sub TestTonePlayback()
     End Sub
 
+    ''' <summary>
+    ''' What the services ask of the window. Codes 35, 36 and 38 return the front panel, the
+    ''' display and the frequency display of the virtual scanner as Base64 PNG text for the web
+    ''' page; other codes have nothing to return.
+    ''' </summary>
     Public Function UpdateGUI(ByVal Code As Integer, ByVal Data As Object) As Object
-        Return Nothing
+        If InvokeRequired Then Return Invoke(Function() UpdateGUI(Code, Data))
+        Dim Source As Control = Nothing
+        Select Case Code
+            Case 35 : Source = VirtualScanner1
+            Case 36 : If VirtualScanner1 IsNot Nothing Then Source = VirtualScanner1.Display1
+            Case 38 : If VirtualScanner1 IsNot Nothing Then Source = VirtualScanner1.FrequencyDisplay1
+        End Select
+        If Source Is Nothing OrElse Source.Width = 0 OrElse Source.Height = 0 Then Return String.Empty
+        Using Image As New Bitmap(Source.Width, Source.Height), ms As New MemoryStream
+            Source.DrawToBitmap(Image, New Rectangle(Point.Empty, Source.Size))
+            Image.Save(ms, Imaging.ImageFormat.Png)
+            Return Convert.ToBase64String(ms.ToArray)
+        End Using
     End Function
 
 #End Region

@@ -1131,6 +1131,11 @@ Partial Public Class FrmOptions
         Main.SaveOptions()
     End Sub
 
+    ''' <summary>Reads the display colours of the Sentinel profile.cfg in its folder again.</summary>
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        General.ReadSDSProfileColors(True)
+    End Sub
+
     ''' <summary>A list's selection, or Value when nothing is selected.</summary>
     Private Shared Function IndexOr(List As ComboBox, Value As Integer) As Integer
         Return If(List.SelectedIndex > -1, List.SelectedIndex, Value)

@@ -195,7 +195,7 @@ Public Module Main
     Public HistoryGridLoop As String = "Off"
     Public HistoryHideColumns As Integer
     Public HistoryLogToFile As Boolean
-    Public HistorySecondsDelete As String = "0"
+    Public HistorySecondsDelete As String = "Off"
     Public HistoryUIDColumn As Integer
     Public HistoryWaitForTone As Boolean
     Public IconType As String = "Normal"
@@ -256,7 +256,7 @@ Public Module Main
     Public RecordingOrganize As String = String.Empty
     Public RecordingUIDFolder As String = String.Empty
     Public RecordingUIDOrganize As String = String.Empty
-    Public RecordSecondsDelete As String = "0"
+    Public RecordSecondsDelete As String = "Off"
     Public RecordTime As String = "None"
     Public RecordUIDColumn As Integer
     Public RecordUIDCustomFormat As String = String.Empty
