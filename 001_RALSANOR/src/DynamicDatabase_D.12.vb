@@ -57,7 +57,7 @@ Partial Public Class DynamicDatabase_D
 
     ''' <summary>
     ''' Puts the CIN replies of the scanner into the channel table: the fields after "CIN," are
-    ''' the table's columns in order, with the scanner's codes turned back into the grid's text.
+    ''' the table's columns in order from INDEX, with the scanner's codes turned back into the grid's text.
     ''' </summary>
     Private Sub ProcessChannels(ByVal Lines As List(Of String), Optional ByVal UpdateCaptionAfter As Boolean = True)
         Disable_RowChangedFlag = True
@@ -68,8 +68,8 @@ Partial Public Class DynamicDatabase_D
             Dim RowIndex As Integer = CInt(Fields(1)) - 1
             If RowIndex < 0 OrElse RowIndex >= DtConvFreqs.Rows.Count Then Continue For
             Dim Row As DataRow = DtConvFreqs.Rows(RowIndex)
-            For i As Integer = 2 To Math.Min(Fields.Length, DtConvFreqs.Columns.Count) - 1
-                Dim Column As DataColumn = DtConvFreqs.Columns(i)
+            For i As Integer = 2 To Math.Min(Fields.Length - 1, DtConvFreqs.Columns.Count)
+                Dim Column As DataColumn = DtConvFreqs.Columns(i - 1)
                 Dim Value As String = Fields(i)
                 If Column.DataType Is GetType(Boolean) Then
                     Row(Column) = Value = "1"

@@ -17,6 +17,12 @@ Partial Public Class DynamicDatabase_D : Inherits BaseForm
                 Dim HitTestInfo = .HitTest(e.X, e.Y)
                 ' A click outside any row, such as on a header or empty space, gives -1.
                 If HitTestInfo.RowIndex = -1 Then Exit Sub
+                ' A right click opens the grid menu, whose items work on this grid and column.
+                If e.Button = MouseButtons.Right Then
+                    ContextMenuStrip2.Tag = SelectRow
+                    ToolStripSeparator13.Tag = HitTestInfo.ColumnIndex
+                    ContextMenuStrip2.Show(SelectRow, e.Location)
+                End If
                 For Each cell As DataGridViewCell In .Rows(HitTestInfo.RowIndex).Cells
                     SB.Append(cell.Value.ToString & ",")
                 Next

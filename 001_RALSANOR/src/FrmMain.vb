@@ -77,8 +77,23 @@ Public Class FrmMain
         If [Enum].TryParse(AskModel(), True, Model) Then _RadioType = Model
         RS_InitRadioType()
         CheckMenuView()
+        ' The view saved at the last close opens again.
+        If ViewType = 1 Then ViewVirtualScannerToolStripMenuItem_Click(Me, EventArgs.Empty)
+        If ViewType = 3 Then ViewVirtualScannerSizableToolStripMenuItem_Click(Me, EventArgs.Empty)
         StatusBarDatabase()
         TimerPollStart()
+    End Sub
+
+    ''' <summary>
+    ''' Loading has finished: the floating control box, kept hidden while the model was set up,
+    ''' shows beside the window.
+    ''' </summary>
+    Private Sub FrmMain_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
+        ProgramFinishedLoading2 = True
+        If ScannerControl1 IsNot Nothing AndAlso Not ScannerControl1.IsDisposed AndAlso ScannerControl1.Owner Is Me Then
+            ScannerControl1.Visible = True
+            SetScannerControl_ABC_Location()
+        End If
     End Sub
 
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
@@ -243,10 +258,11 @@ Public Class FrmMain
     Public Sub ProcessRXData()
         If String.IsNullOrEmpty(rxReturnPoll) Then Exit Sub
         Dim Lines() As String = rxReturnPoll.Replace(vbLf, String.Empty).Split(CChar(vbCr))
+        Dim Line1 As String = String.Empty
         For Each Line As String In Lines
             If Line = String.Empty Then Continue For
             Dim f() As String = Line.Split(","c)
-            Select Case f(0)
+            Select Case Line.Split(","c, " "c)(0)
                 Case "STS"
                     DisplayData = CommaParser(Line.Substring(4))
                     VirtualScanner1.Display1.Data = DisplayData
@@ -271,20 +287,38 @@ Public Class FrmMain
                 Case "PWR"
                     ScannerData1.Rssi1 = Field(f, 1)
                 Case "GSI"
-                    Dim x As Integer = Line.IndexOf("<XML>,")
-                    If x > 0 Then ProcessGSI(Line.Substring(x + 6))
+                    ' The ScannerInfo XML follows on the next lines of the reply.
+                    Dim a As Integer = rxReturnPoll.IndexOf("<ScannerInfo"), b As Integer = rxReturnPoll.IndexOf("</ScannerInfo>")
+                    If a >= 0 AndAlso b > a Then ProcessGSI(rxReturnPoll.Substring(a, b - a + 14))
                 Case "LCD"
-                    ' Class 1 scanners send the whole screen between brackets.
-                    Dim a As Integer = Line.IndexOf("["), b As Integer = Line.LastIndexOf("]")
-                    If a >= 0 AndAlso b > a Then
-                        DisplayData = Line.Substring(a + 1, b - a - 1)
-                        VirtualScanner1.Display1.Data = DisplayData
-                    End If
+                    ' Class 1 scanners send the four rows and their attributes as eight bracketed
+                    ' pieces, 128 characters together.
+                    DisplayData = String.Concat(Bracketed(Line))
+                    VirtualScanner1.Display1.Data = DisplayData
+                Case "LINE1"
+                    Line1 = String.Concat(Bracketed(Line))
+                Case "LINE2"
+                    ' The BC780XLT sends its screen as LINE1 and LINE2, 126 characters together.
+                    DisplayData = Line1 & String.Concat(Bracketed(Line))
+                    VirtualScanner1.Display1.Data = DisplayData
             End Select
         Next
         StatusStrip1.Items(1).Text = If(ScannerData1.InfoMode <> String.Empty, ScannerData1.InfoMode.ToUpper, String.Empty)
         DisplayCustomCaption()
     End Sub
+
+    ''' <summary>The texts between [ and ] in a class 1 reply.</summary>
+    Private Shared Function Bracketed(ByVal Line As String) As List(Of String)
+        Dim Pieces As New List(Of String)
+        Dim a As Integer = Line.IndexOf("[")
+        Do While a >= 0
+            Dim b As Integer = Line.IndexOf("]", a + 1)
+            If b < 0 Then Exit Do
+            Pieces.Add(Line.Substring(a + 1, b - a - 1))
+            a = Line.IndexOf("[", b + 1)
+        Loop
+        Return Pieces
+    End Function
 
     Private Shared Function Field(ByVal f() As String, ByVal i As Integer) As String
         If i < f.Length Then Return f(i).Trim

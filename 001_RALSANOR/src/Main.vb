@@ -153,7 +153,7 @@ Public Module Main
     Public DynamicDatabaseSize_C As Size
     Public DynamicDatabaseWindowState_C As FormWindowState
     Public DynDB_A As DynamicDatabase_A
-    Friend DynDB_B As DynamicDatabase_B
+    Public DynDB_B As DynamicDatabase_B
     Public DynDB_C As DynamicDatabase_C
     Public DynDB_D As DynamicDatabase_D
     Public DynRW_A As DynamicRadiowide_A

@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class MyBufferedGraphicsControl
 
-    Dim GraphicManager As BufferedGraphicsContext
+    Dim GraphicManager As BufferedGraphicsContext = BufferedGraphicsManager.Current
     Dim ManagedBackBuffer As BufferedGraphics
 
     Public Sub New()
@@ -19,9 +19,6 @@ Public Class MyBufferedGraphicsControl
         ' The actual disegnation will be done in the OnPaint overridden method
         ' So, we don't want Windows to erase the background or any other stuff that may flicker
         Me.SetStyle(ControlStyles.Opaque Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint, True)
-
-        ' Get a reference to the current BufferedGraphicsContext
-        GraphicManager = BufferedGraphicsManager.Current
 
         ' Add any initialization after the InitializeComponent() call.
         Me_Resize(Nothing, Nothing)

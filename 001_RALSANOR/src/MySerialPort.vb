@@ -64,7 +64,7 @@ Public Class MySerialPort
             _SP.WriteTimeout = _WriteTimeout
             _SP.RtsEnable = _RtsEnable
             _SP.DtrEnable = _DtrEnable
-            _SP.DiscardNull = _DiscardNull
+            If _DiscardNull Then _SP.DiscardNull = _DiscardNull
 
             ' Throws if the port cannot be opened; _IsOpen then stays False.
             _SP.Open()

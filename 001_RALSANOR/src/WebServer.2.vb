@@ -200,7 +200,7 @@ Partial Public Class WebServer
                 ServeAudioStream(cUserConnection, cHTTPRequestHeaders1, SyncClass.StreamHTML)
 
                 'Serve requested files - can be added to in the Serve_Files1 subroutine
-            ElseIf _ServFolder <> String.Empty AndAlso IO.File.Exists(_ServFolder & cHTTPRequestHeaders1.FileNameModified) Then
+            ElseIf _ServFolder <> String.Empty AndAlso IO.File.Exists((_ServFolder & cHTTPRequestHeaders1.FileNameModified).Replace("\"c, IO.Path.DirectorySeparatorChar)) Then
                 Serve_Files2(cUserConnection, cHTTPRequestHeaders1, GetLevelsFromCookiesandValidatePasswords(cHTTPRequestHeaders1.Cookie))
 
             ElseIf cHTTPRequestHeaders1.FileNameModified.Equals("\?") OrElse cHTTPRequestHeaders1.FileNameModified.ToLower.Equals("\?all") OrElse cHTTPRequestHeaders1.FileNameModified.ToLower.Equals("\?parameters") OrElse

@@ -237,7 +237,7 @@ Partial Public Class WebServer
         ' Bit 8 is the file-folder login and bit 16 the master login. Files are served when no
         ' folder password is set, or when either bit is present.
         If Not (_FileFolderPassword <> String.Empty AndAlso (Levels And 8) <> 8) OrElse (Levels And 16) = 16 Then
-            Dim FilePath As String = _ServFolder + cHTTPRequestHeaders1.FileNameModified
+            Dim FilePath As String = (_ServFolder + cHTTPRequestHeaders1.FileNameModified).Replace("\"c, Path.DirectorySeparatorChar)
             ' Rejects request paths that resolve outside the served folder, such as ones using
             ' "..".
             If Not IsInsideServFolder(FilePath) Then
