@@ -24,7 +24,10 @@ Partial Public Class DynamicDatabase_D
             AnalogCodes.Add({CStr(Code), General.ImportValidationToneConversion_B(CStr(Code))})
         Next
         DigitalCodes = New List(Of String())
+        ' The band plan is kept by its position, as BPL numbers it.
+        If ComboBox120.Items.Count = 0 Then ComboBox120.Items.AddRange({"USA", "Canada"})
         SetupServiceList()
+        SetupSettingsGrids()
         SetupChannelTable()
         Dim Grids As MyDataGridView_D() = BankGrids()
         For i As Integer = 0 To Grids.Length - 1
@@ -36,6 +39,42 @@ Partial Public Class DynamicDatabase_D
             NewDBFile()
         End If
         MeFinishedLoading = True
+    End Sub
+
+    ''' <summary>
+    ''' Gives each settings grid the columns that the settings code reads by name and its fixed
+    ''' rows, numbered in Index from 1: check box columns for the on/off fields.
+    ''' </summary>
+    Private Sub SetupSettingsGrids()
+        SetupGrid(DataGridViewScanBanks, 10, "BankName", "Status", "P25Phase2", "Sysid", "WACN")
+        SetupGrid(DataGridViewSearchBanks, 10, "SearchName", "LowerFrequency", "UpperFrequency", "Modulation", "Step", "Delay", "Att", "Record", "D_WAITING", "Status")
+        SetupGrid(DataGridViewServiceList, ServiceList.Count, "Name", "Status", "Record", "Bank1", "Bank2", "Bank3", "Bank4", "Bank5", "Bank6", "Bank7", "Bank8", "Bank9", "Bank10")
+        For i As Integer = 0 To ServiceList.Count - 1
+            DataGridViewServiceList.Rows(i).Cells("Name").Value = ServiceList(i)
+        Next
+        SetupGrid(DataGridViewCustomBands, 10, "LowerFrequency", "UpperFrequency", "Status")
+        SetupGrid(DataGridViewSearchKeys, 10, "SearchRange")
+        SetupGrid(DataGridViewServiceSearch, ServiceList.Count, "Delay", "Att", "Record", "D_WAITING")
+        SetupGrid(DataGridViewFIPS, 5, "SAMEGroupName", "FIPS1", "FIPS2", "FIPS3", "FIPS4", "FIPS5", "FIPS6", "FIPS7", "FIPS8")
+        SetupGrid(DataGridViewFTO, 10, "ToneOutName", "Frequency", "Modulation", "ToneAFrequency", "ToneBFrequency", "Delay", "Att", "ALT", "ALT_COLOR", "Record")
+        SetupGrid(DataGridViewBandDefaults, 0, "Step", "Modulation")
+        SetupGrid(DataGridViewLockout, 0, "Frequency")
+        SetupGrid(DataGridViewIFX, 0, "Frequency")
+    End Sub
+
+    Private Shared Sub SetupGrid(Grid As DataGridView, Rows As Integer, ParamArray Columns() As String)
+        Dim CheckBoxColumns As String() = {"Status", "P25Phase2", "Att", "Record", "Bank1", "Bank2", "Bank3", "Bank4", "Bank5", "Bank6", "Bank7", "Bank8", "Bank9", "Bank10"}
+        Grid.Columns.Clear()
+        If Rows > 0 Then Grid.Columns.Add("Index", "No.")
+        For Each Name As String In Columns
+            Dim Column As DataGridViewColumn = If(CheckBoxColumns.Contains(Name), New DataGridViewCheckBoxColumn, CType(New DataGridViewTextBoxColumn, DataGridViewColumn))
+            Column.Name = Name
+            Column.HeaderText = Name
+            Grid.Columns.Add(Column)
+        Next
+        For i As Integer = 1 To Rows
+            Grid.Rows(Grid.Rows.Add()).Cells("Index").Value = i
+        Next
     End Sub
 
     Private Sub DynamicDatabase_D_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

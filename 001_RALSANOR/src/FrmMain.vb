@@ -71,6 +71,7 @@ Public Class FrmMain
         SetupLogGrid(DataGridView9, GetType(RecordingData))
         SetupLogGrid(DataGridView16, GetType(UIDData))
         SetupLogGrid(DataGridView17, GetType(FTOData))
+        AudioControl1.SetupAudioControl()
 
         SerialPortOpen()
         Dim Model As Main.RadioType
@@ -82,6 +83,7 @@ Public Class FrmMain
         If ViewType = 3 Then ViewVirtualScannerSizableToolStripMenuItem_Click(Me, EventArgs.Empty)
         StatusBarDatabase()
         TimerPollStart()
+        StartServers()
     End Sub
 
     ''' <summary>
@@ -99,6 +101,7 @@ Public Class FrmMain
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         ProgramClosing = True
         SerialPortClose()
+        StopServers()
     End Sub
 
     Public Sub WindowsShutdown()
@@ -226,8 +229,8 @@ Public Class FrmMain
         If OperationMode <> 0 AndAlso OperationMode <> 2 Then Exit Sub
         If SerialPort1 IsNot Nothing AndAlso SerialPort1.IsOpen Then
             RS_NormPolls()
-            Dim Reply As String = SerialPortSendReceivePoll(txPoll.ToString)
             KeyPressedFlag = String.Empty
+            Dim Reply As String = SerialPortSendReceivePoll(txPoll.ToString)
             RadioResponding = Reply <> String.Empty
             If RadioResponding Then
                 rxReturnPoll = Reply
@@ -305,6 +308,21 @@ Public Class FrmMain
         Next
         StatusStrip1.Items(1).Text = If(ScannerData1.InfoMode <> String.Empty, ScannerData1.InfoMode.ToUpper, String.Empty)
         DisplayCustomCaption()
+        ChannelHeard()
+    End Sub
+
+    ''' <summary>
+    ''' After each poll the stream title is made again, and a channel that has just become active
+    ''' is posted to the webhook.
+    ''' </summary>
+    Private Sub ChannelHeard()
+        Static LastHeard As String = String.Empty
+        Common_PS_RF.GetMetaData()
+        Dim Heard As String = If(ScannerData1.Activity, ScannerData1.SystemName & "|" & ScannerData1.ChannelName & "|" & ScannerData1.Frequency, String.Empty)
+        If WebhookEnable AndAlso Heard <> String.Empty AndAlso Heard <> LastHeard Then
+            Dim Posting As Task = Webhook.SendHttpPostJsonChannelInfo()
+        End If
+        LastHeard = Heard
     End Sub
 
     ''' <summary>The texts between [ and ] in a class 1 reply.</summary>
@@ -331,8 +349,12 @@ Public Class FrmMain
         Dim k As KnobType2 = Nothing
         If VirtualScanner1.FrontPanel_DMA1 IsNot Nothing Then
             k = If(Knob = 1, VirtualScanner1.FrontPanel_DMA1.ScannerKnob1, VirtualScanner1.FrontPanel_DMA1.ScannerKnob2)
+        ElseIf VirtualScanner1.FrontPanel_HP1 IsNot Nothing Then
+            k = If(Knob = 1, VirtualScanner1.FrontPanel_HP1.ScannerKnob1, VirtualScanner1.FrontPanel_HP1.ScannerKnob2)
+        ElseIf VirtualScanner1.FrontPanel_SDS1 IsNot Nothing Then
+            k = If(Knob = 1, VirtualScanner1.FrontPanel_SDS1.ScannerKnob1, VirtualScanner1.FrontPanel_SDS1.ScannerKnob2)
         End If
-        If k IsNot Nothing AndAlso k.Value <> CInt(Value) Then k.Value = CInt(Value)
+        If k IsNot Nothing AndAlso k.Value1 <> CInt(Value) Then k.Value = CInt(Value)
     End Sub
 
     ''' <summary>
@@ -737,6 +759,49 @@ Public Class FrmMain
 
 #Region "Audio"
 
+    ''' <summary>
+    ''' Starts the web server, the scanner-over-IP server and the source client whose AutoStart
+    ''' option is on, with the settings kept in Options.xml.
+    ''' </summary>
+    Public Sub StartServers()
+        If WSAutoStart AndAlso WebServer1 Is Nothing Then
+            Dim [Error] As String = String.Empty
+            WebServer1 = New WebServer(WSPort, False, False, WSServeFolder, WSTitle, WSStreamDesc, String.Empty, String.Empty,
+                                       WSAudioStreamPassword, WSScannerMonitorPassword, WSScannerControlPassword, WSFileFolderPassword, WSMasterPassword,
+                                       mp3BitRateWS, ChannelsWS, SampleRateWS, 0, WSStreamName, False, False, WSTitle, String.Empty, [Error])
+            If [Error] <> String.Empty Then Common_PS_RF.Message(Me, [Error], False)
+        End If
+        If SOIP_S_AutoStart AndAlso SOIP_S1 Is Nothing Then SOIP_S1 = New SOIP_Server(SOIP_S_Port, SOIP_S_Password, 0)
+        If SCAutoStart AndAlso SourceClient1 Is Nothing Then
+            SourceClient1 = New SourceClient(SCServerType, SCAddress, WSTitle, WSStreamDesc, "Scanner", String.Empty, SCPort, SCPassword, SCMount, String.Empty,
+                                             False, mp3BitRateSC, ChannelsSC, SampleRateSC, False)
+        End If
+    End Sub
+
+    Public Sub StopServers()
+        If WebServer1 IsNot Nothing Then
+            WebServer1.StopServer(String.Empty)
+            WebServer1.Dispose()
+            WebServer1 = Nothing
+        End If
+        If SOIP_S1 IsNot Nothing Then
+            SOIP_S1.StopServer(String.Empty)
+            SOIP_S1.Dispose()
+            SOIP_S1 = Nothing
+        End If
+        If SourceClient1 IsNot Nothing Then
+            SourceClient1.Dispose()
+            SourceClient1 = Nothing
+        End If
+    End Sub
+
+    ''' <summary>The servers' and the source client's messages (code 51: name and text) go to the status strip.</summary>
+    Private Sub Servers_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WebServer1.UpdateGUI, SOIP_S1.UpdateGUI, SourceClient1.UpdateGUI
+        If Code <> 51 OrElse Not TypeOf Data Is String() OrElse ProgramClosing Then Exit Sub
+        Dim Text1 As String = String.Join(": ", CType(Data, String()))
+        BeginInvoke(Sub() StatusStrip1.Items(1).Text = Text1)
+    End Sub
+
     Public Sub StartAudioREC(ByVal Restart As Boolean)
     End Sub
 
@@ -774,7 +839,8 @@ Public Class FrmMain
             Case 36 : If VirtualScanner1 IsNot Nothing Then Source = VirtualScanner1.Display1
             Case 38 : If VirtualScanner1 IsNot Nothing Then Source = VirtualScanner1.FrequencyDisplay1
         End Select
-        If Source Is Nothing OrElse Source.Width = 0 OrElse Source.Height = 0 Then Return String.Empty
+        If Source Is Nothing Then Return Nothing
+        If Source.Width = 0 OrElse Source.Height = 0 Then Return String.Empty
         Using Image As New Bitmap(Source.Width, Source.Height), ms As New MemoryStream
             Source.DrawToBitmap(Image, New Rectangle(Point.Empty, Source.Size))
             Image.Save(ms, Imaging.ImageFormat.Png)

@@ -363,6 +363,28 @@ Public Module Main
     Public WriteScannerDataToFile As Integer
     Public WriteToneBegingRecording As Boolean
     Public WSAutoStart As Boolean
+
+    ''' <summary>
+    ''' What the web server, the scanner-over-IP server and the source client start with; the
+    ''' AutoStart options start them with the program. An empty password leaves its level open.
+    ''' </summary>
+    Public WSPort As Integer = 8080
+    Public WSTitle As String = "Scanner"
+    Public WSStreamDesc As String = String.Empty
+    Public WSStreamName As String = "stream"
+    Public WSAudioStreamPassword As String = String.Empty
+    Public WSScannerMonitorPassword As String = String.Empty
+    Public WSScannerControlPassword As String = String.Empty
+    Public WSFileFolderPassword As String = String.Empty
+    Public WSMasterPassword As String = String.Empty
+    Public WSServeFolder As String = String.Empty
+    Public SOIP_S_Port As Integer = 5000
+    Public SOIP_S_Password As String = String.Empty
+    Public SCServerType As String = "Icecast2"
+    Public SCAddress As String = "127.0.0.1"
+    Public SCPort As String = "8000"
+    Public SCPassword As String = String.Empty
+    Public SCMount As String = "/scanner"
     Public XMLPresentSerialPort As Boolean
 
     Public DisplaySize As Size
@@ -518,7 +540,9 @@ Public Module Main
         "URLDataList URLDataUDPScannerPort DirectFrequencies FiltersList WaveInIDREC WaveInIDSC WaveInIDWS WaveInIDSOIP WaveOutID " &
         "ChannelsRecord ChannelsSC ChannelsWS ChannelsSOIP_S SampleRateREC SampleRateSC SampleRateWS SampleRateSOIP_S AudioFormatREC MP3BitRateREC " &
         "mp3BitRateSC mp3BitRateWS mp3BitRateSOIP LeftLineInLevelREC RightLineInLevelREC LeftLineInLevelSC RightLineInLevelSC LeftLineInLevelWS RightLineInLevelWS " &
-        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut ").Trim.Split(" "c)
+        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut " &
+        "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
+        "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
 
     ''' <summary>
     ''' Starts the program: sets up what the forms read, shows FrmSplash with the trial and
