@@ -211,8 +211,15 @@ Public Class DMComboBox
                 ' The native painting is clipped to the text area, so it cannot draw its own
                 ' button or frame.
                 Dim hRgn As IntPtr = CreateRectRgn(textRect.Left, textRect.Top, textRect.Right, textRect.Bottom)
-                SelectClipRgn(hDC, hRgn)
-                DefWndProc(m)
+                If hRgn = IntPtr.Zero Then
+                    ' Where gdi32 has no region calls (Mono maps it onto libgdiplus, and its WParam
+                    ' holds no DC) the base control paints itself, and the frame and button below are
+                    ' drawn over it on the window.
+                    MyBase.WndProc(m)
+                Else
+                    SelectClipRgn(hDC, hRgn)
+                    DefWndProc(m)
+                End If
                 DeleteObject(hRgn)
 
                 ' The clip is widened to the whole client area for the custom drawing. This region
@@ -221,7 +228,7 @@ Public Class DMComboBox
                 SelectClipRgn(hDC, hRgn)
 
 
-                Using graphic As Graphics = Graphics.FromHdc(hDC)
+                Using graphic As Graphics = If(hRgn = IntPtr.Zero, CreateGraphics(), Graphics.FromHdc(hDC))
 
                     Dim buttonColor As Color = BackColor
                     ' The button is grey when hovered or disabled; otherwise it uses the

@@ -8,6 +8,12 @@ Public Class DarkModeTests
             Assert.True(Main.IsDarkMode)
             Assert.Equal(DMColors.Background, e.Form.BackColor)
             Assert.Equal(DMColors.Text, e.Form.TextBoxFavoritesFolder.ForeColor)
+            ' A combo box shown and drawn while dark paints its own frame and button.
+            e.Form.tabControl1.SelectedTab = e.Form.tabPage_Miscellaneous
+            Application.DoEvents()
+            Dim Combo = Editor.Find(Of DMComboBox)(e.Form, "TimeZone_ComboBox")
+            Combo.Refresh()
+            Assert.Equal(DMColors.Background, Combo.BackColor)
             e.Form.DarkModeToolStripMenuItem.Checked = False
             Assert.Equal(Light, e.Form.BackColor)
 
