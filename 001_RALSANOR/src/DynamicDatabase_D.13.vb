@@ -86,6 +86,7 @@ Partial Public Class DynamicDatabase_D
         End If
         MeClosing = True
         Main.DBOpen = False
+        If Main.fMain IsNot Nothing Then Main.fMain.FavoritesEditorToolStripMenuItem.Checked = False
     End Sub
 
     ''' <summary>Empties every channel and sets the settings to the scanner's defaults.</summary>

@@ -286,7 +286,7 @@ Public Class FrmImportClipboard_A_B_C_D
 
         DataGridView18.Columns.Clear()
         DataGridView18.AutoGenerateColumns = False
-        DataGridView18.AutoResizeColumnHeadersHeight()
+        If DataGridView18.Columns.Count > 0 Then DataGridView18.AutoResizeColumnHeadersHeight() ' Mono refuses it on a grid without columns
         DataGridView18.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
 
         column0Text.Name = "Column0"
@@ -407,7 +407,7 @@ Public Class FrmImportClipboard_A_B_C_D
 
         DataGridView18.Columns.Clear()
         DataGridView18.AutoGenerateColumns = False
-        DataGridView18.AutoResizeColumnHeadersHeight()
+        If DataGridView18.Columns.Count > 0 Then DataGridView18.AutoResizeColumnHeadersHeight() ' Mono refuses it on a grid without columns
         DataGridView18.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
 
         column0Text.Name = "Column0"
@@ -478,7 +478,7 @@ Public Class FrmImportClipboard_A_B_C_D
 
         DataGridView18.Columns.Clear()
         DataGridView18.AutoGenerateColumns = False
-        DataGridView18.AutoResizeColumnHeadersHeight()
+        If DataGridView18.Columns.Count > 0 Then DataGridView18.AutoResizeColumnHeadersHeight() ' Mono refuses it on a grid without columns
         DataGridView18.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
 
         column0Text.Name = "Column0"

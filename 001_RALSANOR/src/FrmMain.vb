@@ -104,6 +104,20 @@ Public Class FrmMain
         StopServers()
     End Sub
 
+    ''' <summary>
+    ''' A global hot key that the Shortcuts module registered on this window (WM_HOTKEY) runs its
+    ''' shortcut, and the profile editor's FTP requests (WM_COPYDATA) are carried out.
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H312 Then
+            For Each Registered As String() In RegisterHotKeysList.ToArray
+                If Registered(0) = m.WParam.ToString Then ExecuteShortcuts(Registered(1))
+            Next
+        End If
+        If m.Msg = &H4A Then FTPReadWriteProfile.ReceiveFromProfileEditor(m.LParam)
+        MyBase.WndProc(m)
+    End Sub
+
     Public Sub WindowsShutdown()
         ProgramClosing = True
     End Sub
@@ -157,6 +171,7 @@ Public Class FrmMain
         If SerialPort1 IsNot Nothing Then
             SerialPort1.Close()
         End If
+        If Not ProgramClosing Then StatusStrip1.Items(0).Text = "Not Connected"
     End Sub
 
     ''' <summary>

@@ -951,7 +951,7 @@ Partial Class FrmVirtualScannerSizable
                 ProcessSetDisplayLocationSize = False
             End If
 
-        Catch ex As Exception : Console.WriteLine("DBG1 " & ex.ToString)
+        Catch ex As Exception
         End Try
 
     End Sub
@@ -1707,7 +1707,7 @@ Partial Class FrmVirtualScannerSizable
                         End Using
                     End If
             End Select
-        Catch ex As Exception : Console.WriteLine("DBG2 " & ex.Message)
+        Catch ex As Exception
         End Try
         ' Image keeps the last successful capture across calls. When nothing is captured (main
         ' window minimized, another class, or a failed capture), that copy is reused. The embedded

@@ -45,7 +45,6 @@ Public Class MyBufferedGraphicsControl
             ' Draw to the back buffer.
             DrawToBuffer()
         Catch ex As Exception
-            Console.WriteLine("DBGR " & Name & ex.Message)
 
         End Try
 
@@ -62,9 +61,7 @@ Public Class MyBufferedGraphicsControl
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         Try
             ManagedBackBuffer.Render(e.Graphics)
-            Console.WriteLine("DBGP " & Name & " " & Size.ToString & " " & (_Image IsNot Nothing).ToString)
         Catch ex As Exception
-            Console.WriteLine("DBGPX " & Name & ex.Message)
         End Try
     End Sub
 
