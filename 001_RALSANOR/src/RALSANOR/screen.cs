@@ -231,8 +231,7 @@ namespace RALSANOR
                 overlay.Load += (s, e) => overlay.Focus();
                 overlay.Show();
 
-                // The index is shared across ticks; it wraps to 0 only after the last colour has
-                // been shown, which is what ends the cycle.
+                // The index is shared across ticks; the tick after the last colour ends the cycle.
                 int index = 0;
                 Color[] colors = {
                 Color.Red, Color.Blue, Color.Green, Color.Yellow,
@@ -253,19 +252,17 @@ namespace RALSANOR
                         timer.Stop();
                         tcs.TrySetResult(true); // Complete the task when the timer ends
                     }
+                    else if (index == colors.Length)
+                    {
+                        // Every colour was shown for its tick; the overlay closes instead of looping.
+                        overlay.Close();
+                        timer.Stop();
+                        tcs.TrySetResult(true); // Complete the task when the timer ends
+                    }
                     else
                     {
                         overlay.BackColor = colors[index];
-                        index = (index + 1) % colors.Length;
-
-                        // Reaching 0 again means every colour was shown once; the overlay closes
-                        // then instead of looping.
-                        if (index == 0)
-                        {
-                            overlay.Close();
-                            timer.Stop();
-                            tcs.TrySetResult(true); // Complete the task when the timer ends
-                        }
+                        index++;
                     }
 
                 };

@@ -33,7 +33,7 @@ namespace RALSANOR.Tests
                     var shown = new List<Color> { overlay.BackColor };
                     ApiServer.PumpUntil(() =>
                     {
-                        if (overlay.BackColor != shown.Last()) shown.Add(overlay.BackColor);
+                        if (!overlay.IsDisposed && overlay.BackColor != shown.Last()) shown.Add(overlay.BackColor);
                         return cycle.IsCompleted;
                     }, 30);
 
