@@ -248,10 +248,18 @@ Partial Public Class FrmModifyHPDB
         DisplayTextLength = CInt(Val(Fields(2)))
         Parameter = If(Fields.Length > 5, Fields(5), String.Empty)
 
+        ' The three kinds of input share one place on the page: text boxes, lists and Off / On boxes.
         TextBoxFR1.Visible = [Type] = 1
         TextBoxFR2.Visible = [Type] = 1
-        ComboBoxFR3.Visible = [Type] <> 1
-        ComboBoxFR4.Visible = [Type] <> 1
+        ComboBoxFR3.Visible = [Type] = 2
+        ComboBoxFR4.Visible = [Type] = 2
+        CheckBoxFR5.Visible = [Type] = 3
+        CheckBoxFR6.Visible = [Type] = 3
+        ' No field of these lists is a tone; the note on alert colours is for the service type.
+        For Each Unused As Control In New Control() {ComboBoxFR5, ComboBoxFR6, ComboBoxFR7, ComboBoxFR8, CheckBoxFR7, CheckBoxFR8}
+            Unused.Visible = False
+        Next
+        LabelFR6.Visible = Parameter = "ServiceType"
         If [Type] = 1 Then
             If DisplayTextLength > 0 Then
                 TextBoxFR1.MaxLength = DisplayTextLength
@@ -298,10 +306,12 @@ Partial Public Class FrmModifyHPDB
     End Function
 
     Private Function FindText() As String
+        If [Type] = 3 Then Return If(CheckBoxFR5.Checked, "On", "Off")
         Return StoredValue(If([Type] = 1, TextBoxFR1.Text, ComboBoxFR3.Text).Trim)
     End Function
 
     Private Function ReplaceText() As String
+        If [Type] = 3 Then Return If(CheckBoxFR6.Checked, "On", "Off")
         Return StoredValue(If([Type] = 1, TextBoxFR2.Text, ComboBoxFR4.Text).Trim)
     End Function
 
