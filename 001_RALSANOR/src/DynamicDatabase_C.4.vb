@@ -47,7 +47,7 @@ Partial Public Class DynamicDatabase_C
     Private WithEvents BsTrunkingFreqs As BindingSource
     Private WithEvents BsTGIDChannels As BindingSource
 
-    Private Sub DynamicDatabase_C_Load(sender As Object, e As EventArgs)
+    Private Sub DynamicDatabase_C_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The form stays hidden while its saved state, bounds and splitter are restored, so the
         ' user never sees it jump.
         Me.Visible = False
@@ -111,7 +111,7 @@ Partial Public Class DynamicDatabase_C
         Me.MeFinishedLoading = True
     End Sub
 
-    Private Sub DynamicDatabase_C_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub DynamicDatabase_C_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' If CloseDBFile returns True the close is cancelled, and no layout is saved and no helper
         ' window is closed.
         e.Cancel = CloseDBFile()
@@ -163,14 +163,14 @@ Partial Public Class DynamicDatabase_C
         End If
     End Sub
 
-    Private Sub DynamicDatabase_C_Disposed(sender As Object, e As EventArgs)
+    Private Sub DynamicDatabase_C_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         ' Clearing the shared reference lets the status bar refresh show that no database window
         ' is open.
         Main.DynDB_C = Nothing
         Main.fMain.StatusBarDatabase()
     End Sub
 
-    Private Sub DynamicDatabase_C_Resize(sender As Object, e As EventArgs)
+    Private Sub DynamicDatabase_C_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ReSize1()
         ' Size is kept only in the Normal state, so maximized or minimized bounds never replace
         ' the restore size.
@@ -179,7 +179,7 @@ Partial Public Class DynamicDatabase_C
         End If
     End Sub
 
-    Private Sub DynamicDatabase_C_LocationChanged(sender As Object, e As EventArgs)
+    Private Sub DynamicDatabase_C_LocationChanged(sender As Object, e As EventArgs) Handles Me.LocationChanged
         If Me.MeFinishedLoading = True AndAlso Me.WindowState = FormWindowState.Normal Then
             Main.DynamicDatabaseLocation_C = Me.Location
         End If
@@ -209,11 +209,11 @@ Partial Public Class DynamicDatabase_C
 
     End Sub
 
-    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs)
+    Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs) Handles SplitContainer1.SplitterMoved
         If SplitContainer1.Visible = True AndAlso Me.MeFinishedLoading = True Then Main.DynamicDatabase_C_Splitter = SplitContainer1.SplitterDistance
     End Sub
 
-    Private Sub SplitContainer1_VisibleChanged()
+    Private Sub SplitContainer1_VisibleChanged() Handles SplitContainer1.VisibleChanged
         If Common_PS_RF.IsDesignMode Then Exit Sub
         ' Runs once. The original colours are captured before dark mode is first applied, and the
         ' handler is not attached twice.
@@ -262,7 +262,7 @@ Partial Public Class DynamicDatabase_C
     End Sub
 
 
-    Private Sub Label1_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub Label1_Paint(sender As Object, e As PaintEventArgs) Handles Label1.Paint
         Using lab = New SolidBrush(Me.Label1.ForeColor)
 
             ' The headers are drawn at the tree's own column positions so they line up with its
@@ -279,7 +279,7 @@ Partial Public Class DynamicDatabase_C
         End Using
     End Sub
 
-    Private Sub TreeView101_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs)
+    Private Sub TreeView101_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView101.NodeMouseClick
     End Sub
 
 End Class

@@ -223,7 +223,7 @@ Partial Public Class DynamicDatabase_C
 
     End Sub
 
-    Private Sub GetClipboardMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GetClipboardMenuItem_Click(sender As Object, e As EventArgs) Handles GetClipboardMenuItem.Click
         If DBOpen = False Then Message(Me, DB_Fav_Msg1, False) : Exit Sub
 
         ' Level 0 is the favourites list and level 1 the system. Clipboard rows can only go under

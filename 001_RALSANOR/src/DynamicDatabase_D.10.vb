@@ -199,7 +199,8 @@ Partial Public Class DynamicDatabase_D
         'On Error Resume Next
         Dim lst As New List(Of String)
         Dim rowNum, BeginRow, EndRow As Integer
-        Dim enu As IEnumerator = frmDLUL.CheckedListBox1.CheckedIndices.GetEnumerator
+        ' The checked banks are copied first, since a finished bank is unchecked in the loop.
+        Dim enu As IEnumerator = frmDLUL.CheckedListBox1.CheckedIndices.Cast(Of Integer).ToArray.GetEnumerator
         While enu.MoveNext
             rowNum = CInt(enu.Current)
             If Main.DLULCancelFlag Then Exit While
@@ -252,7 +253,7 @@ Partial Public Class DynamicDatabase_D
         Dim rows As String() = sb.ToString().Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
         Dim rowNum, BeginRow, EndRow As Integer
-        Dim enu As IEnumerator = frmDLUL.CheckedListBox1.CheckedIndices.GetEnumerator
+        Dim enu As IEnumerator = frmDLUL.CheckedListBox1.CheckedIndices.Cast(Of Integer).ToArray.GetEnumerator
         While enu.MoveNext
             rowNum = CInt(enu.Current)
             If Main.DLULCancelFlag Then Exit While

@@ -1394,11 +1394,11 @@ Partial Friend Class FrmColorSelector_C
         ' the document for the file to be well-formed.
         xml.Append("</UndienScanner>")
 
-        ' The whole document is written in one call, and any existing file at this path is
-        ' replaced. File.WriteAllText throws DirectoryNotFoundException if the folder does not
+        ' The whole document is written in one call to the program's data folder, and any existing
+        ' file at this path is replaced. File.WriteAllText throws DirectoryNotFoundException if the folder does not
         ' exist, and UnauthorizedAccessException or IOException if the file cannot be opened for
         ' writing. This handler catches none of these.
-        System.IO.File.WriteAllText("C:\Users\Jordan\OneDrive\Documents\__ps.xml", xml.ToString)
+        System.IO.File.WriteAllText(Main.ProgramDataFilesPath & "__ps.xml", xml.ToString)
     End Sub
 
 End Class

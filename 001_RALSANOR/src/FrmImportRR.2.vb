@@ -772,7 +772,7 @@ Partial Public Class FrmImportRR
         ' other radio types use the general one.
         Select Case _RadioType
             Case Main.RadioType.BCD436HP, Main.RadioType.BCD536HP, Main.RadioType.SDS100, Main.RadioType.SDS200, Main.RadioType.SDS150
-                e.Handled = DynDB_C.ScannerLegalCharactersOnly_C(e)
+                e.Handled = Common_C.ScannerLegalCharactersOnly_C(e)
             Case Else
                 e.Handled = General.ScannerLegalCharactersOnly(e)
         End Select

@@ -83,7 +83,12 @@ Partial Public Class FrmImportRR
 Nextsystem:
         Next
         ' Frequencies are loaded only after all system and group nodes exist.
-        If TreeView1.Nodes.Count > 0 Then EnumerateTreeViewGetFrequencies(TreeView1.Nodes)
+        If TreeView1.Nodes.Count > 0 Then
+            Using Fullest As New FrmImportRR_A_B_C_D
+                Fullest.rr = rr : Fullest.AuthInfo1 = AuthInfo1 : Fullest.CheckBox1.Checked = CheckBox1.Checked
+                Fullest.EnumerateTreeViewGetFrequencies(TreeView1.Nodes)
+            End Using
+        End If
     End Sub
 #End Region
 
@@ -139,7 +144,7 @@ Nextsystem:
             If Not myfleetmap.b7 Is Nothing AndAlso myfleetmap.b7.Trim Is Nothing = False AndAlso myfleetmap.b7.Trim <> "" Then FM &= myfleetmap.b7 Else FM &= "0"
             ' The eight fleetmap blocks each add one entry, and "0" stands in for a missing or
             ' blank block, so ConvertFleetmap always gets all eight.
-            FM = ConvertFleetmap(FM)
+            FM = FrmImportRR_A_B_C_D.ConvertFleetmap(FM)
         End If
 
         trsInfo = trs.bandplan
@@ -318,15 +323,23 @@ Nextsystem:
                 Case Main.RadioType.BCD996T
                     GetSystemType_BCD996T(TreeView1.Nodes)
                 Case Main.RadioType.BC346XT, Main.RadioType.BCT15X, Main.RadioType.BC346XTC
-                    GetSystemType_BC346XT_BCT15X(TreeView1.Nodes)
+                    Using Fullest As New FrmImportRR_A_B_C_D
+                        Fullest.GetSystemType_BC346XT_BCT15X(TreeView1.Nodes)
+                    End Using
                 Case Main.RadioType.BCD396XT, Main.RadioType.BCD996XT
-                    GetSystemType_BCD396XT_BCD996XT(TreeView1.Nodes)
+                    Using Fullest As New FrmImportRR_A_B_C_D
+                        Fullest.GetSystemType_BCD396XT_BCD996XT(TreeView1.Nodes)
+                    End Using
 
 
                 Case Main.RadioType.BCD325P2, Main.RadioType.BCD996P2
-                    GetSystemType_BCD325P2_BCD996P2(TreeView1.Nodes)
+                    Using Fullest As New FrmImportRR_A_B_C_D
+                        Fullest.GetSystemType_BCD325P2_BCD996P2(TreeView1.Nodes)
+                    End Using
                 Case Main.RadioType.BCD436HP, Main.RadioType.BCD536HP, Main.RadioType.SDS100, Main.RadioType.SDS200, Main.RadioType.UBCD3600XLT
-                    GetSystemType_BCD436HP_BCD536HP(TreeView1.Nodes)
+                    Using Fullest As New FrmImportRR_A_B_C_D
+                        Fullest.GetSystemType_BCD436HP_BCD536HP(TreeView1.Nodes)
+                    End Using
             End Select
         End If
     End Sub

@@ -62,7 +62,7 @@ Partial Public Class FrmImportRR
             Dim StartChanx As Integer = CInt(TextBox511.Text.Trim)
 
             ' A return of 0 means there is no usable end channel, so the import stops here.
-            Dim ChanEndx As Integer = GetEndingChannel_A(Bank)
+            Dim ChanEndx As Integer = GetEndingChannel_A_D(Bank)
             If ChanEndx = 0 Then TextBox511.Focus() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
 
             ' Free slots run from the start to the end channel, inclusive. For example, start 10
@@ -249,7 +249,7 @@ Partial Public Class FrmImportRR
             ' so there is no further change.
             If MyValue > MaxChannels Then TextBox511.Text = MaxChannels : MyValue = MaxChannels
 
-            Bank = GetBank_A(MyValue)
+            Bank = GetBank_A_D(MyValue)
 
             ' Integer division has lower precedence than *, so this is MaxChannels \ (11 * (Bank -
             ' 1)).

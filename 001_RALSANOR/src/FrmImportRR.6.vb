@@ -425,7 +425,7 @@ Partial Public Class FrmImportRR
 
         Dim SystemCount As Integer
         Dim Index As Integer
-        Test.Test_FileWrite("NXDN System" & vbCrLf, False)
+        Test.Log("NXDN System")
         For Index = 484 To 11000 'get all systems with returned talkgroup details.
             ' Every id is logged before its lookup, so the last logged id shows how far a run got.
             Test.d(Index)
@@ -438,7 +438,7 @@ Partial Public Class FrmImportRR
                     SystemCount += 1
                     FriendlyTypeFlavor = GetTypeFlavor(details.sType.ToString, details.sFlavor.ToString)
                     Test.d("Name=" & details.sName & ", sid=" & Index.ToString & ", FriendlyTypeFlavor=" & FriendlyTypeFlavor & ", systemcount=" & SystemCount)
-                    Test.Test_FileWrite("Name=" & details.sName & ", sid=" & Index.ToString & ", FriendlyTypeFlavor=" & FriendlyTypeFlavor & ", systemcount=" & SystemCount, True)
+                    Test.Log("Name=" & details.sName & ", sid=" & Index.ToString & ", FriendlyTypeFlavor=" & FriendlyTypeFlavor & ", systemcount=" & SystemCount)
                     Dim rrCats() As com.radioreference.api.TalkgroupCat
                     ' The "TG Count" written below is the number of talkgroup categories returned,
                     ' not the number of talkgroups. A Nothing result writes no count line for that
@@ -446,7 +446,7 @@ Partial Public Class FrmImportRR
                     rrCats = rr.getTrsTalkgroupCats(Index, AuthInfo1)
                     If rrCats IsNot Nothing Then
                         Test.d("TG Count=" & rrCats.Length)
-                        Test.Test_FileWrite("TG Count=" & rrCats.Length, True)
+                        Test.Log("TG Count=" & rrCats.Length)
                     End If
                 End If
 

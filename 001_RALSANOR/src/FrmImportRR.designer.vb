@@ -1107,5 +1107,31 @@ Partial Class FrmImportRR
         Me.ResumeLayout(False)
 
     End Sub
+    Public WithEvents Button1 As System.Windows.Forms.Button
+    Public WithEvents Button9 As System.Windows.Forms.Button
+    Public WithEvents Button10 As System.Windows.Forms.Button
+    Public WithEvents Button11 As System.Windows.Forms.Button
+    Public WithEvents Button12 As System.Windows.Forms.Button
+    Public WithEvents Button14 As System.Windows.Forms.Button
+    Public WithEvents Button2001 As System.Windows.Forms.Button
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Public WithEvents Label111 As System.Windows.Forms.Label
+    Public WithEvents Label121 As System.Windows.Forms.Label
+    Public WithEvents Label131 As System.Windows.Forms.Label
+    Public WithEvents Label141 As System.Windows.Forms.Label
+    Public WithEvents Label151 As System.Windows.Forms.Label
+    Public WithEvents Label161 As System.Windows.Forms.Label
+    Public WithEvents Label171 As System.Windows.Forms.Label
+    Public WithEvents Label2006 As System.Windows.Forms.Label
+    Public WithEvents Label2007 As System.Windows.Forms.Label
+    Public WithEvents Label4001 As System.Windows.Forms.Label
+    Public WithEvents Label4002 As System.Windows.Forms.Label
+    Public WithEvents Label4003 As System.Windows.Forms.Label
+    Public WithEvents Label4004 As System.Windows.Forms.Label
+    Public WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents TextBox4001 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox4002 As System.Windows.Forms.TextBox
 
 End Class

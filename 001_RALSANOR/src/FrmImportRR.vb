@@ -47,7 +47,7 @@ Partial Public Class FrmImportRR
         SetFormIcon(Me)
         Me.Cursor = Cursors.WaitCursor
 
-        SetFormSize(Me)
+        General.SetFormSmallResolution(Me)
 
         '*** check the remember me box if we have stored IDs 
         CheckBox4006.Checked = RRRememberme

@@ -10,7 +10,7 @@ Partial Public Class FrmImportRR_A_B_C_D
     ''' SIF children, into the codes these models use. Conventional (CNV) systems keep their own
     ''' tags.
     ''' </summary>
-    Private Sub GetSystemType_BC346XT_BCT15X(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
+    Friend Sub GetSystemType_BC346XT_BCT15X(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
         Dim S As String()
         Dim SystemType As String = String.Empty
         Dim Flavor As String = String.Empty
@@ -88,7 +88,7 @@ Partial Public Class FrmImportRR_A_B_C_D
     ''' Uses the same mapping as the BC346XT version, plus P25 (code 8), which is imported as a
     ''' standard trunk.
     ''' </summary>
-    Private Sub GetSystemType_BCD396XT_BCD996XT(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
+    Friend Sub GetSystemType_BCD396XT_BCD996XT(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
         Dim S As String()
         Dim SystemType As String = String.Empty
         Dim Flavor As String = String.Empty
@@ -155,7 +155,7 @@ Partial Public Class FrmImportRR_A_B_C_D
     ''' Extends the BCD396XT mapping with NXDN (code 11) and DMR (code 12). NXDN always gets flavor
     ''' NXDN, and only the system type depends on field 5.
     ''' </summary>
-    Private Sub GetSystemType_BCD325P2_BCD996P2(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
+    Friend Sub GetSystemType_BCD325P2_BCD996P2(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
         Dim S As String()
         Dim SystemType As String = String.Empty
         Dim Flavor As String = String.Empty
@@ -247,7 +247,7 @@ Partial Public Class FrmImportRR_A_B_C_D
     ''' below compares against Motorola. LTR, P25, NXDN and DMR set no Flavor, so their SIF children
     ''' keep their tags.
     ''' </summary>
-    Private Sub GetSystemType_BCD436HP_BCD536HP(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
+    Friend Sub GetSystemType_BCD436HP_BCD536HP(ByVal InNodes As System.Windows.Forms.TreeNodeCollection)
         Dim S As String()
         Dim SystemType As String = String.Empty
         Dim Flavor As String = String.Empty
@@ -361,7 +361,7 @@ Partial Public Class FrmImportRR_A_B_C_D
             End Select
         Next
     End Sub
-    Private Sub EnumerateTreeViewGetFrequencies(ByVal nodecollection As System.Windows.Forms.TreeNodeCollection)
+    Friend Sub EnumerateTreeViewGetFrequencies(ByVal nodecollection As System.Windows.Forms.TreeNodeCollection)
         Dim Freqs As com.radioreference.api.freq()
         Dim frq As String
         Dim name As String
@@ -448,7 +448,7 @@ Partial Public Class FrmImportRR_A_B_C_D
             End If
         Next
     End Sub
-    Private Function ConvertFleetmap(str1 As String) As String
+    Friend Shared Function ConvertFleetmap(str1 As String) As String
         If str1.Trim.Length <> 8 Then Return "00000000"
         Dim ReturnString As String = String.Empty
         Dim strx As String

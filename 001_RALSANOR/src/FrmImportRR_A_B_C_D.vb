@@ -18,8 +18,8 @@ Partial Public Class FrmImportRR_A_B_C_D
     ''' <summary>
     ''' Both fields stay Nothing until assigned, so they must be set before any web service call.
     ''' </summary>
-    Dim rr As com.radioreference.api.RRWsdl
-    Dim AuthInfo1 As com.radioreference.api.authInfo
+    Friend rr As com.radioreference.api.RRWsdl
+    Friend AuthInfo1 As com.radioreference.api.authInfo
     Dim CountySystem As String
     ''' <summary>
     ''' The bound in parentheses is the upper index, so this holds two strings at indices 0 and 1,

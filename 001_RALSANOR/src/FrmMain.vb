@@ -29,6 +29,12 @@ Public Class FrmMain
     ''' <summary>The command levels this program may use; it holds every level.</summary>
     Public Permissions As Integer = -1
 
+    ''' <summary>
+    ''' The views that show the scanner in its own window. RS_SetViewSize lays out the docked scanner
+    ''' for 0 to 6 (1 is display only), so these take values it leaves alone.
+    ''' </summary>
+    Private Const ViewWindow As Integer = 7, ViewSizableWindow As Integer = 8
+
     ''' <summary>Serial ports are opened at this rate; a UDP link ignores it.</summary>
     Private Const CommBaudRate As Integer = 115200
 
@@ -79,8 +85,8 @@ Public Class FrmMain
         RS_InitRadioType()
         CheckMenuView()
         ' The view saved at the last close opens again.
-        If ViewType = 1 Then ViewVirtualScannerToolStripMenuItem_Click(Me, EventArgs.Empty)
-        If ViewType = 3 Then ViewVirtualScannerSizableToolStripMenuItem_Click(Me, EventArgs.Empty)
+        If ViewType = ViewWindow Then ViewVirtualScannerToolStripMenuItem_Click(Me, EventArgs.Empty)
+        If ViewType = ViewSizableWindow Then ViewVirtualScannerSizableToolStripMenuItem_Click(Me, EventArgs.Empty)
         StatusBarDatabase()
         TimerPollStart()
         StartServers()
@@ -492,8 +498,8 @@ Public Class FrmMain
     ''' <summary>Checks the View menu item of the current view.</summary>
     Public Sub CheckMenuView()
         ViewNormalToolStripMenuItem.Checked = ViewType = 0
-        ViewVirtualScannerToolStripMenuItem.Checked = ViewType = 1
-        ViewVirtualScannerSizableToolStripMenuItem.Checked = ViewType = 3
+        ViewVirtualScannerToolStripMenuItem.Checked = ViewType = ViewWindow
+        ViewVirtualScannerSizableToolStripMenuItem.Checked = ViewType = ViewSizableWindow
     End Sub
 
     ''' <summary>
@@ -730,7 +736,7 @@ Public Class FrmMain
     ''' <summary>Moves the virtual scanner into its own window.</summary>
     Private Sub ViewVirtualScannerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewVirtualScannerToolStripMenuItem.Click
         If ViewType <> 0 Then ViewNormalToolStripMenuItem_Click(sender, e)
-        ViewType = 1
+        ViewType = ViewWindow
         FrmVirtualScanner1 = New FrmVirtualScanner
         Controls.Remove(VirtualScanner1)
         FrmVirtualScanner1.Controls.Add(VirtualScanner1)
@@ -741,7 +747,7 @@ Public Class FrmMain
 
     Private Sub ViewVirtualScannerSizableToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewVirtualScannerSizableToolStripMenuItem.Click
         If ViewType <> 0 Then ViewNormalToolStripMenuItem_Click(sender, e)
-        ViewType = 3
+        ViewType = ViewSizableWindow
         FrmVirtualScannerSizable1 = New FrmVirtualScannerSizable
         FrmVirtualScannerSizable1.Show()
         CheckMenuView()

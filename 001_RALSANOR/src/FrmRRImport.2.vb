@@ -668,20 +668,14 @@ Partial Public Class FrmRRImport
         'TreeView1
         '
         Me.TreeView1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.TreeView1.CallingForm = MyTreeView_B.Form.FrmRRImport
+        Me.TreeView1.CallingForm = MyTreeView_B.Form.FrmImportRR
         Me.TreeView1.CheckBoxes = True
         Me.TreeView1.DrawMode = System.Windows.Forms.TreeViewDrawMode.OwnerDrawText
-        Me.TreeView1.FreqPos = 0
-        Me.TreeView1.GQPPos = 0
-        Me.TreeView1.GroupPos = 0
         Me.TreeView1.Indent = 20
         Me.TreeView1.Location = New System.Drawing.Point(317, 34)
         Me.TreeView1.Name = "TreeView1"
         Me.TreeView1.Size = New System.Drawing.Size(281, 400)
-        Me.TreeView1.SQPPos = 0
-        Me.TreeView1.SystemPos = 0
         Me.TreeView1.TabIndex = 1
-        Me.TreeView1.TGIDPos = 0
         '
         'Button10
         '

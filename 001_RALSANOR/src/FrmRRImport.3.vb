@@ -60,14 +60,11 @@ Partial Public Class FrmRRImport
         End If
         CheckBox507.Checked = Main.RRControlChannelOnly
         CheckBox1.Checked = Main.RRUseDescriptionName
-        ' These column offsets are shared with TreeView1 and with the header painted on Label2, so
-        ' headings line up with tree columns. Name sits at 40 and System at 150. If "System"
-        ' measures 42 pixels, Group sits at 150 + 42 + 5 = 197.
+        ' The header painted on Label2 takes its column offsets from TreeView1, so headings line
+        ' up with tree columns. Name sits at 40.
         TreeviewNamePos = 40
-        TreeviewSystemPos = TreeviewNamePos + 110
-        TreeviewGroupPos = TreeviewSystemPos + TextRenderer.MeasureText("System", Label2.Font).Width + 5
-        TreeView1.SystemPos = TreeviewSystemPos
-        TreeView1.GroupPos = TreeviewGroupPos
+        TreeviewSystemPos = TreeView1.PositionSystem
+        TreeviewGroupPos = TreeView1.PositionGroup
         Me.Cursor = Cursors.Arrow
     End Sub
 
@@ -114,11 +111,11 @@ Partial Public Class FrmRRImport
         Catch r As System.Web.Services.Protocols.SoapException
             AuthInfo1 = Nothing
             ' The service wording is adjusted to match the "User Name" label on the form.
-            General.Message(r.Message.Replace("Username", "User Name"))
+            General.Message(Me, r.Message.Replace("Username", "User Name"))
             TextBox4001.Focus()
         Catch ex As Exception
             AuthInfo1 = Nothing
-            General.Message(ex.Message)
+            General.Message(Me, ex.Message)
         End Try
 
         Main.fMain.Cursor = Cursors.Arrow
@@ -171,14 +168,14 @@ Partial Public Class FrmRRImport
                 End If
             End If
         Catch exweb As WebException
-            General.Message("Unable To Connect To The Remote Server At " & PSS.Unscramble("2asmcenrfria.p/:thpo/o.ceeeodria/pt") & vbCr & vbCr & exweb.ToString)
+            General.Message(Me, "Unable To Connect To The Remote Server At " & PSS.Unscramble("2asmcenrfria.p/:thpo/o.ceeeodria/pt") & vbCr & vbCr & exweb.ToString)
             Button1.Enabled = True
             GroupBox4.Enabled = True
             TabControl1.Enabled = False
             CheckBox1.Enabled = False
             GroupBox5.Enabled = False
         Catch ex As Exception
-            General.Message("Unable To Connect To The Remote Server At " & PSS.Unscramble("2asmcenrfria.p/:thpo/o.ceeeodria/pt") & vbCr & vbCr & ex.ToString)
+            General.Message(Me, "Unable To Connect To The Remote Server At " & PSS.Unscramble("2asmcenrfria.p/:thpo/o.ceeeodria/pt") & vbCr & vbCr & ex.ToString)
             Button1.Enabled = True
             GroupBox4.Enabled = True
             TabControl1.Enabled = False

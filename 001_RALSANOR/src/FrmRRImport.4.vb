@@ -640,10 +640,10 @@ Partial Public Class FrmRRImport
             agencyinfo = rr.getAgencyInfo(aid, AuthInfo1)
         Catch ex As SoapException
             ' The message shows "aid" in place of "Agency ID".
-            Message(ex.Message.Replace("Agency ID", "aid"))
+            Message(Me, ex.Message.Replace("Agency ID", "aid"))
             Return Nothing
         Catch ex As Exception
-            Message(ex.Message.Replace("Agency ID", "aid"))
+            Message(Me, ex.Message.Replace("Agency ID", "aid"))
             Return Nothing
         End Try
 
@@ -734,9 +734,9 @@ Partial Public Class FrmRRImport
             RetriveDataTrunking1(sid, from, TrsDtl)
 
         Catch ex As SoapException
-            Message(ex.Message)
+            Message(Me, ex.Message)
         Catch ex As Exception
-            Message(ex.Message)
+            Message(Me, ex.Message)
         End Try
 
     End Sub

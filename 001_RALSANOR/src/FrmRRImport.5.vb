@@ -6,6 +6,27 @@ Partial Public Class FrmRRImport
     Public WithEvents Label314 As System.Windows.Forms.Label
 
     ''' <summary>
+    ''' Shows the selected node with the nodes above it, level by level, and hides the detail
+    ''' fields of the levels below it. The system's type code (field 10 of its tag) picks the
+    ''' site bands; the type shown for it tells whether its frequencies carry an LCN or a CC.
+    ''' </summary>
+    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles TreeView1.AfterSelect
+        If e.Node Is Nothing OrElse e.Node.Tag Is Nothing Then Exit Sub
+        Dim Level0Data() As String = CStr(GetFirstLevelNode(e.Node).Tag).Split(","c)
+        TreeView1_AfterSelect_Level0(Level0Data)
+        If e.Node.Level = 0 Then
+            TreeView1_AfterSelect_Level1Empty()
+        Else
+            TreeView1_AfterSelect_Level1(CStr(If(e.Node.Level = 1, e.Node, e.Node.Parent).Tag).Split(","c), If(Level0Data.Length > 10, Level0Data(10), String.Empty))
+        End If
+        If e.Node.Level = 2 Then
+            TreeView1_AfterSelect_Level2(CStr(e.Node.Tag).Split(","c), ComboBox504.Text.Contains("EDACS") OrElse ComboBox504.Text.Contains("LTR"), CheckBox507.Visible)
+        Else
+            TreeView1_AfterSelect_Level2Empty()
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Shows the details of a top-level tree node. Field 0 is the record tag, and only "SIN"
     ''' records are handled. Field 2 is the name in both record shapes.
     ''' </summary>

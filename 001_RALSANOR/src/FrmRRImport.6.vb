@@ -523,7 +523,7 @@ Partial Public Class FrmRRImport
             EnumerateTreeImport(TreeView1.Nodes, sarray, AnyChecked, SelSystemCount, SelSiteCount, SelChanCount, SelTGIDCount, String.Empty)
 
             If Not AnyChecked Then
-                Message("Nothing Is Selected" & CR & CR & "Select Items To Import")
+                Message(Me, "Nothing Is Selected" & CR & CR & "Select Items To Import")
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
                 Me.Cursor = Cursors.Arrow
@@ -532,7 +532,7 @@ Partial Public Class FrmRRImport
 
             If ComboBox504.Visible Then
                 If ComboBox504.SelectedIndex = -1 Then
-                    Message("Must Select System Type")
+                    Message(Me, "Must Select System Type")
                     Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Me.Cursor = Cursors.Arrow
@@ -541,7 +541,7 @@ Partial Public Class FrmRRImport
             End If
 
             If SelSiteCount > 1 Then
-                Message("Multiple Sites Selected Per System" & CR & CR & "Select Only One Site And Try Again")
+                Message(Me, "Multiple Sites Selected Per System" & CR & CR & "Select Only One Site And Try Again")
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
                 Me.Cursor = Cursors.Arrow
@@ -549,9 +549,9 @@ Partial Public Class FrmRRImport
             End If
 
             strbank = TextBox511.Text.Trim
-            bank1a = GetBank_A(strbank)
+            bank1a = GetBank_A_D(strbank)
             If strbank = String.Empty OrElse Not IsNumericStr(strbank) Then
-                Message("Starting Channel Must Be Selected")
+                Message(Me, "Starting Channel Must Be Selected")
                 TextBox511.Focus()
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
@@ -561,7 +561,7 @@ Partial Public Class FrmRRImport
 
             ' The starting channel must be within 1 to MaxChannels.
             If CInt(strbank) < 1 OrElse CInt(strbank) > MaxChannels Then
-                Message("Starting Channel Must Be A Number Between 1 And " & CType(MaxChannels, String) & ".")
+                Message(Me, "Starting Channel Must Be A Number Between 1 And " & CType(MaxChannels, String) & ".")
                 TextBox511.Focus()
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
@@ -569,14 +569,14 @@ Partial Public Class FrmRRImport
                 Exit Sub
             End If
 
-            bank1z = GetEndingChannel_A(bank1a)
+            bank1z = GetEndingChannel_A_D(bank1a)
             If bank1z = 0 Then Exit Sub
 
             ' Room left is from the start channel to the end of its bank. For example, starting at
             ' 5 in a bank ending at 50 leaves 46 channels, so selecting 60 warns that 46 will be
             ' imported.
             If SelChanCount > bank1z - CInt(strbank) + 1 Then
-                If MessageBoxEx.Show(fMain, CType(SelChanCount, String) & " Channels Selected" & CR & CR & CType(bank1z - CInt(strbank) + 1, String) & " Will Be Imported", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then
+                If MyMessageBox.Show(fMain, CType(SelChanCount, String) & " Channels Selected" & CR & CR & CType(bank1z - CInt(strbank) + 1, String) & " Will Be Imported", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then
                     Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Me.Cursor = Cursors.Arrow
@@ -598,7 +598,7 @@ Partial Public Class FrmRRImport
                 End If
 
                 If SelTGIDCount > endbank - startbank + 1 Then
-                    If MessageBoxEx.Show(fMain, CType(SelTGIDCount, String) & " TGID's Selected" & CR & CR & CType(endbank - startbank + 1, String) & " Will Be Imported", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then
+                    If MyMessageBox.Show(fMain, CType(SelTGIDCount, String) & " TGID's Selected" & CR & CR & CType(endbank - startbank + 1, String) & " Will Be Imported", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = DialogResult.Cancel Then
                         Button512.Enabled = True
                         fMain.Cursor = Cursors.Arrow
                         Me.Cursor = Cursors.Arrow
@@ -606,7 +606,7 @@ Partial Public Class FrmRRImport
                     End If
                 End If
             End If
-            DynDB_A.Import(SystemEnter.ReplaceOne, sarray, strbank, bank1z, bank1a, startbank, endbank)
+            DynDB_A.Import(3, Nothing, sarray.Cast(Of String).ToList, strbank, bank1z, bank1a, startbank, endbank)
 
 
         ElseIf DynDB_B IsNot Nothing Then
@@ -615,7 +615,7 @@ Partial Public Class FrmRRImport
             EnumerateTreeImport(TreeView1.Nodes, sarray, AnyChecked, SelSystemCount, SelSiteCount, SelChanCount, SelTGIDCount, SystemTypeForMessage)
 
             If Not AnyChecked Then
-                Message("Nothing Is Selected" & CR & CR & "Select Items To Import")
+                Message(Me, "Nothing Is Selected" & CR & CR & "Select Items To Import")
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
                 Me.Cursor = Cursors.Arrow
@@ -624,7 +624,7 @@ Partial Public Class FrmRRImport
 
             If ComboBox504.Visible Then
                 If ComboBox504.SelectedIndex = -1 Then
-                    Message("Must Select System Type")
+                    Message(Me, "Must Select System Type")
                     Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Me.Cursor = Cursors.Arrow
@@ -639,7 +639,7 @@ Partial Public Class FrmRRImport
                 Case False
                     If SelSiteCount > 1 Then
                         If SystemTypeForMessage = "S" Then
-                            Message("Multiple Sites Selected For a SCAT System" & CR & CR & "Select Only One Site And Try Again")
+                            Message(Me, "Multiple Sites Selected For a SCAT System" & CR & CR & "Select Only One Site And Try Again")
                             Button512.Enabled = True
                             fMain.Cursor = Cursors.Arrow
                             Me.Cursor = Cursors.Arrow
@@ -647,7 +647,7 @@ Partial Public Class FrmRRImport
                         End If
 
                         If SystemTypeForMessage = "L" Then
-                            Message("Multiple Sites Selected For a LTR System" & CR & CR & "Select Only One Site And Try Again")
+                            Message(Me, "Multiple Sites Selected For a LTR System" & CR & CR & "Select Only One Site And Try Again")
                             Button512.Enabled = True
                             fMain.Cursor = Cursors.Arrow
                             Me.Cursor = Cursors.Arrow
@@ -657,7 +657,7 @@ Partial Public Class FrmRRImport
 
                 Case True
                     If SelSiteCount > 1 Then
-                        Message("Multiple Sites Selected Per System For a Single Site Scanner" & CR & CR & "Select Only One Site And Try Again")
+                        Message(Me, "Multiple Sites Selected Per System For a Single Site Scanner" & CR & CR & "Select Only One Site And Try Again")
                         Button512.Enabled = True
                         fMain.Cursor = Cursors.Arrow
                         Me.Cursor = Cursors.Arrow
@@ -668,14 +668,14 @@ Partial Public Class FrmRRImport
             ' SCAT systems reject any selected TGIDs, even when the site count passes.
             If SystemTypeForMessage = "S" Then
                 If SelTGIDCount > 0 Then
-                    Message("TGID Groups Selected For a SCAT System" & CR & CR & "Scanner Does Not Track TGID's" & CR & CR & "Un Check All TGID Groups And Try Again")
+                    Message(Me, "TGID Groups Selected For a SCAT System" & CR & CR & "Scanner Does Not Track TGID's" & CR & CR & "Un Check All TGID Groups And Try Again")
                     Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Me.Cursor = Cursors.Arrow
                     Exit Sub
                 End If
             End If
-            DynDB_B.Import(SystemEnter.ReplaceOne, sarray, Nothing, String.Empty, String.Empty)
+            DynDB_B.Import(3, sarray, Nothing, String.Empty, String.Empty)
         End If
 
         ' After an import every check is cleared, so a repeated click reports that nothing is

@@ -55,7 +55,7 @@ Partial Public Class FrmRRImport
             Case RadioType.BCD536HP
         End Select
 
-        Dim oNodeMain As TreeNode = GetFirstLevelNode(TreeView1)
+        Dim oNodeMain As TreeNode = GetFirstLevelNode(TreeView1.SelectedNode)
 
         If iTmp.Length > 0 Then
             ' The tags are comma-separated lists; the system-type code goes in position 10 of the
@@ -381,7 +381,7 @@ Partial Public Class FrmRRImport
         If TextBox6001.Text.Trim = String.Empty Then
             TextBox6001.Focus()
             ' The prompt comes from the label, so "aid =" gives "aid Must Contain A Value".
-            Message(Label6001.Text.Replace(" =", String.Empty) + " Must Contain A Value")
+            Message(Me, Label6001.Text.Replace(" =", String.Empty) + " Must Contain A Value")
             Exit Sub
         End If
 
@@ -404,7 +404,7 @@ Partial Public Class FrmRRImport
 
         If TextBox6001.Text = String.Empty Then
             Button6001.Focus()
-            Message(Label6001.Text.Replace(" =", String.Empty) + " Must Contain A Value")
+            Message(Me, Label6001.Text.Replace(" =", String.Empty) + " Must Contain A Value")
             Exit Sub
         End If
 
