@@ -500,6 +500,17 @@ Public Class FrmMain
         ViewNormalToolStripMenuItem.Checked = ViewType = 0
         ViewVirtualScannerToolStripMenuItem.Checked = ViewType = ViewWindow
         ViewVirtualScannerSizableToolStripMenuItem.Checked = ViewType = ViewSizableWindow
+        ' Back in this window, the control box that belonged to a closed scanner window is made
+        ' again beside this one.
+        If ViewType = 0 AndAlso ScannerControl1 IsNot Nothing AndAlso (ScannerControl1.IsDisposed OrElse ScannerControl1.Owner IsNot Me) Then
+            ScannerControl1.Close()
+            ScannerControl1.Dispose()
+            ScannerControl1 = New ScannerControl
+            ScannerControl1.Show(Me)
+            ScannerControl1.FullStyle = ControlBoxFullStyle
+            ScannerControl_ABC_UserMoved = False
+            SetScannerControl_ABC_Location()
+        End If
     End Sub
 
     ''' <summary>

@@ -172,9 +172,9 @@ Friend Class FrmVirtualScanner
             ' Layout is suspended so the two Adds are laid out once.
             .SuspendLayout()
             fMain.Controls.Add(VirtualScanner1)
-            ' MenuStrip1 is already a child, so adding it again moves it back in the z-order. With
-            ' top docking, that keeps it above VirtualScanner1.
-            fMain.Controls.Add(fMain.MenuStrip1)
+            ' MenuStrip1 goes to the back of the z-order, so with top docking it stays above
+            ' VirtualScanner1.
+            fMain.MenuStrip1.SendToBack()
             .ResumeLayout()
         End With
         VirtualScanner1.Dock = DockStyle.Top
