@@ -35,6 +35,10 @@ Public Module DisplaySDSCommon
                 ForeColor = DefaultForeColor
                 BackColor = DefaultBackColor
             Case 2
+                ' A colour passed as Nothing keeps the one already kept for the position.
+                Dim Kept() As String = GetSetSDSColors(LayoutId, Line, Position, 0, Nothing, Nothing)
+                If ForeColor Is Nothing Then ForeColor = Kept(0)
+                If BackColor Is Nothing Then BackColor = Kept(1)
             Case Else
                 If Index < 0 Then Return {DefaultForeColor, DefaultBackColor}
                 Dim Parts() As String = Main.SDSDisplayColors(Index).Split(ControlChars.Tab)
