@@ -202,4 +202,10 @@ Partial Public Class DynamicDatabase_C
         Return Nothing
     End Function
 
+    Private Sub ImportRRMenuItem_Click(sender As Object, e As EventArgs) Handles ImportRRMenuItem.Click
+        If Main.FrmImportRR1 Is Nothing OrElse Main.FrmImportRR1.IsDisposed Then Main.FrmImportRR1 = New FrmImportRR_A_B_C_D
+        Main.FrmImportRR1.Show(Me)
+        Main.FrmImportRR1.Activate()
+    End Sub
+
 End Class

@@ -54,7 +54,7 @@ Partial Public Class DynamicDatabase_C
         Me.WindowState = Main.DynamicDatabaseWindowState_C
         Me.Location = Main.DynamicDatabaseLocation_C
         ' A new install has no saved size yet and keeps the designed one.
-        If Not Main.DynamicDatabaseSize_C.IsEmpty Then Me.Size = Main.DynamicDatabaseSize_C
+        Me.Size = Main.DynamicDatabaseSize_C
         ' Position is checked only in the Normal state; a maximized or minimized window takes its
         ' bounds from the system, not from Location.
         If Me.WindowState = FormWindowState.Normal Then CheckFormLocation(Me)

@@ -43,6 +43,11 @@ Partial Class FrmMain
     Friend WithEvents TestToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents KnobTestToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SystemColorsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents GraphsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ColorTest1ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ColorTest2ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ColorTest3ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ColorTest4ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents Panel3 As Panel
     Friend WithEvents TabControl1 As TabControl
     Friend WithEvents TabPage12 As TabPage
@@ -140,6 +145,11 @@ Partial Class FrmMain
         Me.TestToolStripMenuItem = New ToolStripMenuItem()
         Me.KnobTestToolStripMenuItem = New ToolStripMenuItem()
         Me.SystemColorsToolStripMenuItem = New ToolStripMenuItem()
+        Me.GraphsToolStripMenuItem = New ToolStripMenuItem()
+        Me.ColorTest1ToolStripMenuItem = New ToolStripMenuItem()
+        Me.ColorTest2ToolStripMenuItem = New ToolStripMenuItem()
+        Me.ColorTest3ToolStripMenuItem = New ToolStripMenuItem()
+        Me.ColorTest4ToolStripMenuItem = New ToolStripMenuItem()
         Me.Panel3 = New Panel()
         Me.TabControl1 = New TabControl()
         Me.TabPage12 = New TabPage()
@@ -274,13 +284,23 @@ Partial Class FrmMain
         Me.ViewVirtualScannerToolStripMenuItem.Text = "Virtual Scanner Window"
         Me.ViewVirtualScannerSizableToolStripMenuItem.Name = "ViewVirtualScannerSizableToolStripMenuItem"
         Me.ViewVirtualScannerSizableToolStripMenuItem.Text = "Sizable Virtual Scanner Window"
-        Me.TestToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.KnobTestToolStripMenuItem, Me.SystemColorsToolStripMenuItem})
+        Me.TestToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.KnobTestToolStripMenuItem, Me.SystemColorsToolStripMenuItem, Me.GraphsToolStripMenuItem, Me.ColorTest1ToolStripMenuItem, Me.ColorTest2ToolStripMenuItem, Me.ColorTest3ToolStripMenuItem, Me.ColorTest4ToolStripMenuItem})
         Me.TestToolStripMenuItem.Name = "TestToolStripMenuItem"
         Me.TestToolStripMenuItem.Text = "T&est"
         Me.KnobTestToolStripMenuItem.Name = "KnobTestToolStripMenuItem"
         Me.KnobTestToolStripMenuItem.Text = "Knob Test"
         Me.SystemColorsToolStripMenuItem.Name = "SystemColorsToolStripMenuItem"
         Me.SystemColorsToolStripMenuItem.Text = "System Colors"
+        Me.GraphsToolStripMenuItem.Name = "GraphsToolStripMenuItem"
+        Me.GraphsToolStripMenuItem.Text = "Graphs"
+        Me.ColorTest1ToolStripMenuItem.Name = "ColorTest1ToolStripMenuItem"
+        Me.ColorTest1ToolStripMenuItem.Text = "Color Test 1"
+        Me.ColorTest2ToolStripMenuItem.Name = "ColorTest2ToolStripMenuItem"
+        Me.ColorTest2ToolStripMenuItem.Text = "Color Test 2"
+        Me.ColorTest3ToolStripMenuItem.Name = "ColorTest3ToolStripMenuItem"
+        Me.ColorTest3ToolStripMenuItem.Text = "Color Test 3"
+        Me.ColorTest4ToolStripMenuItem.Name = "ColorTest4ToolStripMenuItem"
+        Me.ColorTest4ToolStripMenuItem.Text = "Color Test 4"
         '
         'Panel3
         '

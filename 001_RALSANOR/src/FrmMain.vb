@@ -64,7 +64,7 @@ Public Class FrmMain
 
     Private Sub FrmMain_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         SetFormIcon(Me)
-        If VirtualScanner1 Is Nothing Then VirtualScanner1 = New VirtualScanner
+        If VirtualScanner1 Is Nothing OrElse VirtualScanner1.IsDisposed Then VirtualScanner1 = New VirtualScanner
         SuspendLayout()
         Controls.Add(VirtualScanner1)
         VirtualScanner1.Dock = DockStyle.Top
@@ -615,31 +615,32 @@ Public Class FrmMain
     End Sub
 
     Private Sub DatabaseNewToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseNewToolStripMenuItem.Click
-        If DynDB_A Is Nothing Then Exit Sub
+        If DynDB_A Is Nothing AndAlso DynDB_B Is Nothing Then Exit Sub
         Using d As New SaveFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
             If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             gsDBFile = d.FileName
         End Using
-        DynDB_A.CloseDBFile()
-        DynDB_A.CreateDBFile()
+        If DynDB_B IsNot Nothing Then DynDB_B.CloseDBFile() : DynDB_B.CreateDBFile() Else DynDB_A.CloseDBFile() : DynDB_A.CreateDBFile()
         TabControl1.SelectedTab = TabPage11
     End Sub
 
     Private Sub DatabaseOpenToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseOpenToolStripMenuItem.Click
-        If DynDB_A Is Nothing Then Exit Sub
+        If DynDB_A Is Nothing AndAlso DynDB_B Is Nothing Then Exit Sub
         Using d As New OpenFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
             If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             gsDBFile = d.FileName
         End Using
-        DynDB_A.OpenDBFile()
+        If DynDB_B IsNot Nothing Then DynDB_B.OpenDBFile() Else DynDB_A.OpenDBFile()
         TabControl1.SelectedTab = TabPage11
     End Sub
 
     Private Sub DatabaseSaveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseSaveToolStripMenuItem.Click
+        If DynDB_B IsNot Nothing AndAlso DBOpen Then DynDB_B.SaveDBFile()
         If DynDB_A IsNot Nothing AndAlso DBOpen Then DynDB_A.SaveDBFile()
     End Sub
 
     Private Sub DatabaseCloseToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseCloseToolStripMenuItem.Click
+        If DynDB_B IsNot Nothing AndAlso DBOpen Then DynDB_B.CloseDBFile()
         If DynDB_A IsNot Nothing AndAlso DBOpen Then DynDB_A.CloseDBFile()
     End Sub
 
@@ -771,6 +772,18 @@ Public Class FrmMain
 
     Private Sub SystemColorsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SystemColorsToolStripMenuItem.Click
         Dim f As New FrmTestSystemColors
+        f.Show(Me)
+    End Sub
+
+    Private Sub TestFormToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GraphsToolStripMenuItem.Click, ColorTest1ToolStripMenuItem.Click, ColorTest2ToolStripMenuItem.Click, ColorTest3ToolStripMenuItem.Click, ColorTest4ToolStripMenuItem.Click
+        Dim f As Form
+        Select Case True
+            Case sender Is GraphsToolStripMenuItem : f = New FrmGraphs
+            Case sender Is ColorTest1ToolStripMenuItem : f = New FrmColorTest1
+            Case sender Is ColorTest2ToolStripMenuItem : f = New FrmColorTest2
+            Case sender Is ColorTest3ToolStripMenuItem : f = New FrmColorTest3
+            Case Else : f = New FrmColorTest4
+        End Select
         f.Show(Me)
     End Sub
 

@@ -150,7 +150,7 @@ Public Module Main
     Public DontShowClientsConnectedMessage As Boolean
     Public DynamicDatabase_C_Splitter As Integer
     Public DynamicDatabaseLocation_C As Point
-    Public DynamicDatabaseSize_C As Size
+    Public DynamicDatabaseSize_C As Size = New Size(1000, 700)
     Public DynamicDatabaseWindowState_C As FormWindowState
     Public DynDB_A As DynamicDatabase_A
     Public DynDB_B As DynamicDatabase_B
