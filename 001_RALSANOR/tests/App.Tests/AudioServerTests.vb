@@ -1,0 +1,305 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+
+''' <summary>
+''' Recording to a file and the program's servers on loopback: the web server, scanner over IP
+''' and the webhook post.
+''' </summary>
+<Collection("Main")>
+Public Class AudioServerTests
+
+    Private Shared Function NewFolder() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Return Folder & Path.DirectorySeparatorChar
+    End Function
+
+    Private Shared Function FreePort() As Integer
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Listener.Stop()
+        Return Port
+    End Function
+
+    ''' <summary>Sends Request and reads until the server closes or a second passes without data.</summary>
+    Private Shared Function Exchange(Port As Integer, Request As String) As String
+        Using Client As New TcpClient
+            Client.Connect(IPAddress.Loopback, Port)
+            Client.ReceiveTimeout = 1000
+            Dim Stream As NetworkStream = Client.GetStream
+            Dim Out() As Byte = Encoding.GetEncoding(28591).GetBytes(Request)
+            Stream.Write(Out, 0, Out.Length)
+            Dim Reply As New StringBuilder
+            Dim Buffer(8191) As Byte
+            Try
+                Do
+                    Dim Count As Integer = Stream.Read(Buffer, 0, Buffer.Length)
+                    If Count <= 0 Then Exit Do
+                    Reply.Append(Encoding.GetEncoding(28591).GetString(Buffer, 0, Count))
+                Loop
+            Catch ex As IOException
+            End Try
+            Return Reply.ToString
+        End Using
+    End Function
+
+    ''' <summary>Waits up to five seconds for a listener on Port.</summary>
+    Private Shared Sub WaitForPort(Port As Integer)
+        Dim Waited As Stopwatch = Stopwatch.StartNew
+        Do
+            Try
+                Using Client As New TcpClient
+                    Client.Connect(IPAddress.Loopback, Port)
+                    Exit Sub
+                End Using
+            Catch ex As SocketException
+                If Waited.ElapsedMilliseconds > 5000 Then Throw
+                Threading.Thread.Sleep(50)
+            End Try
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub RadioBlocksRecordedToWavReadBack()
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.ScannerData1 = New ScannerData With {.ChannelName = "Fire Dispatch"}
+        Main.fMain = New FrmMain
+        Main.ProgramFinishedLoading = True
+        Main.RecorderMode = 1
+        Main.PreRecordTime = "Off"
+        Main.AudioFormatREC = AudioQuality.WAV
+        Main.ChannelsRecord = "Mono"
+        Main.WaveOutID = "None"
+        Main.LeftSpeakerOut = 30
+        Main.RightSpeakerOut = 30
+        Dim FileName As String = Main.ProgramDataFilesPath & "test.wav"
+        Dim Samples(799) As Short
+        For i As Integer = 0 To Samples.Length - 1
+            Samples(i) = CShort(Math.Round(8000 * Math.Sin(2 * Math.PI * 440 * i / 8000)))
+        Next
+        Try
+            Main.fMain.WaveInRec = New PlaybackProcesser("Mono", 8000)
+            Main.FileRecord1 = New FileRecording("Mono", 8000, AudioQuality.WAV)
+            Assert.True(Main.FileRecord1.StartRecord(FileName))
+            For Block As Integer = 0 To 9
+                ' Blocks come in at the capture's pace; the level meters skip a block that
+                ' follows the last within a millisecond.
+                Threading.Thread.Sleep(5)
+                Main.fMain.WaveInRec.AudioIn(PlaybackRecord.Radio, Samples)
+            Next
+            Assert.Equal(FileName, Main.FileRecord1.StopRecording("C 100.0", String.Empty, String.Empty))
+        Finally
+            Main.FileRecord1 = Nothing
+            Main.fMain.WaveInRec.Dispose()
+            Main.fMain.Dispose()
+        End Try
+
+        Using Reader As New NAudio.Wave.WaveFileReader(FileName)
+            Assert.Equal(8000, Reader.WaveFormat.SampleRate)
+            Assert.Equal(1, Reader.WaveFormat.Channels)
+            Assert.Equal(Samples.Length * 10 * 2, CInt(Reader.Length))
+            Dim Bytes(CInt(Reader.Length) - 1) As Byte
+            Reader.Read(Bytes, 0, Bytes.Length)
+            For i As Integer = 0 To Samples.Length - 1
+                Assert.Equal(Samples(i), BitConverter.ToInt16(Bytes, (Samples.Length * 9 + i) * 2))
+            Next
+        End Using
+        Dim Tags As String = Encoding.ASCII.GetString(File.ReadAllBytes(FileName))
+        Assert.Contains("Tone:CTCSS 100.0Hz", Tags)
+    End Sub
+
+    <Fact>
+    Public Sub RecorderListsItsRecordingWithTheChannelHeard()
+        Main.ProgramDataFilesPath = NewFolder()
+        ' The recorder builds its paths with Windows separators. Mono maps them when a file is
+        ' opened, but not when a folder is made or a file is looked for, so the folder is made here.
+        Main.RecordingFolder = "AppTests\" & Guid.NewGuid.ToString("N") & "\"
+        Directory.CreateDirectory(Main.RecordingFolder.Replace("\"c, Path.DirectorySeparatorChar))
+        Main.RecordingOrganize = String.Empty
+        Main.RadioResponding = True
+        Main.ScannerData1 = New ScannerData With {.ChannelName = "Fire Dispatch", .Frequency = "154.4150", .SystemName = "County"}
+        Main.fMain = New FrmMain
+        Main.ProgramFinishedLoading = True
+        Main.RecorderMode = 1
+        Main.PreRecordTime = "Off"
+        Main.AudioFormatREC = AudioQuality.WAV
+        General.RecordList.Clear()
+        Try
+            Main.fMain.WaveInRec = New PlaybackProcesser("Mono", 8000)
+            Main.FileRecord1 = New FileRecording("Mono", 8000, AudioQuality.WAV)
+            ' Not disposed: its Dispose closes the winmm player, which is Windows only.
+            Dim Rec As New Recorder
+            Rec.CheckOrChangeFolderLocation()
+            Rec.StartRecordLogging(1, Now)
+            Assert.Equal(1, General.RecordList.Count)
+            Assert.Equal("Record", General.RecordList(0).Style)
+            Rec.StopRecordLogging(1)
+            Dim Row As RecordingData = General.RecordList(0)
+            Assert.Equal("Fire Dispatch", Row.ChannelTextTag)
+            Assert.Equal("154.4150", Row.Frequency)
+            Assert.True(File.Exists((Row.Path & Row.Filename).Replace("\"c, Path.DirectorySeparatorChar)))
+        Finally
+            Main.FileRecord1 = Nothing
+            Main.fMain.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WebServerServesItsPageAndLogsInByPassword()
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.ScannerData1 = New ScannerData With {.ChannelName = "Fire Dispatch"}
+        Main._RadioType = Main.RadioType.BCD996XT
+        Main.VirtualScanner1 = New VirtualScanner
+        Dim Served As String = NewFolder()
+        File.WriteAllText(Served & "rec.txt", "recorded")
+        Dim Port As Integer = FreePort()
+        Dim [Error] As String = String.Empty
+        Using Server As New WebServer(Port, False, False, Served, "Test Scanner", "County Fire", String.Empty, String.Empty,
+                                      "audio1", "monitor1", "control1", "files1", "master1", 16, "Mono", 8000,
+                                      10, "stream", False, False, "Scanner", String.Empty, [Error])
+            Assert.Equal(String.Empty, [Error])
+            WaitForPort(Port)
+
+            Dim Page As String = Exchange(Port, "GET / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf)
+            Assert.True(Page.StartsWith("HTTP/1.1 200"), Page)
+            Assert.Contains("<html", Page, StringComparison.OrdinalIgnoreCase)
+
+            ' The page's log-in form posts its fields in X-Custom-Header.
+            Dim Refused As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=wrong&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+            Assert.Contains("Incorrect Password", Refused)
+
+            Dim Accepted As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=control1&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+            Assert.StartsWith("HTTP/1.1 303", Accepted)
+            Dim Cookie As String = Accepted.Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Set-Cookie: ws3=")).Substring(12).Split(";"c)(0)
+            ' With the control password's cookie the page offers control.
+            Dim Controlled As String = Exchange(Port, "GET / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Cookie: " & Cookie & vbCrLf & vbCrLf)
+            Assert.Contains("Serve Scanner Control Mode", Controlled)
+            Assert.DoesNotContain("Serve Scanner Control Mode", Page)
+
+            ' The audio stream asks for a password of its own, given after the stream's name.
+            Assert.StartsWith("HTTP/1.1 403", Exchange(Port, "GET /stream%20wrong HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
+            Dim Stream As String = Exchange(Port, "GET /stream%20audio1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Icy-MetaData: 1" & vbCrLf & vbCrLf)
+            Assert.StartsWith("HTTP/1.1 200", Stream)
+            Assert.Contains("Content-Type: audio/mpeg", Stream)
+            Assert.Contains("icy-metaint:1000", Stream)
+
+            ' The served folder's files need the files password.
+            Assert.Contains("Unable To Access Folders & Files", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
+            Dim Files As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=files1&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
+            Dim FilesCookie As String = Files.Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Set-Cookie: ws4=")).Substring(12).Split(";"c)(0)
+            Assert.EndsWith(vbCrLf & vbCrLf & "recorded", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Cookie: " & FilesCookie & vbCrLf & vbCrLf))
+
+            Server.StopServer(String.Empty)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ScannerOverIPAcceptsThePasswordAndRefusesAnother()
+        Main._RadioType = Main.RadioType.BCD996XT
+        Dim Port As Integer = FreePort()
+        Dim Key As String = "32EI70789D819CFi53454Ou9", IV As String = "37G26D45"
+        Dim Frame = Function(Data As String) "STARTDAT " & (Data.Length + 22).ToString.PadLeft(5, "0"c) & " " & Data & " ENDDAT"
+        Using Server As New SOIP_Server(Port, "secret", 5)
+            WaitForPort(Port)
+            Dim Refused As String = Exchange(Port, Frame("PS17,VERSION=1,PASSWORD=" & PSS.a8("guess", Key, IV)))
+            Assert.Contains("PS20", Refused)
+            Using Client As New TcpClient
+                Client.Connect(IPAddress.Loopback, Port)
+                Client.ReceiveTimeout = 2000
+                Dim Out() As Byte = Encoding.ASCII.GetBytes(Frame("PS17,VERSION=1,PASSWORD=" & PSS.a8("secret", Key, IV)))
+                Client.GetStream.Write(Out, 0, Out.Length)
+                Dim Reply As String = String.Empty
+                Dim Buffer(4095) As Byte
+                Dim Waited As Stopwatch = Stopwatch.StartNew
+                Do While Not Reply.Contains("PS02") AndAlso Waited.ElapsedMilliseconds < 3000
+                    Reply &= Encoding.ASCII.GetString(Buffer, 0, Client.GetStream.Read(Buffer, 0, Buffer.Length))
+                Loop
+                Assert.Contains("PS02,BCD996XT", Reply)
+                Server.SendDataClients("SCN Fire Dispatch")
+                Reply = String.Empty
+                Waited.Restart()
+                Do While Not Reply.Contains("Fire Dispatch") AndAlso Waited.ElapsedMilliseconds < 3000
+                    Reply &= Encoding.ASCII.GetString(Buffer, 0, Client.GetStream.Read(Buffer, 0, Buffer.Length))
+                Loop
+                Assert.Contains("SCN Fire Dispatch", Reply)
+            End Using
+            Server.StopServer(String.Empty)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SourceClientLogsInToTheStreamServerAndSendsItsAudio()
+        Dim Server As New TcpListener(IPAddress.Loopback, 0)
+        Server.Start()
+        Dim Port As Integer = CType(Server.LocalEndpoint, IPEndPoint).Port
+        Dim Connected As New Threading.ManualResetEventSlim
+        Dim Client As New SourceClient("Icecast2", "127.0.0.1", "County Scanner", "County Fire", "Scanner", String.Empty, CStr(Port), "hackme", "/scanner", String.Empty,
+                                       True, 32, "Mono", 22050, False)
+        AddHandler Client.UpdateGUI, Sub(Code As Integer, Data As Object)
+                                         If Code = 50 Then Connected.Set()
+                                     End Sub
+        Try
+            Dim Accepting As Task(Of TcpClient) = Server.AcceptTcpClientAsync()
+            Assert.True(Accepting.Wait(5000))
+            Using Source As TcpClient = Accepting.Result
+                Source.ReceiveTimeout = 3000
+                Dim Stream As NetworkStream = Source.GetStream
+                Dim Buffer(8191) As Byte
+                Dim Request As String = Encoding.ASCII.GetString(Buffer, 0, Stream.Read(Buffer, 0, Buffer.Length))
+                Assert.StartsWith("SOURCE /scanner ICE/1.0", Request)
+                Assert.Contains("Authorization: Basic " & Convert.ToBase64String(Encoding.UTF8.GetBytes("source:hackme")), Request)
+                Dim Ok() As Byte = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                Stream.Write(Ok, 0, Ok.Length)
+                Assert.True(Connected.Wait(5000))
+
+                ' Less than the metadata interval, so it arrives as it was given.
+                Dim Audio(499) As Byte
+                Dim Noise As New Random(1)
+                Noise.NextBytes(Audio)
+                Client.AudioMP3(Audio)
+                Dim Received As New List(Of Byte)
+                Do While Received.Count < Audio.Length
+                    Dim Count As Integer = Stream.Read(Buffer, 0, Buffer.Length)
+                    If Count <= 0 Then Exit Do
+                    Received.AddRange(Buffer.Take(Count))
+                Loop
+                Assert.Equal(Audio, Received.ToArray)
+            End Using
+        Finally
+            Client.Dispose()
+            Server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WebhookPostsTheChannelAsJson()
+        Dim Port As Integer = FreePort()
+        Using Listener As New HttpListener
+            Listener.Prefixes.Add("http://127.0.0.1:" & Port & "/")
+            Listener.Start()
+            Main._RadioType = Main.RadioType.SDS200
+            Main.ScannerData1 = New ScannerData With {.Frequency = "154.4150", .ChannelName = "Fire Dispatch", .SystemName = "County"}
+            Main.WebhookURL = "http://127.0.0.1:" & Port & "/hook"
+            Dim Posting As Task = Webhook.SendHttpPostJsonChannelInfo()
+            Dim Getting As Task(Of HttpListenerContext) = Listener.GetContextAsync()
+            Assert.True(Getting.Wait(5000))
+            Dim Context As HttpListenerContext = Getting.Result
+            Dim Json As String
+            Using Reader As New StreamReader(Context.Request.InputStream)
+                Json = Reader.ReadToEnd
+            End Using
+            Context.Response.Close()
+            Assert.True(Posting.Wait(5000))
+            Assert.Equal("POST", Context.Request.HttpMethod)
+            Assert.StartsWith("application/json", Context.Request.ContentType)
+            Dim Info = Newtonsoft.Json.Linq.JObject.Parse(Json)
+            Assert.Equal("SDS200", CStr(Info("Scanner_Type")))
+            Assert.Equal("154.4150", CStr(Info("Frequency")))
+            Assert.Equal("Fire Dispatch", CStr(Info("Channel_Name")))
+            Assert.False(CBool(Info("Lock_Out")))
+        End Using
+    End Sub
+
+End Class

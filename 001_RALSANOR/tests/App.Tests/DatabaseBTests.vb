@@ -1,0 +1,82 @@
+''' <summary>
+''' The DMA (class 2) database editor: its file round trip, and how record lines become the tree.
+''' </summary>
+<Collection("Main")>
+Public Class DatabaseBTests
+
+    Private Shared Function NewEditor(Host As Form) As DynamicDatabase_B
+        Main._RadioType = Main.RadioType.BCD996XT
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Main.gsDBFile = Path.Combine(Folder, "DMA.xml")
+        Dim Editor As New DynamicDatabase_B
+        Host.Controls.Add(Editor)
+        Host.Show()
+        Application.DoEvents()
+        Return Editor
+    End Function
+
+    <Fact>
+    Public Sub EditedNamesAreThereAfterSaveAndReopen()
+        Using Host As New Form With {.Width = 1000, .Height = 600}
+            Dim Editor As DynamicDatabase_B = NewEditor(Host)
+            Editor.CreateDBFile()
+            Dim System As TreeNode = Editor.AddSystem("County", "Conventional", String.Empty, String.Empty)
+            Editor.TreeView101.Nodes.Add(System)
+            Dim Group As TreeNode = Editor.AddGroup("Fire", "C", String.Empty, String.Empty, String.Empty)
+            System.Nodes.Add(Group)
+            Group.Nodes.Add(Editor.AddChannel("Dispatch", "154.1300", "FM", String.Empty, String.Empty, String.Empty, String.Empty, Group, String.Empty, String.Empty, String.Empty))
+
+            ' Selecting the channel lists its group's channels with its row current.
+            Editor.TreeView101.SelectedNode = Group.Nodes(0)
+            Application.DoEvents()
+            Editor.FindReplaceModifyRow(3, "ChannelName", "Fire Dispatch")
+            Editor.TextBox101.Text = "Fire Dept"
+            Editor.SaveControlData(Editor.TextBox101, Group)
+            Editor.SaveDBFile()
+            Editor.CloseDBFile()
+            Assert.Empty(Editor.TreeView101.Nodes)
+
+            Editor.OpenDBFile()
+            Dim Reopened As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
+            Assert.Equal("Fire Dept", Reopened.Text)
+            Assert.Equal("Fire Dispatch", Reopened.Nodes(0).Text)
+            Assert.Equal("CIN", DynamicDatabase_B.RecordType(Reopened.Nodes(0).Tag))
+            Assert.True(Main.DBOpen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecordLinesBuildTheTreeByTheirLevel()
+        Dim Lines() As String = {"CIN,9,Orphan,01000000", "SIN,1,M82S,Metro", "TRN,0,0", "SIF,2,,North", "TFQ,3,08510125,1,0",
+                                 "MCP,2,08510000", "GIN,4,T,Police", "TIN,5,Dispatch,1001,0"}
+        Dim Tree As New TreeView
+        DynamicDatabase_B.LinesToNodes(Lines, Tree.Nodes)
+
+        ' A channel that comes before any system has no place and is dropped.
+        Assert.Single(Tree.Nodes)
+        Dim System As TreeNode = Tree.Nodes(0)
+        Assert.Equal("Metro", System.Text)
+        Assert.Equal("SIN,1,M82S,Metro" & vbCrLf & "TRN,0,0", System.Tag)
+        Assert.Equal({"North", "Police"}, System.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+        ' A line that starts no record belongs to the record before it, here the site frequency.
+        Assert.EndsWith(vbCrLf & "MCP,2,08510000", System.Nodes(0).Nodes(0).Tag.ToString)
+        Assert.Equal("Dispatch", System.Nodes(1).Nodes(0).Text)
+        Assert.Equal(Lines.Skip(1).ToArray, DynamicDatabase_B.NodesToLines(Tree.Nodes).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub RowsSortAsNumbersOrTextWithEmptiesLast()
+        Dim Table As New System.Data.DataTable
+        Table.Columns.Add("FRQ")
+        For Each Value As String In {"100.5", "", "20", "9.75"}
+            Table.Rows.Add(Value)
+        Next
+        Dim Rows As List(Of System.Data.DataRow) = Table.Rows.Cast(Of System.Data.DataRow).ToList
+        Rows.Sort(New DataGridViewRowSortCustom_D("FRQ", System.ComponentModel.ListSortDirection.Ascending))
+        Assert.Equal({"9.75", "20", "100.5", ""}, Rows.Select(Function(r) r("FRQ").ToString).ToArray)
+        Rows.Sort(New DataGridViewRowSortCustom_D("FRQ", System.ComponentModel.ListSortDirection.Descending))
+        Assert.Equal({"100.5", "20", "9.75", ""}, Rows.Select(Function(r) r("FRQ").ToString).ToArray)
+    End Sub
+
+End Class

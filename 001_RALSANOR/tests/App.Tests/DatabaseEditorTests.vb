@@ -1,0 +1,295 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>
+''' The class-5 database editor: its file round trip, the row rules it rests on, and a download
+''' and upload through the scanner link against the scanner stand-in.
+''' </summary>
+<Collection("Main")>
+Public Class DatabaseDTests
+
+    ''' <summary>
+    ''' Starts the main window on the scanner link named, as the program does before its editor
+    ''' opens from the menu.
+    ''' </summary>
+    Friend Shared Sub StartMain(CommPort As String, Optional Model As Main.RadioType = Main.RadioType.BC125AT)
+        Main.ProgramDataFilesPath = Path.GetDirectoryName(TempFile("x")) & Path.DirectorySeparatorChar
+        Main.VirtualScanner1 = Nothing
+        Main.ScannerData1 = New ScannerData
+        Main._RadioType = Model
+        Main.CommPort = CommPort
+        Main.URLDataList = New List(Of String) From {"127.0.0.1"}
+        Main.fMain = New FrmMain
+        Main.dmMain = Main.fMain
+        Main.ProgramFinishedLoading = True
+        Main.ProgramClosing = False
+        Main.fMain.Show()
+        Application.DoEvents()
+    End Sub
+
+    Friend Shared Sub EndMain()
+        Main.ProgramClosing = True
+        Main.fMain.Close()
+        Main.fMain.Dispose()
+        Main.ProgramClosing = False
+        Main.ProgramFinishedLoading = False
+    End Sub
+
+    Private Shared Function NewEditor() As DynamicDatabase_D
+        Main._RadioType = Main.RadioType.BC125AT
+        Main.MaxChannels = 550
+        Main.DBFile_D = String.Empty
+        Dim Editor As New DynamicDatabase_D
+        Main.DynDB_D = Editor
+        Editor.Show()
+        Application.DoEvents()
+        Return Editor
+    End Function
+
+    Friend Shared Function TempFile(Name As String) As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Return Path.Combine(Folder, Name)
+    End Function
+
+    Private Shared Sub SetChannel(Row As System.Data.DataRow, Name As String, Frequency As String)
+        Row("NAME") = Name
+        Row("FRQ") = Frequency
+        Row("MOD") = "FM"
+        Row("CTCSS_DCS") = "67.0 Hz"
+        Row("DLY") = "2 Sec."
+        Row("LOUT") = False
+        Row("PRI") = True
+        Row("RECORD") = False
+    End Sub
+
+    <Fact>
+    Public Sub EditedChannelsAreThereAfterSaveAndReopen()
+        Dim FileName As String = TempFile("BC125AT.txt")
+        StartMain("NONE")
+        Dim Editor As DynamicDatabase_D = NewEditor()
+        Try
+            Assert.EndsWith("[unnamed file]", Editor.Text)
+            SetChannel(Editor.DtConvFreqs.Rows(0), "Fire Main", "154.4300")
+            SetChannel(Editor.DtConvFreqs.Rows(60), "Ops", "460.0250")
+            Editor.SaveDBFile(FileName)
+            Assert.False(Editor.Text.EndsWith("(Changed)"))
+            Editor.DtConvFreqs.Rows(1)("NAME") = "Edit"
+            Assert.EndsWith("(Changed)", Editor.Text)
+        Finally
+            Editor.Dispose()
+        End Try
+
+        Editor = NewEditor()
+        Try
+            Editor.OpenDBFile(FileName)
+            Dim Row As System.Data.DataRow = Editor.DtConvFreqs.Rows(0)
+            Assert.Equal("Fire Main", Row("NAME"))
+            Assert.Equal("154.4300", Row("FRQ"))
+            Assert.Equal("67.0 Hz", Row("CTCSS_DCS"))
+            Assert.Equal("2 Sec.", Row("DLY"))
+            Assert.True(CBool(Row("PRI")))
+            Assert.Equal("Ops", Editor.DtConvFreqs.Rows(60)("NAME"))
+            ' The second bank's grid shows its own 50 channels, the row of channel 61 among them.
+            Dim Bank2 As DataGridView = CType(Editor.Controls.Find("MyDataGridView_D_TP2", True)(0), DataGridView)
+            Assert.Equal(50, Bank2.Rows.Count)
+            Assert.Equal("Ops", Bank2.Rows(10).Cells("NAME").Value)
+            Assert.Equal(FileName, Main.DBFile_D)
+        Finally
+            Editor.Dispose()
+            EndMain()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SelectedRowsMoveAndClearInsideTheirBank()
+        StartMain("NONE")
+        Dim Editor As DynamicDatabase_D = NewEditor()
+        Try
+            SetChannel(Editor.DtConvFreqs.Rows(0), "First", "154.4300")
+            SetChannel(Editor.DtConvFreqs.Rows(1), "Second", "155.1000")
+            Dim Grid As DataGridView = Editor.GetDGV()
+            Grid.ClearSelection()
+            Grid.Rows(0).Selected = True
+            Editor.MoveSelectedRows(1)
+            Assert.Equal("Second", Editor.DtConvFreqs.Rows(0)("NAME"))
+            Assert.Equal("First", Editor.DtConvFreqs.Rows(1)("NAME"))
+            Assert.Equal("2", Editor.DtConvFreqs.Rows(1)("INDEX"))
+            Assert.True(Grid.Rows(1).Selected)
+
+            ' The first row of a bank moves no further up.
+            Grid.ClearSelection()
+            Grid.Rows(0).Selected = True
+            Editor.MoveSelectedRows(-1)
+            Assert.Equal("Second", Editor.DtConvFreqs.Rows(0)("NAME"))
+
+            CType(Editor.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items.Find("DeleteMenuItem", True)(0).PerformClick()
+            Assert.Equal(DBNull.Value, Editor.DtConvFreqs.Rows(0)("NAME"))
+            Assert.Equal("1", Editor.DtConvFreqs.Rows(0)("INDEX"))
+        Finally
+            Editor.Dispose()
+            EndMain()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedChannelUploadedThenDownloadedComesBackChanged()
+        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
+        Probe.Close()
+        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
+        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model BC125AT --address 127.0.0.1 --port " & Port) With {
+            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Threading.Thread.Sleep(700)
+        Dim Editor As DynamicDatabase_D = Nothing
+        Try
+            ' The program keeps its network link for the network models only, so the link to the
+            ' stand-in is opened here as the main window opens it.
+            StartMain("NONE")
+            Main.CommPort = "URL"
+            Main.URLDataUDPScannerPort = Port
+            Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
+            Main.SerialPort1.Open()
+            Editor = NewEditor()
+            SetChannel(Editor.DtConvFreqs.Rows(2), "Tower", "119.1000")
+            Editor.DtConvFreqs.Rows(2)("MOD") = "AM"
+
+            Assert.Equal(1, Transfer(Editor, 2))
+            Editor.DtConvFreqs.Rows(2)("NAME") = "Changed here"
+            Assert.Equal(1, Transfer(Editor, 1))
+
+            Dim Row As System.Data.DataRow = Editor.DtConvFreqs.Rows(2)
+            Assert.Equal("Tower", Row("NAME"))
+            Assert.Equal("119.1000", Row("FRQ"))
+            Assert.Equal("AM", Row("MOD"))
+            Assert.Equal("67.0 Hz", Row("CTCSS_DCS"))
+        Finally
+            If Editor IsNot Nothing Then Editor.Dispose()
+            EndMain()
+            StandIn.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the download (1) or upload (2) dialog's transfer of bank 1 as its button does, with the
+    ''' dialog shown modeless; returns the bank count left unchecked, that is done.
+    ''' </summary>
+    Private Shared Function Transfer(Editor As DynamicDatabase_D, Type As Integer) As Integer
+        Main.DLULOptions_D = If(Type = 1, 1, 32) Or 1024
+        Using Dialog As New frmDLUL_D With {.Tag = Type}
+            GetType(DynamicDatabase_D).GetField("frmDLUL", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Editor, Dialog)
+            Dialog.Show()
+            Application.DoEvents()
+            Editor.DownLoadUpload()
+            Dim Done As Integer = If(Dialog.CheckedListBox1.GetItemChecked(0), 0, 1)
+            Dialog.Close()
+            Return Done
+        End Using
+    End Function
+
+End Class
+
+''' <summary>
+''' The favorites lists editor (classes 3 and 4): a file read into the tree, added nodes saved and
+''' read again, and the levels at which each kind of node may be added.
+''' </summary>
+<Collection("Main")>
+Public Class DatabaseCTests
+
+    Private Shared ReadOnly FavoritesLines As String() = {
+        "TargetModel" & vbTab & "BCDx36HP", "FormatVersion" & vbTab & "1.00",
+        String.Join(vbTab, {"F-List", "County", "", "Off", "On", "Off", "Off"}),
+        String.Join(vbTab, {"Conventional", "", "", "County Fire", "Off", "", "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8"}),
+        String.Join(vbTab, {"C-Group", "", "", "Dispatch", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off", "Global"}),
+        String.Join(vbTab, {"C-Freq", "", "", "Main", "Off", "154430000", "AUTO", "", "21", "Off", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off"}),
+        String.Join(vbTab, {"Trunk", "", "", "Metro", "Off", "", "P25Standard", "Off", "Off", "Auto", "Ignore", "Srch", "Off", "Off", "0", "Off", "Off", "Analog", "On", "Off", "On", ""})}
+
+    Private Shared Function OpenEditor(FileName As String) As DynamicDatabase_C
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+        Main.DBFile_C = FileName
+        ' The window's bounds as the options file keeps them.
+        Main.DynamicDatabaseSize_C = New Drawing.Size(1000, 700)
+        Main.DynamicDatabaseLocation_C = New Drawing.Point(0, 0)
+        Main.DynamicDatabase_C_Splitter = 300
+        Dim Editor As New DynamicDatabase_C
+        Main.DynDB_C = Editor
+        Editor.Show()
+        Application.DoEvents()
+        Return Editor
+    End Function
+
+    Private Shared Function Tree(Editor As DynamicDatabase_C) As MyTreeView_C
+        Return CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
+    End Function
+
+    Private Shared Sub Close(Editor As DynamicDatabase_C)
+        Editor.Dispose()
+        DatabaseDTests.EndMain()
+    End Sub
+
+    <Fact>
+    Public Sub AddedNodesAreThereAfterSaveAndReopen()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Dim Nodes As TreeNodeCollection = Tree(Editor).Nodes
+            Assert.Equal("County", Nodes(0).Text)
+            Assert.Equal({"County Fire", "Metro"}, Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Tree(Editor).SelectedNode = Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Assert.Equal("C-Freq", Editor.AddNodeAtLevel("Freq").Tag.ToString.Split(vbTab(0))(0))
+            Assert.EndsWith("*", Editor.Text)
+            Editor.SaveFavorites(FileName)
+            Assert.False(Editor.Text.EndsWith("*"))
+        Finally
+            Close(Editor)
+        End Try
+
+        Editor = OpenEditor(FileName)
+        Try
+            Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
+            Assert.Equal({"Main", "New Channel"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Assert.Equal(FileName, Main.MRUList_C(0))
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EachKindOfNodeIsAddedAtItsLevelUnderAParentItFits()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Dim View As MyTreeView_C = Tree(Editor)
+            Dim Conventional As TreeNode = View.Nodes(0).Nodes(0)
+            Dim Trunk As TreeNode = View.Nodes(0).Nodes(1)
+
+            ' From a channel the new system goes to the favorites list above it.
+            View.SelectedNode = Conventional.Nodes(0).Nodes(0)
+            Assert.Same(View.Nodes(0), Editor.AddNodeAtLevel("Sys").Parent)
+
+            ' A site fits a trunked system only; a department takes its system's kind.
+            View.SelectedNode = Conventional
+            Assert.Null(Editor.AddNodeAtLevel("Site"))
+            Assert.StartsWith("C-Group", Editor.AddNodeAtLevel("Dep").Tag.ToString)
+            View.SelectedNode = Trunk
+            Assert.StartsWith("T-Group", Editor.AddNodeAtLevel("Dep").Tag.ToString)
+            Dim Site As TreeNode = Editor.AddNodeAtLevel("Site")
+            Assert.Equal(2, Site.Level)
+
+            ' A frequency under a site is a trunk frequency; a talkgroup needs a trunked department.
+            Assert.StartsWith("T-Freq", Editor.AddNodeAtLevel("Freq").Tag.ToString)
+            View.SelectedNode = Conventional.Nodes(0)
+            Assert.Null(Editor.AddNodeAtLevel("TGID"))
+
+            ' A favorites list is always a top node.
+            Assert.Equal(0, Editor.AddNodeAtLevel("Fav").Level)
+            Assert.Equal(2, View.Nodes.Count)
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+End Class

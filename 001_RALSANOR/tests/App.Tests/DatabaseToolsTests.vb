@@ -1,0 +1,131 @@
+''' <summary>
+''' The database tools: find and replace on the DMA tree (FrmFindReplace over DynamicDatabase_B),
+''' and sorting and text tags on the class-1 channel table.
+''' </summary>
+<Collection("Main")>
+Public Class DatabaseToolsTests
+
+    ''' <summary>
+    ''' Starts the program for Model behind its trial splash, as the user does by pressing OK.
+    ''' </summary>
+    Private Shared Sub StartProgram(Model As Main.RadioType)
+        Main.ProgramDataFilesPath = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
+        ' Each test is a fresh start: nothing is left of an earlier main window.
+        Main.fMain = Nothing
+        Main.VirtualScanner1 = Nothing
+        Main._RadioType = Model
+        Main.CommPort = "NONE"
+        ' The trial's splash waits for its OK, which the user gives.
+        Dim Closer As New Timer With {.Interval = 300}
+        AddHandler Closer.Tick, Sub()
+                                    For Each Splash As FrmSplash In Application.OpenForms.OfType(Of FrmSplash).ToList
+                                        Closer.Stop()
+                                        CType(Splash.Controls.Find("Button2", True)(0), Button).PerformClick()
+                                    Next
+                                End Sub
+        Closer.Start()
+        Assert.True(Main.Start())
+        Main.fMain.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Starts a DMA scanner's program and opens a new database in its editor with one channel
+    ''' group holding the channels given as name and frequency.
+    ''' </summary>
+    Private Shared Function OpenDMAEditor(ParamArray Channels() As String) As DynamicDatabase_B
+        StartProgram(Main.RadioType.BCD996XT)
+        ' The class-2 editor is on the database page of the main window.
+        Dim Tabs As TabControl = CType(Main.fMain.Controls.Find("TabControl1", True)(0), TabControl)
+        Dim Page As TabPage = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11")
+        Tabs.SelectedTab = Page
+        Application.DoEvents()
+        Dim Editor As DynamicDatabase_B = Page.Controls.OfType(Of DynamicDatabase_B).First
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
+        Editor.CreateDBFile()
+        Dim System As TreeNode = Editor.AddSystem("County", "Conventional", String.Empty, String.Empty)
+        Editor.TreeView101.Nodes.Add(System)
+        Dim Group As TreeNode = Editor.AddGroup("Fire", "C", String.Empty, String.Empty, String.Empty)
+        System.Nodes.Add(Group)
+        For i As Integer = 0 To Channels.Length - 1 Step 2
+            Group.Nodes.Add(Editor.AddChannel(Channels(i), Channels(i + 1), "FM", String.Empty, String.Empty, String.Empty, String.Empty, Group, String.Empty, String.Empty, String.Empty))
+        Next
+        Return Editor
+    End Function
+
+    <Fact>
+    Public Sub FindNextWalksTheMatchesAndReplaceAllRenamesOnlyThem()
+        Dim Editor As DynamicDatabase_B = OpenDMAEditor("Fire Disp", "154.1300", "Police", "155.5650", "Fireground", "154.2800")
+        Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
+
+        Dim Frm As New FrmFindReplace
+        Frm.Show()
+        Application.DoEvents()
+        Frm.ComboBox1.SelectedIndex = 0
+        Frm.ComboBox2.Text = "        Channels - Conventional"
+        Frm.ComboBox3.Text = "Channel Name"
+        Frm.CheckBox5.Checked = False
+        Frm.TextBoxFR1.Text = "Fire*"
+
+        Frm.Button1.PerformClick()
+        Assert.Equal("Fire Disp", Editor.TreeView101.SelectedNode.Text)
+        Frm.Button1.PerformClick()
+        Assert.Equal("Fireground", Editor.TreeView101.SelectedNode.Text)
+
+        Frm.TextBoxFR2.Text = "Engine"
+        Frm.Button4.PerformClick()
+        Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+        Frm.Close()
+        Main.fMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateFrequenciesAreCountedAcrossTheDatabase()
+        OpenDMAEditor("Fire Disp", "154.1300", "Police", "155.5650", "Fire Mutual", "154.1300")
+        Using Frm As New FrmDuplicates_A_B
+            Frm.Show()
+            Application.DoEvents()
+            Frm.ComboBox1.SelectedIndex = 0
+            Frm.ComboBox2.Text = "Channel Names - Conventional"
+            Assert.Equal("Duplicates: 0", Frm.Label3.Text)
+            Frm.ComboBox2.Text = "Frequencies - Conventional"
+            Assert.Equal("Duplicates: 2", Frm.Label3.Text)
+        End Using
+        Main.fMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SortOrdersAChannelRangeAndTextTagsTakeTheCaseAsked()
+        StartProgram(Main.RadioType.BC785D)
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
+        Main.DynDB_A.CreateDBFile()
+        Dim Rows As Data.DataRowCollection = Main.GDVChannels_A.Table.Rows
+        Rows(0)("Frequency") = 460.125D : Rows(0)("Text Tag") = "city police"
+        Rows(1)("Frequency") = 154.43D : Rows(1)("Text Tag") = "county fire"
+        Rows(2)("Frequency") = 155.565D : Rows(2)("Text Tag") = String.Empty
+
+        Using Sort As New FrmSort_A_B
+            Sort.Show()
+            Sort.ComboBox1.Text = "Frequency"
+            Sort.ComboBox2.SelectedIndex = 0
+            Sort.TextBox1.Text = "1"
+            Sort.TextBox2.Text = "3"
+            Sort.Button1.PerformClick()
+        End Using
+        Assert.Equal({154.43D, 155.565D, 460.125D}, Enumerable.Range(0, 3).Select(Function(i) CDec(Rows(i)("Frequency"))).ToArray)
+        ' The channel numbers stay where they were; only the contents moved.
+        Assert.Equal({1, 2, 3}, Enumerable.Range(0, 3).Select(Function(i) CInt(Rows(i)("Channel"))).ToArray)
+
+        Using Tags As New FrmUpdateTextTags_A_B
+            Tags.Show()
+            Tags.ComboBox1.SelectedIndex = 0
+            Tags.TextBox1.Text = "1"
+            Tags.TextBox2.Text = "2"
+            Tags.Button1.PerformClick()
+            Assert.Equal("Text Tags Updated: 1", Tags.Label2.Text)
+        End Using
+        Assert.Equal({"COUNTY FIRE", "", "city police"}, Enumerable.Range(0, 3).Select(Function(i) Rows(i)("Text Tag").ToString).ToArray)
+        Main.fMain.Close()
+    End Sub
+
+End Class

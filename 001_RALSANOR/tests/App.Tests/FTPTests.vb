@@ -1,0 +1,54 @@
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' The scanner's profile files over FTP (FrmFTP_C), against Debian's pyftpdlib serving a folder on
+''' loopback in place of the scanner's FTP server.
+''' </summary>
+<Collection("Main")>
+Public Class FTPTests
+
+    <Fact>
+    Public Sub ProfileWrittenToTheScannerReadsBackAndAMissingFileIsNoError()
+        ' The program's forms follow the main window's dark mode.
+        If Main.dmMain Is Nothing Then Main.dmMain = New FrmMain
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Listener.Stop()
+        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {Port} -d ""{Folder}"" -w -u scanner -P secret") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Try
+            Threading.Thread.Sleep(1500)
+            Using Frm As New FrmFTP_C With {.Tag = "FTP Write Profile To The Scanner"}
+                Frm.Show()
+                Frm.TextBox1.Text = "127.0.0.1:" & Port
+                Frm.TextBox2.Text = "scanner"
+                Frm.TextBox3.Text = "secret"
+                Frm.Button1.PerformClick()
+
+                Dim FTPError As String = String.Empty
+                Assert.False(Frm.FileExists("/discvery.cfg", FTPError))
+                Assert.Equal(String.Empty, FTPError)
+                Frm.WriteFiles("/profile.cfg", "Backlight=10" & vbCrLf, FTPError)
+                Assert.Equal(String.Empty, FTPError)
+                Assert.True(Frm.FileExists("/profile.cfg", FTPError))
+                Assert.Equal("Backlight=10" & vbCrLf, Frm.ReadFile("/profile.cfg", FTPError))
+                Assert.Equal("Backlight=10" & vbCrLf, File.ReadAllText(Path.Combine(Folder, "profile.cfg")))
+            End Using
+            ' A wrong password is reported, not thrown.
+            Using Frm As New FrmFTP_C
+                Frm.Show()
+                Frm.TextBox3.Text = "wrong"
+                Frm.Button1.PerformClick()
+                Dim FTPError As String = String.Empty
+                Frm.ReadFile("/profile.cfg", FTPError)
+                Assert.NotEqual(String.Empty, FTPError)
+            End Using
+        Finally
+            Server.Kill()
+        End Try
+    End Sub
+
+End Class

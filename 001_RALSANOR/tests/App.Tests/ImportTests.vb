@@ -1,0 +1,264 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+
+''' <summary>
+''' Importing into the editors: from the RadioReference service (through its stand-in on
+''' loopback) and from the clipboard; find and replace in the HPDB files; the CSV export.
+''' </summary>
+<Collection("Main")>
+Public Class ImportTests
+
+    Private Shared Function NewFolder() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Return Folder & Path.DirectorySeparatorChar
+    End Function
+
+    ''' <summary>
+    ''' Starts the program for Model behind its trial splash, as the user does by pressing OK.
+    ''' </summary>
+    Private Shared Sub StartProgram(Model As Main.RadioType)
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.fMain = Nothing
+        Main.VirtualScanner1 = Nothing
+        Main._RadioType = Model
+        Main.CommPort = "NONE"
+        Dim Closer As New Timer With {.Interval = 300}
+        AddHandler Closer.Tick, Sub()
+                                    For Each Splash As FrmSplash In Application.OpenForms.OfType(Of FrmSplash).ToList
+                                        Closer.Stop()
+                                        CType(Splash.Controls.Find("Button2", True)(0), Button).PerformClick()
+                                    Next
+                                End Sub
+        Closer.Start()
+        Assert.True(Main.Start())
+        Main.fMain.Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(Parent As Control, Name As String) As T
+        Return CType(Parent.Controls.Find(Name, True)(0), T)
+    End Function
+
+    ''' <summary>Picks the item whose text is Text, as the user does from the open list.</summary>
+    Private Shared Sub Pick(Box As ComboBox, Text As String)
+        GetType(ComboBox).GetMethod("OnDropDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {EventArgs.Empty})
+        Box.SelectedIndex = Box.Items.Cast(Of Object).ToList.FindIndex(Function(o) o.ToString = Text)
+        Assert.True(Box.SelectedIndex > -1, Text & " is not offered")
+        GetType(ComboBox).GetMethod("OnDropDownClosed", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Box, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Texts As List(Of String)
+    Private Shared Answerer As Timer
+
+    ''' <summary>
+    ''' Answers each message box the program shows with its first button, as the user does, and
+    ''' keeps the texts it showed.
+    ''' </summary>
+    Private Shared Function AnswerMessages() As List(Of String)
+        Texts = New List(Of String)
+        If Answerer Is Nothing Then
+            Answerer = New Timer With {.Interval = 200}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
+                                              Texts.Add(Box.Controls.OfType(Of Label).First.Text)
+                                              Box.DialogResult = DialogResult.OK
+                                          Next
+                                      End Sub
+            Answerer.Start()
+        End If
+        Return Texts
+    End Function
+
+    Private Shared Sub Raise(Target As Control, EventName As String, Args As EventArgs)
+        GetType(Control).GetMethod("On" & EventName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
+    End Sub
+
+    ''' <summary>The checkout's root, found from the test's own folder.</summary>
+    Private Shared Function RepositoryRoot() As String
+        Dim Folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Folder Is Nothing OrElse Directory.Exists(Path.Combine(Folder.FullName, "stubs", "radioreference"))
+            Folder = Folder.Parent
+        Loop
+        Return Folder.FullName
+    End Function
+
+    ''' <summary>
+    ''' Starts the RadioReference stand-in on a free loopback port and points the program's
+    ''' service URL setting at it.
+    ''' </summary>
+    Private Shared Function StartRadioReference() As Process
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Listener.Stop()
+        Dim Python As String = If(File.Exists("/usr/bin/python3"), "/usr/bin/python3", "python3")
+        Dim Script As String = Path.Combine(RepositoryRoot(), "stubs", "radioreference", "rr_soap_standin.py")
+        Dim Server As Process = Process.Start(New ProcessStartInfo(Python, """" & Script & """ --address 127.0.0.1 --port " & Port) With {.UseShellExecute = False})
+        Dim Waited As Stopwatch = Stopwatch.StartNew
+        Do
+            Try
+                Using Client As New TcpClient
+                    Client.Connect(IPAddress.Loopback, Port)
+                    Exit Do
+                End Using
+            Catch ex As SocketException
+                If Waited.ElapsedMilliseconds > 10000 Then Throw
+                Threading.Thread.Sleep(100)
+            End Try
+        Loop
+        Dim Settings As System.Configuration.ApplicationSettingsBase = CType(GetType(FrmMain).Assembly.GetType("My.MySettings").GetProperty("Default").GetValue(Nothing), System.Configuration.ApplicationSettingsBase)
+        Settings("ProScan_com_radioreference_api_RRWsdl") = "http://127.0.0.1:" & Port & "/soap2/index.php"
+        Return Server
+    End Function
+
+    <Fact>
+    Public Sub RadioReferenceSystemImportsIntoTheChannelTable()
+        Dim Server As Process = StartRadioReference()
+        Try
+            StartProgram(Main.RadioType.BC785D)
+            Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
+            Main.DynDB_A.CreateDBFile()
+            Main.RRUsername = "demo"
+            Main.RRPassword = "demo123"
+            Main.RRCountry = String.Empty
+            Main.FrmImportRR1 = New FrmImportRR_A_B_C_D
+            Dim Import As FrmImportRR_A_B_C_D = Main.FrmImportRR1
+            Import.Show(Main.fMain)
+            Application.DoEvents()
+
+            Import.Button1.PerformClick()
+            Assert.StartsWith("Expires", Import.Label4004.Text)
+            Pick(Import.ComboBox111, "United States")
+            Pick(Import.ComboBox121, "Ohio")
+            Pick(Import.ComboBox131, "Ohio State Highway Patrol")
+            Import.Button132.PerformClick()
+
+            Dim Tree As TreeView = Import.TreeView1
+            Assert.NotEmpty(Tree.Nodes)
+            ' The user ticks the system; a tick by mouse also ticks everything under it.
+            Dim TickAll As Action(Of TreeNode) = Sub(n)
+                                                    n.Checked = True
+                                                    For Each Child As TreeNode In n.Nodes : TickAll(Child) : Next
+                                                End Sub
+            TickAll(Tree.Nodes(0))
+            Import.Button512.PerformClick()
+
+            Dim Rows As Data.DataRowCollection = Main.GDVChannels_A.Table.Rows
+            Dim Imported As Data.DataRow = Rows.Cast(Of Data.DataRow).First(Function(r) Not IsDBNull(r("Frequency")) AndAlso CDec(r("Frequency")) = 154.905D)
+            Assert.Equal(1, CInt(Imported("Channel")))
+            Assert.Equal("OSP Disp", Imported("Text Tag").ToString)
+            Import.Close()
+        Finally
+            If Main.fMain IsNot Nothing Then Main.fMain.Close()
+            Server.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardRowsImportIntoTheChannelTable()
+        StartProgram(Main.RadioType.BC785D)
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
+        Main.DynDB_A.CreateDBFile()
+        Dim Messages As List(Of String) = AnswerMessages()
+        Clipboard.SetDataObject("Frequency" & vbTab & "Alpha Tag" & vbCrLf & "154.4300" & vbTab & "Fire Disp" & vbCrLf & "460.1250" & vbTab & "City PD" & vbCrLf, False)
+
+        Using Import As New FrmImportClipboard_A_B_C_D
+            ' The screen reads the clipboard as it opens.
+            Import.Show(Main.fMain)
+            Assert.Equal(3, Import.DataGridView18.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            ' The frequencies are found; the user names the other column.
+            Assert.Equal("Frequency", Find(Of ComboBox)(Import, "ComboBox1").Text)
+            Find(Of ComboBox)(Import, "ComboBox2").Text = "Chan. Name"
+            Import.Button1.PerformClick()
+            Import.TextBox3.Text = "5"
+            Raise(Import.TextBox3, "KeyUp", New KeyEventArgs(Keys.D5))
+            Import.Button7.PerformClick()
+        End Using
+        Dim Rows As Data.DataRowCollection = Main.GDVChannels_A.Table.Rows
+        Assert.Equal(154.43D, CDec(Rows(4)("Frequency")))
+        Assert.Equal("Fire Disp", Rows(4)("Text Tag").ToString)
+        Assert.Equal(460.125D, CDec(Rows(5)("Frequency")))
+        ' The heading row is no channel.
+        Assert.Equal(0D, CDec(Rows(6)("Frequency")))
+        Main.fMain.Close()
+    End Sub
+
+    ''' <summary>
+    ''' A nationwide HPDB file with one conventional system, its group and two channels, in the
+    ''' program's HPDB folder where the Modify HPDB screen starts.
+    ''' </summary>
+    Private Shared Function WriteHPDB() As String
+        Dim Folder As String = Path.Combine(Main.ProgramDataFilesPath, "HPDB")
+        Directory.CreateDirectory(Folder)
+        File.WriteAllLines(Path.Combine(Folder, "hpdb.cfg"), {"StateInfo" & vbTab & "StateId=0" & vbTab & "CountryId=1" & vbTab & "Nationwide"})
+        Dim Database As String = Path.Combine(Folder, "s_000000.hpd")
+        File.WriteAllLines(Database, {
+            "Conventional" & vbTab & "AgencyId=1" & vbTab & "StateId=0" & vbTab & "County" & vbTab & "Off",
+            "C-Group" & vbTab & "CGroupId=10" & vbTab & "AgencyId=1" & vbTab & "Fire" & vbTab & "Off",
+            "C-Freq" & vbTab & "CFreqId=100" & vbTab & "CGroupId=10" & vbTab & "Fire Dispatch" & vbTab & "Off" & vbTab & "154430000" & vbTab & "FM",
+            "C-Freq" & vbTab & "CFreqId=101" & vbTab & "CGroupId=10" & vbTab & "EMS 1" & vbTab & "Off" & vbTab & "155340000" & vbTab & "FM"})
+        Return Database
+    End Function
+
+    <Fact>
+    Public Sub ModifyHPDBReplacesTheNamesFoundInTheDatabaseFile()
+        StartProgram(Main.RadioType.SDS200)
+        Dim Database As String = WriteHPDB()
+        Dim Messages As List(Of String) = AnswerMessages()
+        Using Modify As New FrmModifyHPDB
+            Modify.Show(Main.fMain)
+            Application.DoEvents()
+            Assert.Equal("Nationwide", Modify.TreeView1.Nodes(0).Text)
+            Dim Tabs As TabControl = Find(Of TabControl)(Modify, "TabControl1")
+            Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage4")
+            Find(Of ComboBox)(Modify, "ComboBoxFR1").SelectedIndex = 0
+            Modify.ComboBoxFR2.SelectedIndex = 0
+            Modify.CheckBoxFR2.Checked = True
+            Modify.TextBoxFR1.Text = "fire"
+            Find(Of TextBox)(Modify, "TextBoxFR2").Text = "FD Dispatch"
+            Modify.ButtonFR3.PerformClick()
+        End Using
+        Assert.Contains("1 channels found", Messages)
+        Dim Lines() As String = File.ReadAllLines(Database)
+        Assert.Equal("FD Dispatch", Lines(2).Split(ControlChars.Tab)(3))
+        Assert.Equal("EMS 1", Lines(3).Split(ControlChars.Tab)(3))
+        Main.fMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesTheChosenChannelsAsCsvAndRefusesAReversedRange()
+        StartProgram(Main.RadioType.BC785D)
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
+        Main.DynDB_A.CreateDBFile()
+        Dim Rows As Data.DataRowCollection = Main.GDVChannels_A.Table.Rows
+        Rows(0)("Frequency") = 154.43D : Rows(0)("Text Tag") = "Fire Disp"
+        Rows(1)("Frequency") = 460.125D : Rows(1)("Text Tag") = "City PD"
+        Dim Messages As List(Of String) = AnswerMessages()
+        Using Export As New FrmExportPrint_A
+            Export.Show(Main.fMain)
+            Find(Of CheckBox)(Export, "CheckBox1").Checked = False
+            Find(Of CheckBox)(Export, "CheckBox2").Checked = True
+            Find(Of CheckBox)(Export, "CheckBox3").Checked = False
+            Export.TextBox1.Text = "2"
+            Export.TextBox2.Text = "1"
+            ' A reversed range is refused before any file is asked for.
+            Find(Of Button)(Export, "Button3").PerformClick()
+            Assert.Equal({"Ending Channel Must Be Greater Then Starting Channel"}, Messages)
+            Export.TextBox1.Text = "1"
+            Export.TextBox2.Text = "2"
+            Dim Method As Func(Of String, Object) = Function(Name) GetType(FrmExportPrint_A).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Export, Nothing)
+            Assert.True(CBool(Method("ValidataTextBoxes")))
+            Dim Lines() As String = CStr(Method("ExportCSV")).Split({vbCrLf}, StringSplitOptions.None)
+            Assert.Equal("Channels", Lines(0))
+            Assert.StartsWith("Channel,Frequency,", Lines(1))
+            Assert.StartsWith("""1"",""154.4300"",", Lines(2))
+            Assert.Contains("""Fire Disp""", Lines(2))
+            Assert.StartsWith("""2"",""460.1250"",", Lines(3))
+            Assert.Equal(String.Empty, Lines(4))
+        End Using
+        Main.fMain.Close()
+    End Sub
+
+End Class
