@@ -22,6 +22,8 @@ Public Class FrmMain
     Public WithEvents WaveInWS As PlaybackProcesser
     Public WithEvents WaveInSOIP As PlaybackProcesser
     Public WithEvents PlaybackProcesser1 As PlaybackProcesser
+    ''' <summary>The recorder of the Recordings tab, made when its Record box is first checked.</summary>
+    Public Recorder1 As Recorder
 
     ''' <summary>The last reply to a poll, parsed by ProcessRXData.</summary>
     Public rxReturnPoll As String = String.Empty
@@ -343,6 +345,11 @@ Public Class FrmMain
         If WebhookEnable AndAlso Heard <> String.Empty AndAlso Heard <> LastHeard Then
             Dim Posting As Task = Webhook.SendHttpPostJsonChannelInfo()
         End If
+        ' In the channel and frequency modes each channel heard is recorded to a file of its own;
+        ' VOX mode starts and stops on the audio level instead.
+        If Recorder1 IsNot Nothing AndAlso RecorderCheckBox101.Checked AndAlso (RecorderMode = 1 OrElse RecorderMode = 2) AndAlso Heard <> LastHeard Then
+            If Heard <> String.Empty Then Recorder1.StartRecordLogging(1, Now) Else Recorder1.StopRecordLogging(1)
+        End If
         LastHeard = Heard
     End Sub
 
@@ -409,6 +416,8 @@ Public Class FrmMain
         End If
         Dim p As XElement = Info.Element("Property")
         If p IsNot Nothing AndAlso p.Attribute("Rssi") IsNot Nothing Then ScannerData1.Rssi1 = p.Attribute("Rssi").Value
+        ' A channel is heard while the signal meter shows a bar, as GLG's squelch field tells.
+        ScannerData1.Activity = p IsNot Nothing AndAlso Val(CStr(p.Attribute("Sig"))) > 0
     End Sub
 
     ''' <summary>
@@ -588,12 +597,29 @@ Public Class FrmMain
         DeleteSelectedRows(DataGridView6, NoPrompt)
     End Sub
 
+    ''' <summary>
+    ''' The recorder and unit ID grids show their lists in virtual mode: the selected rows leave
+    ''' the list, and their recording files are deleted with them.
+    ''' </summary>
+    Private Shared Sub DeleteSelectedRecordings(Of T)(ByVal Grid As DataGridView, ByVal List As List(Of T), ByVal FileOf As Func(Of T, String), ByVal NoPrompt As Boolean)
+        If Grid.SelectedRows.Count = 0 Then Exit Sub
+        If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & " selected recordings and their files?", "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
+        For i As Integer = Math.Min(Grid.RowCount, List.Count) - 1 To 0 Step -1
+            If Grid.Rows(i).Selected Then
+                If File.Exists(FileOf(List(i))) Then File.Delete(FileOf(List(i)))
+                List.RemoveAt(i)
+            End If
+        Next
+        Grid.RowCount = List.Count
+        Grid.Invalidate()
+    End Sub
+
     Public Sub DeleteRecordFilesSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRows(DataGridView9, NoPrompt)
+        DeleteSelectedRecordings(DataGridView9, General.RecordList, Function(r) r.Path & r.Filename, NoPrompt)
     End Sub
 
     Public Sub DeleteUIDRowsSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRows(DataGridView16, NoPrompt)
+        DeleteSelectedRecordings(DataGridView16, General.UIDList, Function(r) r.Path & r.Filename, NoPrompt)
     End Sub
 
     Public Sub DeleteFTORowsSelected(ByVal NoPrompt As Boolean)
@@ -847,7 +873,28 @@ Public Class FrmMain
         BeginInvoke(Sub() StatusStrip1.Items(1).Text = Text1)
     End Sub
 
+    ''' <summary>
+    ''' While Record is checked the recorder's audio goes through WaveInRec to FileRecord1, made in
+    ''' the record settings; a restart makes them again after the settings changed.
+    ''' </summary>
     Public Sub StartAudioREC(ByVal Restart As Boolean)
+        If Restart OrElse Not RecorderCheckBox101.Checked Then
+            If Recorder1 IsNot Nothing Then Recorder1.StopRecordLogging(0)
+            If FileRecord1 IsNot Nothing Then FileRecord1.Dispose() : FileRecord1 = Nothing
+            If WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
+        End If
+        If Not RecorderCheckBox101.Checked OrElse WaveInRec IsNot Nothing Then Exit Sub
+        WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC)
+        FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
+    End Sub
+
+    ''' <summary>The Record box starts the recorder on its folder, and stops it.</summary>
+    Private Sub RecorderCheckBox101_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RecorderCheckBox101.CheckedChanged
+        If RecorderCheckBox101.Checked Then
+            If Recorder1 Is Nothing Then Recorder1 = New Recorder
+            Recorder1.CheckOrChangeFolderLocation()
+        End If
+        StartAudioREC(False)
     End Sub
 
     Public Sub StartWaveInSC(ByVal Restart As Boolean)

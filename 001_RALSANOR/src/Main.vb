@@ -391,7 +391,7 @@ Public Module Main
     Public vp As Boolean
     Public CR As String = vbCr
     Public URLAudioGain As Boolean
-    Public RecorderMode As Integer
+    Public RecorderMode As Integer = 1
     Public DLULOptions_B As Integer
     Public DB_Fav_Msg1 As String = String.Empty
     Public DB_Fav_Msg3 As String = String.Empty
@@ -540,7 +540,7 @@ Public Module Main
         "URLDataList URLDataUDPScannerPort DirectFrequencies FiltersList WaveInIDREC WaveInIDSC WaveInIDWS WaveInIDSOIP WaveOutID " &
         "ChannelsRecord ChannelsSC ChannelsWS ChannelsSOIP_S SampleRateREC SampleRateSC SampleRateWS SampleRateSOIP_S AudioFormatREC MP3BitRateREC " &
         "mp3BitRateSC mp3BitRateWS mp3BitRateSOIP LeftLineInLevelREC RightLineInLevelREC LeftLineInLevelSC RightLineInLevelSC LeftLineInLevelWS RightLineInLevelWS " &
-        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut " &
+        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut RecorderMode " &
         "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
         "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
 

@@ -147,6 +147,31 @@ Public Class AudioServerTests
     End Sub
 
     <Fact>
+    Public Sub DeletingSelectedRecordingsDeletesTheirFiles()
+        DatabaseDTests.StartMain("NONE")
+        Dim Folder As String = NewFolder()
+        General.RecordList.Clear()
+        Try
+            For Each Name As String In {"a.wav", "b.wav"}
+                File.WriteAllText(Folder & Name, "recorded")
+                General.RecordList.Add(New RecordingData(Name, "False", "", "", "", "", "", "", "", "", "", "", "", "", Folder, "", "", "", ""))
+            Next
+            Dim Grid As DataGridView = CType(Main.fMain.Controls.Find("DataGridView9", True)(0), DataGridView)
+            Grid.RowCount = 2
+            Grid.ClearSelection()
+            Grid.Rows(0).Selected = True
+            Main.fMain.DeleteRecordFilesSelected(True)
+            Assert.False(File.Exists(Folder & "a.wav"))
+            Assert.True(File.Exists(Folder & "b.wav"))
+            Assert.Equal("b.wav", General.RecordList.Single.Filename)
+            Assert.Equal(1, Grid.RowCount)
+        Finally
+            General.RecordList.Clear()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub WebServerServesItsPageAndLogsInByPassword()
         Main.ProgramDataFilesPath = NewFolder()
         Main.ScannerData1 = New ScannerData With {.ChannelName = "Fire Dispatch"}
