@@ -233,9 +233,15 @@ Partial Public Class DynamicDatabase_C
             Controls_DB_Close()
             Exit Sub
         End If
+        LoadFavorites(File.ReadAllLines(FileName))
+    End Sub
+
+    ''' <summary>Puts the lines of a favorites file into the tree, as ReadFavorites reads them.</summary>
+    Private Sub LoadFavorites(ByVal Lines As IEnumerable(Of String))
+        TreeView101.Nodes.Clear()
         Dim Header As New List(Of String)
         Dim Records As New List(Of String)
-        For Each Line As String In File.ReadAllLines(FileName)
+        For Each Line As String In Lines
             If Line.Trim = String.Empty Then Continue For
             Dim Type As String = Line.Split(vbTab(0))(0)
             If Type = "F-List" OrElse SystemTypes.Contains(Type) OrElse GroupTypes.Contains(Type) OrElse ChannelTypes.Contains(Type) Then

@@ -152,7 +152,7 @@ Public Class FrmSelectScanner_C
                     Dim userAreaVer As String = String.Empty
                     Dim fName As String
                     Dim rname = v.Name
-                    Dim hpdb As String = rname & "\" & sdRoot & "\HPDB\hpdb.cfg"
+                    Dim hpdb As String = rname.TrimEnd("\"c, "/"c) & "\" & sdRoot & "\HPDB\hpdb.cfg"
 
                     If IO.File.Exists(hpdb) Then
 
@@ -175,7 +175,7 @@ Public Class FrmSelectScanner_C
                         End If
                     End If
 
-                    fName = rname & "\" & sdRoot & "\scanner.inf"
+                    fName = rname.TrimEnd("\"c, "/"c) & "\" & sdRoot & "\scanner.inf"
 
                     If (IO.File.Exists(fName)) Then
 

@@ -292,4 +292,57 @@ Public Class DatabaseCTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FavoritesReadFromTheCardAndEditedAreWrittenBack()
+        ' The card in mass-storage mode: its list file names each list's own file.
+        Dim Card As String = Path.GetDirectoryName(DatabaseDTests.TempFile("x"))
+        Dim Folder As String = Path.Combine(Card, "BCDx36HP", "favorites_lists")
+        Directory.CreateDirectory(Folder)
+        File.WriteAllLines(Path.Combine(Folder, "f_list.cfg"), FavoritesLines.Take(2).Concat({FavoritesLines(2).Replace("County" & vbTab, "County" & vbTab & "f_000007.hpd")}))
+        File.WriteAllLines(Path.Combine(Folder, "f_000007.hpd"), FavoritesLines.Take(2).Concat(FavoritesLines.Skip(3)))
+        Dim Editor As DynamicDatabase_C = OpenEditor(String.Empty)
+        Try
+            Assert.True(Editor.ScannerRead(Card))
+            Dim Nodes As TreeNodeCollection = Tree(Editor).Nodes
+            Assert.Equal({"County Fire", "Metro"}, Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Tree(Editor).SelectedNode = Nodes(0).Nodes(0).Nodes(0)
+            Editor.AddNodeAtLevel("Freq")
+            Editor.ScannerWrite(Card)
+            Assert.Equal("f_000001.hpd", File.ReadAllLines(Path.Combine(Folder, "f_list.cfg"))(2).Split(vbTab(0))(2))
+            Assert.True(Editor.ScannerRead(Card))
+            Assert.Equal({"Main", "New Channel"}, Tree(Editor).Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Assert.False(Editor.ScannerRead(Path.GetDirectoryName(DatabaseDTests.TempFile("x"))))
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuickKeyStatusBoxesFollowTheSelectedListAndAreSaved()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Dim Box As Func(Of Integer, CheckBox) = Function(i) CType(Editor.Controls.Find("CheckBox_TP3_" & i.ToString("00"), True)(0), CheckBox)
+        Try
+            Tree(Editor).SelectedNode = Tree(Editor).Nodes(0).Nodes(0)
+            Box(7).Checked = True
+            Assert.EndsWith("*", Editor.Text)
+            ' Another list shows its own keys, all off.
+            Tree(Editor).SelectedNode = Editor.AddNodeAtLevel("Fav")
+            Assert.False(Box(7).Checked)
+            Editor.SaveFavorites(FileName)
+        Finally
+            Close(Editor)
+        End Try
+
+        Editor = OpenEditor(FileName)
+        Try
+            Tree(Editor).SelectedNode = Tree(Editor).Nodes(0)
+            Assert.True(Box(7).Checked)
+            Assert.False(Box(8).Checked)
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
 End Class
