@@ -24,6 +24,8 @@ Public Class FrmMain
     Public WithEvents PlaybackProcesser1 As PlaybackProcesser
     ''' <summary>The recorder of the Recordings tab, made when its Record box is first checked.</summary>
     Public Recorder1 As Recorder
+    ''' <summary>The recorder of the unit ID tab, made when its Record box is first checked.</summary>
+    Public RecorderUID1 As RecorderUID
 
     ''' <summary>The last reply to a poll, parsed by ProcessRXData.</summary>
     Public rxReturnPoll As String = String.Empty
@@ -351,6 +353,14 @@ Public Class FrmMain
             If Heard <> String.Empty Then Recorder1.StartRecordLogging(1, Now) Else Recorder1.StopRecordLogging(1)
         End If
         LastHeard = Heard
+        ' Each unit ID heard is recorded and listed under its ID (class 2 keys on the ID before the
+        ' look-up, classes 3 and 4 on the unit number); it stops when the unit is no longer heard.
+        Static LastUID As String = String.Empty
+        Dim UID As String = If(Not ScannerData1.Activity, String.Empty, If(ScannerClass = 2, ScannerData1.UID1, ScannerData1.UID3))
+        If RecorderUID1 IsNot Nothing AndAlso RecorderUIDCheckBox101.Checked AndAlso UID <> LastUID Then
+            If UID <> String.Empty Then RecorderUID1.StartRecordLogging(1, Now, UID) Else RecorderUID1.StopRecordLogging(1)
+        End If
+        LastUID = UID
     End Sub
 
     ''' <summary>The texts between [ and ] in a class 1 reply.</summary>
@@ -418,6 +428,11 @@ Public Class FrmMain
         If p IsNot Nothing AndAlso p.Attribute("Rssi") IsNot Nothing Then ScannerData1.Rssi1 = p.Attribute("Rssi").Value
         ' A channel is heard while the signal meter shows a bar, as GLG's squelch field tells.
         ScannerData1.Activity = p IsNot Nothing AndAlso Val(CStr(p.Attribute("Sig"))) > 0
+        ' The unit heard on a trunked system: its number, and the name the scanner looked up.
+        Dim u As XElement = Info.Element("UnitID")
+        ScannerData1.UID3 = If(u Is Nothing, String.Empty, If(CStr(u.Attribute("U_Id")), String.Empty).Trim)
+        ScannerData1.UID1 = ScannerData1.UID3
+        ScannerData1.UID2 = If(u Is Nothing OrElse CStr(u.Attribute("Name")) = String.Empty, ScannerData1.UID3, CStr(u.Attribute("Name")))
     End Sub
 
     ''' <summary>
@@ -875,17 +890,22 @@ Public Class FrmMain
 
     ''' <summary>
     ''' While Record is checked the recorder's audio goes through WaveInRec to FileRecord1, made in
-    ''' the record settings; a restart makes them again after the settings changed.
+    ''' the record settings, and while the unit ID tab's Record is checked to FileRecordUID1; a
+    ''' restart makes them again after the settings changed.
     ''' </summary>
     Public Sub StartAudioREC(ByVal Restart As Boolean)
         If Restart OrElse Not RecorderCheckBox101.Checked Then
             If Recorder1 IsNot Nothing Then Recorder1.StopRecordLogging(0)
             If FileRecord1 IsNot Nothing Then FileRecord1.Dispose() : FileRecord1 = Nothing
-            If WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
         End If
-        If Not RecorderCheckBox101.Checked OrElse WaveInRec IsNot Nothing Then Exit Sub
-        WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC)
-        FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
+        If Restart OrElse Not RecorderUIDCheckBox101.Checked Then
+            If RecorderUID1 IsNot Nothing Then RecorderUID1.StopRecordLogging(0)
+            If FileRecordUID1 IsNot Nothing Then FileRecordUID1.Dispose() : FileRecordUID1 = Nothing
+        End If
+        If FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
+        If RecorderCheckBox101.Checked AndAlso FileRecord1 Is Nothing Then FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
+        If RecorderUIDCheckBox101.Checked AndAlso FileRecordUID1 Is Nothing Then FileRecordUID1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
+        If (FileRecord1 IsNot Nothing OrElse FileRecordUID1 IsNot Nothing) AndAlso WaveInRec Is Nothing Then WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC)
     End Sub
 
     ''' <summary>The Record box starts the recorder on its folder, and stops it.</summary>
@@ -893,6 +913,15 @@ Public Class FrmMain
         If RecorderCheckBox101.Checked Then
             If Recorder1 Is Nothing Then Recorder1 = New Recorder
             Recorder1.CheckOrChangeFolderLocation()
+        End If
+        StartAudioREC(False)
+    End Sub
+
+    ''' <summary>The unit ID tab's Record box starts its recorder on the unit ID folder, and stops it.</summary>
+    Private Sub RecorderUIDCheckBox101_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles RecorderUIDCheckBox101.CheckedChanged
+        If RecorderUIDCheckBox101.Checked Then
+            If RecorderUID1 Is Nothing Then RecorderUID1 = New RecorderUID
+            RecorderUID1.CheckOrChangeFolderLocation()
         End If
         StartAudioREC(False)
     End Sub

@@ -243,7 +243,8 @@ Public Module Main
     Public ProgramDataFilesPath As String = String.Empty
     Public ProgramFinishedLoading As Boolean
     Public RecordAutoSort As Boolean
-    Public RecordCustomFormat As String = String.Empty
+    ''' <summary>The recordings' file names: the system and channel heard, as the Options dialog's example gives.</summary>
+    Public RecordCustomFormat As String = "%S - %C"
     Public RecorderGridColumnsShow As New List(Of GridColumns)
     Public RecorderGridLogToFile As Boolean
     Public RecorderHideColumns As Integer
@@ -259,7 +260,7 @@ Public Module Main
     Public RecordSecondsDelete As String = "Off"
     Public RecordTime As String = "None"
     Public RecordUIDColumn As Integer
-    Public RecordUIDCustomFormat As String = String.Empty
+    Public RecordUIDCustomFormat As String = "%S - UID: %U1"
     Public RecTagMp3EachSecTime As Boolean
     Public RecTagMp3LyricsOn As Boolean
     Public RecTagMp3LyricsTag As String = String.Empty
@@ -425,7 +426,7 @@ Public Module Main
     Public ImportExportPathFile As String = String.Empty
     Public MetaDataOtherProgramLocation As String = String.Empty
     Public NoResizeFlag As Boolean
-    Public RecorderUIDMode As Integer
+    Public RecorderUIDMode As Integer = 1
     Public ResumeScanningTime As String = "2"
     Public ResumeScanningLockout As Integer
     Public ThreadRunning_GetMetaData As Integer
@@ -540,7 +541,7 @@ Public Module Main
         "URLDataList URLDataUDPScannerPort DirectFrequencies FiltersList WaveInIDREC WaveInIDSC WaveInIDWS WaveInIDSOIP WaveOutID " &
         "ChannelsRecord ChannelsSC ChannelsWS ChannelsSOIP_S SampleRateREC SampleRateSC SampleRateWS SampleRateSOIP_S AudioFormatREC MP3BitRateREC " &
         "mp3BitRateSC mp3BitRateWS mp3BitRateSOIP LeftLineInLevelREC RightLineInLevelREC LeftLineInLevelSC RightLineInLevelSC LeftLineInLevelWS RightLineInLevelWS " &
-        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut RecorderMode " &
+        "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut RecorderMode RecorderUIDMode " &
         "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
         "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
 

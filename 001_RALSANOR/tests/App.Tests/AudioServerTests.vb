@@ -147,6 +147,51 @@ Public Class AudioServerTests
     End Sub
 
     <Fact>
+    Public Sub UnitHeardIsRecordedAndListedUnderItsUID()
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.RecordingUIDFolder = "AppTests\" & Guid.NewGuid.ToString("N") & "\"
+        Directory.CreateDirectory(Main.RecordingUIDFolder.Replace("\"c, Path.DirectorySeparatorChar))
+        Main.RecordingUIDOrganize = String.Empty
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+        Main.RadioResponding = True
+        Main.PreRecordTime = "Off"
+        Main.AudioFormatREC = AudioQuality.WAV
+        Main.ChannelsRecord = "Mono"
+        Main.SampleRateREC = 8000
+        Main.WaveOutID = "None"
+        General.UIDList.Clear()
+        Dim Poll = Function(Unit As String, Sig As Integer) "GSI,<XML>," & vbCr & "<ScannerInfo Mode=""Trunk Scan""><System Name=""Metro Trunk"" />" &
+            "<Department Name=""Police"" /><TGID Name=""Dispatch TG"" TGID=""1201"" />" & Unit & "<Property VOL=""5"" SQL=""2"" Sig=""" & Sig & """ /></ScannerInfo>" & vbCr
+        Dim Record As CheckBox = CType(Main.fMain.Controls.Find("RecorderUIDCheckBox101", True)(0), CheckBox)
+        Try
+            Record.Checked = True
+            Main.fMain.rxReturnPoll = Poll("<UnitID Name=""Engine 5"" U_Id=""1234"" />", 3)
+            Main.fMain.ProcessRXData()
+            Assert.Equal("Record", General.UIDList.Single.Style)
+            Dim Samples(799) As Short
+            For Block As Integer = 0 To 4
+                Samples(Block) = 1000
+                Threading.Thread.Sleep(5)
+                Main.fMain.WaveInRec.AudioIn(PlaybackRecord.Radio, Samples)
+            Next
+            ' The unit stops transmitting: its recording is closed.
+            Main.fMain.rxReturnPoll = Poll(String.Empty, 0)
+            Main.fMain.ProcessRXData()
+            Dim Row As UIDData = General.UIDList.Single
+            Assert.Equal("1234", Row.UIDNumber)
+            Assert.Equal("Engine 5", Row.UIDAfter)
+            Assert.Equal("Metro Trunk - UID- 1234.wav", Row.Filename)
+            Using Reader As New NAudio.Wave.WaveFileReader((Row.Path & Row.Filename).Replace("\"c, Path.DirectorySeparatorChar))
+                Assert.Equal(Samples.Length * 5 * 2, CInt(Reader.Length))
+            End Using
+        Finally
+            Record.Checked = False
+            General.UIDList.Clear()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DeletingSelectedRecordingsDeletesTheirFiles()
         DatabaseDTests.StartMain("NONE")
         Dim Folder As String = NewFolder()
