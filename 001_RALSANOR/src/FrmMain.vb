@@ -902,7 +902,7 @@ Public Class FrmMain
             If RecorderUID1 IsNot Nothing Then RecorderUID1.StopRecordLogging(0)
             If FileRecordUID1 IsNot Nothing Then FileRecordUID1.Dispose() : FileRecordUID1 = Nothing
         End If
-        If FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
+        If (Restart OrElse (FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing)) AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
         If RecorderCheckBox101.Checked AndAlso FileRecord1 Is Nothing Then FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
         If RecorderUIDCheckBox101.Checked AndAlso FileRecordUID1 Is Nothing Then FileRecordUID1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
         If (FileRecord1 IsNot Nothing OrElse FileRecordUID1 IsNot Nothing) AndAlso WaveInRec Is Nothing Then WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC)

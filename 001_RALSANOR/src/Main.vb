@@ -114,10 +114,10 @@ Public Module Main
     Public CaptureTestToneOn As Boolean
     Public ChangeCCExit As Integer
     Public ChangeCCLoad As Boolean
-    Public ChannelsRecord As String = String.Empty
-    Public ChannelsSC As String = String.Empty
-    Public ChannelsSOIP_S As String = String.Empty
-    Public ChannelsWS As String = String.Empty
+    Public ChannelsRecord As String = "Mono"
+    Public ChannelsSC As String = "Mono"
+    Public ChannelsSOIP_S As String = "Mono"
+    Public ChannelsWS As String = "Mono"
     Public CheckFontSetting As Boolean
     Public CheckNewerVersion As Boolean = False
     Public ColorList As New List(Of String)(GetType(KnownColor).GetEnumNames.Where(Function(n) Color.FromName(n).IsNamedColor AndAlso Not Color.FromName(n).IsSystemColor))
@@ -225,10 +225,11 @@ Public Module Main
     Public MinimizeStartup As Integer
     Public MonthDayYearFormat As String = "MM/dd/yyyy"
     Public MouseWheelScroll As Integer
-    Public MP3BitRateREC As Integer
-    Public mp3BitRateSC As Integer
-    Public mp3BitRateSOIP As Integer
-    Public mp3BitRateWS As Integer
+    ''' <summary>The MP3 bit rates (kbps): 16, which the Audio tabs choose for mono at up to 22050 samples per second.</summary>
+    Public MP3BitRateREC As Integer = 16
+    Public mp3BitRateSC As Integer = 16
+    Public mp3BitRateSOIP As Integer = 16
+    Public mp3BitRateWS As Integer = 16
     Public MRUList_C As New List(Of String)
     Public MuteAllInstances As Boolean
     Public MuteCharacteristics As Integer
