@@ -4,8 +4,9 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Encodes the recorder's 16-bit PCM blocks to MP3 while they arrive and hands each encoded piece
-''' to the open recording files (FileRecord1, FileRecordUID1). The encoding is done by ffmpeg's
+''' Encodes 16-bit PCM blocks to MP3 while they arrive and hands each encoded piece on: the
+''' recorder's (Type Radio) to the open recording files (FileRecord1, FileRecordUID1), a service's
+''' to that service's stream (the source client, the web server, scanner over IP). The encoding is done by ffmpeg's
 ''' LAME encoder running beside the program, fed through a pipe; if ffmpeg cannot be started the
 ''' constructor throws and the recorder reports it.
 ''' </summary>
@@ -15,15 +16,17 @@ Public Class ConvertPCMToMP3
     Private _Encoder As Process
     Private _Reader As Thread
     Private _Disposed As Boolean
+    Private _Type As Integer
 
     ''' <summary>
     ''' Channels is "Stereo" or anything else for mono; BitRate is in kbit/s. VolumeHigh doubles the
-    ''' level before encoding. Options is reserved (0).
+    ''' level before encoding. Type (a PlaybackRecord) chooses where the MP3 goes.
     ''' </summary>
-    Public Sub New(Quality As MP3ConversionQuality, Channels As String, SamplesPerSec As Integer, BitRate As Integer, Options As Integer)
+    Public Sub New(Quality As MP3ConversionQuality, Channels As String, SamplesPerSec As Integer, BitRate As Integer, Type As Integer)
+        _Type = Type
         Dim ChannelCount As Integer = If(Channels = "Stereo", 2, 1)
         Dim Info As New ProcessStartInfo("ffmpeg", String.Format(Globalization.CultureInfo.InvariantCulture,
-            "-hide_banner -loglevel error -f s16le -ar {0} -ac {1} -i pipe:0 {3}-c:a libmp3lame -b:a {2}k -f mp3 pipe:1",
+            "-hide_banner -loglevel error -probesize 32 -analyzeduration 0 -f s16le -ar {0} -ac {1} -i pipe:0 {3}-c:a libmp3lame -b:a {2}k -f mp3 pipe:1",
             SamplesPerSec, ChannelCount, BitRate, If(Quality = MP3ConversionQuality.VolumeHigh, "-af volume=2 ", String.Empty)))
         Info.UseShellExecute = False
         Info.RedirectStandardInput = True
@@ -55,8 +58,20 @@ Public Class ConvertPCMToMP3
                 If Count <= 0 Then Exit Do
                 Dim Piece(Count - 1) As Byte
                 Array.Copy(Block, Piece, Count)
-                If FileRecord1 IsNot Nothing Then FileRecord1.AudioMP3(Piece)
-                If FileRecordUID1 IsNot Nothing Then FileRecordUID1.AudioMP3(Piece)
+                Select Case _Type
+                    Case PlaybackRecord.SourceClient
+                        Dim Client As SourceClient = fMain.SourceClient1
+                        If Client IsNot Nothing Then Client.AudioMP3(Piece)
+                    Case PlaybackRecord.WebServer
+                        Dim Server As WebServer = fMain.WebServer1
+                        If Server IsNot Nothing Then Server.AudioMP3(Piece)
+                    Case PlaybackRecord.SOIP
+                        Dim Server As SOIP_Server = fMain.SOIP_S1
+                        If Server IsNot Nothing Then Server.AudioMP3(Piece)
+                    Case Else
+                        If FileRecord1 IsNot Nothing Then FileRecord1.AudioMP3(Piece)
+                        If FileRecordUID1 IsNot Nothing Then FileRecordUID1.AudioMP3(Piece)
+                End Select
             Loop
         Catch ex As Exception
             ' The pipe closes when the encoder is stopped.

@@ -102,10 +102,16 @@ Public Enum MP3ConversionQuality
     VolumeHigh
 End Enum
 
-''' <summary>Source of the audio that PlaybackProcesser.AudioIn receives.</summary>
+''' <summary>
+''' Source of the audio that PlaybackProcesser.AudioIn receives: the radio for the recorders,
+''' played audio, or the capture of the service that streams it.
+''' </summary>
 Public Enum PlaybackRecord
     Radio = 0
     Playback = 1
+    SourceClient = 4
+    WebServer = 5
+    SOIP = 6
 End Enum
 
 ''' <summary>Kinds of WebServer.ServeAudioStream.</summary>

@@ -862,6 +862,10 @@ Public Class FrmMain
             SourceClient1 = New SourceClient(SCServerType, SCAddress, WSTitle, WSStreamDesc, "Scanner", String.Empty, SCPort, SCPassword, SCMount, String.Empty,
                                              False, mp3BitRateSC, ChannelsSC, SampleRateSC, False)
         End If
+        StartWaveInSC(False)
+        StartWaveInWS(False)
+        StartWaveInSOIP(False)
+        CheckWaveInError()
     End Sub
 
     Public Sub StopServers()
@@ -879,6 +883,9 @@ Public Class FrmMain
             SourceClient1.Dispose()
             SourceClient1 = Nothing
         End If
+        StartWaveInSC(True)
+        StartWaveInWS(True)
+        StartWaveInSOIP(True)
     End Sub
 
     ''' <summary>The servers' and the source client's messages (code 51: name and text) go to the status strip.</summary>
@@ -902,10 +909,10 @@ Public Class FrmMain
             If RecorderUID1 IsNot Nothing Then RecorderUID1.StopRecordLogging(0)
             If FileRecordUID1 IsNot Nothing Then FileRecordUID1.Dispose() : FileRecordUID1 = Nothing
         End If
-        If (Restart OrElse (FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing)) AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing
+        If (Restart OrElse (FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing)) AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing : StartWaveIn("Recorder", Nothing, 0, String.Empty, String.Empty, 0)
         If RecorderCheckBox101.Checked AndAlso FileRecord1 Is Nothing Then FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
         If RecorderUIDCheckBox101.Checked AndAlso FileRecordUID1 Is Nothing Then FileRecordUID1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
-        If (FileRecord1 IsNot Nothing OrElse FileRecordUID1 IsNot Nothing) AndAlso WaveInRec Is Nothing Then WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC)
+        If (FileRecord1 IsNot Nothing OrElse FileRecordUID1 IsNot Nothing) AndAlso WaveInRec Is Nothing Then WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC) : StartWaveIn("Recorder", WaveInRec, PlaybackRecord.Radio, WaveInIDREC, ChannelsRecord, SampleRateREC)
     End Sub
 
     ''' <summary>The Record box starts the recorder on its folder, and stops it.</summary>
@@ -926,22 +933,69 @@ Public Class FrmMain
         StartAudioREC(False)
     End Sub
 
+    ''' <summary>The capture of each service's input device, by the service's name.</summary>
+    Private ReadOnly WaveInCaptures As New Dictionary(Of String, AudioCapture)
+
+    ''' <summary>
+    ''' Stops the named service's capture and, with a processor, captures its input device into
+    ''' it. A "URL" input is the scanner's network audio, which no device gives.
+    ''' </summary>
+    Private Sub StartWaveIn(ByVal Service As String, ByVal Processer As PlaybackProcesser, ByVal Type As Integer, ByVal Device As String, ByVal Channels As String, ByVal SampleRate As Integer)
+        If WaveInCaptures.ContainsKey(Service) Then WaveInCaptures(Service).Dispose() : WaveInCaptures.Remove(Service)
+        If Processer IsNot Nothing AndAlso Device <> "URL" Then WaveInCaptures(Service) = New AudioCapture(Device, Channels, SampleRate, Type, Processer)
+    End Sub
+
+    ''' <summary>
+    ''' While the source client runs, its input goes through WaveInSC to its stream in the source
+    ''' client's settings; each call makes them again, after the settings changed.
+    ''' </summary>
     Public Sub StartWaveInSC(ByVal Restart As Boolean)
+        If WaveInSC IsNot Nothing Then WaveInSC.Dispose() : WaveInSC = Nothing
+        If SourceClient1 IsNot Nothing Then WaveInSC = New PlaybackProcesser(ChannelsSC, SampleRateSC)
+        StartWaveIn("Source Client", WaveInSC, PlaybackRecord.SourceClient, WaveInIDSC, ChannelsSC, SampleRateSC)
     End Sub
 
+    ''' <summary>While the web server runs, its input goes through WaveInWS to its audio stream.</summary>
     Public Sub StartWaveInWS(ByVal Restart As Boolean)
+        If WaveInWS IsNot Nothing Then WaveInWS.Dispose() : WaveInWS = Nothing
+        If WebServer1 IsNot Nothing Then WaveInWS = New PlaybackProcesser(ChannelsWS, SampleRateWS)
+        StartWaveIn("Web Server", WaveInWS, PlaybackRecord.WebServer, WaveInIDWS, ChannelsWS, SampleRateWS)
     End Sub
 
+    ''' <summary>While the scanner-over-IP server runs, its input goes through WaveInSOIP to its clients.</summary>
     Public Sub StartWaveInSOIP(ByVal Restart As Boolean)
+        If WaveInSOIP IsNot Nothing Then WaveInSOIP.Dispose() : WaveInSOIP = Nothing
+        If SOIP_S1 IsNot Nothing Then WaveInSOIP = New PlaybackProcesser(ChannelsSOIP_S, SampleRateSOIP_S)
+        StartWaveIn("Remote Scanner Over IP", WaveInSOIP, PlaybackRecord.SOIP, WaveInIDSOIP, ChannelsSOIP_S, SampleRateSOIP_S)
     End Sub
 
+    ''' <summary>Shows, once, why a service's input device could not be opened.</summary>
     Public Sub CheckWaveInError()
+        For Each Capture As KeyValuePair(Of String, AudioCapture) In WaveInCaptures
+            If Capture.Value.ErrorText <> String.Empty Then
+                Dim Text1 As String = Capture.Key & vbCr & vbCr & Capture.Value.ErrorText
+                Capture.Value.ErrorText = String.Empty
+                Common_PS_RF.Message(Me, Text1, False)
+            End If
+        Next
     End Sub
 
+    ''' <summary>
+    ''' Plays blocks that come from elsewhere (decoded MP3, a loopback) through PlaybackProcesser1,
+    ''' made again when the channels or the sample rate change.
+    ''' </summary>
     Public Sub PlaybackProcessing(ByVal Type As Integer, ByVal Samples() As Short, ByVal Channels As Integer, ByVal SampleRate As Integer, ByVal Bitrate As Integer)
+        Static Format As String = String.Empty
+        If PlaybackProcesser1 Is Nothing OrElse Format <> Channels & "/" & SampleRate Then
+            StopPlaybackProcessing(Type)
+            PlaybackProcesser1 = New PlaybackProcesser(If(Channels = 2, "Stereo", "Mono"), SampleRate)
+            Format = Channels & "/" & SampleRate
+        End If
+        PlaybackProcesser1.AudioIn(Type, Samples)
     End Sub
 
     Public Sub StopPlaybackProcessing(ByVal Type As Integer)
+        If PlaybackProcesser1 IsNot Nothing Then PlaybackProcesser1.Dispose() : PlaybackProcesser1 = Nothing
     End Sub
 
     Public Sub TestTonePlayback()

@@ -9,6 +9,8 @@ Public Class PlaybackProcesser
     ''' Created lazily on a radio block in MP3 mode and released only through StopMP3Encoder.
     ''' </summary>
     Private _ConvertPCMToMP3 As ConvertPCMToMP3
+    ''' <summary>The encoder of a service's capture (source client, web server, scanner over IP).</summary>
+    Private _ServiceMP3 As ConvertPCMToMP3
     Private _ChannelMode As String
     Private _SamplesPerSec As Integer
     ''' <summary>
@@ -66,6 +68,12 @@ Public Class PlaybackProcesser
                 End If
                 ProcessAudioMono(BufferMonoStereo, _BufferMono, _BufferStereo, VOX1, VOX2)
         End Select
+
+        ' A service's capture goes only to that service, as MP3 in the service's own bit rate.
+        If Type >= PlaybackRecord.SourceClient Then
+            EncodeForService(Type)
+            Exit Sub
+        End If
 
         ' Only radio blocks drive the VOX recorders and the file recorders; other types are only
         ' played.
@@ -787,6 +795,28 @@ Public Class PlaybackProcesser
         _ForceUpdateGUI = True
     End Sub
 
+    ''' <summary>
+    ''' Encodes the block for the service that Type names; the encoder hands the MP3 to the
+    ''' service. An encoder that fails is made again on the next block.
+    ''' </summary>
+    Private Sub EncodeForService(Type As Integer)
+        Try
+            If _ServiceMP3 Is Nothing Then
+                Dim BitRate As Integer
+                Select Case Type
+                    Case PlaybackRecord.SourceClient : BitRate = mp3BitRateSC
+                    Case PlaybackRecord.WebServer : BitRate = mp3BitRateWS
+                    Case Else : BitRate = mp3BitRateSOIP
+                End Select
+                _ServiceMP3 = New ConvertPCMToMP3(MP3ConversionQuality.VolumeNormal, _ChannelMode, _SamplesPerSec, BitRate, Type)
+            End If
+            _ServiceMP3.mp3Encode(If(_ChannelMode = "Stereo", _BufferStereo, _BufferMono))
+        Catch ex As Exception
+            If _ServiceMP3 IsNot Nothing Then _ServiceMP3.Dispose()
+            _ServiceMP3 = Nothing
+        End Try
+    End Sub
+
     Private Sub StopMP3Encoder()
         If _ConvertPCMToMP3 IsNot Nothing Then
             _ConvertPCMToMP3.Dispose()
@@ -814,6 +844,7 @@ Public Class PlaybackProcesser
             End If
 
             StopMP3Encoder()
+            If _ServiceMP3 IsNot Nothing Then _ServiceMP3.Dispose()
 
             ' Raised only after the device and encoder have been released.
             RaiseEvent UpdateGUI(NotifyCode.StopPlayback, Nothing)

@@ -266,6 +266,68 @@ Public Class AudioServerTests
     End Sub
 
     <Fact>
+    Public Sub WebServerInputReachesItsListenersAsMP3()
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.ScannerData1 = New ScannerData With {.ChannelName = "Fire Dispatch"}
+        Main._RadioType = Main.RadioType.BCD996XT
+        Main.VirtualScanner1 = New VirtualScanner
+        Main.WaveInIDWS = "Primary Sound Capture Device"
+        Main.ChannelsWS = "Mono"
+        Main.SampleRateWS = 8000
+        Main.mp3BitRateWS = 16
+        Main.fMain = New FrmMain
+        ' The servers' messages go to the window's status strip.
+        Dim WindowHandle As IntPtr = Main.fMain.Handle
+        Dim Port As Integer = FreePort()
+        Dim [Error] As String = String.Empty
+        Dim Samples(199) As Short
+        For i As Integer = 0 To Samples.Length - 1
+            Samples(i) = CShort(Math.Round(8000 * Math.Sin(2 * Math.PI * 440 * i / 8000)))
+        Next
+        Try
+            Main.fMain.WebServer1 = New WebServer(Port, False, False, NewFolder(), "Test Scanner", "County Fire", String.Empty, String.Empty,
+                                                  "audio1", "monitor1", "control1", "files1", "master1", 16, "Mono", 8000,
+                                                  0, "stream", False, False, "Scanner", String.Empty, [Error])
+            WaitForPort(Port)
+            Main.fMain.StartWaveInWS(False)
+            Using Client As New TcpClient
+                Client.Connect(IPAddress.Loopback, Port)
+                Client.ReceiveTimeout = 1000
+                Dim Request() As Byte = Encoding.ASCII.GetBytes("GET /stream%20audio1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf)
+                Client.GetStream.Write(Request, 0, Request.Length)
+                Threading.Thread.Sleep(300)
+                ' The input's blocks come in at the capture's pace, 25 ms each.
+                For Block As Integer = 0 To 59
+                    Main.fMain.WaveInWS.AudioIn(PlaybackRecord.WebServer, Samples)
+                    Threading.Thread.Sleep(25)
+                Next
+                Dim Received As New List(Of Byte)
+                Dim Buffer(8191) As Byte
+                Try
+                    Do
+                        Dim Count As Integer = Client.GetStream.Read(Buffer, 0, Buffer.Length)
+                        If Count <= 0 Then Exit Do
+                        Received.AddRange(Buffer.Take(Count))
+                    Loop
+                Catch ex As IOException
+                End Try
+                Dim Reply As String = Encoding.GetEncoding(28591).GetString(Received.ToArray)
+                Assert.StartsWith("HTTP/1.1 200", Reply)
+                Dim Body As Integer = Reply.IndexOf(vbCrLf & vbCrLf) + 4
+                Using Audio As New MemoryStream(Received.Skip(Body).ToArray)
+                    Dim Frame As NAudio.Wave.Mp3Frame = NAudio.Wave.Mp3Frame.LoadFromStream(Audio)
+                    Assert.NotNull(Frame)
+                    Assert.Equal(8000, Frame.SampleRate)
+                    Assert.Equal(16000, Frame.BitRate)
+                End Using
+            End Using
+        Finally
+            Main.fMain.StopServers()
+            Main.fMain.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ScannerOverIPAcceptsThePasswordAndRefusesAnother()
         Main._RadioType = Main.RadioType.BCD996XT
         Dim Port As Integer = FreePort()
