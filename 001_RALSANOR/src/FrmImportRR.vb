@@ -38,7 +38,7 @@ Partial Public Class FrmImportRR
     Public WithEvents Label1 As System.Windows.Forms.Label
     Public WithEvents TextBox1 As System.Windows.Forms.TextBox
 
-    Private Sub FrmRRImport_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub FrmRRImport_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' A failing setup step doesn't stop the rest of the load, and the cursor is still restored
         ' at the end.
         On Error Resume Next

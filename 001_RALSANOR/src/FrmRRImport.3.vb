@@ -4,7 +4,7 @@ Imports System.Net
 Partial Public Class FrmRRImport
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmRRImport_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub FrmRRImport_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Any failing step is skipped and loading carries on, so a missing control or setting
         ' never stops the form from opening.
         On Error Resume Next

@@ -741,4 +741,100 @@ Partial Public Class FrmRRImport
 
     End Sub
 
+    ''' <summary>
+    ''' Rebuilds the tree for one trunked system in the layout the detail panels and the import
+    ''' read. System: SIN,sid,name,type,flavor,voice,fleetmap,BP1,BP2,BP3,type code,,lat,lon,
+    ''' range,BP4,BP5,BP6. Site: SIF,site id,name,callsign,,,band code,lat,lon,range,splinter,
+    ''' rebanded,BP1-BP6. Group: GIN,id,name,lat,lon,range. Talk group: TIN,alpha tag,description,
+    ''' decimal id,mode,subfleet. Frequency: TFQ,frequency,lcn,use. The codes are filled in later
+    ''' by EnumerateTreeViewTrunkingLogic or the combo boxes.
+    ''' </summary>
+    Private Sub RetriveDataTrunking1(ByVal sid As String, ByVal from As Integer, ByVal trs As com.radioreference.api.Trs)
+        On Error Resume Next
+        If trs Is Nothing Then Exit Sub
+        TreeView1.Nodes.Clear()
+
+        ' Each band plan becomes "base-offset-spacing"; six entries, empty when missing.
+        Dim BandPlan = Function(plan() As com.radioreference.api.trsBandplanDef) As String()
+                           Dim bps(5) As String
+                           For b As Integer = 0 To 5
+                               bps(b) = String.Empty
+                               If plan IsNot Nothing AndAlso b < plan.Length Then bps(b) = FormatFreq1(plan(b).base) & "-" & plan(b).offset & "-" & plan(b).spacing
+                           Next
+                           Return bps
+                       End Function
+
+        Dim FM As String = String.Empty
+        If trs.fleetmap IsNot Nothing Then
+            For Each block As String In New String() {trs.fleetmap.b0, trs.fleetmap.b1, trs.fleetmap.b2, trs.fleetmap.b3, trs.fleetmap.b4, trs.fleetmap.b5, trs.fleetmap.b6, trs.fleetmap.b7}
+                If block Is Nothing OrElse block.Trim = String.Empty Then FM &= "0" Else FM &= block.Trim
+            Next
+        End If
+
+        Dim SINText As String = FilterText(trs.sName)
+        If SINText = String.Empty Then SINText = "Unnamed System"
+        Dim bp() As String = BandPlan(trs.bandplan)
+        Dim tvn1 As New TreeNode
+        tvn1.Tag = "SIN," & sid & "," & SINText & "," & trs.sType & "," & trs.sFlavor & "," & trs.sVoice & "," & FM & "," & bp(0) & "," & bp(1) & "," & bp(2) & ",,," & _
+            FormatLocation(trs.lat.ToString) & "," & FormatLocation(trs.lon.ToString) & "," & trs.range & "," & bp(3) & "," & bp(4) & "," & bp(5)
+        TreeNodeText(Mid(SINText, 1, 16), tvn1)
+        TreeView1.Nodes.Add(tvn1)
+
+        Dim sites() As com.radioreference.api.TrsSite = rr.getTrsSites(sid, AuthInfo1)
+        If sites IsNot Nothing Then
+            For Each site As com.radioreference.api.TrsSite In sites
+                Dim SIFText As String = FilterText(site.siteDescr)
+                If SIFText = String.Empty Then SIFText = "Unnamed Site"
+                Dim callsign As String = String.Empty
+                If site.siteLicenses IsNot Nothing AndAlso site.siteLicenses.Length > 0 Then callsign = FilterText(site.siteLicenses(0).license)
+                bp = BandPlan(site.bandplan)
+                Dim tvn2 As New TreeNode
+                tvn2.Tag = "SIF," & site.siteId & "," & SIFText & "," & callsign & ",,,," & FormatLocation(site.lat.ToString) & "," & FormatLocation(site.lon.ToString) & "," & _
+                    site.range & "," & site.splinter & "," & site.rebanded & "," & String.Join(",", bp)
+                TreeNodeText(Mid(SIFText, 1, 16), tvn2)
+                tvn1.Nodes.Add(tvn2)
+                If site.siteFreqs IsNot Nothing Then
+                    For Each sf As com.radioreference.api.TrsSiteFreq In site.siteFreqs
+                        Dim FR As String = FormatFreq1(RemoveAfterChar("."c, sf.freq.ToString))
+                        Dim tvn3 As New TreeNode
+                        tvn3.Tag = "TFQ," & FR & "," & sf.lcn & "," & sf.use
+                        TreeNodeText(FR, tvn3)
+                        tvn2.Nodes.Add(tvn3)
+                    Next
+                End If
+            Next
+        End If
+
+        Dim groups() As com.radioreference.api.TalkgroupCat = rr.getTrsTalkgroupCats(sid, AuthInfo1)
+        If groups IsNot Nothing Then
+            For Each group As com.radioreference.api.TalkgroupCat In groups
+                Dim GINText As String = FilterText(group.tgCname)
+                If GINText = String.Empty Then GINText = "Unnamed Group"
+                Dim tvn2 As New TreeNode
+                tvn2.Tag = "GIN," & group.tgCid & "," & GINText & "," & FormatLocation(group.lat.ToString) & "," & FormatLocation(group.lon.ToString) & "," & group.range
+                TreeNodeText(Mid(GINText, 1, 16), tvn2)
+                tvn1.Nodes.Add(tvn2)
+                Dim tgs() As com.radioreference.api.Talkgroup = rr.getTrsTalkgroups(group.sid, group.tgCid, 0, 0, AuthInfo1)
+                If tgs IsNot Nothing Then
+                    For Each tg As com.radioreference.api.Talkgroup In tgs
+                        Dim rName As String = FilterText(If(CheckBox1.Checked, tg.tgDescr, tg.tgAlpha))
+                        If rName = String.Empty Then rName = FilterText(If(CheckBox1.Checked, tg.tgAlpha, tg.tgDescr))
+                        If rName = String.Empty Then rName = "Unnamed Channel"
+                        Dim tvn3 As New TreeNode
+                        tvn3.Tag = "TIN," & FilterText(tg.tgAlpha) & "," & FilterText(tg.tgDescr) & "," & tg.tgDec & "," & tg.tgMode & "," & tg.tgSubfleet
+                        TreeNodeText(Mid(rName, 1, 16), tvn3)
+                        tvn2.Nodes.Add(tvn3)
+                    Next
+                End If
+            Next
+        End If
+
+        ' The site logic records the system type in both entries.
+        ReDim SystemTypeForMessage(1)
+        EnumerateTreeViewTrunkingLogic(TreeView1.Nodes)
+        TreeView1.SelectedNode = TreeView1.Nodes(0)
+        EnumerateTreeViewCheckUncheck(TreeView1.Nodes, True)
+
+    End Sub
+
 End Class
