@@ -38,6 +38,7 @@ Partial Class DynamicDatabase_B
         Me.Button114 = New DMButton()
         Me.Button115 = New DMButton()
         Me.Button116 = New DMButton()
+        Me.Button117 = New DMButton()
         Me.TextBox101 = New DMTextBox()
         Me.LabelTextBox101 = New DMLabel()
         Me.ComboBox102_A = New DMComboBox()
@@ -163,6 +164,7 @@ Partial Class DynamicDatabase_B
         Me.FlowLayoutPanel101.Controls.Add(Me.Button114)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button115)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button116)
+        Me.FlowLayoutPanel101.Controls.Add(Me.Button117)
         '
         'Button105
         '
@@ -271,6 +273,16 @@ Partial Class DynamicDatabase_B
         Me.Button116.TabIndex = 15
         Me.Button116.Text = "Collapse"
         Me.Button116.UseVisualStyleBackColor = True
+        '
+        'Button117
+        '
+        Me.Button117.AutoSize = True
+        Me.Button117.Name = "Button117"
+        Me.Button117.Size = New System.Drawing.Size(110, 28)
+        Me.Button117.TabIndex = 16
+        Me.Button117.Text = "RRDB Changes"
+        Me.Button117.UseVisualStyleBackColor = True
+        Me.Button117.Visible = False
         '
         'SplitContainer101
         '
@@ -1051,6 +1063,7 @@ Partial Class DynamicDatabase_B
     Friend WithEvents Button114 As DMButton
     Friend WithEvents Button115 As DMButton
     Friend WithEvents Button116 As DMButton
+    Friend WithEvents Button117 As DMButton
     Public WithEvents TextBox101 As DMTextBox
     Friend WithEvents LabelTextBox101 As DMLabel
     Public WithEvents ComboBox102_A As DMComboBox

@@ -329,6 +329,13 @@ Public Class DynamicDatabase_B
     Private Sub TreeView101_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView101.AfterSelect
         FinishEdits()
         ShowNode(TreeView101.SelectedNode)
+        ' A system imported from RadioReference can be compared with the RR database.
+        Button117.Visible = False
+        If e.Node IsNot Nothing Then EnableRRDBChangesButton_B(If(e.Node.Level = 0, e.Node, If(e.Node.Level = 1, e.Node.Parent, e.Node.Parent.Parent)), Button117)
+    End Sub
+
+    Private Sub Button117_Click(sender As Object, e As EventArgs) Handles Button117.Click
+        CallFrmRRDBChanges(ParentForm)
     End Sub
 
     ''' <summary>
@@ -900,7 +907,12 @@ Public Class DynamicDatabase_B
                         TreeView101.Nodes.Add(CType(n.Clone, TreeNode))
                     Next
                 Case 3
+                    Dim First As Integer = TreeView101.Nodes.Count
                     If Records IsNot Nothing Then LinesToNodes(Records, TreeView101.Nodes)
+                    ' Systems from RadioReference keep the time of their import.
+                    For i As Integer = First To TreeView101.Nodes.Count - 1
+                        If RREqual(TreeView101.Nodes(i).Tag.ToString) > -1 Then AppendRRNode(TreeView101.Nodes(i), TreeView101.Nodes(i).Tag.ToString)
+                    Next
             End Select
         Finally
             TreeView101.EndUpdate()

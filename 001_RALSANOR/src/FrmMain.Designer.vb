@@ -28,6 +28,7 @@ Partial Class FrmMain
     Friend WithEvents ProScanDMAToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents SentinelToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ImportTextToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImportRRToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ExportPrintToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents FavoritesEditorToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents ProfileEditorToolStripMenuItem As ToolStripMenuItem
@@ -130,6 +131,7 @@ Partial Class FrmMain
         Me.ProScanDMAToolStripMenuItem = New ToolStripMenuItem()
         Me.SentinelToolStripMenuItem = New ToolStripMenuItem()
         Me.ImportTextToolStripMenuItem = New ToolStripMenuItem()
+        Me.ImportRRToolStripMenuItem = New ToolStripMenuItem()
         Me.ExportPrintToolStripMenuItem = New ToolStripMenuItem()
         Me.FavoritesEditorToolStripMenuItem = New ToolStripMenuItem()
         Me.ProfileEditorToolStripMenuItem = New ToolStripMenuItem()
@@ -243,7 +245,7 @@ Partial Class FrmMain
         Me.DatabaseCloseToolStripMenuItem.Name = "DatabaseCloseToolStripMenuItem"
         Me.DatabaseCloseToolStripMenuItem.Text = "&Close"
         Me.DatabaseImportToolStripMenuItem.DropDownItems.AddRange(New ToolStripItem() {Me.ProScanNonDMAToolStripMenuItem, Me.ProScanDMAToolStripMenuItem,
-                                     Me.SentinelToolStripMenuItem, Me.ImportTextToolStripMenuItem})
+                                     Me.SentinelToolStripMenuItem, Me.ImportTextToolStripMenuItem, Me.ImportRRToolStripMenuItem})
         Me.DatabaseImportToolStripMenuItem.Name = "DatabaseImportToolStripMenuItem"
         Me.DatabaseImportToolStripMenuItem.Text = "&Import"
         Me.ProScanNonDMAToolStripMenuItem.Name = "ProScanNonDMAToolStripMenuItem"
@@ -254,6 +256,8 @@ Partial Class FrmMain
         Me.SentinelToolStripMenuItem.Text = "Sentinel Export File"
         Me.ImportTextToolStripMenuItem.Name = "ImportTextToolStripMenuItem"
         Me.ImportTextToolStripMenuItem.Text = "Text (Tab and Comma Delimited)"
+        Me.ImportRRToolStripMenuItem.Name = "ImportRRToolStripMenuItem"
+        Me.ImportRRToolStripMenuItem.Text = "RadioReference Web (RR Subscription Required)"
         Me.ExportPrintToolStripMenuItem.Name = "ExportPrintToolStripMenuItem"
         Me.ExportPrintToolStripMenuItem.Text = "&Export / Print"
         Me.FavoritesEditorToolStripMenuItem.Name = "FavoritesEditorToolStripMenuItem"

@@ -686,6 +686,17 @@ Public Class FrmMain
         f.Show(Me)
     End Sub
 
+    ''' <summary>The RadioReference import for the channel editors (classes 1 and 2).</summary>
+    Private Sub ImportRRToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportRRToolStripMenuItem.Click
+        If Not DBOpen Then
+            Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
+            Exit Sub
+        End If
+        If FrmImportRR1 Is Nothing OrElse FrmImportRR1.IsDisposed Then FrmImportRR1 = New FrmImportRR_A_B_C_D
+        FrmImportRR1.Show(Me)
+        FrmImportRR1.Activate()
+    End Sub
+
     Private Sub ExportPrintToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExportPrintToolStripMenuItem.Click
         If Not DBOpen Then
             Common_PS_RF.Message(Me, DB_Fav_Msg1, False)

@@ -168,7 +168,7 @@ Public Module Main
     Public FrmImportHPDB_C1 As FrmImportHPDB_C
     Public FrmImportRR1 As FrmImportRR_A_B_C_D
     Public FrmRRDBChanges1 As FrmRRDBChanges_B_C
-    Public FrmRRDBChanges_Size As Size
+    Public FrmRRDBChanges_Size As Size = New Size(900, 500)
     Public FrmRRDBChangesLocation As Point
     Public FrmRRDBChangesTestMode As Integer
     Public FrmRRDBOptions As Integer
@@ -202,7 +202,7 @@ Public Module Main
     Public ImportCheckBoxOptions_A As Integer
     Public ImportHPDB_Splitter As Integer
     Public ImportHPDBLocation_C As Point
-    Public ImportHPDBSize_C As Size
+    Public ImportHPDBSize_C As Size = New Size(1060, 532)
     Public IsDarkMode As Boolean
     Public KeyColor As Color = Color.Lime
     Public KeyPressedFlag As String = String.Empty
@@ -492,7 +492,7 @@ Public Module Main
     Public FindReplaceOptionsType As String = String.Empty
     Public FindReplaceOptionsWhere As String = String.Empty
     Public FrmImportRRLocation As Point
-    Public FrmImportRRSize As Size
+    Public FrmImportRRSize As Size = New Size(1115, 690)
     Public RRDontImportEncryptedChannels As Boolean
     Public SecondsMassStorageMode As Integer = 30
     Public BroadcastLockoutFlagSC As Boolean

@@ -157,6 +157,56 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub RadioReferenceTrunkSystemInTheDMAEditorIsComparedWithTheService()
+        Dim Server As Process = StartRadioReference()
+        Try
+            StartProgram(Main.RadioType.BCD996XT)
+            Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
+            Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11")
+            Dim Editor As DynamicDatabase_B = Tabs.SelectedTab.Controls.OfType(Of DynamicDatabase_B).First
+            Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
+            Editor.CreateDBFile()
+            Main.RRUsername = "demo"
+            Main.RRPassword = "demo123"
+            Main.RRCountry = String.Empty
+            ' Database > Import > RadioReference Web.
+            CType(GetType(FrmMain).GetProperty("ImportRRToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+            Dim Import As FrmImportRR_A_B_C_D = Main.FrmImportRR1
+            Import.Button1.PerformClick()
+            ' The trunked system by its sid, on the page that holds the box.
+            Dim Page As Control = Import.Button6001
+            Do Until TypeOf Page Is TabPage : Page = Page.Parent : Loop
+            CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
+            Import.RadioButton6002.Checked = True
+            Import.TextBox6001.Text = "4005"
+            Import.Button6001.PerformClick()
+            Import.TreeView1.Nodes(0).Checked = True
+            For Each Site As TreeNode In Import.TreeView1.Nodes(0).Nodes
+                Site.Checked = True
+            Next
+            Import.Button512.PerformClick()
+            Import.Close()
+
+            Dim System As TreeNode = Editor.TreeView101.Nodes(0)
+            Assert.Equal("Statewide Public", System.Text)
+            Dim Changes As Button = Find(Of Button)(Editor, "Button117")
+            Editor.TreeView101.SelectedNode = System.Nodes(0)
+            Assert.True(Changes.Visible)
+            Changes.PerformClick()
+            Dim Frm As FrmRRDBChanges_B_C = Main.FrmRRDBChanges1
+            Find(Of Button)(Frm, "Button3").PerformClick()
+            ' The talk group categories the database lacks are offered for adding.
+            Dim Combined As TreeView = Find(Of TreeView)(Frm, "TreeViewCombined")
+            Dim Missing As List(Of String) = Combined.Nodes(0).Nodes.Cast(Of DropDownTreeNode).Where(Function(n) n.Type = DropDownTreeNode.NodeType.MissingPS).Select(Function(n) n.Text).ToList
+            Assert.Equal({"Franklin County", "Highway Patrol"}, Missing.OrderBy(Function(n) n).ToArray)
+            Frm.Close()
+        Finally
+            If Main.fMain IsNot Nothing Then Main.fMain.Close()
+            Server.Kill()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ClipboardRowsImportIntoTheChannelTable()
         StartProgram(Main.RadioType.BC785D)
         Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
