@@ -422,7 +422,7 @@ Public Module Main
     Public TempVol As Integer
     Public DynamicBandScope1 As DynamicBandScope
     Public DynCCH As DynamicCCHOutput
-    Public ImportExportPathFile As String = String.Empty
+    Public ImportExportPathFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Database.xml")
     Public MetaDataOtherProgramLocation As String = String.Empty
     Public NoResizeFlag As Boolean
     Public RecorderUIDMode As Integer
