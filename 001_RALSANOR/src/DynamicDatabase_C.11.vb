@@ -208,6 +208,9 @@ Partial Public Class DynamicDatabase_C
             Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
             Table.Rows.Add(Row)
         Next
+        For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
+            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is Table Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
+        Next
     End Sub
 
     ''' <summary>Ends the edits of the grids so the tables hold what is shown.</summary>
@@ -534,12 +537,15 @@ Partial Public Class DynamicDatabase_C
         Return True
     End Function
 
-    ''' <summary>Deletes the selected node, after asking when Prompt is True.</summary>
+    ''' <summary>Deletes the selected nodes, after asking when Prompt is True.</summary>
     Public Sub DeleteNodes(ByVal Prompt As Boolean)
-        Dim Node As TreeNode = TreeView101.SelectedNode
-        If Node Is Nothing Then Exit Sub
-        If Prompt AndAlso MessageBox.Show(Me, "Delete " & Node.Text & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
-        Node.Remove()
+        Dim Nodes As New List(Of TreeNode)(TreeView101.SelectedNodes)
+        If Nodes.Count = 0 Then Exit Sub
+        If Prompt AndAlso MessageBox.Show(Me, "Delete " & If(Nodes.Count = 1, Nodes(0).Text, Nodes.Count & " Nodes") & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
+        TreeView101.SelectedNode = Nothing
+        For Each Node As TreeNode In Nodes
+            Node.Remove()
+        Next
         UpdateCaption()
     End Sub
 

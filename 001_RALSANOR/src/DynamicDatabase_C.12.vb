@@ -149,15 +149,15 @@ Partial Public Class DynamicDatabase_C
         AddNodeAtLevel("UID")
     End Sub
 
-    Private Sub DeleteNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteNodesToolStripMenuItem.Click
+    Private Sub DeleteNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DeleteNodesToolStripMenuItem.Click, DeleteMenuItem.Click
         DeleteNodes(True)
     End Sub
 
-    Private Sub ExpandNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExpandNodesToolStripMenuItem.Click
+    Private Sub ExpandNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExpandNodesToolStripMenuItem.Click, ExpandTreeMenuItem.Click
         TreeView101.ExpandAll()
     End Sub
 
-    Private Sub CollapseNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CollapseNodesToolStripMenuItem.Click
+    Private Sub CollapseNodesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CollapseNodesToolStripMenuItem.Click, CollapseTreeMenuItem.Click
         TreeView101.CollapseAll()
     End Sub
 

@@ -20,13 +20,23 @@ Partial Public Class DynamicDatabase_C
     ''' </summary>
     Public Function ScannerRead(ByVal Drive As String) As Boolean
         Dim Folder As String = FavoritesFolder(Drive)
-        If Not File.Exists(Path.Combine(Folder, "f_list.cfg")) Then Return False
+        Return ReadFavoritesLists(Function(Name) If(File.Exists(Path.Combine(Folder, Name)), File.ReadAllLines(Path.Combine(Folder, Name)), Nothing))
+    End Function
+
+    ''' <summary>
+    ''' Reads f_list.cfg and the list files it names through ReadLines, which gives Nothing for a
+    ''' file that is not there.
+    ''' </summary>
+    Private Function ReadFavoritesLists(ByVal ReadLines As Func(Of String, String())) As Boolean
+        Dim ListLines() As String = ReadLines("f_list.cfg")
+        If ListLines Is Nothing Then Return False
         Dim Lines As New List(Of String)
-        For Each Line As String In File.ReadAllLines(Path.Combine(Folder, "f_list.cfg"))
+        For Each Line As String In ListLines
             Lines.Add(Line)
             Dim f() As String = Line.Split(vbTab(0))
-            If f(0) = "F-List" AndAlso f.Length > 2 AndAlso f(2) <> String.Empty AndAlso File.Exists(Path.Combine(Folder, f(2))) Then
-                Lines.AddRange(File.ReadAllLines(Path.Combine(Folder, f(2))).Where(Function(l) l.Split(vbTab(0))(0) <> "F-List" AndAlso
+            Dim ListFile() As String = If(f(0) = "F-List" AndAlso f.Length > 2 AndAlso f(2) <> String.Empty, ReadLines(f(2)), Nothing)
+            If ListFile IsNot Nothing Then
+                Lines.AddRange(ListFile.Where(Function(l) l.Split(vbTab(0))(0) <> "F-List" AndAlso
                     (SystemTypes.Contains(l.Split(vbTab(0))(0)) OrElse GroupTypes.Contains(l.Split(vbTab(0))(0)) OrElse ChannelTypes.Contains(l.Split(vbTab(0))(0)))))
             End If
         Next
@@ -39,9 +49,14 @@ Partial Public Class DynamicDatabase_C
     ''' Writes the tree to the card: f_list.cfg and, for the n-th favorites list, f_00000n.hpd.
     ''' </summary>
     Public Sub ScannerWrite(ByVal Drive As String)
-        FinishEdits()
         Dim Folder As String = FavoritesFolder(Drive)
         Directory.CreateDirectory(Folder)
+        WriteFavoritesLists(Sub(Name, Lines) File.WriteAllLines(Path.Combine(Folder, Name), Lines))
+    End Sub
+
+    ''' <summary>Writes f_list.cfg and the list files through WriteLines.</summary>
+    Private Sub WriteFavoritesLists(ByVal WriteLines As Action(Of String, IEnumerable(Of String)))
+        FinishEdits()
         Dim ListLines As New List(Of String)(FileHeader)
         Dim Number As Integer = 0
         For Each List As TreeNode In TreeView101.Nodes
@@ -59,9 +74,9 @@ Partial Public Class DynamicDatabase_C
                        Next
                    End Sub
             Walk(List.Nodes)
-            File.WriteAllLines(Path.Combine(Folder, FileName), Records)
+            WriteLines(FileName, Records)
         Next
-        File.WriteAllLines(Path.Combine(Folder, "f_list.cfg"), ListLines)
+        WriteLines("f_list.cfg", ListLines)
     End Sub
 
     ''' <summary>The drive of the scanner chosen in FrmSelectScanner_C, or nothing when cancelled.</summary>
@@ -92,6 +107,35 @@ Partial Public Class DynamicDatabase_C
         Catch ex As Exception
             Message(Me, "Error writing to the scanner" & vbCr & vbCr & ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>The card's favorites_lists folder on the scanner's FTP server (SDS200).</summary>
+    Private Function FTPFavoritesPath(ByVal Name As String) As String
+        Return "/" & sdRoot & "/favorites_lists/" & Name
+    End Function
+
+    Private Sub FTPScannerReadMenuItem_Click(sender As Object, e As EventArgs) Handles FTPScannerReadMenuItem.Click
+        Using FTP As New FrmFTP_C With {.Tag = "FTP Scanner Read"}
+            If FTP.ShowDialog(Me) <> DialogResult.OK OrElse CloseDBFile() Then Exit Sub
+            Dim FTPError As String = String.Empty
+            Dim Read As Boolean = ReadFavoritesLists(Function(Name) If(FTP.FileExists(FTPFavoritesPath(Name), FTPError),
+                FTP.ReadFile(FTPFavoritesPath(Name), FTPError).Split({vbCrLf, vbLf}, StringSplitOptions.None), Nothing))
+            If Read AndAlso FTPError = String.Empty Then
+                Message(Me, "Finished reading from the scanner")
+            Else
+                Message(Me, "Error reading from the scanner" & vbCr & vbCr & If(FTPError = String.Empty, FTPFavoritesPath("f_list.cfg") & " not found", FTPError))
+            End If
+        End Using
+    End Sub
+
+    Private Sub FTPScannerWriteMenuItem_Click(sender As Object, e As EventArgs) Handles FTPScannerWriteMenuItem.Click
+        If Not DBOpen Then Exit Sub
+        Using FTP As New FrmFTP_C With {.Tag = "FTP Scanner Write"}
+            If FTP.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim FTPError As String = String.Empty
+            WriteFavoritesLists(Sub(Name, Lines) If FTPError = String.Empty Then FTP.WriteFiles(FTPFavoritesPath(Name), String.Join(vbCrLf, Lines) & vbCrLf, FTPError))
+            Message(Me, If(FTPError = String.Empty, "Finished writing to the scanner", "Error writing to the scanner" & vbCr & vbCr & FTPError))
+        End Using
     End Sub
 
 End Class

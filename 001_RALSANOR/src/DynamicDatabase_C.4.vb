@@ -281,6 +281,9 @@ Partial Public Class DynamicDatabase_C
     End Sub
 
     Private Sub TreeView101_NodeMouseClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView101.NodeMouseClick
+        If e.Button <> MouseButtons.Right Then Exit Sub
+        If Not TreeView101.SelectedNodes.Contains(e.Node) Then TreeView101.SelectedNode = e.Node
+        ContextMenuStrip1.Show(TreeView101, e.Location)
     End Sub
 
 End Class

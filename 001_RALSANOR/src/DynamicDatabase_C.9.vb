@@ -51,7 +51,7 @@ Partial Public Class DynamicDatabase_C
                     ' Re-adding appends the node at the end of its parent, so moving nodes in
                     ' sorted order leaves each parent's children in that order.
                     Dim parentnode = node.Parent
-                    TreeView101.Nodes.Remove(node)
+                    node.Remove()
                     parentnode.Nodes.Add(node)
                 End If
             Next

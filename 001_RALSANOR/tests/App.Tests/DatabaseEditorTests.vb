@@ -317,6 +317,76 @@ Public Class DatabaseCTests
         End Try
     End Sub
 
+    ''' <summary>A member of the editor that its own assembly reaches, such as a menu item.</summary>
+    Private Shared Function Member(Of T)(Editor As DynamicDatabase_C, Name As String) As T
+        Return CType(GetType(DynamicDatabase_C).GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Editor), T)
+    End Function
+
+    Private Shared Function Names(Nodes As TreeNodeCollection) As String()
+        Return Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray
+    End Function
+
+    <Fact>
+    Public Sub CopiedNodesArePastedOnlyUnderAParentOfTheirLevelAndKind()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Dim View As MyTreeView_C = Tree(Editor)
+            Dim Conventional As TreeNode = View.Nodes(0).Nodes(0)
+            View.SelectedNode = Conventional.Nodes(0)
+            Member(Of ToolStripMenuItem)(Editor, "CopyMenuItem").PerformClick()
+
+            ' A conventional department does not go under a trunked system, nor beside a system.
+            View.SelectedNode = View.Nodes(0).Nodes(1)
+            Assert.False(Editor.PasteNodes())
+            View.SelectedNode = View.Nodes(0)
+            Assert.False(Editor.PasteNodes())
+            View.SelectedNode = Conventional.Nodes(0).Nodes(0)
+            Assert.True(Editor.PasteNodes())
+            Assert.Equal({"Dispatch", "Dispatch"}, Names(Conventional.Nodes))
+            Assert.Equal({"Main"}, Names(Conventional.Nodes(1).Nodes))
+
+            ' The tree menu names the selected nodes as a series and deletes them.
+            View.SelectedNodes = New List(Of TreeNode) From {Conventional.Nodes(1), Conventional.Nodes(0)}
+            Member(Of ToolStripMenuItem)(Editor, "FillSeriesContextMenuStrip1").PerformClick()
+            Assert.Equal({"Dispatch1", "Dispatch2"}, Names(Conventional.Nodes))
+            Assert.StartsWith("C-Group" & vbTab & vbTab & vbTab & "Dispatch2" & vbTab, Conventional.Nodes(1).Tag.ToString)
+            View.SelectedNodes = New List(Of TreeNode) From {Conventional.Nodes(1)}
+            Editor.DeleteNodes(False)
+            Assert.Equal({"Dispatch1"}, Names(Conventional.Nodes))
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GridMenuItemsChangeTheClickedColumnAndSortItsNodes()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "alpha")}).Concat(FavoritesLines.Skip(6)))
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
+            Tree(Editor).SelectedNode = Group
+            Dim Grid As MyDataGridView_C = CType(Editor.Controls.Find("MyDataGridView_C_TP14_1", True)(0), MyDataGridView_C)
+            Application.DoEvents()
+            Assert.Equal(2, Grid.Rows.Count)
+            ' The right click that opens the grid menu on the Name column; Mono's grid then
+            ' selects the clicked cell alone, so the rows are selected after it.
+            Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns("Name").Index, 0, False)
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
+                {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
+            Grid.Item("Name", 1).Selected = True
+            Member(Of ToolStripMenuItem)(Editor, "ABCDEFToolStripMenuItem2").PerformClick()
+            Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
+            Member(Of ToolStripMenuItem)(Editor, "SortAscendingToolStripMenuItem").PerformClick()
+            Assert.Equal({"ALPHA", "MAIN"}, Names(Group.Nodes))
+            Assert.EndsWith("*", Editor.Text)
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub QuickKeyStatusBoxesFollowTheSelectedListAndAreSaved()
         Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
