@@ -53,12 +53,17 @@ Partial Public Class DynamicDatabase_C
         Return Node.Tag.ToString.Split(vbTab(0))(0)
     End Function
 
+    ''' <summary>The fields of a node's own record, the first line of its Tag.</summary>
+    Private Shared Function RecordFields(ByVal Node As TreeNode) As String()
+        Return Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)(0).Split(vbTab(0))
+    End Function
+
     Private Shared Function NewRecord(ByVal ParamArray Fields() As String) As String
         Return String.Join(vbTab, Fields)
     End Function
 
     Private Shared Function NewNode(ByVal Record As String) As TreeNode
-        Dim f() As String = Record.Split(vbTab(0))
+        Dim f() As String = Record.Split({vbCrLf}, StringSplitOptions.None)(0).Split(vbTab(0))
         Dim Name As String = If(f(0) = "F-List", If(f.Length > 1, f(1), String.Empty), If(f.Length > 3, f(3), String.Empty))
         If f(0) = "T-Freq" AndAlso f.Length > 5 Then Name = FormatFreq1_C(f(5))
         Return New TreeNode(Name) With {.Tag = Record}
@@ -200,7 +205,7 @@ Partial Public Class DynamicDatabase_C
         If Table Is Nothing Then Exit Sub
         Table.Rows.Clear()
         For Each Child As TreeNode In Children
-            Dim f() As String = Child.Tag.ToString.Split(vbTab(0))
+            Dim f() As String = RecordFields(Child)
             Dim Row As DataRow = Table.NewRow
             For Each Field As Object() In LookupTable(f(0), String.Empty)
                 If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = f(CInt(Field(1)))
@@ -249,6 +254,10 @@ Partial Public Class DynamicDatabase_C
             Dim Type As String = Line.Split(vbTab(0))(0)
             If Type = "F-List" OrElse SystemTypes.Contains(Type) OrElse GroupTypes.Contains(Type) OrElse ChannelTypes.Contains(Type) Then
                 Records.Add(Line)
+            ElseIf Records.Count > 0 Then
+                ' A line of another type (a band plan, a fleet map, an area) belongs to the record
+                ' above it and stays in its node's Tag, one line after the other.
+                Records(Records.Count - 1) &= vbCrLf & Line
             Else
                 Header.Add(Line)
             End If

@@ -180,11 +180,13 @@ Partial Public Class DynamicDatabase_C
         If RowChangedBusy OrElse e.Action <> DataRowAction.Change Then Exit Sub
         Dim Node As TreeNode = FindNodeByHash(TreeView101.Nodes, CStr(e.Row("NodeHashCode")))
         If Node Is Nothing Then Exit Sub
-        Dim f() As String = Node.Tag.ToString.Split(vbTab(0))
+        Dim f() As String = RecordFields(Node)
         For Each Field As Object() In LookupTable(f(0), String.Empty)
             If e.Row.Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then f(CInt(Field(1))) = e.Row(CStr(Field(5))).ToString
         Next
-        Dim Updated As TreeNode = NewNode(String.Join(vbTab, f))
+        Dim Lines() As String = Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)
+        Lines(0) = String.Join(vbTab, f)
+        Dim Updated As TreeNode = NewNode(String.Join(vbCrLf, Lines))
         Node.Tag = Updated.Tag
         Node.Text = Updated.Text
         RowChangedBusy = True

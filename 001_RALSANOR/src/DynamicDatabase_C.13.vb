@@ -36,8 +36,8 @@ Partial Public Class DynamicDatabase_C
             Dim f() As String = Line.Split(vbTab(0))
             Dim ListFile() As String = If(f(0) = "F-List" AndAlso f.Length > 2 AndAlso f(2) <> String.Empty, ReadLines(f(2)), Nothing)
             If ListFile IsNot Nothing Then
-                Lines.AddRange(ListFile.Where(Function(l) l.Split(vbTab(0))(0) <> "F-List" AndAlso
-                    (SystemTypes.Contains(l.Split(vbTab(0))(0)) OrElse GroupTypes.Contains(l.Split(vbTab(0))(0)) OrElse ChannelTypes.Contains(l.Split(vbTab(0))(0)))))
+                ' The list file's records from its first system on, with the lines that belong to them.
+                Lines.AddRange(ListFile.SkipWhile(Function(l) Not SystemTypes.Contains(l.Split(vbTab(0))(0))).Where(Function(l) l.Split(vbTab(0))(0) <> "F-List"))
             End If
         Next
         LoadFavorites(Lines)

@@ -30,7 +30,16 @@ Partial Public Class DynamicDatabase_C
             AddHandler Box.CheckedChanged, AddressOf CheckBox_TP3_CheckedChanged
             AddHandler Box.MouseHover, AddressOf CheckBox_TP3_MouseHover_Enter
             AddHandler Box.Enter, AddressOf CheckBox_TP3_MouseHover_Enter
+            AddHandler Box.VisibleChanged, AddressOf CheckBox_TP3_VisibleChanged
         Next
+    End Sub
+
+    ''' <summary>A box that is shown takes dark mode's colours, as the other boxes of the form do.</summary>
+    Private Sub CheckBox_TP3_VisibleChanged(sender As Object, e As EventArgs)
+        Dim Box As CheckBox = CType(sender, CheckBox)
+        If Not Box.Visible OrElse Not Main.IsDarkMode Then Exit Sub
+        Box.BackColor = DMColors.Background
+        Box.ForeColor = DMColors.Text
     End Sub
 
     ''' <summary>Loads the boxes from the favorites list of the selected node; this writes nothing back.</summary>

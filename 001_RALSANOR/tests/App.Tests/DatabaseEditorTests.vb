@@ -299,7 +299,9 @@ Public Class DatabaseCTests
         Dim Folder As String = Path.Combine(Card, "BCDx36HP", "favorites_lists")
         Directory.CreateDirectory(Folder)
         File.WriteAllLines(Path.Combine(Folder, "f_list.cfg"), FavoritesLines.Take(2).Concat({FavoritesLines(2).Replace("County" & vbTab, "County" & vbTab & "f_000007.hpd")}))
-        File.WriteAllLines(Path.Combine(Folder, "f_000007.hpd"), FavoritesLines.Take(2).Concat(FavoritesLines.Skip(3)))
+        ' The trunked system's fleet map is a line of its own after the system's record.
+        Dim FleetMap As String = String.Join(vbTab, {"FleetMap", "", "1", "2", "3", "4", "5", "6", "7", "8"})
+        File.WriteAllLines(Path.Combine(Folder, "f_000007.hpd"), FavoritesLines.Take(2).Concat(FavoritesLines.Skip(3)).Concat({FleetMap}))
         Dim Editor As DynamicDatabase_C = OpenEditor(String.Empty)
         Try
             Assert.True(Editor.ScannerRead(Card))
@@ -309,6 +311,7 @@ Public Class DatabaseCTests
             Editor.AddNodeAtLevel("Freq")
             Editor.ScannerWrite(Card)
             Assert.Equal("f_000001.hpd", File.ReadAllLines(Path.Combine(Folder, "f_list.cfg"))(2).Split(vbTab(0))(2))
+            Assert.Equal({FavoritesLines(6), FleetMap}, File.ReadAllLines(Path.Combine(Folder, "f_000001.hpd")).Skip(6))
             Assert.True(Editor.ScannerRead(Card))
             Assert.Equal({"Main", "New Channel"}, Tree(Editor).Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Assert.False(Editor.ScannerRead(Path.GetDirectoryName(DatabaseDTests.TempFile("x"))))
