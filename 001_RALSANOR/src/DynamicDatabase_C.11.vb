@@ -53,12 +53,17 @@ Partial Public Class DynamicDatabase_C
         Return Node.Tag.ToString.Split(vbTab(0))(0)
     End Function
 
+    ''' <summary>The fields of a node's own record, the first line of its Tag.</summary>
+    Private Shared Function RecordFields(ByVal Node As TreeNode) As String()
+        Return Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)(0).Split(vbTab(0))
+    End Function
+
     Private Shared Function NewRecord(ByVal ParamArray Fields() As String) As String
         Return String.Join(vbTab, Fields)
     End Function
 
     Private Shared Function NewNode(ByVal Record As String) As TreeNode
-        Dim f() As String = Record.Split(vbTab(0))
+        Dim f() As String = Record.Split({vbCrLf}, StringSplitOptions.None)(0).Split(vbTab(0))
         Dim Name As String = If(f(0) = "F-List", If(f.Length > 1, f(1), String.Empty), If(f.Length > 3, f(3), String.Empty))
         If f(0) = "T-Freq" AndAlso f.Length > 5 Then Name = FormatFreq1_C(f(5))
         Return New TreeNode(Name) With {.Tag = Record}
@@ -200,13 +205,16 @@ Partial Public Class DynamicDatabase_C
         If Table Is Nothing Then Exit Sub
         Table.Rows.Clear()
         For Each Child As TreeNode In Children
-            Dim f() As String = Child.Tag.ToString.Split(vbTab(0))
+            Dim f() As String = RecordFields(Child)
             Dim Row As DataRow = Table.NewRow
             For Each Field As Object() In LookupTable(f(0), String.Empty)
                 If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = f(CInt(Field(1)))
             Next
             Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
             Table.Rows.Add(Row)
+        Next
+        For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
+            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is Table Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
         Next
     End Sub
 
@@ -246,6 +254,10 @@ Partial Public Class DynamicDatabase_C
             Dim Type As String = Line.Split(vbTab(0))(0)
             If Type = "F-List" OrElse SystemTypes.Contains(Type) OrElse GroupTypes.Contains(Type) OrElse ChannelTypes.Contains(Type) Then
                 Records.Add(Line)
+            ElseIf Records.Count > 0 Then
+                ' A line of another type (a band plan, a fleet map, an area) belongs to the record
+                ' above it and stays in its node's Tag, one line after the other.
+                Records(Records.Count - 1) &= vbCrLf & Line
             Else
                 Header.Add(Line)
             End If
@@ -534,12 +546,15 @@ Partial Public Class DynamicDatabase_C
         Return True
     End Function
 
-    ''' <summary>Deletes the selected node, after asking when Prompt is True.</summary>
+    ''' <summary>Deletes the selected nodes, after asking when Prompt is True.</summary>
     Public Sub DeleteNodes(ByVal Prompt As Boolean)
-        Dim Node As TreeNode = TreeView101.SelectedNode
-        If Node Is Nothing Then Exit Sub
-        If Prompt AndAlso MessageBox.Show(Me, "Delete " & Node.Text & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
-        Node.Remove()
+        Dim Nodes As New List(Of TreeNode)(TreeView101.SelectedNodes)
+        If Nodes.Count = 0 Then Exit Sub
+        If Prompt AndAlso MessageBox.Show(Me, "Delete " & If(Nodes.Count = 1, Nodes(0).Text, Nodes.Count & " Nodes") & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
+        TreeView101.SelectedNode = Nothing
+        For Each Node As TreeNode In Nodes
+            Node.Remove()
+        Next
         UpdateCaption()
     End Sub
 
