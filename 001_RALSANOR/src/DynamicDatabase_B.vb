@@ -858,9 +858,7 @@ Public Class DynamicDatabase_B
 
     Private Sub Button107_Click(sender As Object, e As EventArgs) Handles Button107.Click
         If Not CheckOpen() Then Exit Sub
-        Using Frm As New FrmImportTree_B
-            Frm.ShowDialog(Me)
-        End Using
+        FrmImportTree_B.ShowImport(Me, String.Empty)
     End Sub
 
     Private Sub Button113_Click(sender As Object, e As EventArgs) Handles Button113.Click

@@ -352,7 +352,7 @@ Partial Public Class FrmImportTree_B
 
 #Region " Manual TreeView Code"
 
-    Private Sub TreeView101_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeView101_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView101.MouseDown
         Dim tn As TreeNode = TreeView101.GetNodeAt(e.X, e.Y)
 
         If Not tn Is Nothing Then
@@ -366,7 +366,7 @@ Partial Public Class FrmImportTree_B
         End If
     End Sub
 
-    Private Sub TreeView101_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeView101_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView101.AfterCheck
         ' Only user actions cascade. Setting Checked in code raises AfterCheck with an Unknown
         ' action, so the cascade below does not run again for every node it changes.
         If e.Action = TreeViewAction.ByKeyboard OrElse e.Action = TreeViewAction.ByMouse Then
@@ -403,7 +403,7 @@ Partial Public Class FrmImportTree_B
         End Select
     End Sub
 
-    Private Sub Button9_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9.Click
         fMain.Cursor = Cursors.WaitCursor
         Me.Cursor = Cursors.WaitCursor
 
@@ -418,7 +418,7 @@ Partial Public Class FrmImportTree_B
         Me.Cursor = Cursors.Arrow
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button10.Click
         fMain.Cursor = Cursors.WaitCursor
         Me.Cursor = Cursors.WaitCursor
 
@@ -432,7 +432,7 @@ Partial Public Class FrmImportTree_B
         Me.Cursor = Cursors.Arrow
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button11.Click
         If TreeView101.Nodes.Count > 0 Then
             fMain.Cursor = Cursors.WaitCursor
             Me.Cursor = Cursors.WaitCursor
@@ -449,7 +449,7 @@ Partial Public Class FrmImportTree_B
         End If
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click
         If TreeView101.Nodes.Count > 0 Then
             fMain.Cursor = Cursors.WaitCursor
             Me.Cursor = Cursors.WaitCursor
@@ -465,7 +465,7 @@ Partial Public Class FrmImportTree_B
 
 #Region " DynamicDB TreeView Code"
 
-    Private Sub Button509_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button509_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button509.Click
         Try
             fMain.Cursor = Cursors.WaitCursor
             Me.Cursor = Cursors.WaitCursor
@@ -574,7 +574,7 @@ Partial Public Class FrmImportTree_B
         Next
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button14.Click
         Me.Close()
     End Sub
 

@@ -3,6 +3,49 @@ Option Compare Text
 Partial Class FrmImportTree_B
     Inherits System.Windows.Forms.Form
 
+    Private _FileName As String
+
+    Public Sub New(FileName As String)
+        InitializeComponent()
+        _FileName = FileName
+    End Sub
+
+    ''' <summary>
+    ''' Asks for a DMA database file of this program or a Sentinel export file (Kind "4" starts on
+    ''' the Sentinel type) and shows its systems for checking and importing into the DMA editor.
+    ''' </summary>
+    Public Shared Sub ShowImport(Owner As IWin32Window, Kind As String)
+        Using d As New OpenFileDialog With {.Filter = "DMA Database File (*.xml)|*.xml|Sentinel Export File (*.txt;*.hpd)|*.txt;*.hpd", .FilterIndex = If(Kind = "4", 2, 1)}
+            If d.ShowDialog(Owner) <> DialogResult.OK Then Exit Sub
+            Using Frm As New FrmImportTree_B(d.FileName) With {.Tag = If(d.FilterIndex = 2, "4", String.Empty)}
+                Frm.ShowDialog(Owner)
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reads the file into records (a Sentinel export, Tag "4", through Import_Sentinel; on a
+    ''' single-site scanner the user keeps one site of each system) and shows them to check.
+    ''' </summary>
+    Private Sub FrmImportTree_B_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Common_PS_RF.SetFormIcon(Me)
+        Text = "Import - " & IO.Path.GetFileName(_FileName)
+        Dim arrlist As ArrayList
+        Try
+            If CStr(Tag) = "4" Then
+                arrlist = New ArrayList(IO.File.ReadAllLines(_FileName))
+                Import_Sentinel(arrlist)
+            Else
+                arrlist = New ArrayList(XDocument.Load(_FileName).Root.Elements("Record").Select(Function(r) r.Value).ToList)
+            End If
+        Catch ex As Exception
+            General.Message(Me, "Error Retriving Data From:" & vbCr & vbCr & _FileName & vbCr & vbCr & ex.Message)
+            Exit Sub
+        End Try
+        If ScannerSingleSiteDMA Then Import_SingleSite(arrlist)
+        DynamicDatabase_B.LinesToNodes(arrlist.Cast(Of String), TreeView101.Nodes)
+    End Sub
+
     Private Sub Import_SingleSite(ByRef arrlist As ArrayList)
         Dim Cur_byte(), cur_str As String
         Dim n, s, lstart, lend As Integer
@@ -67,7 +110,7 @@ Partial Class FrmImportTree_B
                             If sif_arr(ii) IsNot Nothing Then arr_all.Add(sif_arr(ii).Item(0))
                         Next ii
                         Dim f4 As New FrmImportSingleSite_B
-                        f4.Tag = arr_all
+                        f4.Tag = arr_all.Cast(Of String).ToList
                         f4.TextBox1.Text = cur_byte(3)
                         f4.ShowDialog(Me)
                         ' A non-numeric or negative Tag inserts nothing, so every alternative

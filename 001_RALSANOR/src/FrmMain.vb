@@ -696,6 +696,16 @@ Public Class FrmMain
         End Using
     End Sub
 
+    ''' <summary>Imports a DMA database file or a Sentinel export file into the DMA editor (class 2).</summary>
+    Private Sub ProScanDMAToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ProScanDMAToolStripMenuItem.Click, SentinelToolStripMenuItem.Click
+        If DynDB_B Is Nothing Then Exit Sub
+        If Not DBOpen Then
+            Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
+            Exit Sub
+        End If
+        FrmImportTree_B.ShowImport(Me, If(sender Is SentinelToolStripMenuItem, "4", String.Empty))
+    End Sub
+
     Private Sub ImportTextToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportTextToolStripMenuItem.Click
         Dim f As New FrmImportCSV
         f.Show(Me)

@@ -278,6 +278,44 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub SentinelExportImportsTheCheckedChannelsIntoTheDMAEditorAndAMissingFileIsReported()
+        StartProgram(Main.RadioType.BCD996XT)
+        Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
+        Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11")
+        Dim Editor As DynamicDatabase_B = Tabs.SelectedTab.Controls.OfType(Of DynamicDatabase_B).First
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
+        Editor.CreateDBFile()
+        Dim Messages As List(Of String) = AnswerMessages()
+        Dim Export As String = Path.Combine(Main.ProgramDataFilesPath, "Sentinel.txt")
+        Using Missing As New FrmImportTree_B(Export) With {.Tag = "4"}
+            Missing.Show(Main.fMain)
+            Assert.Empty(Missing.TreeView101.Nodes)
+        End Using
+        Assert.StartsWith("Error Retriving Data From:", Messages.Single)
+        File.WriteAllLines(Export, {
+            "Conventional" & vbTab & "AgencyId=1" & vbTab & "StateId=39" & vbTab & "Town Fire" & vbTab & "Off",
+            "C-Group" & vbTab & "CGroupId=10" & vbTab & "AgencyId=1" & vbTab & "Dispatch" & vbTab & "Off",
+            "C-Freq" & vbTab & "CFreqId=100" & vbTab & "CGroupId=10" & vbTab & "Fire Main" & vbTab & "Off" & vbTab & "154.4300" & vbTab & "FM",
+            "C-Freq" & vbTab & "CFreqId=101" & vbTab & "CGroupId=10" & vbTab & "Fire Tac" & vbTab & "Off" & vbTab & "154.2800" & vbTab & "FM" & vbTab & "TONE=C100.0"})
+        Using Import As New FrmImportTree_B(Export) With {.Tag = "4"}
+            Import.Show(Main.fMain)
+            ' The user ticks the second channel with its group and system.
+            Dim System As TreeNode = Import.TreeView101.Nodes(0)
+            System.Checked = True
+            System.Nodes(0).Checked = True
+            System.Nodes(0).Nodes(1).Checked = True
+            Import.Button509.PerformClick()
+        End Using
+        Dim Imported As TreeNode = Editor.TreeView101.Nodes(0)
+        Assert.Equal("Town Fire", Imported.Text)
+        Assert.Equal("Dispatch", Imported.Nodes(0).Text)
+        Dim Channel As TreeNode = Imported.Nodes(0).Nodes.Cast(Of TreeNode).Single
+        Assert.Equal("Fire Tac", Channel.Text)
+        Assert.Equal("01542800", Channel.Tag.ToString.Split(","c)(3))
+        Main.fMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub ExportWritesTheChosenChannelsAsCsvAndRefusesAReversedRange()
         StartProgram(Main.RadioType.BC785D)
         Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
