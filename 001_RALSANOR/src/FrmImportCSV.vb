@@ -117,6 +117,26 @@ Public Class FrmImportCSV
         Clear()
     End Sub
 
+    ''' <summary>
+    ''' Hands the rows not ticked Ignore on to the DMA editor's import as channel rows (name,
+    ''' frequency or talk group, LCN, tone, mode), each taken from the column chosen for it.
+    ''' </summary>
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+        If DynDB_B Is Nothing Then Exit Sub
+        Dim Boxes() As ComboBox = {ComboBox1, ComboBox2, ComboBox3, ComboBox4, ComboBox5, ComboBox6, ComboBox7, ComboBox8, ComboBox9}
+        Dim Rows As New ArrayList
+        For Each Row As DataGridViewRow In DataGridView14.Rows
+            If Row.IsNewRow OrElse CBool(Row.Cells(9).Value) Then Continue For
+            Dim Field As Func(Of String, String) = Function(Name) If(Array.FindIndex(Boxes, Function(b) b.Text = Name) = -1, String.Empty, CStr(Row.Cells(Array.FindIndex(Boxes, Function(b) b.Text = Name)).Value & String.Empty).Trim)
+            Rows.Add(Field("Text Tag") & vbTab & Field("Frequency") & Field("Talk Group ID") & vbTab & vbTab & Field("Tone") & vbTab & Field("Modulation"))
+        Next
+        If Rows.Count = 0 Then
+            Message(Me, "Nothing Is Selected" & vbCr & vbCr & "Select Items To Import")
+            Exit Sub
+        End If
+        DynDB_B.Import(1, Rows, Nothing, Nothing, String.Empty, String.Empty)
+    End Sub
+
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Me.Close()
     End Sub
