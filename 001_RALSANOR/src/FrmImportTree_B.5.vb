@@ -42,7 +42,11 @@ Partial Class FrmImportTree_B
             General.Message(Me, "Error Retriving Data From:" & vbCr & vbCr & _FileName & vbCr & vbCr & ex.Message)
             Exit Sub
         End Try
-        If ScannerSingleSiteDMA Then Import_SingleSite(arrlist)
+        If ScannerSingleSiteDMA Then
+            ' One record a line, as in the database file, so each site block starts two lines below its system.
+            arrlist = New ArrayList(arrlist.Cast(Of String).SelectMany(Function(l) l.Split({vbCrLf}, StringSplitOptions.None)).ToList)
+            Import_SingleSite(arrlist)
+        End If
         DynamicDatabase_B.LinesToNodes(arrlist.Cast(Of String), TreeView101.Nodes)
     End Sub
 
