@@ -492,7 +492,7 @@ Public Module Main
     Public FindReplaceOptionsType As String = String.Empty
     Public FindReplaceOptionsWhere As String = String.Empty
     Public FrmImportRRLocation As Point
-    Public FrmImportRRSize As Size
+    Public FrmImportRRSize As Size = New Size(1115, 690)
     Public RRDontImportEncryptedChannels As Boolean
     Public SecondsMassStorageMode As Integer = 30
     Public BroadcastLockoutFlagSC As Boolean

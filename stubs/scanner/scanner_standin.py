@@ -291,6 +291,8 @@ class Scanner:
             return "CIN,OK"
         if cmd == "GLF":
             return "GLF,-1"
+        if cmd in ("CSG", "CSP") and self.cls == 2:
+            return self.custom_search(parts)
         # Any other setting: "CMD" or "CMD,<index>" reads, a longer form writes.
         indexed = len(parts) > 1 and parts[1].isdigit() and cmd in ("CSP", "BIN", "CBS", "TON", "SSP", "SLS")
         key = ",".join(parts[:2]) if indexed else cmd
@@ -298,6 +300,33 @@ class Scanner:
             return self.settings.get(key, {"SCN": "SCN,0,0,1,0,0,0,0,0,0,0"}.get(key, key + ",0"))
         self.settings[key] = line
         return cmd + ",OK"
+
+    def custom_search(self, parts):
+        """Class 2 custom searches: CSG holds one lockout digit a search (1 locked out); CSP,<n>
+        (search 10 is 0) reads one search range without its number, CSP,<n>,<fields> writes it.
+        The fields after the name run: lower, upper (8 digits, 100 Hz steps), step, modulation,
+        attenuator, delay, data skip, hold time, lockout, C-Ch only, P25 mode, P25 threshold,
+        quick key, startup key, record, number tag, AGC analog, AGC digital, P25 waiting; the
+        BCT15/BCD996T reply ends after record, the BR330T/BCD396T one after P25 threshold."""
+        if not hasattr(self, "searches"):
+            ranges = [(25, 54), (108, 137), (137, 174), (216, 225), (225, 380), (400, 512), (806, 956),
+                      (1240, 1300), (30, 50), (148, 150)]
+            self.csg = "0000000000"
+            self.searches = {str(i % 10): ["SEARCH %d" % i, freq8(ranges[i - 1][0]), freq8(ranges[i - 1][1]),
+                                           "AUTO", "AUTO", "0", "2", "0", "0", "0", "0", "AUTO", "8", ".", ".",
+                                           "0", "NONE", "0", "0", "400"] for i in range(1, 11)}
+        if parts[0].upper() == "CSG":
+            if len(parts) > 1:
+                self.csg = parts[1]
+                return "CSG,OK"
+            return "CSG," + self.csg
+        if len(parts) < 2 or parts[1] not in self.searches:
+            return "CSP,NG"
+        if len(parts) > 2:
+            self.searches[parts[1]] = parts[2:]
+            return "CSP,OK"
+        count = {"BCT15": 16, "BCD996T": 16, "BR330T": 13, "BCD396T": 13}.get(self.model, 20)
+        return "CSP," + ",".join(self.searches[parts[1]][:count])
 
     # ---------------------------------------------------------------- class 1
 

@@ -1,9 +1,11 @@
 Imports System.Drawing
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>
-''' The display colour selector (the Sentinel profile.cfg colours) and the band plan dialog, each
-''' through the window a user opens.
+''' The display colour selector (the Sentinel profile.cfg colours), the band plan dialog and the
+''' band scope's custom searches, each through the window a user opens.
 ''' </summary>
 <Collection("Main")>
 Public Class ColoursBandPlanTests
@@ -118,6 +120,70 @@ Public Class ColoursBandPlanTests
             Find(Of Button)(Frm, "Button1").PerformClick()
             Assert.Equal(String.Empty, CStr(Frm.Tag))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomSearchesUploadedFromTheBandScopeComeBackOnTheNextRead()
+        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
+        Probe.Close()
+        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
+        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model BCD996XT --address 127.0.0.1 --port " & Port) With {
+            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Threading.Thread.Sleep(700)
+        Try
+            DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+            ' The main window keeps no network link for this model, so it is opened here as the
+            ' main window opens it.
+            Main.CommPort = "URL"
+            Main.URLDataUDPScannerPort = Port
+            Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
+            Main.SerialPort1.Open()
+            Dim Read As New List(Of Object())
+            Dim Edit As Boolean = True
+            ' The dialog is modal: the user's part is played once it has read the scanner.
+            Dim User As New Timer With {.Interval = 100}
+            Dim Waited As Stopwatch = Stopwatch.StartNew
+            AddHandler User.Tick, Sub()
+                                      User.Stop()
+                                      For Each Dialog As FrmBandScopeCustomSearch In Application.OpenForms.OfType(Of FrmBandScopeCustomSearch).ToList
+                                          Dim Grid As DataGridView = Find(Of DataGridView)(Dialog, "DataGridView12")
+                                          ' The dialog reads the scanner while it loads.
+                                          If Grid.Rows.Count < 10 AndAlso Waited.ElapsedMilliseconds < 20000 Then Continue For
+                                          Read.Clear()
+                                          For Each Row As DataGridViewRow In Grid.Rows
+                                              Read.Add(Row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
+                                          Next
+                                          If Edit Then
+                                              Edit = False
+                                              Grid.Rows(0).Cells("SearchName").Value = "Air"
+                                              Grid.Rows(0).Cells("LowerFrequency").Value = "108.0000"
+                                              Grid.Rows(0).Cells("SearchStatus").Value = False
+                                              Grid.Rows(0).Cells("AGCDigital").Value = True
+                                              Find(Of Button)(Dialog, "Button1").PerformClick()
+                                          End If
+                                          Find(Of Button)(Dialog, "Button2").PerformClick()
+                                      Next
+                                      User.Start()
+                                  End Sub
+            User.Start()
+            Find(Of TabControl)(Main.fMain, "TabControl1").SelectedTab = CType(Main.DynamicBandScope1.Parent, TabPage)
+            Application.DoEvents()
+            Dim Open As Button = Find(Of Button)(Main.DynamicBandScope1, "Button3")
+            Open.PerformClick()
+            Assert.Equal(10, Read.Count)
+            Assert.Equal({"1", "SEARCH 1", True, "25.0000", "54.0000"}, Read(0).Take(5).ToArray)
+            Assert.Equal("10", Read(9)(0))
+            Open.PerformClick()
+            User.Stop()
+            Assert.Equal({"1", "Air", False, "108.0000", "54.0000"}, Read(0).Take(5).ToArray)
+            Assert.Equal(True, Read(0)(20))
+            Assert.Equal({"2", "SEARCH 2", True}, Read(1).Take(3).ToArray)
+            Assert.Equal(False, Read(1)(20))
+        Finally
+            DatabaseDTests.EndMain()
+            StandIn.Kill()
+        End Try
     End Sub
 
 End Class
