@@ -1,8 +1,9 @@
 Imports System.Drawing
 
 ''' <summary>
-''' The Options dialog (its OK and Cancel paths, and the file the values are kept in) and the
-''' Location Converter's degree conversions, each through the form a user opens.
+''' The Options dialog (its OK and Cancel paths, and the file the values are kept in), the
+''' Location Converter's degree conversions and the FCC callsign lookup, each through the form a
+''' user opens.
 ''' </summary>
 <Collection("Main")>
 Public Class OptionsLocationTests
@@ -91,6 +92,50 @@ Public Class OptionsLocationTests
             Find(Of Button)(Converter, "Button1").PerformClick()
             Assert.Equal("-122.814444", Clipboard.GetText)
         End Using
+    End Sub
+
+    Private Shared Sub ClickMenu(Items As ToolStripItemCollection, Name As String)
+        For Each Item As ToolStripItem In Items
+            If Item.Name = Name Then Item.PerformClick()
+            If TypeOf Item Is ToolStripMenuItem Then ClickMenu(CType(Item, ToolStripMenuItem).DropDownItems, Name)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CallsignSearchShowsTheLicenceFromTheServiceAndAnEmptyCallsignNothing()
+        Dim Server As Process = CType(GetType(ImportTests).GetMethod("StartRadioReference", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing), Process)
+        Main.RRUsername = "demo"
+        Main.RRPassword = "demo123"
+        Main.IsDarkMode = False
+        Try
+            DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+            ClickMenu(Main.fMain.MainMenuStrip.Items, "FavoritesEditorToolStripMenuItem")
+            ClickMenu(Main.DynDB_C.MainMenuStrip.Items, "ImportRRMenuItem")
+            Application.DoEvents()
+            Dim Import As FrmImportRR_A_B_C_D = Main.FrmImportRR1
+            ' A first start has no saved size: the window keeps its own.
+            Assert.Equal(Import.MinimumSize, Import.Size)
+            Find(Of Button)(Import, "Button1").PerformClick()
+            Find(Of TabControl)(Import, "TabControl1").SelectedIndex = 1
+            Application.DoEvents()
+            Find(Of RadioButton)(Import, "RadioButton2002").Checked = True
+            Dim Results As TextBox = Find(Of TextBox)(Import, "TextBox101")
+            Find(Of Button)(Import, "Button2001").PerformClick()
+            Assert.StartsWith("-----", Results.Text)
+            Assert.False(Find(Of Button)(Import, "Button2002").Enabled)
+
+            Find(Of TextBox)(Import, "TextBox2001Call").Text = "KQB683"
+            Find(Of Button)(Import, "Button2001").PerformClick()
+            Assert.StartsWith("Callsign: KQB683", Results.Text)
+            Assert.Contains("License: Franklin County Board of Commissioners", Results.Text)
+            Assert.Contains("Radio Service: PW - Public Safety Pool, Conventional", Results.Text)
+            Assert.True(Find(Of Button)(Import, "Button2002").Enabled)
+            Import.Close()
+            Main.DynDB_C.Close()
+        Finally
+            DatabaseDTests.EndMain()
+            Server.Kill()
+        End Try
     End Sub
 
 End Class
