@@ -176,7 +176,7 @@ Public Class FrmBandPlan_B
     Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
         ' The 24 field texts are passed in plan order, four per plan. Lower frequency, spacing and
         ' offset must already be filled in, as Label1 tells the user.
-        Call CalculateUpperFrequencies(TextBoxBP1.Text, TextBoxBP2.Text, ComboBoxBP3.Text, TextBoxBP4.Text, TextBoxBP5.Text, TextBoxBP6.Text, ComboBoxBP7.Text, TextBoxBP8.Text, TextBoxBP9.Text, TextBoxBP10.Text, ComboBoxBP11.Text, TextBoxBP12.Text, TextBoxBP13.Text, TextBoxBP14.Text, ComboBoxBP15.Text, TextBoxBP16.Text, TextBoxBP17.Text, TextBoxBP18.Text, ComboBoxBP19.Text, TextBoxBP20.Text, TextBoxBP21.Text, TextBoxBP22.Text, ComboBoxBP23.Text, TextBoxBP24.Text)
+        Call DynamicDatabase_C.CalculateUpperFrequencies_C(TextBoxBP1.Text, TextBoxBP2.Text, ComboBoxBP3.Text, TextBoxBP4.Text, TextBoxBP5.Text, TextBoxBP6.Text, ComboBoxBP7.Text, TextBoxBP8.Text, TextBoxBP9.Text, TextBoxBP10.Text, ComboBoxBP11.Text, TextBoxBP12.Text, TextBoxBP13.Text, TextBoxBP14.Text, ComboBoxBP15.Text, TextBoxBP16.Text, TextBoxBP17.Text, TextBoxBP18.Text, ComboBoxBP19.Text, TextBoxBP20.Text, TextBoxBP21.Text, TextBoxBP22.Text, ComboBoxBP23.Text, TextBoxBP24.Text)
 
     End Sub
 

@@ -95,7 +95,7 @@ Public Class ColoursBandPlanTests
     End Sub
 
     <Fact>
-    Public Sub BandPlanOkReturnsTheEditedPlanAndCloseReturnsNothing()
+    Public Sub BandPlanCalculatesTheUpperFrequencyAndOkReturnsThePlanAndCloseNothing()
         Main.IsDarkMode = False
         If Main.dmMain Is Nothing Then Main.dmMain = New FrmMain
         Dim Plan As String = DMADefaults.GetMCPDefaults2()
@@ -104,13 +104,14 @@ Public Class ColoursBandPlanTests
             Frm.Show()
             Application.DoEvents()
             Find(Of TextBox)(Frm, "TextBoxBP1").Text = "851.0125"
-            Find(Of TextBox)(Frm, "TextBoxBP2").Text = "860.9875"
             Find(Of ComboBox)(Frm, "ComboBoxBP3").Text = "12.5K"
+            ' Calculate fills the upper frequency: with no plan after it, 760 steps of 12.5 kHz.
+            Find(Of Button)(Frm, "Button3").PerformClick()
             Find(Of Button)(Frm, "Button2").PerformClick()
             Dim Fields() As String = CStr(Frm.Tag).Split(","c)
             Assert.Equal(26, Fields.Length)
             Assert.Equal("MCP", Fields(0))
-            Assert.Equal({"08510125", "08609875", "1250", "0"}, Fields.Skip(2).Take(4).ToArray)
+            Assert.Equal({"08510125", "08605000", "1250", "0"}, Fields.Skip(2).Take(4).ToArray)
             Assert.Equal("2500", Fields(8))
         End Using
         Using Frm As New FrmBandPlan_B
