@@ -1136,6 +1136,11 @@ Partial Public Class FrmOptions
         General.ReadSDSProfileColors(True)
     End Sub
 
+    ''' <summary>Sets the scanner's clock (DTM: daylight saving, date and time) to this computer's with the next poll.</summary>
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        KEYtxPoll("DTM," & If(TimeZoneInfo.Local.IsDaylightSavingTime(Now), "1", "0") & "," & Now.ToString("yyyy,MM,dd,HH,mm,ss", System.Globalization.CultureInfo.InvariantCulture))
+    End Sub
+
     ''' <summary>A list's selection, or Value when nothing is selected.</summary>
     Private Shared Function IndexOr(List As ComboBox, Value As Integer) As Integer
         Return If(List.SelectedIndex > -1, List.SelectedIndex, Value)
