@@ -158,19 +158,20 @@ Partial Public Class DynamicDatabase_C
 
     ''' <summary>The P25 band plan of a site: 16 plans (0 to F) of base frequency and spacing.</summary>
     Private Sub FormatP25BandPlanGrid()
-        FormatBandPlanGrid(MyDataGridView_C_TP10_1, {"Plan", "Frequency", "Spacing"}, 16)
+        FormatBandPlanGrid(MyDataGridView_C_TP10_1, {"Plan", "Base", "Spacing"}, 16)
     End Sub
 
     ''' <summary>The Motorola band plan of a site: 6 plans of lower, upper, spacing and offset.</summary>
     Private Sub FormatMotorolaBandPlanGrid()
-        FormatBandPlanGrid(MyDataGridView_C_TP11_1, {"Plan", "Lower", "Upper", "Spacing", "Offset"}, 6)
+        FormatBandPlanGrid(MyDataGridView_C_TP11_1, {"Plan", "LowerFrequency", "UpperFrequency", "Spacing", "Offset"}, 6)
     End Sub
 
     Private Shared Sub FormatBandPlanGrid(ByVal Grid As DataGridView, ByVal Columns As String(), ByVal Rows As Integer)
         Grid.Columns.Clear()
         For Each Name As String In Columns
-            Grid.Columns.Add(Name, Name)
+            Grid.Columns.Add(Name, Name.Replace("Frequency", " Frequency").Trim)
         Next
+        Grid.Columns(0).ReadOnly = True
         For i As Integer = 0 To Rows - 1
             Grid.Rows.Add(Hex(i))
         Next
@@ -178,8 +179,8 @@ Partial Public Class DynamicDatabase_C
 
     Private Sub FormatLocationGrid()
         MyDataGridView_C_TP12_1.Columns.Clear()
-        For Each Name As String In {"Latitude", "Longitude", "Range"}
-            MyDataGridView_C_TP12_1.Columns.Add(Name, Name)
+        For Each Name As String In {"Latitude1", "Longitude1", "Latitude2", "Longitude2"}
+            MyDataGridView_C_TP12_1.Columns.Add(Name, Name.Replace("1", " 1").Replace("2", " 2"))
         Next
     End Sub
 
@@ -224,6 +225,7 @@ Partial Public Class DynamicDatabase_C
                                           MyDataGridView_C_TP10_1, MyDataGridView_C_TP11_1, MyDataGridView_C_TP12_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
             If Grid IsNot Nothing Then Grid.EndEdit()
         Next
+        WriteNodeTabs()
     End Sub
 
 #End Region

@@ -391,6 +391,29 @@ Public Class DatabaseCTests
     End Sub
 
     <Fact>
+    Public Sub FleetMapAndLocationEditedInTheirTabsAreInTheSavedFile()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Dim Find As Func(Of String, Control) = Function(Name) Editor.Controls.Find(Name, True)(0)
+        Try
+            Tree(Editor).SelectedNode = Tree(Editor).Nodes(0).Nodes(1)
+            ' Size S-13 of block 0 takes blocks 1 to 3 with it.
+            CType(Find("ComboBox_TP13_1"), ComboBox).SelectedItem = "S-13"
+            Assert.False(Find("ComboBox_TP13_2").Enabled)
+            CType(Find("ComboBox_TP13_5"), ComboBox).SelectedItem = "S-11"
+            Tree(Editor).SelectedNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
+            Find("TextBox_TP12_3").Text = "5.0"
+            Editor.SaveFavorites(FileName)
+        Finally
+            Close(Editor)
+        End Try
+        Dim Lines() As String = File.ReadAllLines(FileName)
+        Assert.Equal("5.0", Lines(4).Split(vbTab(0))(7))
+        Assert.Equal(String.Join(vbTab, {"FleetMap", "", "D", "0", "0", "0", "B", "0", "0", "0"}), Lines(7))
+    End Sub
+
+    <Fact>
     Public Sub QuickKeyStatusBoxesFollowTheSelectedListAndAreSaved()
         Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
         File.WriteAllLines(FileName, FavoritesLines)
