@@ -112,6 +112,29 @@ Partial Public Class DynamicDatabase_C
     End Sub
 
     ''' <summary>
+    ''' Renames every node in Nodes and below with the name Change makes of its name and, for a
+    ''' conventional channel, its frequency; Nothing leaves a name (FrmUpdateTextTags_A_B).
+    ''' A trunk frequency has no name. Returns how many names changed.
+    ''' </summary>
+    Public Function UpdateNames(ByVal Nodes As TreeNodeCollection, ByVal Change As Func(Of String, String, String)) As Integer
+        Dim Count As Integer
+        For Each Node As TreeNode In Nodes
+            Dim f() As String = RecordFields(Node)
+            Dim Index As Integer = If(f(0) = "F-List", 1, 3)
+            If f(0) <> "T-Freq" AndAlso f.Length > Index Then
+                Dim Name As String = Change(f(Index), If(f(0) = "C-Freq" AndAlso f.Length > 5, FormatFreq1_C(f(5)), String.Empty))
+                If Name IsNot Nothing AndAlso Not String.Equals(Name, f(Index), StringComparison.Ordinal) Then
+                    SetRecordField(Node, Index, General.LimitTextTagsLength(Name))
+                    Count += 1
+                End If
+            End If
+            Count += UpdateNames(Node.Nodes, Change)
+        Next
+        If Count > 0 Then UpdateGrid(TreeView101.SelectedNode)
+        Return Count
+    End Function
+
+    ''' <summary>
     ''' Names the selected nodes as a series from the first one's name: its trailing number
     ''' counts up with its width kept ("Unit 09", "Unit 10"); a name with no number starts at 1.
     ''' </summary>

@@ -3,8 +3,9 @@ Option Compare Text
 ''' <summary>
 ''' Rewrites text tags of the open database in one step: upper, lower or proper case, or the
 ''' frequency as the tag of channels that have none. For the class-1 database it works on the
-''' channel table between two channel numbers; for the DMA database on every name in the tree
-''' below the selected node (the whole tree when nothing is selected).
+''' channel table between two channel numbers; for the DMA database, and for the favorites when
+''' the favorites editor opens it, on every name in the tree below the selected node (the whole
+''' tree when nothing is selected).
 ''' </summary>
 Public Class FrmUpdateTextTags_A_B
 
@@ -12,7 +13,7 @@ Public Class FrmUpdateTextTags_A_B
         SetFormIcon(Me)
         ComboBox1.Items.AddRange(New String() {"Upper Case", "Lower Case", "Proper Case", "Frequency For Empty Text Tags"})
         ComboBox1.SelectedIndex = 0
-        If DynDB_B IsNot Nothing Then
+        If DynDB_B IsNot Nothing OrElse TypeOf Owner Is DynamicDatabase_C Then
             Label3.Visible = False : Label4.Visible = False : TextBox1.Visible = False : TextBox2.Visible = False
         ElseIf GDVChannels_A IsNot Nothing AndAlso GDVChannels_A.Table IsNot Nothing Then
             TextBox1.Text = "1"
@@ -41,7 +42,9 @@ Public Class FrmUpdateTextTags_A_B
             Exit Sub
         End If
         Dim Count As Integer
-        If DynDB_B IsNot Nothing Then
+        If TypeOf Owner Is DynamicDatabase_C Then
+            Count = DynDB_C.UpdateNames(If(DynDB_C.TreeView101.SelectedNode Is Nothing, DynDB_C.TreeView101.Nodes, DynDB_C.TreeView101.SelectedNode.Nodes), AddressOf NewTag)
+        ElseIf DynDB_B IsNot Nothing Then
             Dim Nodes As TreeNodeCollection = If(DynDB_B.TreeView101.SelectedNode Is Nothing, DynDB_B.TreeView101.Nodes, DynDB_B.TreeView101.SelectedNode.Nodes)
             Count = DynDB_B.UpdateNames(Nodes, AddressOf NewTag)
         Else
