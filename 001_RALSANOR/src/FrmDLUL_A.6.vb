@@ -182,12 +182,12 @@ Partial Public Class FrmDLUL_A
     End Sub
 
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Closes the dialog by disposing it. No cancel flag is set here.
-        Me.Dispose()
+        ' Closes the dialog; its opener disposes it. No cancel flag is set here.
+        Me.Close()
     End Sub
 
     Private Sub Button2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Button2.KeyDown
-        If e.KeyCode = Keys.Escape Then Me.Dispose()
+        If e.KeyCode = Keys.Escape Then Me.Close()
     End Sub
 
     ''' <summary>

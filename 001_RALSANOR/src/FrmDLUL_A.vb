@@ -19,12 +19,12 @@ Partial Public Class FrmDLUL_A
 
         If DBOpen = False Then
             Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
-            ' Disposing during Load closes the dialog before it is shown.
-            Me.Dispose()
+            ' Closing during Load ends the dialog before it is shown.
+            Me.Close()
             Exit Sub
         End If
 
-        If Not fMain.Allow(1, Nothing) Then Me.Dispose() : Exit Sub
+        If Not fMain.Allow(1, Nothing) Then Me.Close() : Exit Sub
 
         SetFormIcon(Me)
 
@@ -135,7 +135,7 @@ Partial Public Class FrmDLUL_A
             ' seven characters. Anything shorter is treated as nothing to transfer, and the dialog
             ' closes.
             If .Tag Is Nothing OrElse CStr(.Tag).Length < 7 Then
-                Me.Dispose()
+                Me.Close()
                 Exit Sub
             End If
 

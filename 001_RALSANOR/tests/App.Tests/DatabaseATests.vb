@@ -1,0 +1,101 @@
+Imports System.Net
+Imports System.Net.Sockets
+
+''' <summary>
+''' The class-1 database editor: a download and upload through its transfer dialog against the
+''' scanner stand-in.
+''' </summary>
+<Collection("Main")>
+Public Class DatabaseATests
+
+    ''' <summary>Starts the scanner stand-in for the model on a free loopback port.</summary>
+    Friend Shared Function StartStandIn(Model As String, ByRef Port As Integer) As Process
+        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
+        Port = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
+        Probe.Close()
+        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
+        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model " & Model & " --address 127.0.0.1 --port " & Port) With {
+            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Threading.Thread.Sleep(700)
+        Return StandIn
+    End Function
+
+    ''' <summary>
+    ''' Opens the link to the stand-in as the main window opens it; the program keeps its network
+    ''' link for the network models only.
+    ''' </summary>
+    Friend Shared Sub OpenLink(Port As Integer)
+        Main.CommPort = "URL"
+        Main.URLDataUDPScannerPort = Port
+        Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
+        Main.SerialPort1.Open()
+    End Sub
+
+    <Fact>
+    Public Sub AnEditedChannelUploadedThenDownloadedComesBackChanged()
+        Dim Port As Integer
+        Dim StandIn As Process = StartStandIn("BC785D", Port)
+        Try
+            DatabaseDTests.StartMain("NONE", Main.RadioType.BC785D)
+            OpenLink(Port)
+            Main.gsDBFile = DatabaseDTests.TempFile("BC785D.xml")
+            Main.DynDB_A.CreateDBFile()
+            CType(Main.DynDB_A.Parent.Parent, TabControl).SelectedTab = CType(Main.DynDB_A.Parent, TabPage)
+            Dim Row As System.Data.DataRow = Main.GDVChannels_A.Table.Rows(1)
+            Row("Frequency") = 119.1D
+            Row("Text Tag") = "Tower"
+            Row("Mode") = "AM"
+            Row("LO") = False
+            Row("Att") = True
+            Row("Delay") = "4"
+
+            Transfer(Main.DynDB_A.Button33)
+            Row("Text Tag") = "Changed here"
+            Row("Frequency") = 0D
+            Transfer(Main.DynDB_A.Button32)
+
+            Assert.Equal(119.1D, CDec(Row("Frequency")))
+            Assert.Equal("Tower", Row("Text Tag"))
+            Assert.Equal("AM", Row("Mode"))
+            Assert.False(CBool(Row("LO")))
+            Assert.True(CBool(Row("Att")))
+            Assert.Equal("4", Row("Delay"))
+        Finally
+            DatabaseDTests.EndMain()
+            StandIn.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the editor's Upload or Download button and answers its dialogs as a user does:
+    ''' channels 1 to 3 only, then Close once the transfer is complete.
+    ''' </summary>
+    Private Shared Sub Transfer(Button As Button)
+        Dim Answered As Boolean = False
+        Using Answer As New Timer With {.Interval = 100}
+            AddHandler Answer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                        Dim Import As FrmImport_A = TryCast(f, FrmImport_A)
+                        If Import IsNot Nothing AndAlso Import.Visible Then
+                            Import.CheckBox1.Checked = True
+                            For Each Other As CheckBox In {Import.CheckBox2, Import.CheckBox3, Import.CheckBox4, Import.CheckBox5}
+                                Other.Checked = False
+                            Next
+                            Import.TextBox1.Text = "1"
+                            Import.TextBox2.Text = "3"
+                            Import.Button2.PerformClick()
+                            Answered = True
+                        End If
+                        Dim Dialog As FrmDLUL_A = TryCast(f, FrmDLUL_A)
+                        ' Without a window manager Mono raises no Activated, which starts the transfer.
+                        If Dialog IsNot Nothing AndAlso Answered AndAlso Dialog.Text = String.Empty Then GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Dialog, {EventArgs.Empty})
+                        If Dialog IsNot Nothing AndAlso Dialog.Button2.Visible AndAlso Dialog.Label3.Text.EndsWith("Complete") Then Dialog.Button2.PerformClick()
+                    Next
+                End Sub
+            Answer.Start()
+            Button.PerformClick()
+        End Using
+    End Sub
+
+End Class
