@@ -1046,7 +1046,8 @@ Public Class DynamicDatabase_B
 
     Public Sub FrmDLULDispose()
         If frmDLUL Is Nothing Then Exit Sub
-        frmDLUL.Close()
+        ' A dialog still showing is only closed: its ShowDialog in OpenDLUL returns and disposes it.
+        If frmDLUL.Visible Then frmDLUL.Close() : Exit Sub
         frmDLUL.Dispose()
         frmDLUL = Nothing
     End Sub

@@ -11,7 +11,10 @@ each family it supports:
            polls, KEYnn[ arg][H] keys, menu pages read through LCDn / "LCD LINE1" / "LCD TRUNK",
            channel memory through MAnnn (read) and MAnnn + ST/PM/ATx/LOx/ARx/DLx/BAx/TA C/PC/RM/CS
            (write). An empty command line answers ERR, as the program's DLUL end marker expects.
-  class 2  BCD996XT (and the other DMA models)              MDL/STS/GLG/VOL/SQL/PWR, KEY,<k>,<m>
+  class 2  BCD996XT (and the other DMA models)              MDL/STS/GLG/VOL/SQL/PWR, KEY,<k>,<m>, and the
+           DMA memory: systems, groups, sites, channels, talk groups and site frequencies kept as
+           linked records (SIH, SIN/TRN/GIN/SIF/CIN/TIN/TFQ read and write, CSY/AST/AGC/AGT/ACC/
+           ACT/ACF create, DSY delete, MEM)
   class 3  BCD536HP                                         as class 2, plus GSI XML (GSI,<XML>,...)
   class 4  SDS100 (also BCD436HP)                           as class 3
   class 5  BC125AT (also BCD160DN, UBC125XLT ...)           as class 2, plus CIN channel memory
@@ -25,6 +28,11 @@ Replies, one line each, ended by CR:
   GSI,<XML>, then, on the following CR-separated lines, the <?xml?> header and a <ScannerInfo> element
       (MonitorList, System, Department, ConvFrequency, Property VOL/SQL/Sig/Rssi, ViewDescription)
   CIN,<i> -> CIN,<i>,<fields as stored>   CIN,<i>,<fields> -> CIN,OK   (class 5 channel memory)
+  class 2: SIH -> SIH,<first system or -1>; <REC>,<i> -> <REC>,<fields after the index> with the
+      links kept by the stand-in (next record, first child); <REC>,<i>,<fields> -> <REC>,OK (the link
+      fields written are ignored); CSY,<type> / AST|AGC|AGT,<system> / ACC|ACT,<group> / ACF,<site>
+      -> <CMD>,<new index>; DSY,<i> -> DSY,OK; MEM -> MEM,<percent used>,<records>; a read or write
+      of an index the memory does not hold, or a CIN/TFQ frequency outside 25-1300 MHz -> <REC>,NG
   any other "CMD,..." is kept (CMD,OK) and returned on "CMD" or "CMD,<index>" (SCN, CSP,<n> ...)
   class 1: LCD -> "LCD [row1][attr1][row2][attr2][row3][attr3][row4][attr4]" (16 characters each, the
       128-character screen the display takes); BC780XLT: "LINE1 [<92>]" CR "LINE2 [<34>]" (126 characters);
@@ -92,6 +100,7 @@ class Scanner:
         self.keys = []              # every key received, in order
         self.settings = {}          # class 2-5: "CMD" or "CMD,idx" -> reply text
         self.memory = {}            # class 5: index -> CIN fields after the index
+        self.dma = Dma() if self.cls == 2 else None
         self.bank_memory = {}       # class 1: "001" -> channel fields
         self.current_ma = "001"
         self.pending_step = "AUTO"
@@ -291,6 +300,8 @@ class Scanner:
             return "CIN,OK"
         if cmd == "GLF":
             return "GLF,-1"
+        if self.dma is not None and cmd in Dma.COMMANDS:
+            return self.dma.command(parts)
         # Any other setting: "CMD" or "CMD,<index>" reads, a longer form writes.
         indexed = len(parts) > 1 and parts[1].isdigit() and cmd in ("CSP", "BIN", "CBS", "TON", "SSP", "SLS")
         key = ",".join(parts[:2]) if indexed else cmd
@@ -465,6 +476,139 @@ class Scanner:
         if line == "":
             return None
         return self.command_uniden(line)
+
+
+class Dma:
+    """Class-2 (DMA) memory: records in linked chains, as the scanner keeps them.
+
+    Each record is a list of fields as the program numbers them: 0 the record name, 1 its index.
+    LINKS gives, per record name, the field of the next record in its chain, of the first record
+    of its child chain (with the name of the child chain), and the size of a record.
+    """
+
+    LINKS = {"SIN": (14, 15, 60), "GIN": (7, 9, 27), "SIF": (13, 15, 41),
+             "CIN": (13, None, 23), "TIN": (9, None, 20), "TFQ": (6, None, 16)}
+    WRITE_FROM = {"SIN": 3, "GIN": 3, "SIF": 3, "CIN": 2, "TIN": 2, "TFQ": 2}
+    CREATE = {"AST": "SIF", "AGC": "GIN", "AGT": "GIN", "ACC": "CIN", "ACT": "TIN", "ACF": "TFQ"}
+    COMMANDS = ["SIH", "MEM", "CSY", "DSY", "TRN"] + list(LINKS) + list(CREATE)
+    TRN_GROUPS = 17                 # field of the first talk-group group in a TRN reply
+
+    def __init__(self):
+        self.records = {}           # index -> fields
+        self.children = {}          # index -> child indexes in order (systems: their groups/sites)
+        self.trunk = {}             # system index -> TRN reply fields, the name first
+        self.tgroups = {}           # trunked system index -> its talk-group groups in order
+        self.systems = []
+        self.next_index = 1
+        system = self.create("CSY", "CNV")
+        self.write(["SIN", system, "County Public Safety"])
+        group = self.create("AGC", system)
+        self.write(["GIN", group, "Dispatch"])
+        for name, mhz, mod in START_CHANNELS:
+            self.write(["CIN", self.create("ACC", group), name, freq8(mhz), mod])
+
+    def new(self, name):
+        index = str(self.next_index)
+        self.next_index += 1
+        fields = [name, index] + [""] * (self.LINKS[name][2] - 2)
+        self.records[index] = fields
+        self.children[index] = []
+        return index
+
+    def create(self, cmd, parameter):
+        if cmd == "CSY":
+            index = self.new("SIN")
+            self.records[index][2] = parameter
+            self.systems.append(index)
+            if parameter != "CNV":
+                self.trunk[index] = ["TRN"] + ["0"] * 20
+                self.tgroups[index] = []
+            return index
+        parent = self.records.get(parameter)
+        if parent is None:
+            return None
+        index = self.new(self.CREATE[cmd])
+        if cmd == "AGC" or cmd == "AGT":
+            self.records[index][2] = "T" if cmd == "AGT" else "C"
+        if cmd == "AGT" and parameter in self.tgroups:
+            self.tgroups[parameter].append(index)
+        else:
+            self.children[parameter].append(index)
+        return index
+
+    def link(self, chain, field_next):
+        """Writes the next-record field of each record of a chain; the last one holds -1."""
+        for i, index in enumerate(chain):
+            self.records[index][field_next] = chain[i + 1] if i + 1 < len(chain) else "-1"
+
+    def read(self, index):
+        fields = list(self.records[index])
+        name = fields[0]
+        field_next, field_child, _ = self.LINKS[name]
+        for chain in [self.systems] + list(self.children.values()) + list(self.tgroups.values()):
+            if index in chain:
+                fields[field_next] = (chain[chain.index(index) + 1] if chain.index(index) + 1 < len(chain) else "-1")
+        if field_child is not None:
+            fields[field_child] = (self.children[index] or ["-1"])[0]
+        return name + "," + ",".join(fields[2:])
+
+    def write(self, parts):
+        fields = self.records[parts[1]]
+        field_next, field_child, _ = self.LINKS[parts[0]]
+        for offset, value in enumerate(parts[2:]):
+            at = self.WRITE_FROM[parts[0]] + offset
+            if at in (field_next, field_child):
+                continue
+            while len(fields) <= at:
+                fields.append("")
+            fields[at] = value
+
+    def delete(self, index):
+        for child in self.children.pop(index, []) + self.tgroups.pop(index, []):
+            self.delete(child)
+        self.records.pop(index, None)
+        self.trunk.pop(index, None)
+
+    def command(self, parts):
+        cmd = parts[0].upper()
+        if cmd == "SIH":
+            return "SIH," + (self.systems[0] if self.systems else "-1")
+        if cmd == "MEM":
+            return "MEM,%d,%d" % (len(self.records) * 100 // 25000, len(self.records))
+        if len(parts) < 2:
+            return cmd + ",NG"
+        if cmd in ("CSY",) or cmd in self.CREATE:
+            index = self.create(cmd, parts[1])
+            return "%s,%s" % (cmd, index) if index else cmd + ",NG"
+        if cmd == "DSY":
+            if parts[1] not in self.systems:
+                return "DSY,NG"
+            self.systems.remove(parts[1])
+            self.delete(parts[1])
+            return "DSY,OK"
+        if cmd == "TRN":
+            if parts[1] not in self.trunk:
+                return "TRN,NG"
+            if len(parts) == 2:
+                fields = list(self.trunk[parts[1]])
+                while len(fields) <= self.TRN_GROUPS:
+                    fields.append("")
+                fields[self.TRN_GROUPS] = (self.tgroups[parts[1]] or ["-1"])[0]
+                return ",".join(fields)
+            self.trunk[parts[1]] = ["TRN"] + parts[2:]
+            return "TRN,OK"
+        record = self.records.get(parts[1])
+        if record is None or record[0] != cmd:
+            return cmd + ",NG"
+        if len(parts) == 2:
+            return self.read(parts[1])
+        # A channel or site frequency outside 25-1300 MHz is refused, as the scanner refuses it.
+        if cmd in ("CIN", "TFQ") and len(parts) > 3 - (cmd == "TFQ"):
+            frq = parts[3 if cmd == "CIN" else 2]
+            if not (frq.isdigit() and 250000 <= int(frq) <= 13000000):
+                return cmd + ",NG"
+        self.write(parts)
+        return cmd + ",OK"
 
 
 def answer(scanner, pending, data):

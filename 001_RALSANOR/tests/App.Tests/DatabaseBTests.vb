@@ -1,5 +1,6 @@
 ''' <summary>
-''' The DMA (class 2) database editor: its file round trip, and how record lines become the tree.
+''' The DMA (class 2) database editor: its file round trip, how record lines become the tree, and
+''' a download and upload through its transfer dialog against the scanner stand-in.
 ''' </summary>
 <Collection("Main")>
 Public Class DatabaseBTests
@@ -78,5 +79,72 @@ Public Class DatabaseBTests
         Rows.Sort(New DataGridViewRowSortCustom_D("FRQ", System.ComponentModel.ListSortDirection.Descending))
         Assert.Equal({"100.5", "20", "9.75", ""}, Rows.Select(Function(r) r("FRQ").ToString).ToArray)
     End Sub
+
+    <Fact>
+    Public Sub AnEditedChannelUploadedThenDownloadedComesBackChanged()
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BCD996XT", Port)
+        Try
+            DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+            DatabaseATests.OpenLink(Port)
+            Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
+            Dim Editor As DynamicDatabase_B = Main.DynDB_B
+            Editor.CreateDBFile()
+            CType(Editor.Parent.Parent, TabControl).SelectedTab = CType(Editor.Parent, TabPage)
+
+            ' What the scanner holds comes into the tree; then a channel is renamed and uploaded in
+            ' place of the system of the same name, and an invalid frequency is refused and logged.
+            Main.DLULOptions_B = 4
+            Transfer(Editor, "Button105")
+            Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
+            Assert.Equal("County Public Safety", Editor.TreeView101.Nodes(0).Text)
+            Assert.Equal(5, Group.Nodes.Count)
+            Editor.TreeView101.SelectedNode = Group.Nodes(0)
+            Application.DoEvents()
+            Editor.FindReplaceModifyRow(3, "ChannelName", "Fire Tac 2")
+            Group.Nodes(4).Tag = DynamicDatabase_B.SetField(Group.Nodes(4).Tag.ToString, 3, "00100000")
+            Main.DLULOptions_B = 32 Or 256
+            Dim Dialog As frmDLUL_B = Transfer(Editor, "Button106")
+            Assert.Equal("1", Dialog.Label16.Text)
+            Assert.Contains("00100000", File.ReadAllText(Main.ProgramDataFilesPath & "Upload Errors.txt"))
+
+            Editor.FindReplaceModifyRow(3, "ChannelName", "Changed here")
+            Main.DLULOptions_B = 4
+            Dialog = Transfer(Editor, "Button105")
+            Assert.Equal("0", Dialog.Label16.Text)
+            Assert.False(File.Exists(Main.ProgramDataFilesPath & "Download Errors.txt"))
+            Assert.Single(Editor.TreeView101.Nodes)
+            Group = Editor.TreeView101.Nodes(0).Nodes(0)
+            Assert.Equal({"Fire Tac 2", "Sheriff Dispatch", "City Police", "Airport Tower"}, Group.Nodes.Cast(Of TreeNode).Take(4).Select(Function(n) n.Text).ToArray)
+        Finally
+            DatabaseDTests.EndMain()
+            StandIn.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the editor's Download or Upload button and, in its dialog, the transfer button with
+    ''' every listed system checked, then Close; returns the closed dialog.
+    ''' </summary>
+    Private Shared Function Transfer(Editor As DynamicDatabase_B, ButtonName As String) As frmDLUL_B
+        Dim Dialog As frmDLUL_B = Nothing
+        Using Answer As New Timer With {.Interval = 100}
+            AddHandler Answer.Tick,
+                Sub()
+                    Dim Shown As frmDLUL_B = Application.OpenForms.OfType(Of frmDLUL_B).FirstOrDefault
+                    If Shown Is Nothing OrElse Not Shown.Visible Then Exit Sub
+                    If Dialog Is Nothing Then
+                        Dialog = Shown
+                        ' Without a window manager Mono raises no Activated, which fills the list.
+                        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Shown, {EventArgs.Empty})
+                        Shown.Button3.PerformClick()
+                        Shown.Button4.PerformClick()
+                    End If
+                End Sub
+            Answer.Start()
+            CType(Editor.Controls.Find(ButtonName, True)(0), Button).PerformClick()
+        End Using
+        Return Dialog
+    End Function
 
 End Class
