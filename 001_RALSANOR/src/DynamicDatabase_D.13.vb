@@ -26,6 +26,8 @@ Partial Public Class DynamicDatabase_D
         DigitalCodes = New List(Of String())
         ' The band plan is kept by its position, as BPL numbers it.
         If ComboBox120.Items.Count = 0 Then ComboBox120.Items.AddRange({"USA", "Canada"})
+        FillSettingsLists()
+        SetMRUMenu_D()
         SetupServiceList()
         SetupSettingsGrids()
         SetupChannelTable()
@@ -118,6 +120,7 @@ Partial Public Class DynamicDatabase_D
         Main.DBOpen = True
         DBHashCode = GetDB.ToString.GetHashCode
         RefreshEdits()
+        AddToMRU_D(FileName)
     End Sub
 
     Public Sub SaveDBFile(FileName As String)
@@ -128,6 +131,7 @@ Partial Public Class DynamicDatabase_D
         Main.DBFile_D = FileName
         DBHashCode = Text.GetHashCode
         UpdateCaption(False)
+        AddToMRU_D(FileName)
     End Sub
 
     Private Sub ClearRows(RowIndexes As IEnumerable(Of Integer))

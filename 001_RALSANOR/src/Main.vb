@@ -230,6 +230,7 @@ Public Module Main
     Public mp3BitRateSOIP As Integer
     Public mp3BitRateWS As Integer
     Public MRUList_C As New List(Of String)
+    Public MRUList_D As New List(Of String)
     Public MuteAllInstances As Boolean
     Public MuteCharacteristics As Integer
     Public MuteSOIPClientAudio As Boolean

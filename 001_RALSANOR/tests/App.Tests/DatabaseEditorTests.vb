@@ -73,6 +73,8 @@ Public Class DatabaseDTests
             Assert.EndsWith("[unnamed file]", Editor.Text)
             SetChannel(Editor.DtConvFreqs.Rows(0), "Fire Main", "154.4300")
             SetChannel(Editor.DtConvFreqs.Rows(60), "Ops", "460.0250")
+            Editor.ComboBox107.Text = "Plus On"
+            Editor.ComboBox110.Text = "Off"
             Editor.SaveDBFile(FileName)
             Assert.False(Editor.Text.EndsWith("(Changed)"))
             Editor.DtConvFreqs.Rows(1)("NAME") = "Edit"
@@ -81,9 +83,15 @@ Public Class DatabaseDTests
             Editor.Dispose()
         End Try
 
+        ' The saved file is first in the recent files of the File menu, and opens from there.
         Editor = NewEditor()
         Try
-            Editor.OpenDBFile(FileName)
+            Dim FileMenu As ToolStripMenuItem = CType(CType(Editor.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items("FileMenuItem1"), ToolStripMenuItem)
+            Dim Recent As ToolStripItem = FileMenu.DropDownItems("ToolStripMenuItem1")
+            Assert.EndsWith(FileName, Recent.Text)
+            Recent.PerformClick()
+            Assert.Equal("Plus On", Editor.ComboBox107.Text)
+            Assert.Equal("Off", Editor.ComboBox110.Text)
             Dim Row As System.Data.DataRow = Editor.DtConvFreqs.Rows(0)
             Assert.Equal("Fire Main", Row("NAME"))
             Assert.Equal("154.4300", Row("FRQ"))
