@@ -2,8 +2,8 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' The class-1 database editor: a download and upload through its transfer dialog against the
-''' scanner stand-in.
+''' The class-1 database editor: its file round trip with a row deleted, and a download and upload
+''' through its transfer dialog against the scanner stand-in.
 ''' </summary>
 <Collection("Main")>
 Public Class DatabaseATests
@@ -29,6 +29,36 @@ Public Class DatabaseATests
         Main.URLDataUDPScannerPort = Port
         Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
         Main.SerialPort1.Open()
+    End Sub
+
+    <Fact>
+    Public Sub EditedChannelsAreThereAfterSaveAndReopen()
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BC785D)
+        Try
+            Main.gsDBFile = DatabaseDTests.TempFile("BC785D.xml")
+            Main.DynDB_A.CreateDBFile()
+            CType(Main.DynDB_A.Parent.Parent, TabControl).SelectedTab = CType(Main.DynDB_A.Parent, TabPage)
+            Dim Table As System.Data.DataTable = Main.GDVChannels_A.Table
+            Table.Rows(0)("Frequency") = 154.43D
+            Table.Rows(0)("Text Tag") = "Fire Main"
+            Table.Rows(1)("Frequency") = 460.025D
+            Table.Rows(1)("Text Tag") = "Ops"
+            ' Delete Selected Rows clears the selected channel to the empty one.
+            Main.DynDB_A.DataGrid11.Select(1)
+            Main.DynDB_A.Button43.PerformClick()
+            Assert.Equal(0D, CDec(Table.Rows(1)("Frequency")))
+            Main.DynDB_A.SaveDBFile()
+
+            Table.Rows(0)("Text Tag") = "Not saved"
+            Main.DynDB_A.OpenDBFile(True)
+            Table = Main.GDVChannels_A.Table
+            Assert.Equal(154.43D, CDec(Table.Rows(0)("Frequency")))
+            Assert.Equal("Fire Main", Table.Rows(0)("Text Tag"))
+            Assert.Equal(String.Empty, Table.Rows(1)("Text Tag"))
+            Assert.True(Main.DBOpen)
+        Finally
+            DatabaseDTests.EndMain()
+        End Try
     End Sub
 
     <Fact>
