@@ -78,7 +78,7 @@ Partial Public Class DynamicDatabase_D
                 Select Case Column.ColumnName
                     Case "FRQ" : Value = If(Val(Value) = 0, String.Empty, General.FormatFreq(Value))
                     Case "MOD" : Value = Value.Replace("AUTO", "Auto")
-                    Case "DLY" : Value &= " Sec."
+                    Case "DLY" : If Value <> String.Empty Then Value &= " Sec."
                     Case "CTCSS_DCS" : Value = General.FindValueByKeyInList(AnalogCodes, Value)
                     Case "D_CODE" : Value = General.FindValueByKeyInList(DigitalCodes, Value)
                     Case "NOTE" : Value = Value.Replace("Chr(44)", ",")
