@@ -272,6 +272,7 @@ Public Class DynamicDatabase_B
         DBOpen = True
         SaveDBFile()
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     ''' <summary>
@@ -295,6 +296,7 @@ Public Class DynamicDatabase_B
             TreeView101.EndUpdate()
         End Try
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     Public Sub SaveDBFile()
@@ -314,6 +316,7 @@ Public Class DynamicDatabase_B
         DBOpen = False
         _Changed = False
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     Private _Changed As Boolean

@@ -5,22 +5,20 @@
 <Collection("Main")>
 Public Class DatabaseBTests
 
-    Private Shared Function NewEditor(Host As Form) As DynamicDatabase_B
-        Main._RadioType = Main.RadioType.BCD996XT
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Folder)
-        Main.gsDBFile = Path.Combine(Folder, "DMA.xml")
-        Dim Editor As New DynamicDatabase_B
-        Host.Controls.Add(Editor)
-        Host.Show()
+    ''' <summary>The editor on the main window's database tab, as the program shows it.</summary>
+    Private Shared Function NewEditor() As DynamicDatabase_B
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+        Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
+        Dim Editor As DynamicDatabase_B = Main.DynDB_B
+        CType(Editor.Parent.Parent, TabControl).SelectedTab = CType(Editor.Parent, TabPage)
         Application.DoEvents()
         Return Editor
     End Function
 
     <Fact>
     Public Sub EditedNamesAreThereAfterSaveAndReopen()
-        Using Host As New Form With {.Width = 1000, .Height = 600}
-            Dim Editor As DynamicDatabase_B = NewEditor(Host)
+        Dim Editor As DynamicDatabase_B = NewEditor()
+        Try
             Editor.CreateDBFile()
             Dim System As TreeNode = Editor.AddSystem("County", "Conventional", String.Empty, String.Empty)
             Editor.TreeView101.Nodes.Add(System)
@@ -44,7 +42,9 @@ Public Class DatabaseBTests
             Assert.Equal("Fire Dispatch", Reopened.Nodes(0).Text)
             Assert.Equal("CIN", DynamicDatabase_B.RecordType(Reopened.Nodes(0).Tag))
             Assert.True(Main.DBOpen)
-        End Using
+        Finally
+            DatabaseDTests.EndMain()
+        End Try
     End Sub
 
     <Fact>
@@ -85,12 +85,9 @@ Public Class DatabaseBTests
         Dim Port As Integer
         Dim StandIn As Process = DatabaseATests.StartStandIn("BCD996XT", Port)
         Try
-            DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+            Dim Editor As DynamicDatabase_B = NewEditor()
             DatabaseATests.OpenLink(Port)
-            Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
-            Dim Editor As DynamicDatabase_B = Main.DynDB_B
             Editor.CreateDBFile()
-            CType(Editor.Parent.Parent, TabControl).SelectedTab = CType(Editor.Parent, TabPage)
 
             ' What the scanner holds comes into the tree; then a channel is renamed and uploaded in
             ' place of the system of the same name, and an invalid frequency is refused and logged.
