@@ -143,22 +143,12 @@ Public Class DatabaseDTests
 
     <Fact>
     Public Sub AnEditedChannelUploadedThenDownloadedComesBackChanged()
-        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
-        Probe.Close()
-        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model BC125AT --address 127.0.0.1 --port " & Port) With {
-            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
-        Threading.Thread.Sleep(700)
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BC125AT", Port)
         Dim Editor As DynamicDatabase_D = Nothing
         Try
-            ' The program keeps its network link for the network models only, so the link to the
-            ' stand-in is opened here as the main window opens it.
             StartMain("NONE")
-            Main.CommPort = "URL"
-            Main.URLDataUDPScannerPort = Port
-            Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
-            Main.SerialPort1.Open()
+            DatabaseATests.OpenLink(Port)
             Editor = NewEditor()
             SetChannel(Editor.DtConvFreqs.Rows(2), "Tower", "119.1000")
             Editor.DtConvFreqs.Rows(2)("MOD") = "AM"
