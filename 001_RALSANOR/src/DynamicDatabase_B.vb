@@ -272,6 +272,7 @@ Public Class DynamicDatabase_B
         DBOpen = True
         SaveDBFile()
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     ''' <summary>
@@ -295,6 +296,7 @@ Public Class DynamicDatabase_B
             TreeView101.EndUpdate()
         End Try
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     Public Sub SaveDBFile()
@@ -314,6 +316,7 @@ Public Class DynamicDatabase_B
         DBOpen = False
         _Changed = False
         ShowNode(Nothing)
+        fMain.StatusBarDatabase()
     End Sub
 
     Private _Changed As Boolean
@@ -1056,7 +1059,8 @@ Public Class DynamicDatabase_B
 
     Public Sub FrmDLULDispose()
         If frmDLUL Is Nothing Then Exit Sub
-        frmDLUL.Close()
+        ' A dialog still showing is only closed: its ShowDialog in OpenDLUL returns and disposes it.
+        If frmDLUL.Visible Then frmDLUL.Close() : Exit Sub
         frmDLUL.Dispose()
         frmDLUL = Nothing
     End Sub

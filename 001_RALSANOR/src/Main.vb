@@ -231,6 +231,7 @@ Public Module Main
     Public mp3BitRateSOIP As Integer = 16
     Public mp3BitRateWS As Integer = 16
     Public MRUList_C As New List(Of String)
+    Public MRUList_D As New List(Of String)
     Public MuteAllInstances As Boolean
     Public MuteCharacteristics As Integer
     Public MuteSOIPClientAudio As Boolean

@@ -73,6 +73,8 @@ Public Class DatabaseDTests
             Assert.EndsWith("[unnamed file]", Editor.Text)
             SetChannel(Editor.DtConvFreqs.Rows(0), "Fire Main", "154.4300")
             SetChannel(Editor.DtConvFreqs.Rows(60), "Ops", "460.0250")
+            Editor.ComboBox107.Text = "Plus On"
+            Editor.ComboBox110.Text = "Off"
             Editor.SaveDBFile(FileName)
             Assert.False(Editor.Text.EndsWith("(Changed)"))
             Editor.DtConvFreqs.Rows(1)("NAME") = "Edit"
@@ -81,9 +83,15 @@ Public Class DatabaseDTests
             Editor.Dispose()
         End Try
 
+        ' The saved file is first in the recent files of the File menu, and opens from there.
         Editor = NewEditor()
         Try
-            Editor.OpenDBFile(FileName)
+            Dim FileMenu As ToolStripMenuItem = CType(CType(Editor.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items("FileMenuItem1"), ToolStripMenuItem)
+            Dim Recent As ToolStripItem = FileMenu.DropDownItems("ToolStripMenuItem1")
+            Assert.EndsWith(FileName, Recent.Text)
+            Recent.PerformClick()
+            Assert.Equal("Plus On", Editor.ComboBox107.Text)
+            Assert.Equal("Off", Editor.ComboBox110.Text)
             Dim Row As System.Data.DataRow = Editor.DtConvFreqs.Rows(0)
             Assert.Equal("Fire Main", Row("NAME"))
             Assert.Equal("154.4300", Row("FRQ"))
@@ -135,22 +143,12 @@ Public Class DatabaseDTests
 
     <Fact>
     Public Sub AnEditedChannelUploadedThenDownloadedComesBackChanged()
-        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
-        Probe.Close()
-        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model BC125AT --address 127.0.0.1 --port " & Port) With {
-            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
-        Threading.Thread.Sleep(700)
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BC125AT", Port)
         Dim Editor As DynamicDatabase_D = Nothing
         Try
-            ' The program keeps its network link for the network models only, so the link to the
-            ' stand-in is opened here as the main window opens it.
             StartMain("NONE")
-            Main.CommPort = "URL"
-            Main.URLDataUDPScannerPort = Port
-            Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
-            Main.SerialPort1.Open()
+            DatabaseATests.OpenLink(Port)
             Editor = NewEditor()
             SetChannel(Editor.DtConvFreqs.Rows(2), "Tower", "119.1000")
             Editor.DtConvFreqs.Rows(2)("MOD") = "AM"
