@@ -25,7 +25,7 @@ Replies, one line each, ended by CR:
       per display line; lines 16 wide, 36 on the BCD536HP, 24 on the BCD436HP and SDS models)
   GLG,<freq as 0154.4300>,<mod>,0,0,<system>,<group>,<channel>,<sql>,0,1,<channel number>,  (empty fields
       while the squelch is closed)   PWR,<rssi>,<freq as 01544300>
-  GSI,<XML>, then, on the following CR-separated lines, the <?xml?> header and a <ScannerInfo> element
+  GSI,<XML>, then, on the following CR-separated lines, the <?xml?> header and a <ScannerInfo> element (with a <UnitID> while a channel is heard)
       (MonitorList, System, Department, ConvFrequency, Property VOL/SQL/Sig/Rssi, ViewDescription)
   CIN,<i> -> CIN,<i>,<fields as stored>   CIN,<i>,<fields> -> CIN,OK   (class 5 channel memory)
   class 2: SIH -> SIH,<first system or -1>; <REC>,<i> -> <REC>,<fields after the index> with the
@@ -234,7 +234,8 @@ class Scanner:
                 '<Department Name="Dispatch" Index="2" Avoid="Off" Hold="Off" />\r'
                 '<ConvFrequency Name="%s" Index="%d" Avoid="Off" Freq="%.4fMHz" Mod="%s" Hold="%s" '
                 'SvcType="Fire Dispatch" />\r'
-                '<Property F="Off" VOL="%d" SQL="%d" Sig="%d" Att="Off" Rec="Off" KeyLock="Off" '
+                + ('<UnitID Name="Engine %d" U_Id="%d" />\r' % (self.channel + 1, 1000 + self.channel) if self.active() else "")
+                + '<Property F="Off" VOL="%d" SQL="%d" Sig="%d" Att="Off" Rec="Off" KeyLock="Off" '
                 'P25Status="None" Mute="Unmute" Backlight="100" A_Led="Off" Dir="%s" Rssi="%s" />\r'
                 '<ViewDescription>\r<InfoArea1 Text="F0:0-----8-" />\r<InfoArea2 Text="S0:-123456789" />\r'
                 '<PopupScreen Text="" Button="" />\r</ViewDescription>\r'
