@@ -182,7 +182,7 @@ Partial Public Class DynamicDatabase_C
         If Node Is Nothing Then Exit Sub
         Dim f() As String = RecordFields(Node)
         For Each Field As Object() In LookupTable(f(0), String.Empty)
-            If e.Row.Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then f(CInt(Field(1))) = e.Row(CStr(Field(5))).ToString
+            If e.Row.Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then f(CInt(Field(1))) = If(CStr(Field(5)) = "Frequency", FormatFreq2_C(e.Row(CStr(Field(5))).ToString), e.Row(CStr(Field(5))).ToString)
         Next
         Dim Lines() As String = Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)
         Lines(0) = String.Join(vbTab, f)

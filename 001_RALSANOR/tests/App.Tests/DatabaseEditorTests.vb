@@ -238,6 +238,11 @@ Public Class DatabaseCTests
             Tree(Editor).SelectedNode = Nodes(0).Nodes(0).Nodes(0).Nodes(0)
             Assert.Equal("C-Freq", Editor.AddNodeAtLevel("Freq").Tag.ToString.Split(vbTab(0))(0))
             Assert.EndsWith("*", Editor.Text)
+            ' The channel grid shows MHz; an edited frequency goes back into its record in Hz.
+            Dim Channels As DataTable = Member(Of DataTable)(Editor, "DtConvFreqs")
+            Assert.Equal("154.43000", Channels.Rows(0)("Frequency").ToString)
+            Channels.Rows(1)("Frequency") = "460.5"
+            Assert.Equal("460500000", Tree(Editor).SelectedNode.Tag.ToString.Split(vbTab(0))(5))
             Editor.SaveFavorites(FileName)
             Assert.False(Editor.Text.EndsWith("*"))
         Finally
