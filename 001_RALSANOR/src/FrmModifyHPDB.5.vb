@@ -89,6 +89,38 @@ Partial Public Class FrmModifyHPDB
 
 #End Region
 
+#Region "System parameters"
+
+    ''' <summary>
+    ''' Changes the ID Search and the avoid of the checked (ButtonSP_Helper1) or of all
+    ''' (ButtonSP_Helper2) conventional or trunked systems, in the nationwide and the state file.
+    ''' </summary>
+    Private Sub ButtonSP1_Click(sender As Object, e As EventArgs) Handles ButtonSP1.Click
+        If Not CheckBoxSP1.Checked AndAlso Not CheckBoxSP2.Checked Then Exit Sub
+        If TreeView1.Nodes.Count = 0 Then Exit Sub
+        If CheckBoxSP2.Checked AndAlso Not Directory.Exists(ProfileLocation) Then
+            Common_PS_RF.Message(Me, "Unable to set Avoids - Sentinel profile location not found" & vbCr & vbCr & ProfileLocation & vbCr & vbCr & "Uncheck the Avoid box or set the Sentinel profile location", False)
+            Exit Sub
+        End If
+        Cursor = Cursors.WaitCursor
+        Dim ChangedNationAvoid As Boolean = False
+        Dim ChangedStateAvoid As Boolean = False
+        If ComboBoxSP1.SelectedIndex = 0 OrElse ComboBoxSP1.SelectedIndex = 1 Then 'Checked Systems
+            ButtonSP_Helper1("s_000000.hpd", ChangedNationAvoid, ChangedStateAvoid)
+            ButtonSP_Helper1(GetStateFileName(), ChangedNationAvoid, ChangedStateAvoid)
+        Else 'All Systems
+            Dim Changed As Boolean = False
+            ButtonSP_Helper2("s_000000.hpd", Changed, ChangedNationAvoid, ChangedStateAvoid)
+            ButtonSP_Helper2(GetStateFileName(), Changed, ChangedNationAvoid, ChangedStateAvoid)
+            If Changed Then RestoreTree()
+        End If
+        WriteAvoidFiles(ChangedNationAvoid, ChangedStateAvoid)
+        If ChangedNationAvoid OrElse ChangedStateAvoid Then ColorAvoidsNodes()
+        Cursor = Cursors.Arrow
+    End Sub
+
+#End Region
+
 #Region "Tree buttons"
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -143,14 +175,19 @@ Partial Public Class FrmModifyHPDB
     Private Sub PopulateTree()
         TreeView1.BeginUpdate()
         TreeView1.Nodes.Clear()
+        SameStateStateID_0 = New List(Of String)
         For Each FileName As String In {"s_000000.hpd", GetStateFileName()}.Distinct
             Dim FullFileName As String = HPDBLocation & FileName
             If Not File.Exists(FullFileName) Then Continue For
             Dim Root As TreeNode = TreeView1.Nodes.Add(FileName, If(FileName = "s_000000.hpd", "Nationwide", If(ComboBoxSS1.Text <> String.Empty, ComboBoxSS1.Text, FileName)))
             Dim Parents As New Dictionary(Of String, TreeNode)
+            Dim SystemData() As String = Nothing
             For Each Line As String In File.ReadAllLines(FullFileName)
                 Dim Data() As String = Line.Split(ControlChars.Tab)
+                ' The nationwide (StateId=0) systems whose area takes in the chosen state.
+                If Data(0) = "AreaState" AndAlso Data.Length > 2 AndAlso SystemData IsNot Nothing AndAlso SystemData(2) = "StateId=0" AndAlso Data(2) = StateID Then SameStateStateID_0.Add(SystemData(1))
                 If Data.Length < 4 Then Continue For
+                If Data(0) = "Conventional" OrElse Data(0) = "Trunk" Then SystemData = Data
                 Dim Parent As TreeNode = Nothing
                 Select Case Data(0)
                     Case "Conventional", "Trunk"

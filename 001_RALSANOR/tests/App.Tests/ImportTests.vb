@@ -277,6 +277,42 @@ Public Class ImportTests
         Main.fMain.Close()
     End Sub
 
+    ''' <summary>
+    ''' All Trunk Systems: ID Search goes into every ticked type's line, the avoid only to the
+    ''' nationwide systems whose area takes in the chosen state; without the profile folder the
+    ''' avoid is refused.
+    ''' </summary>
+    <Fact>
+    Public Sub ModifyHPDBWritesTheSystemParametersAndAvoidsOnlyTheStatesNationwideSystems()
+        StartProgram(Main.RadioType.SDS200)
+        Dim Database As String = WriteHPDB()
+        File.AppendAllLines(Database, {
+            "Trunk" & vbTab & "TrunkId=7" & vbTab & "StateId=0" & vbTab & "Metro P25" & vbTab & "Off" & vbTab & vbTab & "P25Standard" & vbTab & "Off",
+            "AreaState" & vbTab & "TrunkId=7" & vbTab & "StateId=0",
+            "Trunk" & vbTab & "TrunkId=8" & vbTab & "StateId=0" & vbTab & "Far P25" & vbTab & "Off" & vbTab & vbTab & "P25Standard" & vbTab & "Off",
+            "AreaState" & vbTab & "TrunkId=8" & vbTab & "StateId=5"})
+        Main.SDSProfileLocation = Path.Combine(Main.ProgramDataFilesPath, "profile")
+        Dim Messages As List(Of String) = AnswerMessages()
+        Using Modify As New FrmModifyHPDB
+            Modify.Show(Main.fMain)
+            Find(Of ComboBox)(Modify, "ComboBoxSP1").SelectedIndex = 3
+            Find(Of CheckBox)(Modify, "CheckBoxSP9").Checked = True
+            Modify.CheckBoxSP1.Checked = True
+            Find(Of ComboBox)(Modify, "ComboBoxSP2").SelectedIndex = 1
+            Modify.CheckBoxSP2.Checked = True
+            Find(Of ComboBox)(Modify, "ComboBoxSP3").SelectedIndex = 1
+            Find(Of Button)(Modify, "ButtonSP1").PerformClick()
+            Assert.StartsWith("Unable to set Avoids", Messages.Single)
+            Assert.DoesNotContain("On", File.ReadAllText(Database))
+            Directory.CreateDirectory(Main.SDSProfileLocation)
+            Find(Of Button)(Modify, "ButtonSP1").PerformClick()
+        End Using
+        Dim Trunks = File.ReadAllLines(Database).Where(Function(l) l.StartsWith("Trunk")).Select(Function(l) l.Split(ControlChars.Tab)(7))
+        Assert.Equal({"On", "On"}, Trunks)
+        Assert.Equal({"Avoid" & vbTab & "StateId=0" & vbTab & "TrunkId=7"}, File.ReadAllLines(Path.Combine(Main.SDSProfileLocation, "avoid_000000.cfg")))
+        Main.fMain.Close()
+    End Sub
+
     <Fact>
     Public Sub SentinelExportImportsTheCheckedChannelsIntoTheDMAEditorAndAMissingFileIsReported()
         StartProgram(Main.RadioType.BCD996XT)
