@@ -116,6 +116,7 @@ Partial Public Class FrmModifyHPDB
         End If
         WriteAvoidFiles(ChangedNationAvoid, ChangedStateAvoid)
         If ChangedNationAvoid OrElse ChangedStateAvoid Then ColorAvoidsNodes()
+        ShowSelected(TreeView1.SelectedNode)
         Cursor = Cursors.Arrow
     End Sub
 
@@ -255,6 +256,21 @@ Partial Public Class FrmModifyHPDB
     Private Sub RefreshSelectedChannelLabels()
         ColorAvoidsNodes()
         If TreeView1.SelectedNode IsNot Nothing Then TreeView1.SelectedNode.EnsureVisible()
+        ShowSelected(TreeView1.SelectedNode)
+    End Sub
+
+    ''' <summary>Shows a selected system under Selected System, a selected channel under Selected / Found Channel.</summary>
+    Private Sub ShowSelected(Node As TreeNode)
+        If Node Is Nothing OrElse Node.Tag Is Nothing Then Exit Sub
+        Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
+        If Data(0) = "Conventional" OrElse Data(0) = "Trunk" Then
+            LabelSP7.Text = Data(3)
+            LabelSP9.Text = If(Data(0) = "Trunk" AndAlso Data.Length > 6, Data(6), String.Empty)
+            LabelSP11.Text = If(Data(0) = "Trunk" AndAlso Data.Length > 7, Data(7), String.Empty)
+            LabelSP13.Text = If(IsAvoided(Data(2), Data(1)), "On", "Off")
+        ElseIf Data(0) = "C-Freq" OrElse Data(0) = "TGID" Then
+            ShowChannel(Node)
+        End If
     End Sub
 
     ''' <summary>
@@ -407,9 +423,17 @@ Partial Public Class FrmModifyHPDB
         Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
         Dim Columns() As Integer = If(Data(0) = "TGID", New Integer() {3, 4, 5, -1, 6, 7, -1, 8, 10, 11, 12, 13, 9}, New Integer() {3, 4, 5, 6, 7, 8, 9, 10, 12, 13, 14, 15, 11})
         Dim Labels() As Label = {LabelFR101, LabelFR102, LabelFR103, LabelFR104, LabelFR105, LabelFR106, LabelFR107, LabelFR108, LabelFR109, LabelFR110, LabelFR111, LabelFR112, LabelFR113}
+        Dim Selected() As Label = {LabelCP3, LabelCP5, LabelCP7, LabelCP9, LabelCP11, LabelCP13, LabelCP15, LabelCP17, LabelCP19, LabelCP21, LabelCP23, LabelCP25, LabelCP27}
         For i As Integer = 0 To Labels.Length - 1
             Labels(i).Text = If(Columns(i) >= 0 AndAlso Columns(i) < Data.Length, Data(Columns(i)), String.Empty)
+            Selected(i).Text = Labels(i).Text
         Next
+        ' The avoid of a channel is kept in the avoid lists under its system (two levels up).
+        If Node.Parent IsNot Nothing AndAlso Node.Parent.Parent IsNot Nothing AndAlso Node.Parent.Parent.Tag IsNot Nothing Then
+            Dim System() As String = Node.Parent.Parent.Tag.ToString.Split(ControlChars.Tab)
+            LabelCP5.Text = If(IsAvoided(System(2), System(1) & vbTab & Data(2) & vbTab & Data(1)), "On", "Off")
+            LabelFR102.Text = LabelCP5.Text
+        End If
     End Sub
 
     Private Sub ButtonFR1_Click(sender As Object, e As EventArgs) Handles ButtonFR1.Click
@@ -497,7 +521,7 @@ Partial Public Class FrmModifyHPDB
     End Sub
 
     Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
-        If TabControl1.SelectedTab Is TabPage4 AndAlso e.Node.Nodes.Count = 0 AndAlso e.Node.Tag IsNot Nothing Then ShowChannel(e.Node)
+        ShowSelected(e.Node)
     End Sub
 
 #End Region
