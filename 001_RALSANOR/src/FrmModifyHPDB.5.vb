@@ -89,6 +89,39 @@ Partial Public Class FrmModifyHPDB
 
 #End Region
 
+#Region "System parameters"
+
+    ''' <summary>
+    ''' Changes the ID Search and the avoid of the checked (ButtonSP_Helper1) or of all
+    ''' (ButtonSP_Helper2) conventional or trunked systems, in the nationwide and the state file.
+    ''' </summary>
+    Private Sub ButtonSP1_Click(sender As Object, e As EventArgs) Handles ButtonSP1.Click
+        If Not CheckBoxSP1.Checked AndAlso Not CheckBoxSP2.Checked Then Exit Sub
+        If TreeView1.Nodes.Count = 0 Then Exit Sub
+        If CheckBoxSP2.Checked AndAlso Not Directory.Exists(ProfileLocation) Then
+            Common_PS_RF.Message(Me, "Unable to set Avoids - Sentinel profile location not found" & vbCr & vbCr & ProfileLocation & vbCr & vbCr & "Uncheck the Avoid box or set the Sentinel profile location", False)
+            Exit Sub
+        End If
+        Cursor = Cursors.WaitCursor
+        Dim ChangedNationAvoid As Boolean = False
+        Dim ChangedStateAvoid As Boolean = False
+        If ComboBoxSP1.SelectedIndex = 0 OrElse ComboBoxSP1.SelectedIndex = 1 Then 'Checked Systems
+            ButtonSP_Helper1("s_000000.hpd", ChangedNationAvoid, ChangedStateAvoid)
+            ButtonSP_Helper1(GetStateFileName(), ChangedNationAvoid, ChangedStateAvoid)
+        Else 'All Systems
+            Dim Changed As Boolean = False
+            ButtonSP_Helper2("s_000000.hpd", Changed, ChangedNationAvoid, ChangedStateAvoid)
+            ButtonSP_Helper2(GetStateFileName(), Changed, ChangedNationAvoid, ChangedStateAvoid)
+            If Changed Then RestoreTree()
+        End If
+        WriteAvoidFiles(ChangedNationAvoid, ChangedStateAvoid)
+        If ChangedNationAvoid OrElse ChangedStateAvoid Then ColorAvoidsNodes()
+        ShowSelected(TreeView1.SelectedNode)
+        Cursor = Cursors.Arrow
+    End Sub
+
+#End Region
+
 #Region "Tree buttons"
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -143,14 +176,19 @@ Partial Public Class FrmModifyHPDB
     Private Sub PopulateTree()
         TreeView1.BeginUpdate()
         TreeView1.Nodes.Clear()
+        SameStateStateID_0 = New List(Of String)
         For Each FileName As String In {"s_000000.hpd", GetStateFileName()}.Distinct
             Dim FullFileName As String = HPDBLocation & FileName
             If Not File.Exists(FullFileName) Then Continue For
             Dim Root As TreeNode = TreeView1.Nodes.Add(FileName, If(FileName = "s_000000.hpd", "Nationwide", If(ComboBoxSS1.Text <> String.Empty, ComboBoxSS1.Text, FileName)))
             Dim Parents As New Dictionary(Of String, TreeNode)
+            Dim SystemData() As String = Nothing
             For Each Line As String In File.ReadAllLines(FullFileName)
                 Dim Data() As String = Line.Split(ControlChars.Tab)
+                ' The nationwide (StateId=0) systems whose area takes in the chosen state.
+                If Data(0) = "AreaState" AndAlso Data.Length > 2 AndAlso SystemData IsNot Nothing AndAlso SystemData(2) = "StateId=0" AndAlso Data(2) = StateID Then SameStateStateID_0.Add(SystemData(1))
                 If Data.Length < 4 Then Continue For
+                If Data(0) = "Conventional" OrElse Data(0) = "Trunk" Then SystemData = Data
                 Dim Parent As TreeNode = Nothing
                 Select Case Data(0)
                     Case "Conventional", "Trunk"
@@ -218,6 +256,21 @@ Partial Public Class FrmModifyHPDB
     Private Sub RefreshSelectedChannelLabels()
         ColorAvoidsNodes()
         If TreeView1.SelectedNode IsNot Nothing Then TreeView1.SelectedNode.EnsureVisible()
+        ShowSelected(TreeView1.SelectedNode)
+    End Sub
+
+    ''' <summary>Shows a selected system under Selected System, a selected channel under Selected / Found Channel.</summary>
+    Private Sub ShowSelected(Node As TreeNode)
+        If Node Is Nothing OrElse Node.Tag Is Nothing Then Exit Sub
+        Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
+        If Data(0) = "Conventional" OrElse Data(0) = "Trunk" Then
+            LabelSP7.Text = Data(3)
+            LabelSP9.Text = If(Data(0) = "Trunk" AndAlso Data.Length > 6, Data(6), String.Empty)
+            LabelSP11.Text = If(Data(0) = "Trunk" AndAlso Data.Length > 7, Data(7), String.Empty)
+            LabelSP13.Text = If(IsAvoided(Data(2), Data(1)), "On", "Off")
+        ElseIf Data(0) = "C-Freq" OrElse Data(0) = "TGID" Then
+            ShowChannel(Node)
+        End If
     End Sub
 
     ''' <summary>
@@ -370,9 +423,17 @@ Partial Public Class FrmModifyHPDB
         Dim Data() As String = Node.Tag.ToString.Split(ControlChars.Tab)
         Dim Columns() As Integer = If(Data(0) = "TGID", New Integer() {3, 4, 5, -1, 6, 7, -1, 8, 10, 11, 12, 13, 9}, New Integer() {3, 4, 5, 6, 7, 8, 9, 10, 12, 13, 14, 15, 11})
         Dim Labels() As Label = {LabelFR101, LabelFR102, LabelFR103, LabelFR104, LabelFR105, LabelFR106, LabelFR107, LabelFR108, LabelFR109, LabelFR110, LabelFR111, LabelFR112, LabelFR113}
+        Dim Selected() As Label = {LabelCP3, LabelCP5, LabelCP7, LabelCP9, LabelCP11, LabelCP13, LabelCP15, LabelCP17, LabelCP19, LabelCP21, LabelCP23, LabelCP25, LabelCP27}
         For i As Integer = 0 To Labels.Length - 1
             Labels(i).Text = If(Columns(i) >= 0 AndAlso Columns(i) < Data.Length, Data(Columns(i)), String.Empty)
+            Selected(i).Text = Labels(i).Text
         Next
+        ' The avoid of a channel is kept in the avoid lists under its system (two levels up).
+        If Node.Parent IsNot Nothing AndAlso Node.Parent.Parent IsNot Nothing AndAlso Node.Parent.Parent.Tag IsNot Nothing Then
+            Dim System() As String = Node.Parent.Parent.Tag.ToString.Split(ControlChars.Tab)
+            LabelCP5.Text = If(IsAvoided(System(2), System(1) & vbTab & Data(2) & vbTab & Data(1)), "On", "Off")
+            LabelFR102.Text = LabelCP5.Text
+        End If
     End Sub
 
     Private Sub ButtonFR1_Click(sender As Object, e As EventArgs) Handles ButtonFR1.Click
@@ -460,7 +521,7 @@ Partial Public Class FrmModifyHPDB
     End Sub
 
     Private Sub TreeView1_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles TreeView1.AfterSelect
-        If TabControl1.SelectedTab Is TabPage4 AndAlso e.Node.Nodes.Count = 0 AndAlso e.Node.Tag IsNot Nothing Then ShowChannel(e.Node)
+        ShowSelected(e.Node)
     End Sub
 
 #End Region
