@@ -190,6 +190,12 @@ Partial Public Class AudioControl
 
         SetRecordModeControls(String.Empty)
 
+        ' The bit-rate lists follow each service's sample rate and channels.
+        SetControlsREC(0)
+        SetControlsSC()
+        SetControlsWS()
+        SetControlsSOIP()
+
         TabPage1.Invalidate()
 
     End Sub

@@ -56,7 +56,7 @@ Public Class DSP
                     If Summed = False Then
                         Buffer(i) = LimitShort1(Math.Sin(sndWaveTableCountView * dAngle), dFullLevel)
                     Else
-                        Buffer(i) = LimitShort1(Buffer(i) + Math.Sin(sndWaveTableCountView * dAngle), dFullLevel)
+                        Buffer(i) = LimitShort3(Buffer(i) + Math.Sin(sndWaveTableCountView * dAngle) * dFullLevel)
                     End If
                     sndWaveTableCountView = sndWaveTableCountView + 1
                 Next
@@ -197,7 +197,7 @@ Public Class DSP
                 ' level.
                 Buffer(i) = LimitShort1(Math.Sin(sndWaveTableCountOther * dAngle1) + Math.Sin(sndWaveTableCountOther * dAngle2), dFullLevel / 2)
             Else
-                Buffer(i) = LimitShort1(Buffer(i) + Math.Sin(sndWaveTableCountOther * dAngle1) + Math.Sin(sndWaveTableCountOther * dAngle2), dFullLevel / 2)
+                Buffer(i) = LimitShort3(Buffer(i) + (Math.Sin(sndWaveTableCountOther * dAngle1) + Math.Sin(sndWaveTableCountOther * dAngle2)) * dFullLevel / 2)
             End If
             sndWaveTableCountOther = sndWaveTableCountOther + 1
         Next

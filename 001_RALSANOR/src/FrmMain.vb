@@ -1019,7 +1019,40 @@ Public Class FrmMain
         If PlaybackProcesser1 IsNot Nothing Then PlaybackProcesser1.Dispose() : PlaybackProcesser1 = Nothing
     End Sub
 
+    ''' <summary>
+    ''' While Tone On Playback Side is checked, plays the Monitor &amp; Test tab's tone in blocks of
+    ''' 25 ms through PlaybackProcesser1. It runs on its own thread.
+    ''' </summary>
     Public Sub TestTonePlayback()
+        Const TestToneSampleRate As Integer = 22050
+        Dim Block(TestToneSampleRate \ 40 * 2 - 1) As Short
+        Do While PlaybackTestToneOn AndAlso Not ProgramClosing
+            DSP.ToneGenerator(TestToneType, Block, TestToneFrequency, TestToneLevel, TestToneSampleRate, False, 1, True)
+            PlaybackProcessing(PlaybackRecord.Playback, Block, 2, TestToneSampleRate, 0)
+            Thread.Sleep(25)
+        Loop
+        If Not AudioLoopback Then StopPlaybackProcessing(PlaybackRecord.Playback)
+    End Sub
+
+    ''' <summary>The processors' levels go to the Audio tabs' meters.</summary>
+    Private Sub WaveInRec_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WaveInRec.UpdateGUI
+        AudioControl1.ProcesserUpdateGUI("Recorder", Code, Data)
+    End Sub
+
+    Private Sub WaveInSC_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WaveInSC.UpdateGUI
+        AudioControl1.ProcesserUpdateGUI("Source Client", Code, Data)
+    End Sub
+
+    Private Sub WaveInWS_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WaveInWS.UpdateGUI
+        AudioControl1.ProcesserUpdateGUI("Web Server", Code, Data)
+    End Sub
+
+    Private Sub WaveInSOIP_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WaveInSOIP.UpdateGUI
+        AudioControl1.ProcesserUpdateGUI("Remote Scanner Over IP", Code, Data)
+    End Sub
+
+    Private Sub PlaybackProcesser1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles PlaybackProcesser1.UpdateGUI
+        AudioControl1.ProcesserUpdateGUI("Playback", Code, Data)
     End Sub
 
     ''' <summary>

@@ -324,9 +324,9 @@ Public Module Main
     Public SourceClientSomething As Boolean
     Public StartTimeWS As Date
     Public TBS As TBS_A() = Enumerable.Range(0, 10).Select(Function(i) New TBS_A).ToArray
-    Public TestToneFrequency As Integer
-    Public TestToneLevel As Integer
-    Public TestToneType As String = String.Empty
+    Public TestToneFrequency As Integer = 1000
+    Public TestToneLevel As Integer = -30
+    Public TestToneType As String = "Sine"
     Public ToFileCustomDelimiter As String = String.Empty
     Public ToFileDelimiter As Integer
     Public ToFileDontPadTrailingSpaces As Boolean
@@ -544,6 +544,7 @@ Public Module Main
         "ChannelsRecord ChannelsSC ChannelsWS ChannelsSOIP_S SampleRateREC SampleRateSC SampleRateWS SampleRateSOIP_S AudioFormatREC MP3BitRateREC " &
         "mp3BitRateSC mp3BitRateWS mp3BitRateSOIP LeftLineInLevelREC RightLineInLevelREC LeftLineInLevelSC RightLineInLevelSC LeftLineInLevelWS RightLineInLevelWS " &
         "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut RecorderMode RecorderUIDMode " &
+        "AudioLoopback AudioTestService URLAudioGain TestToneFrequency TestToneLevel TestToneType LevelMeters LevelIndicators ScopeMode " &
         "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
         "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
 

@@ -23,6 +23,12 @@ Public Class PlaybackProcesser
 
     Private _ForceUpdateGUI As Boolean
 
+    ''' <summary>The notches of FiltersList, a filter per channel each, and the list they were made from.</summary>
+    Private ReadOnly _Notches As New List(Of NAudio.Dsp.BiQuadFilter())
+    Private _NotchFrequencies As String = String.Empty
+    ''' <summary>A notch is about a fifth of its frequency wide.</summary>
+    Private Const NOTCHQ As Single = 5
+
     Public Sub New(ChannelMode As String, SamplesPerSec As Integer)
         _ChannelMode = ChannelMode
         _SamplesPerSec = SamplesPerSec
@@ -46,6 +52,16 @@ Public Class PlaybackProcesser
         If Not (AudioFormatREC <> AudioQuality.WAV AndAlso PreviousChannelsRecord = ChannelsRecord) OrElse PreviousMP3BitRateREC <> MP3BitRateREC Then StopMP3Encoder()
         PreviousChannelsRecord = ChannelsRecord
         PreviousMP3BitRateREC = MP3BitRateREC
+
+        ' The notch filters of the Monitor & Test tab take their frequencies out of every block.
+        If FiltersList.Count > 0 Then BufferMonoStereo = ApplyFilters(BufferMonoStereo)
+
+        ' The service under test takes the capture-side tone, and with loopback its blocks are
+        ' also played.
+        If Type = TestServiceType() Then
+            If CaptureTestToneOn Then DSP.ToneGenerator(TestToneType, BufferMonoStereo, TestToneFrequency, TestToneLevel, _SamplesPerSec, True, 2, _ChannelMode = "Stereo")
+            If AudioLoopback AndAlso fMain IsNot Nothing Then fMain.PlaybackProcessing(PlaybackRecord.Playback, BufferMonoStereo, If(_ChannelMode = "Stereo", 2, 1), _SamplesPerSec, 0)
+        End If
 
         ' Option Compare Text makes this match case-insensitive. Any value other than "Stereo" is
         ' handled as mono input.
@@ -771,6 +787,7 @@ Public Class PlaybackProcesser
                 DeviceID = -1
             End If
             WaveOut1 = New WaveOut(DeviceID, _SamplesPerSec, 25, Type)
+            If WaveOut1.ErrorText <> String.Empty Then Common_PS_RF.Message(fMain, "Unable To Open The Audio Output " & WaveOutID & ":" & vbCr & WaveOut1.ErrorText, False)
         End If
 
     End Sub
@@ -816,6 +833,46 @@ Public Class PlaybackProcesser
             _ServiceMP3 = Nothing
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Returns a copy of the block with each frequency of FiltersList (Hz) notched out of every
+    ''' channel. The notches keep their state between blocks and are made again when the list
+    ''' changes; a frequency at or above half the sample rate is not in the block and is passed over.
+    ''' </summary>
+    Private Function ApplyFilters(Block() As Short) As Short()
+        Dim Channels As Integer = If(_ChannelMode = "Stereo", 2, 1)
+        Dim Frequencies As String = String.Join(" ", FiltersList.ToArray)
+        If Frequencies <> _NotchFrequencies Then
+            _NotchFrequencies = Frequencies
+            _Notches.Clear()
+            For Each Item As String In Frequencies.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+                Dim Frequency As Single = CSng(Val(Item))
+                If Frequency > 0 AndAlso Frequency < _SamplesPerSec / 2 Then
+                    _Notches.Add({NAudio.Dsp.BiQuadFilter.NotchFilter(_SamplesPerSec, Frequency, NOTCHQ), NAudio.Dsp.BiQuadFilter.NotchFilter(_SamplesPerSec, Frequency, NOTCHQ)})
+                End If
+            Next
+        End If
+        Dim Filtered(Block.Length - 1) As Short
+        For N1 As Integer = 0 To Block.Length - 1
+            Dim Sample As Single = Block(N1)
+            For Each Notch As NAudio.Dsp.BiQuadFilter() In _Notches
+                Sample = Notch(N1 Mod Channels).Transform(Sample)
+            Next
+            Filtered(N1) = Common_PS_RF.LimitShort3(Sample)
+        Next
+        Return Filtered
+    End Function
+
+    ''' <summary>The Type of the service that the Monitor &amp; Test tab has under test.</summary>
+    Private Shared Function TestServiceType() As Integer
+        Select Case AudioTestService
+            Case "Recorder" : Return PlaybackRecord.Radio
+            Case "Source Client" : Return PlaybackRecord.SourceClient
+            Case "Web Server" : Return PlaybackRecord.WebServer
+            Case "Remote Scanner Over IP" : Return PlaybackRecord.SOIP
+        End Select
+        Return -1
+    End Function
 
     Private Sub StopMP3Encoder()
         If _ConvertPCMToMP3 IsNot Nothing Then

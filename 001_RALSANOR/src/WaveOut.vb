@@ -25,6 +25,8 @@ Public Class WaveOut
     Private _DeviceID As Integer
     Private _SamplesPerSec As Integer
     Private _Buffers As Integer
+    ''' <summary>Why the output device could not be opened; empty when it opened.</summary>
+    Public ErrorText As String = String.Empty
 
     ''' <summary>Insert buffer</summary>
     ''' <param name="Buffer">Short array</param>
@@ -156,6 +158,7 @@ Public Class WaveOut
             _WaveOutRunning = True
 
         Catch ex As Exception
+            ErrorText = ex.Message
         End Try
 
     End Sub

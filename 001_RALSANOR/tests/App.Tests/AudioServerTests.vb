@@ -111,6 +111,51 @@ Public Class AudioServerTests
     End Sub
 
     <Fact>
+    Public Sub NotchFilterTakesItsToneOutOfTheRecordingAndLeavesAnother()
+        Main.ProgramDataFilesPath = NewFolder()
+        Main.fMain = New FrmMain
+        Main.ProgramFinishedLoading = True
+        Main.PreRecordTime = "Off"
+        Main.AudioFormatREC = AudioQuality.WAV
+        Main.ChannelsRecord = "Mono"
+        Main.WaveOutID = "None"
+        Main.LeftSpeakerOut = 30
+        Main.RightSpeakerOut = 30
+        Main.FiltersList = New List(Of String) From {"1000"}
+        Dim FileName As String = Main.ProgramDataFilesPath & "notch.wav"
+        Dim Samples(799) As Short
+        Try
+            Main.fMain.WaveInRec = New PlaybackProcesser("Mono", 8000)
+            Main.FileRecord1 = New FileRecording("Mono", 8000, AudioQuality.WAV)
+            Assert.True(Main.FileRecord1.StartRecord(FileName))
+            ' Ten blocks of 1000 Hz, then ten of 1500 Hz, both at the same level.
+            For Block As Integer = 0 To 19
+                For i As Integer = 0 To Samples.Length - 1
+                    Samples(i) = CShort(Math.Round(8000 * Math.Sin(2 * Math.PI * If(Block < 10, 1000, 1500) * (Block * 800 + i) / 8000)))
+                Next
+                Threading.Thread.Sleep(5)
+                Main.fMain.WaveInRec.AudioIn(PlaybackRecord.Radio, Samples)
+            Next
+            Main.FileRecord1.StopRecording("C 100.0", String.Empty, String.Empty)
+        Finally
+            Main.FiltersList.Clear()
+            Main.FileRecord1 = Nothing
+            Main.fMain.WaveInRec.Dispose()
+            Main.fMain.Dispose()
+        End Try
+
+        Dim Bytes() As Byte
+        Using Reader As New NAudio.Wave.WaveFileReader(FileName)
+            ReDim Bytes(CInt(Reader.Length) - 1)
+            Reader.Read(Bytes, 0, Bytes.Length)
+        End Using
+        Dim BlockRMS = Function(Block As Integer) Math.Sqrt(Enumerable.Range(0, 800).Average(Function(i) Math.Pow(BitConverter.ToInt16(Bytes, (Block * 800 + i) * 2), 2)))
+        ' The input's RMS is 8000 / sqrt(2), about 5657.
+        Assert.InRange(BlockRMS(9), 0, 100)
+        Assert.InRange(BlockRMS(19), 5000, 6200)
+    End Sub
+
+    <Fact>
     Public Sub RecorderListsItsRecordingWithTheChannelHeard()
         Main.ProgramDataFilesPath = NewFolder()
         ' The recorder builds its paths with Windows separators. Mono maps them when a file is
