@@ -1025,7 +1025,7 @@ Public Class FrmMain
     ''' </summary>
     Public Sub TestTonePlayback()
         Const TestToneSampleRate As Integer = 22050
-        Dim Block(TestToneSampleRate \ 40 * 2 - 1) As Short
+        Dim Block((TestToneSampleRate \ 40) * 2 - 1) As Short
         Do While PlaybackTestToneOn AndAlso Not ProgramClosing
             DSP.ToneGenerator(TestToneType, Block, TestToneFrequency, TestToneLevel, TestToneSampleRate, False, 1, True)
             PlaybackProcessing(PlaybackRecord.Playback, Block, 2, TestToneSampleRate, 0)

@@ -144,8 +144,9 @@ Public Class PlaybackProcesser
         End If
 
         'start wavout.
+        ' Nothing differs from an empty WaveOutID here, so the first block starts the primary device.
         Static PreviousWaveOutID As String
-        If PreviousWaveOutID <> WaveOutID Then StartWaveOut(Type)
+        If Not String.Equals(PreviousWaveOutID, WaveOutID, StringComparison.OrdinalIgnoreCase) Then StartWaveOut(Type)
         ' Stored only after StartWaveOut, because that call may rewrite WaveOutID to the primary
         ' device name. Keeping the rewritten value stops the output from being restarted on every
         ' block.
