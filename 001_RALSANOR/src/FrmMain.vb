@@ -261,6 +261,7 @@ Public Class FrmMain
                 rxReturnPoll = Reply
                 ProcessRXData()
             End If
+            If ProgramClosing Then Exit Sub
             StatusStrip1.Items(0).Text = CommPort & If(RadioResponding, String.Empty, " - No Reply")
         End If
         If Not ProgramClosing AndAlso (OperationMode = 0 OrElse OperationMode = 2) Then TimerPoll.Start()
