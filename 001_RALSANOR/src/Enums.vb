@@ -82,6 +82,7 @@ End Enum
 Public Enum NotifyCode
     RefreshLevels = 1
     StopPlayback = 2
+    RefreshScope = 3
 End Enum
 
 ''' <summary>Spaces between the date and the time in Common_PS_RF.GetCurrentDateTime.</summary>

@@ -29,6 +29,9 @@ Public Class PlaybackProcesser
     ''' <summary>A notch is about a fifth of its frequency wide.</summary>
     Private Const NOTCHQ As Single = 5
 
+    ''' <summary>Time since the scopes were last handed a block.</summary>
+    Private ReadOnly _ScopeRefresh As New Stopwatch
+
     Public Sub New(ChannelMode As String, SamplesPerSec As Integer)
         _ChannelMode = ChannelMode
         _SamplesPerSec = SamplesPerSec
@@ -84,6 +87,12 @@ Public Class PlaybackProcesser
                 End If
                 ProcessAudioMono(BufferMonoStereo, _BufferMono, _BufferStereo, VOX1, VOX2)
         End Select
+
+        ' The scopes take the scaled block at the meters' refresh rate, with the sample rate.
+        If ScopeMode > 0 AndAlso (Not _ScopeRefresh.IsRunning OrElse _ScopeRefresh.ElapsedMilliseconds > 50) Then
+            RaiseEvent UpdateGUI(NotifyCode.RefreshScope, New Object() {_SamplesPerSec, ScopeWaves(_BufferStereo)})
+            _ScopeRefresh.Restart()
+        End If
 
         ' A service's capture goes only to that service, as MP3 in the service's own bit rate.
         If Type >= PlaybackRecord.SourceClient Then
@@ -862,6 +871,39 @@ Public Class PlaybackProcesser
             Filtered(N1) = Common_PS_RF.LimitShort3(Sample)
         Next
         Return Filtered
+    End Function
+
+    ''' <summary>
+    ''' The left and right channels of a stereo block as AudioScope.DrawGraph takes them in the
+    ''' current ScopeMode: the samples for the oscilloscope, else for the spectra the magnitudes of
+    ''' bins 1 to M / 2 over the first M samples (M the largest power of two that fits), taken as
+    ''' plain sums, so a tone of amplitude A gives about A × M / 2 in its bin.
+    ''' </summary>
+    Private Shared Function ScopeWaves(BufferStereo() As Short) As Double()()
+        Dim Count As Integer = BufferStereo.Length \ 2
+        Dim Bits As Integer = CInt(Math.Floor(Math.Log(Count, 2)))
+        Dim Size As Integer = 1 << Bits
+        Dim Waves(1)() As Double
+        For Channel As Integer = 0 To 1
+            If ScopeMode = 1 Then
+                ReDim Waves(Channel)(Count - 1)
+                For N1 As Integer = 0 To Count - 1
+                    Waves(Channel)(N1) = BufferStereo(N1 * 2 + Channel)
+                Next
+            Else
+                Dim Bins(Size - 1) As NAudio.Dsp.Complex
+                For N1 As Integer = 0 To Size - 1
+                    Bins(N1).X = BufferStereo(N1 * 2 + Channel)
+                Next
+                ' The forward transform divides by its size, which is multiplied back here.
+                NAudio.Dsp.FastFourierTransform.FFT(True, Bits, Bins)
+                ReDim Waves(Channel)(Size \ 2 - 1)
+                For N1 As Integer = 1 To Size \ 2
+                    Waves(Channel)(N1 - 1) = Math.Sqrt(CDbl(Bins(N1).X) ^ 2 + CDbl(Bins(N1).Y) ^ 2) * Size
+                Next
+            End If
+        Next
+        Return Waves
     End Function
 
     ''' <summary>The Type of the service that the Monitor &amp; Test tab has under test.</summary>

@@ -156,6 +156,42 @@ Public Class AudioServerTests
     End Sub
 
     <Fact>
+    Public Sub ScopeSpectrumOfAToneHasItsPeakAtTheTonesFrequency()
+        Main.WaveOutID = "None"
+        Main.LeftSpeakerOut = 30
+        Main.RightSpeakerOut = 30
+        Main.ScopeMode = 2
+        Dim Scope() As Object = Nothing
+        ' 25 ms of a stereo 1000 Hz tone at 22050 Hz.
+        Dim Samples(1101) As Short
+        For i As Integer = 0 To Samples.Length - 1
+            Samples(i) = CShort(Math.Round(8000 * Math.Sin(2 * Math.PI * 1000 * (i \ 2) / 22050)))
+        Next
+        Try
+            Using Processer As New PlaybackProcesser("Stereo", 22050)
+                AddHandler Processer.UpdateGUI, Sub(Code As Integer, Data As Object)
+                                                    If Code = NotifyCode.RefreshScope Then Scope = CType(Data, Object())
+                                                End Sub
+                ' The first block only starts the processor's clock; the next, past the
+                ' meters' refresh time, is the one handed on.
+                Processer.AudioIn(PlaybackRecord.Playback, Samples)
+                Threading.Thread.Sleep(60)
+                Processer.AudioIn(PlaybackRecord.Playback, Samples)
+            End Using
+        Finally
+            Main.ScopeMode = 0
+        End Try
+        Assert.Equal(22050, CInt(Scope(0)))
+        Dim Spectrum() As Double = CType(Scope(1), Double()())(0)
+        Dim Peak As Integer = Array.IndexOf(Spectrum, Spectrum.Max)
+        ' AudioScope.DrawGraph reads bin i as (i + 1) times half the sample rate over the bin
+        ' count, shows a peak only from 0.3 after dividing by the sample rate, and fills its
+        ' height at 149.
+        Assert.InRange((Peak + 1) * 22050 / 2 / Spectrum.Length, 1000 - 22, 1000 + 22)
+        Assert.InRange(Spectrum(Peak) / 22050, 0.3, 149)
+    End Sub
+
+    <Fact>
     Public Sub RecorderListsItsRecordingWithTheChannelHeard()
         Main.ProgramDataFilesPath = NewFolder()
         ' The recorder builds its paths with Windows separators. Mono maps them when a file is
