@@ -227,6 +227,55 @@ Partial Public Class DynamicDatabase_C
         FrmFindReplace1.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The nodes Find &amp; Replace searches, in the tree's order: all (Scope 0), or the list or
+    ''' system at Scope in the list that GetDatabaseSystemsWithSystemName fills, with the nodes
+    ''' under it.
+    ''' </summary>
+    Public Function FindReplaceNodes(ByVal Scope As Integer) As List(Of TreeNode)
+        Dim Scopes As New List(Of TreeNode)
+        For Each List As TreeNode In TreeView101.Nodes
+            Scopes.Add(List)
+            Scopes.AddRange(List.Nodes.Cast(Of TreeNode))
+        Next
+        Dim Found As New List(Of TreeNode)
+        Dim Walk As Action(Of TreeNode) = Nothing
+        Walk = Sub(Node As TreeNode)
+                   Found.Add(Node)
+                   For Each Child As TreeNode In Node.Nodes
+                       Walk(Child)
+                   Next
+               End Sub
+        For Each Root As TreeNode In If(Scope > 0, Scopes.Skip(Scope - 1).Take(1), TreeView101.Nodes.Cast(Of TreeNode))
+            Walk(Root)
+        Next
+        Return Found
+    End Function
+
+    ''' <summary>The captions of a record type's fields, the parameters Find &amp; Replace offers.</summary>
+    Public Function FindReplaceFields(ByVal Type As String) As String()
+        Return LookupTable(Type, String.Empty).Cast(Of Object()).Select(Function(Field) CStr(Field(0))).ToArray
+    End Function
+
+    Private Function FindReplaceFieldIndex(ByVal Node As TreeNode, ByVal Caption As String) As Integer
+        Dim Field As Object() = LookupTable(RecordType(Node), String.Empty).Cast(Of Object()).FirstOrDefault(Function(f) CStr(f(0)) = Caption)
+        Return If(Field Is Nothing, -1, CInt(Field(1)))
+    End Function
+
+    ''' <summary>The node's field with the caption as the grids show it; Nothing when its record has none.</summary>
+    Public Function FindReplaceField(ByVal Node As TreeNode, ByVal Caption As String) As String
+        Dim Index As Integer = FindReplaceFieldIndex(Node, Caption)
+        Dim f() As String = RecordFields(Node)
+        If Index < 0 OrElse Index >= f.Length Then Return Nothing
+        Return If(Caption = "Frequency", FormatFreq1_C(f(Index)), f(Index))
+    End Function
+
+    ''' <summary>Sets the node's field with the caption, as an edited grid cell does.</summary>
+    Public Sub FindReplaceField(ByVal Node As TreeNode, ByVal Caption As String, ByVal Value As String)
+        Dim Index As Integer = FindReplaceFieldIndex(Node, Caption)
+        If Index >= 0 Then SetRecordField(Node, Index, If(Caption = "Frequency", FormatFreq2_C(Value), Value))
+    End Sub
+
     Private Sub UpdateTextTagsMenuItem_Click(sender As Object, e As EventArgs) Handles UpdateTextTagsMenuItem.Click
         If DBOpen = False Then Message(Me, DB_Fav_Msg1, False) : Exit Sub
         If FrmUpdateTextTags1 IsNot Nothing AndAlso Not FrmUpdateTextTags1.IsDisposed Then FrmUpdateTextTags1.Close()

@@ -39,7 +39,7 @@ Partial Public Class FrmFindReplace
             DisableEnableButtons(2, False)
             Dim Found As Boolean
             Select Case From
-                Case 1
+                Case 1, 9
                     Find_ReplaceAll_DeleteAll_Data_B(GridOperation.FindPrevious, Found)
                 Case 2
                     Find_SelectAll_ReplaceAll_DeleteAll_Data_A(1, GridOperation.FindPrevious, Found)
@@ -162,7 +162,7 @@ Partial Public Class FrmFindReplace
 
             DisableEnableButtons(4, False)
             Select Case From
-                Case 1
+                Case 1, 9
                     Find_ReplaceAll_DeleteAll_Data_B(GridOperation.ReplaceAll, Found)
                     ' After a replace on the tree, the selected node is scrolled into view. The
                     ' node count and selection are checked first so SelectedNode is not used on an
@@ -217,7 +217,7 @@ Partial Public Class FrmFindReplace
 
             ' The confirmation is asked before the running check and before CancelFlag is reset.
             ' Answering Cancel leaves all state unchanged.
-            If From = 1 Then
+            If From = 1 OrElse From = 9 Then
                 If MyMessageBox.Show(Me, "Delete Found Nodes" & vbCr & vbCr & "Are You Sure?", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
                     Exit Sub
                 End If
@@ -243,7 +243,7 @@ Partial Public Class FrmFindReplace
 
             DisableEnableButtons(5, False)
             Select Case From
-                Case 1
+                Case 1, 9
                     Find_ReplaceAll_DeleteAll_Data_B(GridOperation.DeleteAll, Found)
                     ' Same scroll-into-view step as after a tree replace, guarded against an empty
                     ' tree or no selection.
@@ -312,7 +312,7 @@ Partial Public Class FrmFindReplace
 
             DisableEnableButtons(6, False)
             Select Case From
-                Case 1
+                Case 1, 9
                     Replace_Data_B()
                 Case 2
 
@@ -440,7 +440,7 @@ Partial Public Class FrmFindReplace
 
             ' Restores the label that matches the target so the check at the top of the handler
             ' accepts the next click.
-            If From = 1 Then
+            If From = 1 OrElse From = 9 Then
                 Button6.Text = "Replace Node Selected"
             Else
                 Button6.Text = "Replace Rows Selected"
@@ -465,7 +465,7 @@ Partial Public Class FrmFindReplace
 
             ' The confirmation wording depends on the target: nodes for the tree, rows for grids.
             ' Cancel exits before any state is changed.
-            If From = 1 Then
+            If From = 1 OrElse From = 9 Then
                 If MyMessageBox.Show(Me, "Delete Selected Nodes" & vbCr & vbCr & "Are You Sure?", "ProScan", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
                     Exit Sub
                 End If
@@ -495,6 +495,10 @@ Partial Public Class FrmFindReplace
                     If Not DynDB_B Is Nothing Then
                         DynDB_B.DeleteSystem_Group_Channel()
                     End If
+                Case 9
+                    If Not DynDB_C Is Nothing Then
+                        DynDB_C.DeleteNodes(False)
+                    End If
                 Case 2
                     If Not DynDB_A Is Nothing Then
                         DynDB_A.MoveCopyDeleteRows(True, 3, ComboBox1.SelectedIndex)
@@ -519,7 +523,7 @@ Partial Public Class FrmFindReplace
 
             ' Restores the label matching the target, as the check at the top of this handler
             ' expects.
-            If From = 1 Then
+            If From = 1 OrElse From = 9 Then
                 Button7.Text = "Delete Node Selected"
             Else
                 Button7.Text = "Delete Rows Selected"
@@ -692,6 +696,11 @@ Partial Public Class FrmFindReplace
                     Line = Item.Split(","c)
                     ComboBox3.Items.Add(New MyList(Line(1), Line(2)))
                 Next
+            Case 9
+                If Not DynDB_C Is Nothing Then
+                    DynDB_C.GetDatabaseSystemsWithSystemName(ComboBox1)
+                    ComboBox2.Items.AddRange({"Conventional", "Trunk", "C-Group", "T-Group", "Site", "C-Freq", "T-Freq", "TGID", "UnitIds"})
+                End If
         End Select
     End Sub
 
@@ -706,6 +715,7 @@ Partial Public Class FrmFindReplace
         s = ComboBox3.Text
 
         ComboBox3.Items.Clear()
+        If From = 9 Then ComboBox3.Items.AddRange(DynDB_C.FindReplaceFields(ComboBox2.Text))
 
         Select Case _RadioType
             Case RadioType.BCD996T

@@ -381,10 +381,12 @@ Partial Public Class FrmFindReplace
 
     ''' <summary>
     ''' Picks From from the page shown in the main window: the database page (the DMA tree, or the
-    ''' class-1 channel, search or trunk tab) or the page holding one of the four log grids.
+    ''' class-1 channel, search or trunk tab) or the page holding one of the four log grids; the
+    ''' favorites editor opens it over its own window.
     ''' </summary>
     Private Sub GetFrom()
         From = 0
+        If DynDB_C IsNot Nothing AndAlso Owner Is DynDB_C Then From = 9 : Exit Sub
         Dim Page As TabPage = fMain.TabControl1.SelectedTab
         If Page Is Nothing Then Exit Sub
         If Page Is fMain.TabPage11 Then
@@ -593,14 +595,50 @@ Partial Public Class FrmFindReplace
         End Try
     End Function
 
+    ''' <summary>
+    ''' The favorites editor's records of the chosen type in scope, in tree order, each with its
+    ''' record type.
+    ''' </summary>
+    Private Function FavoriteNodesInScope() As List(Of KeyValuePair(Of TreeNode, String))
+        Return DynDB_C.FindReplaceNodes(ComboBox1.SelectedIndex).Select(Function(n) New KeyValuePair(Of TreeNode, String)(n, n.Tag.ToString.Split(vbTab(0))(0))).ToList
+    End Function
+
+    ''' <summary>True when a favorites record is of the chosen type and its field matches.</summary>
+    Private Function MatchFavorite(Node As TreeNode, Type As String, FindValue As String) As Boolean
+        If Type <> ComboBox2.Text Then Return False
+        Dim Value As String = DynDB_C.FindReplaceField(Node, ComboBox3.Text)
+        Return Value IsNot Nothing AndAlso Match1(Value, FindValue)
+    End Function
+
+    ''' <summary>
+    ''' Puts the replace value in the chosen field of a favorites record; with Replace Partial only
+    ''' in place of the first text found in it.
+    ''' </summary>
+    Private Sub ReplaceFavorite(Node As TreeNode)
+        Dim Value As String = GetReplaceValue()
+        If CheckBox6.Visible AndAlso CheckBox6.Enabled AndAlso CheckBox6.Checked Then
+            Value = DynDB_C.FindReplaceField(Node, ComboBox3.Text)
+            Dim Index As Integer = If(CheckBox1.Checked, Value.IndexOf(GetFindValue()), Value.ToUpper.IndexOf(GetFindValue().ToUpper))
+            If Index = -1 Then Exit Sub
+            Value = Value.Remove(Index, GetFindValue().Length).Insert(Index, GetReplaceValue())
+        End If
+        DynDB_C.FindReplaceField(Node, ComboBox3.Text, Value)
+    End Sub
+
+    ''' <summary>The tree searched: the favorites editor's or the DMA editor's.</summary>
+    Private Function SearchTree() As MyTreeView_B
+        If From = 9 Then Return If(DynDB_C Is Nothing, Nothing, DynDB_C.TreeView101)
+        Return If(DynDB_B Is Nothing, Nothing, DynDB_B.TreeView101)
+    End Function
+
     Private Sub Find_ReplaceAll_DeleteAll_Data_B(Operation As GridOperation, ByRef Found As Boolean)
-        If DynDB_B Is Nothing Then Exit Sub
+        Dim Tree As MyTreeView_B = SearchTree()
+        If Tree Is Nothing Then Exit Sub
         Dim FindValue As String = Stored(GetFindValue())
-        Dim Tree As MyTreeView_B = DynDB_B.TreeView101
-        Dim Nodes As List(Of KeyValuePair(Of TreeNode, String)) = TreeNodesInScope()
+        Dim Nodes As List(Of KeyValuePair(Of TreeNode, String)) = If(From = 9, FavoriteNodesInScope(), TreeNodesInScope())
         Dim Matches As New List(Of TreeNode)
         For Each Pair As KeyValuePair(Of TreeNode, String) In Nodes
-            If MatchTreeRecord(Pair.Key.Tag.ToString, FindValue, Pair.Value) Then Matches.Add(Pair.Key)
+            If If(From = 9, MatchFavorite(Pair.Key, Pair.Value, FindValue), MatchTreeRecord(Pair.Key.Tag.ToString, FindValue, Pair.Value)) Then Matches.Add(Pair.Key)
         Next
         Dim Order As List(Of TreeNode) = Nodes.Select(Function(p) p.Key).ToList
         Dim Current As Integer = If(Tree.SelectedNode Is Nothing, -1, Order.IndexOf(Tree.SelectedNode))
@@ -616,12 +654,14 @@ Partial Public Class FrmFindReplace
                 For Each n As TreeNode In Matches
                     If CancelFlag Then Exit For
                     Found = True
+                    If From = 9 Then ReplaceFavorite(n) : Continue For
                     ' Channels are changed through their row, so the node is selected first.
                     Tree.SelectedNode = n
                     Replace_Data_B1(False, n, ComboBox3.Text, GetFindValue(), Stored(GetReplaceValue()))
                     Application.DoEvents()
                 Next
             Case GridOperation.DeleteAll
+                If From = 9 Then Found = Matches.Count > 0 : Tree.SelectedNodes = Matches : DynDB_C.DeleteNodes(False) : Exit Select
                 Tree.ClearSelectedNodes()
                 For Each n As TreeNode In Matches
                     Found = True
@@ -634,12 +674,16 @@ Partial Public Class FrmFindReplace
     ''' Replaces the chosen parameter in the selected nodes of the chosen kind.
     ''' </summary>
     Private Sub Replace_Data_B()
-        If DynDB_B Is Nothing Then Exit Sub
-        If Not DynDB_B.TreeView101.IsSelectedNodes Then
+        If SearchTree() Is Nothing Then Exit Sub
+        If Not SearchTree.IsSelectedNodes Then
             Message(Me, "Select At Least One Node")
             Exit Sub
         End If
-        For Each n As TreeNode In New List(Of TreeNode)(DynDB_B.TreeView101.SelectedNodes)
+        For Each n As TreeNode In New List(Of TreeNode)(SearchTree.SelectedNodes)
+            If From = 9 Then
+                If n.Tag.ToString.Split(vbTab(0))(0) = ComboBox2.Text AndAlso DynDB_C.FindReplaceField(n, ComboBox3.Text) IsNot Nothing Then ReplaceFavorite(n)
+                Continue For
+            End If
             Dim System As TreeNode = n
             While System.Parent IsNot Nothing
                 System = System.Parent

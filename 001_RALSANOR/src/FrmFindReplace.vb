@@ -6,7 +6,8 @@ Partial Public Class FrmFindReplace
     Private Const ME_HEIGHT As Integer = 308
     ''' <summary>
     ''' From selects what the dialog works on: 1 database tree, 2 channel banks, 3 search, 4 trunk
-    ''' banks, 5 history log, 6 recorder, 7 UID log, 8 FTO log. Load and every handler branch on it.
+    ''' banks, 5 history log, 6 recorder, 7 UID log, 8 FTO log, 9 favorites tree. Load and every
+    ''' handler branch on it.
     ''' </summary>
     Private From As Integer
 
@@ -415,8 +416,8 @@ Partial Public Class FrmFindReplace
 
         GetFrom()
         Select Case From
-            Case 1
-                Me.Text = "Find & Replace - Database"
+            Case 1, 9
+                Me.Text = If(From = 9, "Find & Replace - Favorites", "Find & Replace - Database")
                 Button3.Visible = False
                 Button4.Top = 185
                 Button5.Top = 213
@@ -670,6 +671,8 @@ Partial Public Class FrmFindReplace
 
             Case 8
 
+            Case 9
+                SetDataEntryPanel()
         End Select
     End Sub
 
@@ -738,7 +741,7 @@ Partial Public Class FrmFindReplace
             CancelFlag = False
             DisableEnableButtons(1, False)
             Select Case From
-                Case 1
+                Case 1, 9
                     Find_ReplaceAll_DeleteAll_Data_B(FrmFindReplace.GridOperation.FindNext, FoundFlag)
                 Case 2
                     ' The first argument picks the data: 1 channel banks, 2 search, 3 trunk banks.

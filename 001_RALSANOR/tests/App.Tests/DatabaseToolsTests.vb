@@ -1,6 +1,7 @@
 ''' <summary>
-''' The database tools: find and replace on the DMA tree (FrmFindReplace over DynamicDatabase_B),
-''' and sorting and text tags on the class-1 channel table.
+''' The database tools: find and replace on the DMA tree (FrmFindReplace over DynamicDatabase_B)
+''' and on the favorites tree (over DynamicDatabase_C), and sorting and text tags on the class-1
+''' channel table.
 ''' </summary>
 <Collection("Main")>
 Public Class DatabaseToolsTests
@@ -77,6 +78,67 @@ Public Class DatabaseToolsTests
         Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
         Frm.Close()
         Main.fMain.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Find &amp; Replace from the favorites editor's menu on a file made here: an empty Find What
+    ''' finds nothing, Find Next selects the matching channels in turn, and Find &amp; Replace All
+    ''' renames only them, in their records and in the tree, and marks the file changed.
+    ''' </summary>
+    <Fact>
+    Public Sub FavoritesFindNextSelectsAndReplaceAllRenamesOnlyTheMatches()
+        StartProgram(Main.RadioType.BCD536HP)
+        Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
+        Dim Channel = Function(Name As String) String.Join(vbTab, {"C-Freq", "", "", Name, "Off", "154430000", "AUTO", "", "21", "Off", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off"})
+        File.WriteAllLines(Main.DBFile_C, {String.Join(vbTab, {"F-List", "County", "", "Off", "On", "Off", "Off"}),
+            String.Join(vbTab, {"Conventional", "", "", "Fire Net", "Off", "", "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8"}),
+            String.Join(vbTab, {"C-Group", "", "", "Dispatch", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off", "Global"}),
+            Channel("Fire Disp"), Channel("Police"), Channel("Fireground")})
+        Dim Item = Function(Form As Form, Name As String) CType(Form.GetType.GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+        Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Dim Editor As DynamicDatabase_C = Main.DynDB_C
+        Dim Tree As MyTreeView_C = CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
+        Dim Group As TreeNode = Tree.Nodes(0).Nodes(0).Nodes(0)
+        Item(Editor, "FindReplaceMenuItem").PerformClick()
+        Dim Frm As FrmFindReplace = Main.FrmFindReplace1
+        Application.DoEvents()
+        Frm.ComboBox1.SelectedIndex = 0
+        Frm.ComboBox2.Text = "C-Freq"
+        Frm.ComboBox3.Text = "Name"
+        Frm.CheckBox5.Checked = False
+        ' The user answers the message the search shows.
+        Dim Shown As New List(Of String)
+        Dim Answerer As New Timer With {.Interval = 200}
+        AddHandler Answerer.Tick, Sub()
+                                      For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
+                                          Shown.Add(Box.Controls.OfType(Of Label).First.Text)
+                                          Box.DialogResult = DialogResult.OK
+                                      Next
+                                  End Sub
+        Answerer.Start()
+        Try
+            Frm.TextBoxFR1.Text = String.Empty
+            Frm.Button1.PerformClick()
+            Assert.Equal({" Not Found"}, Shown)
+
+            Frm.TextBoxFR1.Text = "fire*"
+            Frm.Button1.PerformClick()
+            Assert.Same(Group.Nodes(0), Tree.SelectedNode)
+            Frm.Button1.PerformClick()
+            Assert.Same(Group.Nodes(2), Tree.SelectedNode)
+
+            Frm.TextBoxFR2.Text = "Engine"
+            Frm.Button4.PerformClick()
+            Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+            Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag.ToString.Split(vbTab(0))(3)).ToArray)
+            Assert.Equal("Fire Net", Tree.Nodes(0).Nodes(0).Text)
+            Assert.EndsWith("*", Editor.Text)
+        Finally
+            Answerer.Dispose()
+            Frm.Close()
+            Editor.Dispose()
+            Main.fMain.Close()
+        End Try
     End Sub
 
     <Fact>
