@@ -53,7 +53,7 @@ Partial Public Class DynamicDatabase_C
             For Each Row As DataRow In Table.Rows
                 If CStr(Row("NodeHashCode")) <> OldHash Then Continue For
                 For Each Field As Object() In LookupTable(f(0), String.Empty)
-                    If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = f(CInt(Field(1)))
+                    If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = If(CStr(Field(5)) = "Frequency", FormatFreq1_C(f(CInt(Field(1)))), f(CInt(Field(1))))
                 Next
                 Row("NodeHashCode") = CStr(Tag.GetHashCode)
             Next
