@@ -526,24 +526,6 @@ Partial Public NotInheritable Class General
         Return "Frequency out of range" & vbCr & vbCr & "Valid range: " & LowestFrequency.ToString("0.0000", Invariant) & " - " & HighestFrequency.ToString("0.0000", Invariant) & " MHz"
     End Function
 
-    ''' <summary>
-    ''' Upper frequencies of the class-1 custom trunk bank plans. The arguments come in sets of
-    ''' four (base, upper, spacing, offset channel); each upper frequency is filled as
-    ''' base + (channels up to the next set's offset - 1) × spacing (kHz), the last set up to 1023.
-    ''' </summary>
-    Public Shared Sub CalculateUpperFrequencies(ParamArray Sets() As Object)
-        Dim Count As Integer = Sets.Length \ 4
-        For i As Integer = 0 To Count - 1
-            Dim Base, Space As Double
-            If Not ParseNumber(Sets(i * 4), Base) OrElse Not ParseNumber(Sets(i * 4 + 2), Space) OrElse Base = 0 Then Continue For
-            Dim Offset As Integer = CInt(Val(CStr(Sets(i * 4 + 3))))
-            Dim NextOffset As Integer = 1024
-            If i + 1 < Count AndAlso CStr(Sets((i + 1) * 4)).Trim <> String.Empty AndAlso Val(CStr(Sets((i + 1) * 4))) > 0 Then NextOffset = CInt(Val(CStr(Sets((i + 1) * 4 + 3))))
-            Dim Channels As Integer = Math.Max(NextOffset - Offset, 1)
-            Sets(i * 4 + 1) = (Base + (Channels - 1) * Space / 1000).ToString("0.0000", Invariant)
-        Next
-    End Sub
-
     Private Shared ReadOnly CTCSSTones As String() = {"67.0", "69.3", "71.9", "74.4", "77.0", "79.7", "82.5", "85.4", "88.5", "91.5",
         "94.8", "97.4", "100.0", "103.5", "107.2", "110.9", "114.8", "118.8", "123.0", "127.3", "131.8", "136.5", "141.3",
         "146.2", "151.4", "156.7", "159.8", "162.2", "165.5", "167.9", "171.3", "173.8", "177.3", "179.9", "183.5", "186.2",

@@ -1,6 +1,4 @@
 Imports System.Drawing
-Imports System.Net
-Imports System.Net.Sockets
 Imports System.Reflection
 
 ''' <summary>
@@ -125,21 +123,13 @@ Public Class ColoursBandPlanTests
 
     <Fact>
     Public Sub CustomSearchesUploadedFromTheBandScopeComeBackOnTheNextRead()
-        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-        Dim Port As Integer = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
-        Probe.Close()
-        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model BCD996XT --address 127.0.0.1 --port " & Port) With {
-            .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
-        Threading.Thread.Sleep(700)
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BCD996XT", Port)
         Try
             DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
             ' The main window keeps no network link for this model, so it is opened here as the
             ' main window opens it.
-            Main.CommPort = "URL"
-            Main.URLDataUDPScannerPort = Port
-            Main.SerialPort1 = New MySerialPort With {.PortName = "URL", .Encoding = System.Text.Encoding.GetEncoding(28591), .ReadTimeout = 500, .WriteTimeout = 500}
-            Main.SerialPort1.Open()
+            DatabaseATests.OpenLink(Port)
             Dim Read As New List(Of Object())
             Dim Edit As Boolean = True
             ' The dialog is modal: the user's part is played once it has read the scanner.
