@@ -128,6 +128,8 @@ Public Class DataGridView_Discovery
 
 		' Clears the selection the first cell gets when rows are loaded.
 		If RowCount > 0 Then Item(0, 0).Selected = False
+		' The first cell can be entered before its value is set, so the entry value is taken here.
+		If CurrentCell IsNot Nothing Then BeforeLostFocusText = CurrentCell.Value.ToString
 
 	End Sub
 
@@ -178,6 +180,7 @@ Public Class DataGridView_Discovery
 
 		End If
 
+		If CurrentCell IsNot Nothing Then BeforeLostFocusText = CurrentCell.Value.ToString
 		UpdateRowheaders(False)
 		UpdateList()
 
@@ -544,6 +547,8 @@ Public Class DataGridView_Discovery
 
 		End Select
 
+		' The value written becomes the entry value, so leaving the same cell again is no change.
+		BeforeLostFocusText = CurrentCell.Value.ToString
 		If CommandTag <> String.Empty Then
 			FindReplaceInDiscoveryList(CommandTag, Row, HpdbIndex, Value)
 		End If

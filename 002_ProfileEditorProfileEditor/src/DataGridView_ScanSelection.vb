@@ -85,7 +85,9 @@ Partial Public Class DataGridView_ScanSelection
 
                ' Values follow FormatGrid's column order. "Off" becomes "None" and "On" becomes
                ' "Yes" to match the combobox items, and Me_CellValueChanged maps them back.
-               Rows.Add(New Object() {split(1),
+               ' The row holds its values before it is added, so filling raises no CellValueChanged.
+               Dim row As New DataGridViewRow
+               row.CreateCells(Me, New Object() {split(1),
                                       quickKey,
                                       monitor,
                                       split(5).Replace("Off", "None"),
@@ -93,6 +95,7 @@ Partial Public Class DataGridView_ScanSelection
                                       If(split(3) = "On", "Yes", "No"),
                                       fi.Name,
                                       FileSizeString})
+               Rows.Add(row)
             Catch ex As Exception
             End Try
          End If
