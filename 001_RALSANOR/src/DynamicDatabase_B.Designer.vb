@@ -29,6 +29,7 @@ Partial Class DynamicDatabase_B
         Me.Button105 = New DMButton()
         Me.Button106 = New DMButton()
         Me.Button107 = New DMButton()
+        Me.Button118 = New DMButton()
         Me.Button108 = New DMButton()
         Me.Button109 = New DMButton()
         Me.Button110 = New DMButton()
@@ -155,6 +156,7 @@ Partial Class DynamicDatabase_B
         Me.FlowLayoutPanel101.Controls.Add(Me.Button105)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button106)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button107)
+        Me.FlowLayoutPanel101.Controls.Add(Me.Button118)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button108)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button109)
         Me.FlowLayoutPanel101.Controls.Add(Me.Button110)
@@ -192,6 +194,15 @@ Partial Class DynamicDatabase_B
         Me.Button107.TabIndex = 6
         Me.Button107.Text = "Import"
         Me.Button107.UseVisualStyleBackColor = True
+        '
+        'Button118
+        '
+        Me.Button118.AutoSize = True
+        Me.Button118.Name = "Button118"
+        Me.Button118.Size = New System.Drawing.Size(80, 28)
+        Me.Button118.TabIndex = 17
+        Me.Button118.Text = "Get Clipboard"
+        Me.Button118.UseVisualStyleBackColor = True
         '
         'Button108
         '
@@ -1054,6 +1065,7 @@ Partial Class DynamicDatabase_B
     Friend WithEvents Button105 As DMButton
     Friend WithEvents Button106 As DMButton
     Friend WithEvents Button107 As DMButton
+    Friend WithEvents Button118 As DMButton
     Friend WithEvents Button108 As DMButton
     Friend WithEvents Button109 As DMButton
     Friend WithEvents Button110 As DMButton

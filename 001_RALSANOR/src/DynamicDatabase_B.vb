@@ -864,6 +864,21 @@ Public Class DynamicDatabase_B
         FrmImportTree_B.ShowImport(Me, String.Empty)
     End Sub
 
+    ''' <summary>
+    ''' Imports rows from the clipboard (FrmImportClipboard_A_B_C_D) as channels of the selected
+    ''' group, or of a new system when a system is selected.
+    ''' </summary>
+    Private Sub Button118_Click(sender As Object, e As EventArgs) Handles Button118.Click
+        If Not CheckOpen() Then Exit Sub
+        If TreeView101.SelectedNode Is Nothing Then
+            Message(Me, "Select A System, Group Or Channel", False)
+            Exit Sub
+        End If
+        Using Frm As New FrmImportClipboard_A_B_C_D
+            Frm.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub Button113_Click(sender As Object, e As EventArgs) Handles Button113.Click
         If Not CheckOpen() Then Exit Sub
         Dim Frm As New FrmFindReplace

@@ -69,7 +69,7 @@ Partial Public Class DynamicDatabase_C
         Do While f.Count <= Index
             f.Add(String.Empty)
         Loop
-        If f(Index) = Value Then Exit Sub
+        If String.Equals(f(Index), Value, StringComparison.Ordinal) Then Exit Sub
         f(Index) = Value
         Lines(0) = String.Join(vbTab, f)
         SetNodeTag(Node, String.Join(vbCrLf, Lines))

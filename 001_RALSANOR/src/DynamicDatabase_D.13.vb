@@ -268,4 +268,13 @@ Partial Public Class DynamicDatabase_D
         Main.FrmImportRR1.Activate()
     End Sub
 
+    ''' <summary>Imports rows from the clipboard as channels from a starting channel (FrmImportClipboard_A_B_C_D).</summary>
+    Private Sub GetClipboardMenuItem_Click(sender As Object, e As EventArgs) Handles GetClipboardMenuItem.Click
+        FinishEdits()
+        FrmImportClipboard1 = New FrmImportClipboard_A_B_C_D
+        FrmImportClipboard1.ShowDialog(Me)
+        FrmImportClipboard1.Dispose()
+        FrmImportClipboard1 = Nothing
+    End Sub
+
 End Class

@@ -707,6 +707,15 @@ Public Class FrmMain
         FrmImportTree_B.ShowImport(Me, If(sender Is SentinelToolStripMenuItem, "4", String.Empty))
     End Sub
 
+    ''' <summary>
+    ''' Offers Export / Print for the class-1 database and the text import for the DMA database
+    ''' (class 2), the editors their forms work on.
+    ''' </summary>
+    Private Sub DatabaseToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles DatabaseToolStripMenuItem.DropDownOpening
+        ExportPrintToolStripMenuItem.Visible = ScannerClass = 1
+        ImportTextToolStripMenuItem.Visible = ScannerClass = 2
+    End Sub
+
     Private Sub ImportTextToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImportTextToolStripMenuItem.Click
         Dim f As New FrmImportCSV
         f.Show(Me)
@@ -728,8 +737,9 @@ Public Class FrmMain
             Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
             Exit Sub
         End If
-        Dim f As New FrmExportPrint_A
-        f.Show(Me)
+        Using f As New FrmExportPrint_A
+            f.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>

@@ -29,6 +29,11 @@ Partial Public Class FrmModifyHPDB
         Close()
     End Sub
 
+    ''' <summary>The Sentinel profile folder chosen here stays the program's, as the colour selector's does.</summary>
+    Private Sub FrmModifyHPDB_Closed(sender As Object, e As EventArgs) Handles Me.Closed
+        Main.SDSProfileLocation = ProfileLocation
+    End Sub
+
     ''' <summary>Takes the folder of the chosen source (computer or scanner), reads its states and rebuilds the tree.</summary>
     Private Sub SelectDatabase()
         HPDBLocation = If(RadioButtonSD2.Checked, LabelSD2.Text, LabelSD1.Text)
@@ -403,7 +408,6 @@ Partial Public Class FrmModifyHPDB
 
     ''' <summary>Selects the next (or previous) matching channel after the selected node, and shows its values.</summary>
     Private Sub FindChannel(Forward As Boolean)
-        SetTypeandVisible()
         Dim Nodes As List(Of TreeNode) = ChannelNodes()
         If Not Forward Then Nodes.Reverse()
         Dim Start As Integer = If(TreeView1.SelectedNode Is Nothing, -1, Nodes.IndexOf(TreeView1.SelectedNode))
@@ -483,7 +487,6 @@ Partial Public Class FrmModifyHPDB
     End Sub
 
     Private Sub ButtonFR3_Click(sender As Object, e As EventArgs) Handles ButtonFR3.Click
-        SetTypeandVisible()
         Dim Found As List(Of TreeNode) = ChannelNodes().Where(AddressOf IsMatch).ToList
         If CheckBoxFR9.Checked Then
             For Each Node As TreeNode In Found
@@ -496,7 +499,6 @@ Partial Public Class FrmModifyHPDB
     End Sub
 
     Private Sub ButtonFR4_Click(sender As Object, e As EventArgs) Handles ButtonFR4.Click
-        SetTypeandVisible()
         Dim Node As TreeNode = TreeView1.SelectedNode
         If Node Is Nothing OrElse Not IsMatch(Node) Then Exit Sub
         ReplaceChannels(New List(Of TreeNode) From {Node})

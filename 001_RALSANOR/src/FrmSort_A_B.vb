@@ -39,6 +39,11 @@ Public Class FrmSort_A_B
         If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
 
+    ''' <summary>The window is opened with Show beside the database, so Close closes it here.</summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Close()
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If Not DBOpen Then
             Message(Me, DB_Fav_Msg1, False)

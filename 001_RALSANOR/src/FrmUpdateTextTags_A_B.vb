@@ -36,6 +36,11 @@ Public Class FrmUpdateTextTags_A_B
         End Select
     End Function
 
+    ''' <summary>The window is opened with Show beside the database, so Close closes it here.</summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Close()
+    End Sub
+
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If Not DBOpen Then
             Message(Me, DB_Fav_Msg1, False)

@@ -142,6 +142,34 @@ Public Class DatabaseToolsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Update Text Tags from the favorites editor's menu: Upper Case renames a list and a system
+    ''' whose names differ from it only in case, in their records and in the tree.
+    ''' </summary>
+    <Fact>
+    Public Sub FavoritesUpperCaseTextTagsChangeNamesThatDifferOnlyInCase()
+        StartProgram(Main.RadioType.BCD536HP)
+        Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
+        File.WriteAllLines(Main.DBFile_C, {String.Join(vbTab, {"F-List", "county", "", "Off", "On", "Off", "Off"}),
+            String.Join(vbTab, {"Conventional", "", "", "fire net", "Off", "", "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8"})})
+        Dim Item = Function(Form As Form, Name As String) CType(Form.GetType.GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+        Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Dim Editor As DynamicDatabase_C = Main.DynDB_C
+        Dim Tree As MyTreeView_C = CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
+        Try
+            Tree.SelectedNode = Nothing
+            Item(Editor, "UpdateTextTagsMenuItem").PerformClick()
+            Main.FrmUpdateTextTags1.ComboBox1.SelectedIndex = 0
+            Main.FrmUpdateTextTags1.Button1.PerformClick()
+            Assert.Equal({"COUNTY", "FIRE NET"}, {Tree.Nodes(0).Text, Tree.Nodes(0).Nodes(0).Text})
+            Assert.Equal("FIRE NET", Tree.Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))(3))
+        Finally
+            Main.FrmUpdateTextTags1.Close()
+            Editor.Dispose()
+            Main.fMain.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DuplicateFrequenciesAreCountedAcrossTheDatabase()
         OpenDMAEditor("Fire Disp", "154.1300", "Police", "155.5650", "Fire Mutual", "154.1300")

@@ -269,11 +269,17 @@ Public Class ImportTests
             Modify.TextBoxFR1.Text = "fire"
             Find(Of TextBox)(Modify, "TextBoxFR2").Text = "FD Dispatch"
             Modify.ButtonFR3.PerformClick()
+            ' A field chosen from a list keeps the values chosen for it.
+            Modify.ComboBoxFR2.Text = "Modulation"
+            Modify.ComboBoxFR3.Text = "FM"
+            Find(Of ComboBox)(Modify, "ComboBoxFR4").Text = "NFM"
+            Modify.ButtonFR3.PerformClick()
         End Using
-        Assert.Contains("1 channels found", Messages)
+        Assert.Equal({"1 channels found", "2 channels found"}, Messages)
         Dim Lines() As String = File.ReadAllLines(Database)
         Assert.Equal("FD Dispatch", Lines(2).Split(ControlChars.Tab)(3))
         Assert.Equal("EMS 1", Lines(3).Split(ControlChars.Tab)(3))
+        Assert.Equal({"NFM", "NFM"}, {Lines(2).Split(ControlChars.Tab)(6), Lines(3).Split(ControlChars.Tab)(6)})
         Main.fMain.Close()
     End Sub
 
