@@ -265,9 +265,9 @@ Partial Public Class FrmFindReplace
                 Case 6
                     Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(fMain.DataGridView9, 2, GridOperation.DeleteAll, Found)
                 Case 7
-                    Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(fMain.DataGridView16, 3, GridOperation.ReplaceAll, Found)
+                    Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(fMain.DataGridView16, 3, GridOperation.DeleteAll, Found)
                 Case 8
-                    Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(fMain.DataGridView17, 4, GridOperation.ReplaceAll, Found)
+                    Find_SelectAll_ReplaceAll_DeleteAll_Logging_Recorder(fMain.DataGridView17, 4, GridOperation.DeleteAll, Found)
             End Select
 
             Button5.Text = "Find && Delete All"

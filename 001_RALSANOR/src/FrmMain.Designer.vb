@@ -72,6 +72,7 @@ Partial Class FrmMain
     Friend WithEvents Button49 As Button
     Friend WithEvents Button53 As Button
     Friend WithEvents Button5 As Button
+    Friend WithEvents ListBox1 As ListBox
     Friend WithEvents ButtonWinMixer As Button
     Friend WithEvents Test_Button22 As Button
     Friend WithEvents Test_Button23 As Button
@@ -173,6 +174,7 @@ Partial Class FrmMain
         Me.Button49 = New Button()
         Me.Button53 = New Button()
         Me.Button5 = New Button()
+        Me.ListBox1 = New ListBox()
         Me.ButtonWinMixer = New Button()
         Me.Test_Button22 = New Button()
         Me.Test_Button23 = New Button()
@@ -441,6 +443,10 @@ Partial Class FrmMain
         Me.Button5.Text = "Start"
         Me.Button5.Location = New Point(10, 10)
         Me.TabPage22.Controls.Add(Me.Button5)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Location = New Point(10, 45)
+        Me.ListBox1.Size = New Size(420, 160)
+        Me.TabPage22.Controls.Add(Me.ListBox1)
         '
         'Test tab
         '

@@ -81,6 +81,11 @@ Public Class FrmMain
         SetupLogGrid(DataGridView9, GetType(RecordingData))
         SetupLogGrid(DataGridView16, GetType(UIDData))
         SetupLogGrid(DataGridView17, GetType(FTOData))
+        Dim LogGridMenu As New DMContextMenuStrip
+        LogGridMenu.Items.Add("Find && Replace", Nothing, AddressOf LogGridFindReplace_Click)
+        For Each Grid As DataGridView In {DataGridView6, DataGridView9, DataGridView16, DataGridView17}
+            Grid.ContextMenuStrip = LogGridMenu
+        Next
         AudioControl1.SetupAudioControl()
 
         SerialPortOpen()
@@ -260,6 +265,7 @@ Public Class FrmMain
             If RadioResponding Then
                 rxReturnPoll = Reply
                 ProcessRXData()
+                TxServer("PS31," & Reply, String.Empty)
             End If
             If ProgramClosing Then Exit Sub
             StatusStrip1.Items(0).Text = CommPort & If(RadioResponding, String.Empty, " - No Reply")
@@ -464,6 +470,16 @@ Public Class FrmMain
         Grid.VirtualMode = Grid.Name = "DataGridView9" OrElse Grid.Name = "DataGridView16"
     End Sub
 
+    ''' <summary>
+    ''' The log grids' menu opens Find &amp; Replace, made again each time, on the grid of the page
+    ''' shown.
+    ''' </summary>
+    Private Sub LogGridFindReplace_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If FrmFindReplace1 IsNot Nothing AndAlso Not FrmFindReplace1.IsDisposed Then FrmFindReplace1.Close()
+        FrmFindReplace1 = New FrmFindReplace
+        FrmFindReplace1.Show(Me)
+    End Sub
+
     Private Sub LogGrid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView9.CellValueNeeded, DataGridView16.CellValueNeeded
         Dim Grid As DataGridView = DirectCast(sender, DataGridView)
         Dim List As IList = If(sender Is DataGridView9, CType(General.RecordList, IList), General.UIDList)
@@ -622,10 +638,12 @@ Public Class FrmMain
         If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & " selected recordings and their files?", "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
         For i As Integer = Math.Min(Grid.RowCount, List.Count) - 1 To 0 Step -1
             If Grid.Rows(i).Selected Then
-                If File.Exists(FileOf(List(i))) Then File.Delete(FileOf(List(i)))
+                Dim FileName As String = FileOf(List(i)).Replace("\"c, Path.DirectorySeparatorChar)
+                If File.Exists(FileName) Then File.Delete(FileName)
                 List.RemoveAt(i)
             End If
         Next
+        Grid.ClearSelection()
         Grid.RowCount = List.Count
         Grid.Invalidate()
     End Sub
@@ -918,6 +936,43 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
+    ''' The scanner-over-IP server's clients, listed on the Remote tab: code 5 adds "time, IP, M
+    ''' (monitor) or C (control), instance", code 6 takes the instance away; code 12 tells why the
+    ''' server could not listen.
+    ''' </summary>
+    Private Sub SOIP_S1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles SOIP_S1.UpdateGUI
+        If ProgramClosing OrElse Code = 51 Then Exit Sub
+        Dim Text1 As String = CStr(Data)
+        Select Case Code
+            Case 5 : BeginInvoke(Sub() ListBox1.Items.Add(Text1))
+            Case 6 : BeginInvoke(Sub() ListBox1.Items.Remove(ListBox1.Items.Cast(Of String).FirstOrDefault(Function(c) c.EndsWith("," & Text1))))
+            Case 12 : BeginInvoke(Sub() If SOIP_S1 IsNot Nothing Then StatusStrip1.Items(1).Text = "SOIP_S: " & Text1)
+        End Select
+    End Sub
+
+    ''' <summary>A control client's scanner commands go out with the next poll, whose reply goes back to the clients.</summary>
+    Private Sub SOIP_S1_ConnectionDataReceived(ByVal Data As String) Handles SOIP_S1.ConnectionDataReceived
+        BeginInvoke(Sub() KEYtxPoll(Data))
+    End Sub
+
+    ''' <summary>
+    ''' A control client's download or upload: 4000 and 4001 stop the polls, 4005 to 4007 start them
+    ''' again (4007 puts trunk mode back), 4002 shows its text and tells the clients; any other
+    ''' command goes to the scanner and its reply back to the clients.
+    ''' </summary>
+    Private Sub SOIP_S1_DataReceivedDLUL(ByVal Data As String) Handles SOIP_S1.DataReceivedDLUL
+        BeginInvoke(Sub()
+                        Select Case Data.Split(" "c)(0)
+                            Case "4000", "4001" : General.ChangeOperationModeDLUL()
+                            Case "4005", "4006" : General.ChangeOperationModePoll()
+                            Case "4007" : RS_SendTrunkMode_A() : General.ChangeOperationModePoll()
+                            Case "4002" : DisplayMsg(Data.Substring(4).Trim) : TxServer(Data, String.Empty)
+                            Case Else : TxServer("PS40," & TxrxSerialPortDLULModes(Data), String.Empty)
+                        End Select
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' While Record is checked the recorder's audio goes through WaveInRec to FileRecord1, made in
     ''' the record settings, and while the unit ID tab's Record is checked to FileRecordUID1; a
     ''' restart makes them again after the settings changed.
@@ -926,15 +981,21 @@ Public Class FrmMain
         If Restart OrElse Not RecorderCheckBox101.Checked Then
             If Recorder1 IsNot Nothing Then Recorder1.StopRecordLogging(0)
             If FileRecord1 IsNot Nothing Then FileRecord1.Dispose() : FileRecord1 = Nothing
+            If RecorderVOX1 IsNot Nothing Then RecorderVOX1.Dispose() : RecorderVOX1 = Nothing : VOX_IsVOXLatched = False
         End If
         If Restart OrElse Not RecorderUIDCheckBox101.Checked Then
             If RecorderUID1 IsNot Nothing Then RecorderUID1.StopRecordLogging(0)
             If FileRecordUID1 IsNot Nothing Then FileRecordUID1.Dispose() : FileRecordUID1 = Nothing
+            If RecorderUIDVOX1 IsNot Nothing Then RecorderUIDVOX1.Dispose() : RecorderUIDVOX1 = Nothing : UIDVOX_IsVOXLatched = False
         End If
+        ' The VOX modes (2 and 3, unit ID mode 2) latch on the recorder's audio level.
+        If RecorderCheckBox101.Checked AndAlso RecorderMode > 1 AndAlso RecorderVOX1 Is Nothing Then RecorderVOX1 = New RecorderVOXUID
+        If RecorderUIDCheckBox101.Checked AndAlso RecorderUIDMode = 2 AndAlso RecorderUIDVOX1 Is Nothing Then RecorderUIDVOX1 = New RecorderVOXUID
         If (Restart OrElse (FileRecord1 Is Nothing AndAlso FileRecordUID1 Is Nothing)) AndAlso WaveInRec IsNot Nothing Then WaveInRec.Dispose() : WaveInRec = Nothing : StartWaveIn("Recorder", Nothing, 0, String.Empty, String.Empty, 0)
         If RecorderCheckBox101.Checked AndAlso FileRecord1 Is Nothing Then FileRecord1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
         If RecorderUIDCheckBox101.Checked AndAlso FileRecordUID1 Is Nothing Then FileRecordUID1 = New FileRecording(ChannelsRecord, SampleRateREC, AudioFormatREC)
         If (FileRecord1 IsNot Nothing OrElse FileRecordUID1 IsNot Nothing) AndAlso WaveInRec Is Nothing Then WaveInRec = New PlaybackProcesser(ChannelsRecord, SampleRateREC) : StartWaveIn("Recorder", WaveInRec, PlaybackRecord.Radio, WaveInIDREC, ChannelsRecord, SampleRateREC)
+        CheckWaveInError()
     End Sub
 
     ''' <summary>The Record box starts the recorder on its folder, and stops it.</summary>
@@ -1059,10 +1120,17 @@ Public Class FrmMain
     ''' <summary>
     ''' What the services ask of the window. Codes 35, 36 and 38 return the front panel, the
     ''' display and the frequency display of the virtual scanner as Base64 PNG text for the web
-    ''' page; other codes have nothing to return.
+    ''' page; code 44 tells that the VOX recorders latched or let go: mode 2 writes only while
+    ''' latched, mode 3 records each latch. Other codes have nothing to return.
     ''' </summary>
     Public Function UpdateGUI(ByVal Code As Integer, ByVal Data As Object) As Object
         If InvokeRequired Then Return Invoke(Function() UpdateGUI(Code, Data))
+        If Code = 44 Then
+            VOX_IsVOXLatched = UIDVOX_IsVOXLatched
+            If Recorder1 IsNot Nothing AndAlso RecorderCheckBox101.Checked AndAlso RecorderMode = 3 Then
+                If VOX_IsVOXLatched Then Recorder1.StartRecordLogging(3, Now) Else Recorder1.StopRecordLogging(3)
+            End If
+        End If
         Dim Source As Control = Nothing
         Select Case Code
             Case 35 : Source = VirtualScanner1

@@ -266,9 +266,12 @@ Partial Public NotInheritable Class General
         Return Data.Frequency.Trim
     End Function
 
-    ''' <summary>The reply the SOIP server sends: the text followed by the carriage return that ends every message.</summary>
+    ''' <summary>
+    ''' A message of the SOIP server, framed as the messages it reads: "STARTDAT", the length of the
+    ''' whole frame in five digits, the text and "ENDDAT", e.g. "STARTDAT 00026 PS04 ENDDAT".
+    ''' </summary>
     Public Shared Function BuildDataString(Data As String) As String
-        Return Data & vbCr
+        Return "STARTDAT " & (Data.Length + 22).ToString.PadLeft(5, "0"c) & " " & Data & " ENDDAT"
     End Function
 
     ''' <summary>True for a number with a period that lies in the scanners' range (see ValidateFrequency), e.g. "154.43".</summary>

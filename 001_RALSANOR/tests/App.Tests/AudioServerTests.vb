@@ -61,6 +61,105 @@ Public Class AudioServerTests
         Loop
     End Sub
 
+    ''' <summary>Runs Action while each message the program shows is answered OK, as the user does.</summary>
+    Friend Shared Sub AnsweringMessages(Action As Action)
+        Using Answerer As New Timer With {.Interval = 100}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
+                                              Box.DialogResult = DialogResult.OK
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            Action()
+        End Using
+    End Sub
+
+    ''' <summary>Hands Count blocks of 25 ms to the recorder's capture processor at the capture's pace: a tone, or silence.</summary>
+    Private Shared Sub Capture(Count As Integer, Tone As Boolean)
+        Dim Samples(199) As Short
+        For Block As Integer = 1 To Count
+            If Tone Then
+                For i As Integer = 0 To Samples.Length - 1
+                    Samples(i) = CShort(Math.Round(8000 * Math.Sin(2 * Math.PI * 440 * i / 8000)))
+                Next
+            End If
+            Threading.Thread.Sleep(25)
+            Main.fMain.WaveInRec.AudioIn(PlaybackRecord.Radio, Samples)
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>The BCD536HP main window, recording to WAV files at 8000 Hz in the given recorder mode.</summary>
+    Private Shared Function StartRecorder(Mode As Integer) As CheckBox
+        Main.RecordingFolder = "AppTests\" & Guid.NewGuid.ToString("N") & "\"
+        Directory.CreateDirectory(Path.Combine(Main.RecordingFolder.Replace("\"c, Path.DirectorySeparatorChar), "VOX", Format(Now, "MM-dd-yy")))
+        Main.RecordingOrganize = String.Empty
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+        Main.RadioResponding = True
+        Main.RecorderMode = Mode
+        Main.PreRecordTime = "Off"
+        Main.AudioFormatREC = AudioQuality.WAV
+        Main.ChannelsRecord = "Mono"
+        Main.SampleRateREC = 8000
+        Main.WaveOutID = "None"
+        Main.LeftSpeakerOut = 30
+        Main.RightSpeakerOut = 30
+        General.RecordList.Clear()
+        Dim Record As CheckBox = CType(Main.fMain.Controls.Find("RecorderCheckBox101", True)(0), CheckBox)
+        AnsweringMessages(Sub() Record.Checked = True)
+        Return Record
+    End Function
+
+    Private Shared Function RecordedBytes(Row As RecordingData) As Long
+        Using Reader As New NAudio.Wave.WaveFileReader((Row.Path & Row.Filename).Replace("\"c, Path.DirectorySeparatorChar))
+            Return Reader.Length
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub VoxModeRecordsEachLatchOfTheAudioToAFile()
+        Dim Record As CheckBox = StartRecorder(3)
+        Try
+            Capture(4, False)
+            Assert.Empty(General.RecordList)
+            Capture(20, True)
+            Assert.Equal("Record", General.RecordList.Single.Style)
+            ' Two seconds after the audio falls the recording is closed.
+            Capture(100, False)
+            Dim Row As RecordingData = General.RecordList.Single
+            Assert.False(Row.Style.StartsWith("Record"))
+            Assert.StartsWith("VOX - ", Row.Filename)
+            Assert.InRange(RecordedBytes(Row), 15 * 400, 120 * 400)
+        Finally
+            Record.Checked = False
+            General.RecordList.Clear()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ScanVoxModeWritesTheChannelsAudioOnlyWhileLatched()
+        Dim Record As CheckBox = StartRecorder(2)
+        Dim Poll = Function(Sig As Integer) "GSI,<XML>," & vbCr & "<ScannerInfo Mode=""Conventional Scan""><System Name=""County"" /><Department Name=""Fire"" />" &
+            "<ConvFrequency Name=""Dispatch"" Freq=""154.4300MHz"" /><Property VOL=""5"" SQL=""2"" Sig=""" & Sig & """ /></ScannerInfo>" & vbCr
+        Try
+            Main.fMain.rxReturnPoll = Poll(3)
+            Main.fMain.ProcessRXData()
+            Capture(20, False)
+            Capture(20, True)
+            Main.fMain.rxReturnPoll = Poll(0)
+            Main.fMain.ProcessRXData()
+            Dim Row As RecordingData = General.RecordList.Single
+            Assert.Equal("County - Dispatch.wav", Row.Filename)
+            ' The silence before the latch is left out.
+            Assert.InRange(RecordedBytes(Row), 10 * 400, 20 * 400)
+        Finally
+            Record.Checked = False
+            General.RecordList.Clear()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RadioBlocksRecordedToWavReadBack()
         Main.ProgramDataFilesPath = NewFolder()
@@ -245,7 +344,7 @@ Public Class AudioServerTests
             "<Department Name=""Police"" /><TGID Name=""Dispatch TG"" TGID=""1201"" />" & Unit & "<Property VOL=""5"" SQL=""2"" Sig=""" & Sig & """ /></ScannerInfo>" & vbCr
         Dim Record As CheckBox = CType(Main.fMain.Controls.Find("RecorderUIDCheckBox101", True)(0), CheckBox)
         Try
-            Record.Checked = True
+            AnsweringMessages(Sub() Record.Checked = True)
             Main.fMain.rxReturnPoll = Poll("<UnitID Name=""Engine 5"" U_Id=""1234"" />", 3)
             Main.fMain.ProcessRXData()
             Assert.Equal("Record", General.UIDList.Single.Style)
@@ -293,6 +392,46 @@ Public Class AudioServerTests
             Assert.Equal(1, Grid.RowCount)
         Finally
             General.RecordList.Clear()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FindAndDeleteFromTheRecordingsAndUIDGridsDeletesTheFoundRecordings()
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+        Dim Folder As String = NewFolder()
+        General.RecordList.Clear()
+        General.UIDList.Clear()
+        For Each Name As String In {"Fire.wav", "Police.wav", "Fire UID.wav", "Police UID.wav"}
+            File.WriteAllText(Folder & Name, "recorded")
+        Next
+        For Each Name As String In {"Fire.wav", "Police.wav"}
+            General.RecordList.Add(New RecordingData(Name, "False", "", "", "", "", "", "", "", "", "", "", "", "", Folder, "", "", "", ""))
+            General.UIDList.Add(New UIDData("", "", "", "", "", "", "", "", "", "", "", "", "", "", Folder, Name.Replace(".wav", " UID.wav"), "False"))
+        Next
+        Dim Tabs As TabControl = CType(Main.fMain.Controls.Find("TabControl1", True)(0), TabControl)
+        Try
+            For Each Page As String In {"TabPage3", "TabPage7"}
+                Tabs.SelectedTab = CType(Tabs.Controls.Find(Page, False)(0), TabPage)
+                Dim Grid As DataGridView = Tabs.SelectedTab.Controls.OfType(Of DataGridView).Single
+                Grid.RowCount = 2
+                ' The grid's menu opens Find & Replace on the grid of the page shown.
+                Grid.ContextMenuStrip.Items(0).PerformClick()
+                Dim Frm As FrmFindReplace = Main.FrmFindReplace1
+                Application.DoEvents()
+                Assert.EndsWith(If(Page = "TabPage3", "Recorder", "UID Logging"), Frm.Text)
+                Frm.ComboBox3.SelectedItem = Frm.ComboBox3.Items.Cast(Of MyList).First(Function(i) i.HiddenData = "Filename")
+                Frm.TextBoxFR1.Text = "fire*"
+                AnsweringMessages(Sub() Frm.Button5.PerformClick())
+                Frm.Close()
+                Assert.Equal(1, Grid.RowCount)
+            Next
+            Assert.Equal("Police.wav", General.RecordList.Single.Filename)
+            Assert.Equal("Police UID.wav", General.UIDList.Single.Filename)
+            Assert.Equal({"Police UID.wav", "Police.wav"}, Directory.GetFiles(Folder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray)
+        Finally
+            General.RecordList.Clear()
+            General.UIDList.Clear()
             DatabaseDTests.EndMain()
         End Try
     End Sub

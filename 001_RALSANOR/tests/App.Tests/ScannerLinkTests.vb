@@ -183,6 +183,68 @@ Public Class ScannerLinkTests
     End Sub
 
     <Fact>
+    Public Sub AScannerOverIPControlClientsCommandReachesTheScannerAndItGetsTheStatus()
+        Dim Port As Integer = FreeUdpPort()
+        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", """" & StandInPath() & """ --model BCD536HP --address 127.0.0.1 --port " & Port) With {.UseShellExecute = False, .CreateNoWindow = True})
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Main.SOIP_S_Port = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Listener.Stop()
+        Main.SOIP_S_Password = "secret"
+        Main.SOIP_S_AutoStart = True
+        Try
+            ' The server starts with the window, which says that no input device can be opened.
+            AudioServerTests.AnsweringMessages(Sub() StartProgram(Port))
+            Try
+                Assert.True(WaitFor(Function() Main.ScannerData1.InfoMode = "Conventional Scan", 10000))
+                Using Client As New TcpClient
+                    Client.Connect(IPAddress.Loopback, Main.SOIP_S_Port)
+                    Dim Received As New StringBuilder
+                    Dim Reader As New Threading.Thread(Sub()
+                                                           Dim Buffer(65535) As Byte
+                                                           Try
+                                                               Do
+                                                                   Dim Count As Integer = Client.GetStream.Read(Buffer, 0, Buffer.Length)
+                                                                   If Count <= 0 Then Exit Do
+                                                                   SyncLock Received
+                                                                       Received.Append(Encoding.GetEncoding(28591).GetString(Buffer, 0, Count))
+                                                                   End SyncLock
+                                                               Loop
+                                                           Catch ex As Exception
+                                                           End Try
+                                                       End Sub) With {.IsBackground = True}
+                    Reader.Start()
+                    Dim Send = Sub(Data As String)
+                                   Dim Out() As Byte = Encoding.ASCII.GetBytes("STARTDAT " & (Data.Length + 22).ToString.PadLeft(5, "0"c) & " " & Data & " ENDDAT")
+                                   Client.GetStream.Write(Out, 0, Out.Length)
+                               End Sub
+                    Dim Got = Function(Text As String) WaitFor(Function()
+                                                                   SyncLock Received
+                                                                       Return Received.ToString.Contains(Text)
+                                                                   End SyncLock
+                                                               End Function, 8000)
+                    Send("PS17,VERSION=1,PASSWORD=" & PSS.a8("secret", "32EI70789D819CFi53454Ou9", "37G26D45"))
+                    Assert.True(Got("PS02,BCD536HP"))
+                    ' The Remote tab lists the control client.
+                    Dim Clients As ListBox = CType(Main.fMain.Controls.Find("ListBox1", True)(0), ListBox)
+                    Assert.True(WaitFor(Function() Clients.Items.Count = 1, 2000))
+                    Assert.Contains(",    C,", CStr(Clients.Items(0)))
+                    ' MENU pressed on the client goes to the scanner; its status comes back.
+                    Send("PS31,KEY,M,P")
+                    Assert.True(Got("STS,011000, -- M E N U --"))
+                    Assert.Equal("Menu tree", Main.ScannerData1.InfoMode)
+                End Using
+            Finally
+                StopProgram()
+            End Try
+        Finally
+            Main.SOIP_S_AutoStart = False
+            StandIn.Kill()
+            StandIn.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AScannerThatStopsAnsweringIsShownAsNoReply()
         Dim Scanner As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
         ' Only the model query at the start is answered; every poll after it goes unanswered.
