@@ -210,7 +210,7 @@ Partial Public Class AudioControl
         ' back to the primary capture device before the lists are filled.
         Select Case _RadioType
             Case RadioType.BCD536HP, RadioType.SDS200, RadioType.SDS200E
-
+                CardArray = CardArray.Concat({"URL"}).ToArray
             Case Else
                 If WaveInIDREC = "URL" Then WaveInIDREC = "Primary Sound Capture Device"
                 If WaveInIDSOIP = "URL" Then WaveInIDSOIP = "Primary Sound Capture Device"
