@@ -52,8 +52,9 @@ Public Class BareFrontPanel_HP
         Using NameFont As New Font("Arial", 10, FontStyle.Bold Or FontStyle.Italic),
               CaptionFont As New Font("Arial", 7.5F, FontStyle.Bold)
             g.DrawString(Model, NameFont, _sb1, 480 + xmod, 166 + ymod)
-            g.DrawString("VOL", CaptionFont, _sb1, 707 + xmod, 80 + ymod)
-            g.DrawString("SQ", CaptionFont, _sb1, 712 + xmod, 162 + ymod)
+            ' ScannerKnob1 above sends SQL, ScannerKnob2 below it VOL (VirtualScanner.KnobValueChanged).
+            g.DrawString("SQ", CaptionFont, _sb1, 712 + xmod, 80 + ymod)
+            g.DrawString("VOL", CaptionFont, _sb1, 707 + xmod, 162 + ymod)
         End Using
     End Sub
 

@@ -2,7 +2,8 @@ Option Compare Text
 
 ''' <summary>
 ''' The colour display of the SDS scanners, drawn from the scanner's display frame: field 0
-''' holds one flag a line (1 a large line, 0 a small one), the fields after it the lines' text.
+''' holds one flag a line (1 a large line, 0 a small one), the fields after it each line's text
+''' and its attributes, one character a position ("*" inverse).
 ''' Each line and position can carry its own text and back colour for a colour layout
 ''' ("ColorLayoutId=n"); these are kept in Main.SDSDisplayColors as the "DispColors" entries of
 ''' the Sentinel profile.cfg.
@@ -57,7 +58,8 @@ Public Module DisplaySDSCommon
 
     ''' <summary>
     ''' Draws one frame. Lines are drawn top down in the small or large font their flag asks for,
-    ''' each in the colours of its layout entry (the pens and brushes given when the layout is 0).
+    ''' each in the colours of its layout entry (the pens and brushes given when the layout is 0);
+    ''' the positions its attributes mark "*" are drawn inverse.
     ''' The three soft keys are drawn along the bottom when their flags are set, inverted while
     ''' pressed. With UseAlertLightColor the background takes the alert light colour of the
     ''' current transmission. The waterfall region, when given, is outlined.
@@ -91,7 +93,7 @@ Public Module DisplaySDSCommon
         Dim Y As Single = 2
 
         For Line As Integer = 1 To Flags.Length
-            If Line >= Data1.Length OrElse Y > Bounds.Bottom - SoftKeyHeight Then Exit For
+            If 2 * Line - 1 >= Data1.Length OrElse Y > Bounds.Bottom - SoftKeyHeight Then Exit For
             Dim LineFont As Font = If(Flags(Line - 1) = "1"c, LargeFont, SmallFont)
             Dim Height As Single = LineFont.GetHeight(g)
             Dim Fore As Color = ForeDefault, Back As Color = BackDefault
@@ -100,9 +102,26 @@ Public Module DisplaySDSCommon
                 Fore = HexColor(Colors(0), ForeDefault)
                 If Not UseAlertLightColor Then Back = HexColor(Colors(1), BackDefault)
             End If
-            Using bb As New SolidBrush(Back), fb As New SolidBrush(Fore)
+            Dim Text As String = Data1(2 * Line - 1)
+            Dim Attributes As String = If(2 * Line < Data1.Length, Data1(2 * Line), String.Empty).PadRight(Text.Length)
+            Using bb As New SolidBrush(Back), fb As New SolidBrush(Fore), sf As New StringFormat(StringFormat.GenericTypographic)
+                sf.FormatFlags = sf.FormatFlags Or StringFormatFlags.MeasureTrailingSpaces
                 g.FillRectangle(bb, 0, Y, Bounds.Width, Height)
-                g.DrawString(Data1(Line), LineFont, fb, 2, Y)
+                ' The text is drawn in runs of one attribute; a "*" run is drawn inverse.
+                Dim X As Single = 2, Start As Integer = 0
+                Do While Start < Text.Length
+                    Dim Inverse As Boolean = Attributes(Start) = "*"c
+                    Dim Finish As Integer = Start + 1
+                    Do While Finish < Text.Length AndAlso (Attributes(Finish) = "*"c) = Inverse
+                        Finish += 1
+                    Loop
+                    Dim Run As String = Text.Substring(Start, Finish - Start)
+                    Dim Width As Single = g.MeasureString(Run, LineFont, PointF.Empty, sf).Width
+                    If Inverse Then g.FillRectangle(fb, X, Y, Width, Height)
+                    g.DrawString(Run, LineFont, If(Inverse, bb, fb), X, Y, sf)
+                    X += Width
+                    Start = Finish
+                Loop
             End Using
             Y += Height
         Next
@@ -113,7 +132,7 @@ Public Module DisplaySDSCommon
             For i As Integer = 0 To 2
                 If Not SoftKeys(i) Then Continue For
                 Dim r As New RectangleF(2 + i * (KeyWidth + 2), Bounds.Bottom - SoftKeyHeight, KeyWidth, SoftKeyHeight - 2)
-                Dim Text As String = If(Flags.Length + 1 + i < Data1.Length, Data1(Flags.Length + 1 + i), String.Empty)
+                Dim Text As String = If(2 * Flags.Length + 1 + i < Data1.Length, Data1(2 * Flags.Length + 1 + i), String.Empty)
                 Using bb As New SolidBrush(If(Pressed(i), ForeDefault, BackDefault)), fb As New SolidBrush(If(Pressed(i), BackDefault, ForeDefault)), p As New Pen(ForeDefault)
                     g.FillRectangle(bb, r)
                     g.DrawRectangle(p, r.X, r.Y, r.Width, r.Height)

@@ -270,6 +270,28 @@ Public Class DynamicCCHOutput
         Cursor = Cursors.Arrow
     End Sub
 
+    ''' <summary>
+    ''' One control-channel line the scanner sent while the output is on, its type first ("MOT,15C,0,D110",
+    ''' with the decoded text after it in extended mode). With Log To Box it becomes the last row,
+    ''' the oldest rows going past Grid Max. Rows; with Log To File it is added to
+    ''' "C-CH Output Log.txt" in CChLogFolder.
+    ''' </summary>
+    Public Sub AddCCHOutput(Line As String)
+        Dim x As Integer = Line.IndexOf(","c)
+        Dim Row As New CCRow(GetCurrentDateTime(1), Line.Substring(0, x), Line.Substring(x + 1))
+        If CChLogToBox Then
+            al.Add(Row)
+            Do While al.Count > CCDeleteRows
+                al.RemoveAt(0)
+            Loop
+            DataGridView13.RowCount = al.Count
+            DataGridView13.Invalidate()
+        End If
+        If CCHLogToFile Then
+            IO.File.AppendAllText(IO.Path.Combine(CChLogFolder, "C-CH Output Log.txt"), Row.Column1 & vbTab & Row.Column2 & vbTab & Row.Column3 & vbCrLf)
+        End If
+    End Sub
+
     Public ReadOnly Property IsOn As Boolean
         Get
             Return _IsOn

@@ -324,6 +324,9 @@ Public Class FrmMain
                     ' pieces, 128 characters together.
                     DisplayData = String.Concat(Bracketed(Line))
                     VirtualScanner1.Display1.Data = DisplayData
+                Case "MOT", "EDW", "EDN", "LTR", "P25", "DMR"
+                    ' Control-channel output goes to the C-CH Output tab while its output is on.
+                    If DynCCH IsNot Nothing AndAlso DynCCH.IsOn Then DynCCH.AddCCHOutput(Line)
                 Case "LINE1"
                     Line1 = String.Concat(Bracketed(Line))
                 Case "LINE2"
@@ -788,17 +791,17 @@ Public Class FrmMain
 
     Private Sub ColorSelectorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ColorSelectorToolStripMenuItem.Click
         Dim f As New FrmColorSelector_C
-        f.Show(Me)
+        f.ShowDialog(Me)
     End Sub
 
     Private Sub LocationConverterToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles LocationConverterToolStripMenuItem.Click
         Dim f As New FrmLocationConverter
-        f.Show(Me)
+        f.ShowDialog(Me)
     End Sub
 
     Private Sub FCCCallsignToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles FCCCallsignToolStripMenuItem.Click
         Dim f As New FrmFCCCallsign
-        f.Show(Me)
+        f.ShowDialog(Me)
     End Sub
 
     Private Sub ViewNormalToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ViewNormalToolStripMenuItem.Click
@@ -835,7 +838,7 @@ Public Class FrmMain
 
     Private Sub SystemColorsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SystemColorsToolStripMenuItem.Click
         Dim f As New FrmTestSystemColors
-        f.Show(Me)
+        f.ShowDialog(Me)
     End Sub
 
     Private Sub TestFormToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GraphsToolStripMenuItem.Click, ColorTest1ToolStripMenuItem.Click, ColorTest2ToolStripMenuItem.Click, ColorTest3ToolStripMenuItem.Click, ColorTest4ToolStripMenuItem.Click

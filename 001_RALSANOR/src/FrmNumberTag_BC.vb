@@ -31,7 +31,7 @@ Public Class FrmNumberTag_BC
         ' Recent tags saved for favorites radios contain "Favorites =". A list from the other
         ' radio family is cleared so ComboBox4 never offers a tag in the wrong format.
         Select Case Main._RadioType
-            Case Main.RadioType.Uniden_BCDx36HP, Main.RadioType.Uniden_BCD436HP, Main.RadioType.Uniden_SDS100, Main.RadioType.Whistler_WS1040, Main.RadioType.Whistler_WS1065, Main.RadioType.Whistler_TRX1, Main.RadioType.Whistler_TRX2
+            Case Main.RadioType.BCD436HP, Main.RadioType.BCD536HP, Main.RadioType.UBCD3600XLT, Main.RadioType.UBCD436PT, Main.RadioType.UBCD536PT, Main.RadioType.SDS100, Main.RadioType.SDS100E, Main.RadioType.SDS150, Main.RadioType.SDS200, Main.RadioType.SDS200E, Main.RadioType.USDS100, Main.RadioType.Whistler_WS1040, Main.RadioType.Whistler_WS1065, Main.RadioType.Whistler_TRX1, Main.RadioType.Whistler_TRX2
                 Label1.Visible = True : ComboBox1.Visible = True
                 If Not Favorites Then Main.NumberTagsList.Clear()
                 ' Setting index 0 in ComboBox1 raises SelectedIndexChanged, which fills systems

@@ -65,15 +65,12 @@ Public Module Main
         UBCD536PT
         USAOptoScanner
         USDS100
-        Uniden_BCD436HP
-        Uniden_BCDx36HP
         Uniden_EDACS_TrunkTracker_Ver4
         Uniden_EDACS_TrunkTrackers
         Uniden_LTR_TrunkTracker_Ver4
         Uniden_LTR_TrunkTrackers
         Uniden_MPT_TrunkTrackers
         Uniden_Motorola_TrunkTrackers
-        Uniden_SDS100
         Uniden_TrunkTrackers
         Whistler_TRX1
         Whistler_TRX2
@@ -478,7 +475,7 @@ Public Module Main
     Public RecordReset As Boolean
     Public RecordUIDReset As Boolean
     Public VOX_IsVOXLatched As Boolean
-    Public CCDeleteRows As Integer
+    Public CCDeleteRows As Integer = 5000
     Public CCHExtendendData As Boolean
     Public CChLogFolder As String = String.Empty
     Public CChLogToBox As Boolean
@@ -532,7 +529,7 @@ Public Module Main
         "MilitaryTime MinimizeNotificationArea BypassScannerCheck BypassFrequencyCheck WriteChannelInfo RecordingAppendToTime WriteToneBegingRecording RecordingFilesDeleteRecycleBin AreYouSurePrompt DontShowClientsConnectedMessage " &
         "WriteScannerDataToFile ShowPasswords ShowMuteIcon ShowControlsDisplayOnly MuteAllInstances UpdateScannerClock DBOpenExpandLevel HistoryFolder DisplayColors MonthDayYearFormat " &
         "ShowScrollBars DisplayForeColor DisplayBackColor DisplayActiveBorderColor DisplayActiveBackColor DisplayActiveForeColor AudioScopeColor KeyColor BandScopeSquelchColor BandScopeTextColor " &
-        "BandScopeForeColor BandScopeBackColor ChangeCCLoad ChangeCCExit HistoryGridLoop HistoryAutoSort HistoryUIDColumn VerticalMode RssiMeterBars DisableLoggingHistory " &
+        "BandScopeForeColor BandScopeBackColor ChangeCCLoad ChangeCCExit CCDeleteRows CCHExtendendData CChLogFolder CChLogToBox CCHLogToFile HotkeysEnabled SDSProfileLocation HistoryGridLoop HistoryAutoSort HistoryUIDColumn VerticalMode RssiMeterBars DisableLoggingHistory " &
         "ResetHitCounterHistory WebhookEnable WebhookURL HistoryGridLogToFile RecorderGridLogToFile UIDGridLogToFile FTOGridLogToFile ToFileDelimiter ToFileCustomDelimiter ToFileDontPadTrailingSpaces " &
         "ResetHitCounterUID FTOGridLoop FTOAutoSort DisableLoggingFTO ResetHitCounterFTO RecordGridLoop RecordAutoSort RecordUIDColumn RecordCustomFormat RecordUIDCustomFormat " &
         "RecordingFolder RecordingOrganize RecordingUIDFolder RecordingUIDOrganize RecorderUIDLoggingOnly PreRecordTime RecordTime IconType ShowActivityIcon RecTagMp3EachSecTime " &
@@ -556,7 +553,12 @@ Public Module Main
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
         If Not Start() Then Exit Sub
-        Application.Run(fMain)
+        ' The loop ends once the main window has closed and the loop is idle again: a quit message
+        ' posted while the poll's DoEvents runs would be taken by DoEvents, and one posted to the
+        ' closed main window would be lost.
+        AddHandler fMain.FormClosed, Sub() AddHandler Application.Idle, Sub() Application.ExitThread()
+        fMain.Show()
+        Application.Run()
         SaveOptions()
     End Sub
 
@@ -572,6 +574,7 @@ Public Module Main
         If String.IsNullOrEmpty(HistoryFolder) Then HistoryFolder = ProgramDataFilesPath & "History" & Path.DirectorySeparatorChar
         If String.IsNullOrEmpty(RecordingFolder) Then RecordingFolder = ProgramDataFilesPath & "Recordings" & Path.DirectorySeparatorChar
         If String.IsNullOrEmpty(RecordingUIDFolder) Then RecordingUIDFolder = ProgramDataFilesPath & "Recordings UID" & Path.DirectorySeparatorChar
+        If String.IsNullOrEmpty(CChLogFolder) Then CChLogFolder = ProgramDataFilesPath
         gsDBFile = ProgramDataFilesPath & "Database.xml"
         SDSProfileLocation = ProgramDataFilesPath
         LoadOptions()

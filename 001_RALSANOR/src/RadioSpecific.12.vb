@@ -401,6 +401,7 @@ Partial Module RadioSpecific
             .TabPage21 = New TabPage
             DynCCH = New DynamicCCHOutput
             DynCCH.Location = New Point(0, 0)
+            DynCCH.Dock = DockStyle.Fill
             .TabPage21.Controls.Add(DynCCH)
             resources.ApplyResources(.TabPage21, "TabPage21")
             ' Set after ApplyResources so the name is always "TabPage21" for name matching.

@@ -1137,13 +1137,15 @@ Public Class ScannerControl
         Dim Delimiters() As String = {"Favorites = ", "System = ", "Channel = "}
         ' Each part is cut at its first " - ", which also drops the ", " before the next key. For
         ' example, "Favorites = 1 - A, System = 2 - B, Channel = 3 - C" gives "1", "2" and "3",
-        ' joined as "1,2,3". A bare number tag such as "12 - Tower" gives "12".
+        ' joined as "1,2,3". A bare number tag such as "12 - Tower" gives "12". Parts without a
+        ' name lose the ", " before the next key, so "Favorites = 1, System = 2, Channel = 3" gives "1,2,3".
         Dim Strings() As String = InStr.Split(Delimiters, StringSplitOptions.RemoveEmptyEntries)
         For i As Integer = 0 To Strings.Length - 1
             Dim index = Strings(i).IndexOf(" - ")
             If index > -1 Then
                 Strings(i) = Strings(i).Substring(0, index)
             End If
+            Strings(i) = Strings(i).TrimEnd(","c, " "c)
         Next
         InStr = String.Join(",", Strings)
         Return InStr

@@ -33,14 +33,18 @@ Replies, one line each, ended by CR:
       fields written are ignored); CSY,<type> / AST|AGC|AGT,<system> / ACC|ACT,<group> / ACF,<site>
       -> <CMD>,<new index>; DSY,<i> -> DSY,OK; MEM -> MEM,<percent used>,<records>; a read or write
       of an index the memory does not hold, or a CIN/TFQ frequency outside 25-1300 MHz -> <REC>,NG
+  QSH,<freq> -> QSH,OK, then held on that frequency; JNT,[<list>,]<system>,<channel> -> JNT,OK, then
+      held on that channel; JPM,<mode>[,...] -> JPM,OK, then scanning in that mode (GSI Mode "Quick
+      Search", "Close Call" ...; SCN_MODE the scan); a frequency outside 25-1300 MHz, no number or an
+      unknown mode -> NG
   any other "CMD,..." is kept (CMD,OK) and returned on "CMD" or "CMD,<index>" (SCN, CSP,<n> ...)
   class 1: LCD -> "LCD [row1][attr1][row2][attr2][row3][attr3][row4][attr4]" (16 characters each, the
       128-character screen the display takes); BC780XLT: "LINE1 [<92>]" CR "LINE2 [<34>]" (126 characters);
       LCDn -> "LCDn [<row n>]"; MD -> "MD <nn>" or NG in the menu; KEYnn -> OK; MAnnn -> "Cnnn F<8 digits>
       T<N|F> D<N|F> L<N|F> A<N|F> R<N|F> N<tone>"; "XX value" is echoed and "XX" returns it.
 
-State kept: volume, squelch, mode (scan / hold / menu / direct entry), the current channel and
-frequency, the keys received, and the channel memory, so an upload then a download round-trips.
+State kept: volume, squelch, mode (scan / hold / menu / direct entry, and the mode of the last
+jump), the current channel and frequency, the keys received, and the channel memory, so an upload then a download round-trips.
 A channel shows activity (squelch open) for three seconds out of every six.
 
 Start:  python3 stubs/scanner/scanner_standin.py --model BCD996XT --address 127.0.0.1 --port 50536
@@ -71,6 +75,11 @@ START_CHANNELS = [
 
 MENU_PAGES = ["SYSTEM DATA", "SYSTEM OPTION", "SELECT BANK", "SEARCH", "SETTINGS"]
 
+# JPM,<mode>[,...] -> the scan mode GSI reports afterwards; SCN_MODE goes back to the scan.
+JUMP_MODES = {"CTM_MODE": "Custom Search", "QSH_MODE": "Quick Search", "CC_MODE": "Close Call",
+              "WX_MODE": "WX Alert", "FTO_MODE": "Tone-Out", "SVC_MODE": "Service Search",
+              "WF_MODE": "Waterfall"}
+
 
 def family_of(model):
     for cls, models in FAMILIES.items():
@@ -95,7 +104,8 @@ class Scanner:
         self.entry = ""
         self.channel = 0            # index into the scan list
         self.direction = 1
-        self.tuned = None           # frequency tuned by direct entry (MHz), or None
+        self.tuned = None           # frequency tuned by direct entry or QSH (MHz), or None
+        self.jump_mode = None       # scan mode named by the last JPM, or None for the scan
         self.trunk = False
         self.keys = []              # every key received, in order
         self.settings = {}          # class 2-5: "CMD" or "CMD,idx" -> reply text
@@ -153,7 +163,7 @@ class Scanner:
             elif k in ("S", "H"):
                 self.mode = "scan"
         elif k == "S":
-            self.mode, self.tuned, self.entry = "scan", None, ""
+            self.mode, self.tuned, self.entry, self.jump_mode = "scan", None, "", None
         elif k == "H":
             self.mode = "scan" if self.mode == "hold" else "hold"
         elif k.isdigit() or k == ".":
@@ -188,6 +198,8 @@ class Scanner:
         if self.mode == "menu":
             return [" -- M E N U --", MENU_PAGES[self.menu_page], "", "", "", ""]
         top = {"scan": "SCAN", "hold": "HOLD", "direct": "ENTER FREQ/CH"}[self.mode]
+        if self.jump_mode and self.mode == "scan":
+            top = self.jump_mode.upper()
         if self.mode == "direct":
             return [top, self.entry, "", "", "", "VOL %d SQL %d" % (self.volume, self.squelch)]
         return [top, "County Public Safety", "Dispatch", name, "%.4f %s" % (mhz, mod),
@@ -223,7 +235,7 @@ class Scanner:
 
     def gsi(self):
         name, mhz, mod = self.current()
-        mode = {"scan": "Conventional Scan", "hold": "Conventional Scan", "menu": "Menu tree",
+        mode = {"scan": self.jump_mode or "Conventional Scan", "hold": "Conventional Scan", "menu": "Menu tree",
                 "direct": "Direct Entry"}[self.mode]
         return ("GSI,<XML>,\r"
                 '<?xml version="1.0" encoding="utf-8"?>\r'
@@ -301,6 +313,25 @@ class Scanner:
             return "CIN,OK"
         if cmd == "GLF":
             return "GLF,-1"
+        if cmd == "QSH" and len(parts) > 1:
+            # Tune: the scanner holds on the frequency given (8 digits, 100 Hz steps).
+            if not (parts[1].isdigit() and 250000 <= int(parts[1]) <= 13000000):
+                return "QSH,NG"
+            self.mode, self.tuned, self.entry, self.jump_mode = "hold", int(parts[1]) / 10000.0, "", None
+            return "QSH,OK"
+        if cmd == "JNT" and len(parts) > 1:
+            # Number tag: [favourites list,] system, channel; the channel number picks the channel held.
+            numbers = [int(p) for p in parts[1:] if p.isdigit()]
+            if not numbers:
+                return "JNT,NG"
+            self.channel = max(numbers[-1] - 1, 0) % len(self.scan_list())
+            self.mode, self.tuned, self.entry, self.jump_mode = "hold", None, "", None
+            return "JNT,OK"
+        if cmd == "JPM" and len(parts) > 1:
+            if parts[1] != "SCN_MODE" and parts[1] not in JUMP_MODES:
+                return "JPM,NG"
+            self.mode, self.tuned, self.entry, self.jump_mode = "scan", None, "", JUMP_MODES.get(parts[1])
+            return "JPM,OK"
         if cmd in ("CSG", "CSP") and self.cls == 2:
             return self.custom_search(parts)
         if self.dma is not None and cmd in Dma.COMMANDS:

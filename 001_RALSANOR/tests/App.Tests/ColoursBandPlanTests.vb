@@ -63,27 +63,41 @@ Public Class ColoursBandPlanTests
         Main.SDSDisplayColors = Nothing
         StartProgram(Main.RadioType.SDS100, Folder)
         Try
+            ' The selector is modal: the user's steps run once it shows, and its Close button ends it.
+            Dim Kept As Integer, Picked As Boolean, LeftChanged As Boolean = True, Closed As Boolean
+            Dim Steps As New Timer With {.Interval = 200}
+            AddHandler Steps.Tick, Sub()
+                                       Dim Selector As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Name = "FrmColorSelector")
+                                       If Selector Is Nothing OrElse Not Selector.Visible Then Exit Sub
+                                       Steps.Stop()
+                                       Try
+                                           Kept = Main.SDSDisplayColors.Count
+                                           ' The user clicks the first field of the simple layout, then red in the text palette.
+                                           Dim A1 As DisplayColorSelector = Find(Of DisplayColorSelector)(Selector, "A1_DisplayColorSelector")
+                                           Dim Field As Rectangle = A1._softkeyrect(0)
+                                           Raise(A1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Field.X + 1, Field.Y + 1, 0))
+                                           Dim Picker As ColorPicker = Find(Of ColorPicker)(Selector, "FG_ColorPicker")
+                                           Dim Red As Label = Picker.Label.First(Function(l) l.BackColor.ToArgb = Color.Red.ToArgb)
+                                           Raise(Red, "OnClick", EventArgs.Empty)
+                                           Picked = Main.SDSDisplayColorsChanged
+                                           Find(Of Button)(Selector, "Button2").PerformClick()
+                                           LeftChanged = Main.SDSDisplayColorsChanged
+                                           Find(Of Button)(Selector, "Button3").PerformClick()
+                                           Closed = Selector.DialogResult <> DialogResult.None
+                                       Finally
+                                           If Not Closed Then Selector.Close()
+                                       End Try
+                                   End Sub
+            Steps.Start()
             ClickMenu(Main.fMain.MainMenuStrip.Items, "ColorSelectorToolStripMenuItem")
-            Application.DoEvents()
-            Dim Selector As Form = Application.OpenForms.Cast(Of Form).First(Function(f) f.Name = "FrmColorSelector")
-            Assert.Equal(2, Main.SDSDisplayColors.Count)
-
-            ' The user clicks the first field of the simple layout, then red in the text palette.
-            Dim A1 As DisplayColorSelector = Find(Of DisplayColorSelector)(Selector, "A1_DisplayColorSelector")
-            Dim Field As Rectangle = A1._softkeyrect(0)
-            Raise(A1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Field.X + 1, Field.Y + 1, 0))
-            Dim Picker As ColorPicker = Find(Of ColorPicker)(Selector, "FG_ColorPicker")
-            Dim Red As Label = Picker.Label.First(Function(l) l.BackColor.ToArgb = Color.Red.ToArgb)
-            Raise(Red, "OnClick", EventArgs.Empty)
-            Assert.True(Main.SDSDisplayColorsChanged)
-
-            Find(Of Button)(Selector, "Button2").PerformClick()
-            Assert.False(Main.SDSDisplayColorsChanged)
+            Assert.Equal(2, Kept)
+            Assert.True(Picked)
+            Assert.False(LeftChanged)
+            Assert.True(Closed)
             Dim Lines() As String = File.ReadAllLines(Profile)
             Assert.Equal("Version" & vbTab & "1.00", Lines(0))
             Assert.Equal("DispColors" & vbTab & "ColorLayoutId=1" & vbTab & "Ln=01" & vbTab & "Pos=001" & vbTab & "FF0000" & vbTab & "000000", Lines(1))
             Assert.EndsWith("00FF00" & vbTab & "000000", Lines(2))
-            Selector.Close()
         Finally
             Main.fMain.Close()
             Main.fMain.Dispose()

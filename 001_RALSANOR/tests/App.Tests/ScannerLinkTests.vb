@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
@@ -89,6 +90,138 @@ Public Class ScannerLinkTests
             Assert.Equal("CONVENTIONAL SCAN", f.GetScannerModeText)
         Finally
             f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EachKnobOfTheBcd536HpPanelIsCaptionedWithTheSettingItSends()
+        Dim f As FrmMain = NewParser(Main.RadioType.BCD536HP, 3)
+        Main.ProgramFinishedLoading = True
+        Using Host As New Form With {.Size = New Size(1100, 560)}, Panel As New FrontPanel_HP
+            Host.Controls.Add(Panel)
+            Host.Show()
+            Application.DoEvents()
+            Main.VirtualScanner1.FrontPanel_HP1 = Panel
+            Using Shot As New Bitmap(Panel.Width, Panel.Height)
+                Panel.BareFrontPanel_HP1.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                ' The caption is drawn in white just under its knob: "SQ" is narrower than "VOL".
+                Dim CaptionWidth = Function(Knob As Control) Enumerable.Range(Knob.Left, Knob.Width).Count(
+                    Function(x) Enumerable.Range(Knob.Bottom + 2, 16).Any(Function(y) Shot.GetPixel(x, y).R > 200))
+                Dim Sends = Function(Knob As Control) As String
+                                Main.KeyPressedFlag = String.Empty
+                                Main.VirtualScanner1.KnobValueChanged(Knob.Name)
+                                Return Main.KeyPressedFlag.Split(","c)(0)
+                            End Function
+                Dim Knobs() As Control = {Panel.ScannerKnob1, Panel.ScannerKnob2}
+                Dim SQ As Control = Knobs.OrderBy(CaptionWidth).First, VOL As Control = Knobs.OrderBy(CaptionWidth).Last
+                Assert.True(CaptionWidth(SQ) > 0 AndAlso CaptionWidth(SQ) < CaptionWidth(VOL))
+                Assert.Equal("SQL", Sends(SQ))
+                Assert.Equal("VOL", Sends(VOL))
+            End Using
+        End Using
+        Main.ProgramFinishedLoading = False
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnSdsScreenIsDrawnFromItsTextAttributePairsWithTheMarkedPositionsInverse()
+        Dim f As FrmMain = NewParser(Main.RadioType.SDS200, 4)
+        Try
+            Dim Blank As String = New String(" "c, 24)
+            f.rxReturnPoll = "STS,000000," & String.Join(",", {" -- M E N U --".PadRight(24), Blank, "SYSTEM DATA".PadRight(24), New String("*"c, 24),
+                "", Blank, "", Blank, "", Blank, "", Blank}) & ",0,0,0,0,0,0,BLUE,3" & vbCr
+            f.ProcessRXData()
+            Dim Screen As Display = Main.VirtualScanner1.Display1
+            Using Shot As New Bitmap(Screen.Width, Screen.Height)
+                Screen.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                Dim Back As Integer = Shot.GetPixel(Shot.Width \ 2, Shot.Height - 8).ToArgb
+                Dim Ink = Function(y As Integer) Enumerable.Range(4, 60).Count(Function(x) Shot.GetPixel(x, y).ToArgb <> Back)
+                ' The second line's marked positions are filled a whole line high (plain text
+                ' leaves most of each row empty); the first line above them is drawn plain.
+                Dim Run As Integer, Longest As Integer, BandEnd As Integer
+                For y As Integer = 3 To Shot.Height - 4
+                    Run = If(Ink(y) >= 30, Run + 1, 0)
+                    If Run > Longest Then Longest = Run : BandEnd = y
+                Next
+                Assert.True(Longest >= 12)
+                Assert.Contains(Enumerable.Range(3, BandEnd - Longest - 3), Function(y) Ink(y) > 0)
+            End Using
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NumberTagTuneOnAFavouritesScannerSendsTheListSystemAndChannelTags()
+        NewParser(Main.RadioType.SDS200, 4)
+        Main.NumberTagsList.Clear()
+        Main.KeyPressedFlag = String.Empty
+        Using Box As New ScannerControl
+            Box.Show()
+            Application.DoEvents()
+            Dim FavouritesShown As Boolean
+            Dim Picker As New Timer With {.Interval = 200}
+            AddHandler Picker.Tick, Sub()
+                                        Dim Dialog As FrmNumberTag_BC = Application.OpenForms.OfType(Of FrmNumberTag_BC).FirstOrDefault
+                                        If Dialog Is Nothing OrElse Not Dialog.Visible Then Exit Sub
+                                        Picker.Stop()
+                                        Dim Combo = Function(Name As String) CType(Dialog.Controls.Find(Name, True)(0), ComboBox)
+                                        FavouritesShown = Combo("ComboBox1").Visible
+                                        Combo("ComboBox1").SelectedItem = "1"
+                                        Combo("ComboBox2").SelectedItem = "2"
+                                        Combo("ComboBox3").SelectedItem = "4"
+                                        CType(Dialog.Controls.Find("Button2", True)(0), Button).PerformClick()
+                                    End Sub
+            Picker.Start()
+            CType(Box.Controls.Find("ButtonBC3", True)(0), Button).PerformClick()
+            Assert.True(FavouritesShown)
+            Assert.Equal("JNT,1,2,4" & vbCr, Main.KeyPressedFlag)
+            Assert.Equal("Favorites = 1, System = 2, Channel = 4", Main.NumberTagsList(0))
+        End Using
+        Main.fMain.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ControlChannelLinesGoToTheCChOutputTabWhileItIsOn()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Main._RadioType = Main.RadioType.BCD996XT
+        Main.CChLogFolder = Folder
+        ' Class 2 scanners are reached over a serial port: the program closes the URL port for them.
+        StartProgram(FreeUdpPort())
+        Try
+            Dim Tabs As TabControl = CType(Main.fMain.Controls.Find("TabControl1", True)(0), TabControl)
+            Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage21")
+            Dim Tab As DynamicCCHOutput = Main.DynCCH
+            Dim Check = Sub(Name As String) CType(Tab.Controls.Find(Name, True)(0), CheckBox).Checked = True
+            Check("CheckBox2")
+            Check("CheckBox3")
+            Main.CCDeleteRows = 2
+            Dim Receive = Sub(Lines As String)
+                              Main.fMain.rxReturnPoll = "STS,011,SCAN            ,                ,Metro Trunk     ,                ,,,0,0,0,0,0,0,BLUE,3" & vbCr & "GLG,,,,,,,,,,,," & vbCr & Lines
+                              Main.fMain.ProcessRXData()
+                          End Sub
+            Dim Start As Button = CType(Tab.Controls.Find("Button3", True)(0), Button)
+            Receive("MOT,15C,0,D110" & vbCr)
+            Assert.Empty(Tab.al)
+
+            Start.PerformClick()
+            Assert.True(Tab.IsOn)
+            Receive("MOT,15C,0,D111" & vbCr & "EDW,0,3B,238333" & vbCr & "P25,4F,1A2B,Group Call" & vbCr)
+            ' Grid Max. Rows keeps the newest rows.
+            Assert.Equal({"EDW 0,3B,238333", "P25 4F,1A2B,Group Call"}, Tab.al.Cast(Of CCRow).Select(Function(r) r.Column2 & " " & r.Column3))
+            Dim Logged() As String = File.ReadAllLines(Path.Combine(Folder, "C-CH Output Log.txt"))
+            Assert.Equal(3, Logged.Length)
+            Assert.EndsWith(vbTab & "MOT" & vbTab & "15C,0,D111", Logged(0))
+
+            Start.PerformClick()
+            Receive("MOT,15C,0,D112" & vbCr)
+            Assert.Equal(2, Tab.al.Count)
+        Finally
+            StopProgram()
+            Main.CCDeleteRows = 5000
+            Main.CChLogToBox = False
+            Main.CCHLogToFile = False
         End Try
     End Sub
 

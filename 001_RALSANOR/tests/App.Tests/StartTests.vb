@@ -115,6 +115,8 @@ Public Class OptionsTests
         Main.MilitaryTime = True
         Main.HistoryGridLoop = "2 Days"
         Main.AlertColorsList = New List(Of String()) From {New String() {"1", "Red"}, New String() {"2", "Blue"}}
+        Main.HotkeysEnabled = True
+        Main.CChLogFolder = "/tmp/cch"
         Main.SaveOptions()
 
         Main._RadioType = Main.RadioType.BC250D
@@ -124,6 +126,8 @@ Public Class OptionsTests
         Main.MilitaryTime = False
         Main.HistoryGridLoop = "Off"
         Main.AlertColorsList = New List(Of String())
+        Main.HotkeysEnabled = False
+        Main.CChLogFolder = String.Empty
         Main.LoadOptions()
 
         Assert.Equal(Main.RadioType.SDS100, Main._RadioType)
@@ -133,6 +137,9 @@ Public Class OptionsTests
         Assert.True(Main.MilitaryTime)
         Assert.Equal("2 Days", Main.HistoryGridLoop)
         Assert.Equal("Blue", Main.AlertColorsList(1)(1))
+        Assert.True(Main.HotkeysEnabled)
+        Assert.Equal("/tmp/cch", Main.CChLogFolder)
+        Main.HotkeysEnabled = False
     End Sub
 
 End Class
