@@ -908,12 +908,7 @@ Public Class DynamicDatabase_B
                         TreeView101.Nodes.Add(CType(n.Clone, TreeNode))
                     Next
                 Case 3
-                    Dim First As Integer = TreeView101.Nodes.Count
-                    If Records IsNot Nothing Then LinesToNodes(Records, TreeView101.Nodes)
-                    ' Systems from RadioReference keep the time of their import.
-                    For i As Integer = First To TreeView101.Nodes.Count - 1
-                        If RREqual(TreeView101.Nodes(i).Tag.ToString) > -1 Then AppendRRNode(TreeView101.Nodes(i), TreeView101.Nodes(i).Tag.ToString)
-                    Next
+                    If Records IsNot Nothing Then RRLinesToNodes(Records, TreeView101.Nodes, True)
             End Select
         Finally
             TreeView101.EndUpdate()
@@ -937,7 +932,53 @@ Public Class DynamicDatabase_B
     Public Sub ImportRR(Lines As List(Of String), TV As TreeView, Mode As Integer, FromFile As Boolean)
         TV.Nodes.Clear()
         If Lines Is Nothing Then Exit Sub
-        LinesToNodes(Lines, TV.Nodes)
+        RRLinesToNodes(Lines, TV.Nodes, False)
+    End Sub
+
+    ''' <summary>
+    ''' Adds to Nodes the records of RadioReference lines (SIN, GIN, SIF, CIN, TIN and TFQ, as the
+    ''' import window and RRDB Changes build them), each value in the field this editor reads. The
+    ''' RadioReference part of a line (from "RR=" on) follows its record: with Stamp in an RDB line
+    ''' with the time of the import, else on a line of its own.
+    ''' </summary>
+    Private Sub RRLinesToNodes(Lines As IEnumerable(Of String), Nodes As TreeNodeCollection, Stamp As Boolean)
+        Dim System As TreeNode = Nothing, Parent As TreeNode = Nothing
+        For Each Line As String In Lines
+            Dim f() As String = (Line & New String(","c, 20)).Split(","c)
+            Dim Node As TreeNode = Nothing
+            Select Case f(0)
+                Case "SIN"
+                    System = AddSystem(f(3), f(2), String.Empty, String.Empty)
+                    Nodes.Add(System)
+                    Node = System
+                    Parent = Nothing
+                Case "GIN", "SIF"
+                    If System Is Nothing Then Continue For
+                    If f(0) = "GIN" Then
+                        Parent = AddGroup(f(3), f(2), String.Empty, ConvertDEGtoDMS2(f(4), True), ConvertDEGtoDMS2(f(5), False))
+                    Else
+                        Parent = AddSite(f(3), f(2), System, String.Empty, ConvertDEGtoDMS2(f(4), True), ConvertDEGtoDMS2(f(5), False), If(Val(f(6)) > 0, CStr(Val(f(6)) * 100), String.Empty), String.Empty)
+                        Parent.Tag = SetField(Parent.Tag.ToString, 2, f(2))
+                    End If
+                    System.Nodes.Add(Parent)
+                    Node = Parent
+                Case "CIN"
+                    ' The tone as "167.9 PL" or "023 DPL", the mode as its name or number.
+                    Dim Tone As String = If(f(4).Contains("PL"), ImportValidationToneConversion1_B(f(4).Replace("DPL", String.Empty).Replace("PL", String.Empty)), String.Empty)
+                    Dim Modulation As String = If(f(5) = "FM" OrElse f(5) = "1", "FM", If(f(5) = "AM" OrElse f(5) = "3", "AM", If(f(5) = "FMN" OrElse f(5) = "4", "NFM", String.Empty)))
+                    Node = AddChannel(f(2), f(3), Modulation, Tone, If(f(14) = "1", "1", "0"), String.Empty, If(Tone = String.Empty, String.Empty, "1"), Parent, String.Empty, String.Empty, String.Empty)
+                Case "TIN"
+                    Node = AddChannel(f(2), f(3), String.Empty, String.Empty, If(f(8) = "1", "1", "0"), String.Empty, String.Empty, Parent, String.Empty, f(4), String.Empty)
+                Case "TFQ"
+                    Node = AddChannel(String.Empty, f(2), String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, Parent, String.Empty, String.Empty, String.Empty)
+                    If Node IsNot Nothing Then Node.Tag = SetField(Node.Tag.ToString, 3, f(3))
+            End Select
+            If Node Is Nothing Then Continue For
+            If RecordLevel(Line) = 2 Then Parent.Nodes.Add(Node)
+            If RREqual(Line) > -1 Then
+                If Stamp Then AppendRRNode(Node, Line) Else Node.Tag = Node.Tag.ToString & vbCrLf & GetRRInfo(Line.Replace(",", vbTab))
+            End If
+        Next
     End Sub
 
 #End Region

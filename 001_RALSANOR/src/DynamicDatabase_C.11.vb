@@ -522,15 +522,15 @@ Partial Public Class DynamicDatabase_C
 
     ''' <summary>
     ''' Fills a list with "ALL FAVORITES", then for each favorites list "List • ALL SYSTEMS" and
-    ''' "List • System" for each of its systems.
+    ''' "List • System" for each of its systems, the system node's hash code as hidden data.
     ''' </summary>
     Public Sub GetDatabaseSystemsWithSystemName(ByVal Box As ComboBox)
         Box.Items.Clear()
-        Box.Items.Add("ALL FAVORITES")
+        Box.Items.Add(New MyList("ALL FAVORITES", String.Empty))
         For Each List As TreeNode In TreeView101.Nodes
-            Box.Items.Add(List.Text & " " & Chr(149) & " ALL SYSTEMS")
+            Box.Items.Add(New MyList(List.Text & " " & Chr(149) & " ALL SYSTEMS", String.Empty))
             For Each Sys As TreeNode In List.Nodes
-                Box.Items.Add(List.Text & " " & Chr(149) & " " & Sys.Text)
+                Box.Items.Add(New MyList(List.Text & " " & Chr(149) & " " & Sys.Text, CStr(Sys.GetHashCode)))
             Next
         Next
         Box.SelectedIndex = 0
@@ -576,15 +576,58 @@ Partial Public Class DynamicDatabase_C
     End Function
 
     ''' <summary>
-    ''' Imports the records that the RadioReference screens hand over. Records already in the
-    ''' favorites file format are added as they are.
+    ''' Imports the records that the RadioReference screens hand over, into a favorites list of
+    ''' the editor, or of Tree (RRDB Changes) under a list of its own. The RadioReference lines
+    ''' become favorites records; records already in the favorites file format are added as they are.
     ''' </summary>
     Public Sub ImportRR(ByVal NodeList As List(Of String), ByVal FavoriteList As String, ByVal NodeHashCode As String, ByVal Tree As TreeView, ByVal Level As Integer, ByVal SelectAdded As Boolean)
         If NodeList Is Nothing OrElse NodeList.Count = 0 Then Exit Sub
-        Dim Target As TreeNode = ImportTarget(FavoriteList, NodeHashCode)
-        AdddNodes(Target.Nodes, NodeList)
+        Dim Target As TreeNode
+        If Tree Is TreeView101 Then
+            Target = ImportTarget(FavoriteList, NodeHashCode)
+        Else
+            Target = AddNodeFList(FavoriteList)
+            Tree.Nodes.Add(Target)
+        End If
+        AdddNodes(Target.Nodes, NodeList.Select(Function(Line) FavoritesRecord(Line, Tree Is TreeView101)).ToList)
         If SelectAdded OrElse Tree.SelectedNode Is Nothing Then Tree.SelectedNode = Target
     End Sub
+
+    ''' <summary>
+    ''' A RadioReference line (SIN, GIN, SIF, CIN, TIN or TFQ, comma-separated as the import window
+    ''' and RRDB Changes build them) as a favorites record, each value in its field. Its
+    ''' RadioReference part (from "RR=" on) follows the record: with Stamp in an RDB line with the
+    ''' time of the import, else on a line of its own. Other lines are returned as they are.
+    ''' </summary>
+    Private Function FavoritesRecord(ByVal Line As String, ByVal Stamp As Boolean) As String
+        Dim f() As String = (Line & New String(","c, 20)).Split(","c)
+        Dim Location As Func(Of String, String, String, String) = Function(Value, Positive, Negative) If(Val(Value) < 0, (-Val(Value)).ToString("0.000000", Globalization.CultureInfo.InvariantCulture) & Negative, Val(Value).ToString("0.000000", Globalization.CultureInfo.InvariantCulture) & Positive)
+        Dim Node As TreeNode
+        Select Case f(0)
+            Case "SIN"
+                Node = If(f(2) = "CNV", NewDefaultNode(GetSystemConvDefaults_C, 3, f(3)), AddNodeTrunk(f(3), f(2), String.Empty, String.Empty))
+            Case "GIN"
+                Node = NewDefaultNode(If(f(2) = "T", GetTGroupDefaults_C, GetCGroupDefaults_C), 3, f(3), 5, Location(f(4), "N", "S"), 6, Location(f(5), "E", "W"), 7, f(6))
+            Case "SIF"
+                Node = NewDefaultNode(GetSiteDefaults_C, 3, f(3), 5, Location(f(4), "N", "S"), 6, Location(f(5), "E", "W"), 7, f(6), If(f(2) = "Narrow" OrElse f(2) = "Wide", 10, 9), f(2))
+            Case "CIN"
+                ' The tone as "167.9 PL" or "023 DPL", the mode as its name or number.
+                Dim Tone As String = If(f(4).Contains("DPL"), "TONE=D", If(f(4).Contains("PL"), "TONE=C", String.Empty))
+                If Tone <> String.Empty Then Tone &= f(4).Replace("DPL", String.Empty).Replace("PL", String.Empty).Trim
+                Dim Modulation As String = If(f(5) = "FM" OrElse f(5) = "1", "FM", If(f(5) = "AM" OrElse f(5) = "3", "AM", If(f(5) = "FMN" OrElse f(5) = "4", "NFM", String.Empty)))
+                Node = NewDefaultNode(GetCFreqDefaults_C, 3, f(2), 4, If(f(14) = "1", "On", "Off"), 5, FormatFreq4_C(f(3)), 6, Modulation, 7, Tone, 8, f(7))
+            Case "TIN"
+                Node = NewDefaultNode(GetTGIDDefaults_C, 3, f(2), 4, If(f(8) = "1", "On", "Off"), 5, f(3), 7, f(7), 16, f(4))
+            Case "TFQ"
+                Node = AddNodeTFreq(FormatFreq4_C(f(2)), f(3), f(4), String.Empty)
+            Case Else
+                Return Line
+        End Select
+        If RREqual(Line) > -1 Then
+            If Stamp Then AppendRRNode(Node, Line) Else Node.Tag = Node.Tag.ToString & vbCrLf & GetRRInfo(Line.Replace(",", vbTab))
+        End If
+        Return Node.Tag.ToString
+    End Function
 
     ''' <summary>
     ''' Adds log rows (Name, Frequency or TGID, Tone, ...) as channels of a new conventional or

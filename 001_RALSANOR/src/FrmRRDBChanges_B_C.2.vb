@@ -218,8 +218,9 @@ Partial Public Class FrmRRDBChanges_B_C
                     If SubNode.Action = DropDownTreeNode.NodeAction.Add Then
                         ' The key holds two dash-separated hash codes: the first is looked up in
                         ' the import tree, the second in TreeViewPS. A key with any other number
-                        ' of parts leaves the node untouched.
-                        Dim arr2() As String = SubNode.SelectedImageKey.Split("-")
+                        ' of parts leaves the node untouched. A dash at the start or after
+                        ' another dash is the minus sign of a hash code.
+                        Dim arr2() As String = System.Text.RegularExpressions.Regex.Split(SubNode.SelectedImageKey, "(?<=[^-])-")
                         If arr2.Length = 2 Then
                             ' The node is marked as a plain Skip node before it is cloned, so the
                             ' copies carry no pending action and this node is not added again on a
@@ -293,7 +294,7 @@ Partial Public Class FrmRRDBChanges_B_C
                             ' The tag's first field, split on comma or tab, gives the entry kind.
                             Dim item As String = FinalNode.Tag.ToString().Split(New String() {",", vbTab}, StringSplitOptions.None)(0)
 
-                            Dim arr2() As String = FinalNode.SelectedImageKey.Split("-")
+                            Dim arr2() As String = System.Text.RegularExpressions.Regex.Split(FinalNode.SelectedImageKey, "(?<=[^-])-")
                             If arr2.Length = 2 Then
                                 Dim CombinedNode1 As DropDownTreeNode = FindNodeByHashCodeDropDownTreeNode(TreeViewPS.Nodes, arr2(1))
                                 Dim ImportNode As TreeNode
@@ -363,7 +364,7 @@ Partial Public Class FrmRRDBChanges_B_C
         For Each TopNode As DropDownTreeNode In TreeViewCombined.Nodes()
             For Each SubNode As DropDownTreeNode In TopNode.Nodes
                 If SubNode IsNot Nothing AndAlso SubNode.Action = DropDownTreeNode.NodeAction.Delete Then
-                    Dim s() As String = SubNode.SelectedImageKey.Split("-")
+                    Dim s() As String = System.Text.RegularExpressions.Regex.Split(SubNode.SelectedImageKey, "(?<=[^-])-")
                     If s.Length = 2 Then
                         Dim CombinedNode As DropDownTreeNode = FindNodeByHashCodeDropDownTreeNode(TreeViewPS.Nodes, s(1))
                         Dim ImportedNode As TreeNode
@@ -384,7 +385,7 @@ Partial Public Class FrmRRDBChanges_B_C
                     For Each FinalNode As DropDownTreeNode In SubNode.Nodes
                         If FinalNode IsNot Nothing Then
                             If FinalNode.Action = DropDownTreeNode.NodeAction.Delete Then
-                                Dim s() As String = FinalNode.SelectedImageKey.Split("-")
+                                Dim s() As String = System.Text.RegularExpressions.Regex.Split(FinalNode.SelectedImageKey, "(?<=[^-])-")
                                 If s.Length = 2 Then
                                     Dim CombinedNode As DropDownTreeNode = FindNodeByHashCodeDropDownTreeNode(TreeViewPS.Nodes, s(1))
                                     Dim ImportedNode As TreeNode

@@ -177,7 +177,7 @@ Partial Public Class FrmRRDBChanges_B_C
         If Node Is Nothing Then Return
         If Node.Action <> DropDownTreeNode.NodeAction.Replace Then Return
 
-        Dim SubNodes As String() = Node.SelectedImageKey.Split(New Char() {"-"c})
+        Dim SubNodes As String() = System.Text.RegularExpressions.Regex.Split(Node.SelectedImageKey, "(?<=[^-])-")
 
         ' At least both hash codes must be present, or there is no target to update.
         If SubNodes.Length <= 1 Then Return

@@ -912,10 +912,13 @@ Partial Public NotInheritable Class General
         Next
     End Sub
 
-    ''' <summary>The node, anywhere in the tree, whose tag's hash code (Tag.ToString.GetHashCode) is HashCode.</summary>
+    ''' <summary>
+    ''' The node, anywhere in the tree, whose own hash code (TreeNode.GetHashCode) or whose tag's
+    ''' hash code (Tag.ToString.GetHashCode) is HashCode.
+    ''' </summary>
     Public Shared Function FindNodeByHashCode(Nodes As TreeNodeCollection, HashCode As String) As TreeNode
         For Each Node As TreeNode In Nodes
-            If Node.Tag IsNot Nothing AndAlso CStr(Node.Tag.ToString.GetHashCode) = HashCode Then Return Node
+            If CStr(Node.GetHashCode) = HashCode OrElse (Node.Tag IsNot Nothing AndAlso CStr(Node.Tag.ToString.GetHashCode) = HashCode) Then Return Node
             Dim Found As TreeNode = FindNodeByHashCode(Node.Nodes, HashCode)
             If Found IsNot Nothing Then Return Found
         Next

@@ -157,6 +157,36 @@ Public Class DatabaseToolsTests
         Main.fMain.Close()
     End Sub
 
+    ''' <summary>
+    ''' Favorites Utilities > Find Duplicates: a system chosen offers its kind of items, and over
+    ''' all favorites the frequency that two systems share is counted and found.
+    ''' </summary>
+    <Fact>
+    Public Sub FavoritesFindDuplicatesCountsAndFindsTheSharedFrequency()
+        StartProgram(Main.RadioType.BCD536HP)
+        Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
+        Dim Channel = Function(Name As String, Frequency As String) String.Join(vbTab, {"C-Freq", "", "", Name, "Off", Frequency, "AUTO", "", "21"})
+        File.WriteAllLines(Main.DBFile_C, {"F-List" & vbTab & "County",
+            "Conventional" & vbTab & vbTab & vbTab & "City" & vbTab & "Off" & vbTab & vbTab & "Conventional", "C-Group" & vbTab & vbTab & vbTab & "Fire", Channel("City Fire", "154430000"),
+            "Conventional" & vbTab & vbTab & vbTab & "Town" & vbTab & "Off" & vbTab & vbTab & "Conventional", "C-Group" & vbTab & vbTab & vbTab & "Fire", Channel("Town Fire", "154430000"), Channel("Town EMS", "155340000")})
+        Dim Item = Function(Form As Form, Name As String) CType(Form.GetType.GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+        Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Dim Editor As DynamicDatabase_C = Main.DynDB_C
+        Item(Editor, "FindDuplicatesMenuItem").PerformClick()
+        Dim Frm As FrmDuplicates_C = Application.OpenForms.OfType(Of FrmDuplicates_C).Single
+        Dim Scope As ComboBox = CType(Frm.Controls.Find("ComboBox1", True)(0), ComboBox)
+        Scope.SelectedIndex = 2
+        Assert.Equal("County " & Chr(149) & " City", Scope.Text)
+        Assert.Equal(3, CType(Frm.Controls.Find("ComboBox2", True)(0), ComboBox).Items.Count)
+        Scope.SelectedIndex = 0
+        Assert.Equal("2", Frm.Controls.Find("Label5", True)(0).Text)
+        CType(Frm.Controls.Find("Button1", True)(0), Button).PerformClick()
+        Assert.Equal("City Fire", CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C).SelectedNode.Text)
+        Frm.Close()
+        Editor.Dispose()
+        Main.fMain.Close()
+    End Sub
+
     <Fact>
     Public Sub SortOrdersAChannelRangeAndTextTagsTakeTheCaseAsked()
         StartProgram(Main.RadioType.BC785D)

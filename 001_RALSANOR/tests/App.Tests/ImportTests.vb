@@ -206,6 +206,139 @@ Public Class ImportTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' In the RadioReference import window, as the stand-in's user: fetches Ohio's Franklin
+    ''' County Fire system, ticks all of it and imports it.
+    ''' </summary>
+    Private Shared Sub ImportCountySystem(Import As FrmImportRR_A_B_C_D)
+        Import.Button1.PerformClick()
+        Pick(Import.ComboBox111, "United States")
+        Pick(Import.ComboBox121, "Ohio")
+        Pick(Import.ComboBox151, "Franklin")
+        Pick(Import.ComboBox161, "Franklin County Fire")
+        Import.Button162.PerformClick()
+        Import.Button3.PerformClick()
+        Import.Button512.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Starts the DMA scanner's program with a new database and imports the county system into
+    ''' its editor from Database > Import > RadioReference Web.
+    ''' </summary>
+    Private Shared Function ImportCountySystemIntoDMAEditor() As DynamicDatabase_B
+        StartProgram(Main.RadioType.BCD996XT)
+        Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
+        Dim Editor As DynamicDatabase_B = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11").Controls.OfType(Of DynamicDatabase_B).First
+        Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
+        Editor.CreateDBFile()
+        Main.RRUsername = "demo"
+        Main.RRPassword = "demo123"
+        Main.RRCountry = String.Empty
+        CType(GetType(FrmMain).GetProperty("ImportRRToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+        ImportCountySystem(Main.FrmImportRR1)
+        Main.FrmImportRR1.Close()
+        Return Editor
+    End Function
+
+    <Fact>
+    Public Sub RadioReferenceCountySystemTakesTheDMAEditorsRecordLayout()
+        Dim Server As Process = StartRadioReference()
+        Try
+            Dim System As TreeNode = ImportCountySystemIntoDMAEditor().TreeView101.Nodes(0)
+            Dim Fields = Function(n As TreeNode) n.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)(0).Split(","c)
+            ' Name, type, no quick key, hold 0, delay 2; the RadioReference indexes on a line of their own.
+            Assert.Equal({"SIN", "", "CNV", "Franklin County", ".", "0", "0", "2"}, Fields(System).Take(8).ToArray)
+            Assert.StartsWith("RDB,TimeImported=", System.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)(1))
+            Dim Group As TreeNode = System.Nodes(0)
+            Assert.Equal({"GIN", "", "C", "Dispatch", "."}, Fields(Group).Take(5).ToArray)
+            ' 154.43 MHz, NFM (RadioReference's FMN), tone code 93 (167.9 Hz) with the analog audio type.
+            Dim Channel() As String = Fields(Group.Nodes(0))
+            Assert.Equal({"FC Fire Disp", "01544300", "NFM", "93"}, Channel.Skip(2).Take(4).ToArray)
+            Assert.Equal("1", Channel(17))
+            Main.fMain.Close()
+        Finally
+            Server.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' After the user changed an imported channel's tone and another's modulation and deleted a
+    ''' third, RRDB Changes offers each difference, the tones under their own labels, and Execute
+    ''' All brings the editor back to the service's records.
+    ''' </summary>
+    <Fact>
+    Public Sub RRDBChangesExecuteAllChangesTheDMAEditor()
+        Dim Server As Process = StartRadioReference()
+        Try
+            Dim Editor As DynamicDatabase_B = ImportCountySystemIntoDMAEditor()
+            Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
+            Group.Nodes(0).Tag = DynamicDatabase_B.SetField(Group.Nodes(0).Tag.ToString, 5, "89")
+            Group.Nodes(1).Tag = DynamicDatabase_B.SetField(Group.Nodes(1).Tag.ToString, 4, "FM")
+            Editor.TreeView101.Nodes(0).Nodes(1).Nodes(0).Remove()
+            Editor.TreeView101.SelectedNode = Group
+            Find(Of Button)(Editor, "Button117").PerformClick()
+            Dim Frm As FrmRRDBChanges_B_C = Main.FrmRRDBChanges1
+            Find(Of Button)(Frm, "Button3").PerformClick()
+            Dim Marks As List(Of String) = Frm.TreeViewCombined.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)).Select(Function(n) n.ImageKey.Split({vbCrLf}, StringSplitOptions.None)(0)).ToList
+            Assert.Contains("ADD-Freq: 154.4300 CTCSS 167.9 Hz", Marks)
+            Assert.Contains("DELETE-Freq: 154.4300 CTCSS 156.7 Hz", Marks)
+            Assert.Contains("CHANGE-Channel: Fire MA - 154.2800", Marks)
+            Assert.Contains("ADD-Freq: 153.8300 ", Marks)
+
+            Find(Of Button)(Frm, "Button7").PerformClick()
+            Dim Channels = Function(g As TreeNode) g.Nodes.Cast(Of TreeNode).Select(Function(n) String.Join(",", n.Tag.ToString.Split(","c).Skip(2).Take(4))).OrderBy(Function(c) c).ToArray
+            Assert.Equal({"FC Fire Disp,01544300,NFM,93", "Fire MA,01542800,NFM,89"}, Channels(Group))
+            Assert.Equal({"FG 1,01538300,NFM,0"}, Channels(Editor.TreeView101.Nodes(0).Nodes(1)))
+            Assert.Equal("No Differences Found", Find(Of Label)(Frm, "Label3").Text)
+            Frm.Close()
+            Main.fMain.Close()
+        Finally
+            Server.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The favorites editor's RadioReference import into the list chosen in the favorites list
+    ''' dialog: the system comes in as favorites records under that list.
+    ''' </summary>
+    <Fact>
+    Public Sub RadioReferenceSystemImportsIntoTheChosenFavoritesList()
+        Dim Server As Process = StartRadioReference()
+        Dim Chooser As New Timer With {.Interval = 200}
+        AddHandler Chooser.Tick, Sub()
+                                     For Each Dialog As FrmSelectFavoriteList_C In Application.OpenForms.OfType(Of FrmSelectFavoriteList_C).ToList
+                                         Find(Of ListBox)(Dialog, "ListBox1").SelectedIndex = 1
+                                         Dialog.Button3.PerformClick()
+                                     Next
+                                 End Sub
+        Try
+            StartProgram(Main.RadioType.BCD536HP)
+            Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
+            File.WriteAllLines(Main.DBFile_C, {"F-List" & vbTab & "First", "F-List" & vbTab & "Second"})
+            Main.RRUsername = "demo"
+            Main.RRPassword = "demo123"
+            Main.RRCountry = String.Empty
+            CType(GetType(FrmMain).GetProperty("FavoritesEditorToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+            Dim Editor As DynamicDatabase_C = Main.DynDB_C
+            CType(GetType(DynamicDatabase_C).GetProperty("ImportRRMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Editor), ToolStripMenuItem).PerformClick()
+            Chooser.Start()
+            ImportCountySystem(Main.FrmImportRR1)
+            Main.FrmImportRR1.Close()
+
+            Dim Lists As TreeNodeCollection = Find(Of TreeView)(Editor, "TreeView101").Nodes
+            Assert.Equal(2, Lists.Count)
+            Dim System As TreeNode = Lists(1).Nodes.Cast(Of TreeNode).Single
+            Assert.Equal({"Conventional", "Franklin County Fire"}, {System.Tag.ToString.Split(vbTab(0))(0), System.Text})
+            Dim Channel() As String = System.Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
+            Assert.Equal({"C-Freq", "FC Fire Disp", "154430000", "NFM", "TONE=C167.9"}, {Channel(0), Channel(3), Channel(5), Channel(6), Channel(7)})
+            Editor.Dispose()
+            Main.fMain.Close()
+        Finally
+            Chooser.Dispose()
+            Server.Kill()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClipboardRowsImportIntoTheChannelTable()
         StartProgram(Main.RadioType.BC785D)
