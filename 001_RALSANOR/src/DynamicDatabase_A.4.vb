@@ -20,6 +20,7 @@ Partial Public Class DynamicDatabase_A
         Dim i As Integer
         Main.fMain.Cursor = Cursors.WaitCursor
         Me.Cursor = Cursors.WaitCursor
+        MyDataGrid_A.HoldBindings(Me, True)
 
         ' Imports find an entry at row (number - 1), so numbering must start at 1 with no gaps and
         ' the tables must start empty.
@@ -71,6 +72,7 @@ Partial Public Class DynamicDatabase_A
             Main.GDVTrunkListBank_A.Table.Rows.Add(rowNew)
         Next
 
+        MyDataGrid_A.HoldBindings(Me, False)
         AcceptChanges()
 
         ' write xml database files

@@ -33,6 +33,7 @@ Partial Class DynamicDatabase_A
 
             ' ReadXml adds rows to tables that already hold data, so old rows are cleared first.
             ' Otherwise leftovers would break the exact row counts checked below.
+            MyDataGrid_A.HoldBindings(Me, True)
             ClearTblRows()
 
             Dim blnDBOK As Boolean
@@ -162,6 +163,7 @@ Partial Class DynamicDatabase_A
         Finally
             ' The Finally restores both cursors on every path, including the early Exit Subs
             ' inside the Try.
+            MyDataGrid_A.HoldBindings(Me, False)
             Main.fMain.Cursor = Cursors.Arrow
             Me.Cursor = Cursors.Arrow
         End Try

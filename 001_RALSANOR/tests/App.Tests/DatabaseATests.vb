@@ -39,10 +39,12 @@ Public Class DatabaseATests
             Main.DynDB_A.CreateDBFile()
             CType(Main.DynDB_A.Parent.Parent, TabControl).SelectedTab = CType(Main.DynDB_A.Parent, TabPage)
             Dim Table As System.Data.DataTable = Main.GDVChannels_A.Table
-            Table.Rows(0)("Frequency") = 154.43D
-            Table.Rows(0)("Text Tag") = "Fire Main"
-            Table.Rows(1)("Frequency") = 460.025D
-            Table.Rows(1)("Text Tag") = "Ops"
+            TypeInCell(1, "Frequency", "154.43")
+            TypeInCell(1, "Text Tag", "Fire Main")
+            TypeInCell(2, "Frequency", "460.025")
+            TypeInCell(2, "Text Tag", "Ops")
+            Main.DynDB_A.DataGrid11.CurrentCell = New DataGridCell(3, 1)
+            Assert.Equal(154.43D, CDec(Table.Rows(0)("Frequency")))
             ' Delete Selected Rows clears the selected channel to the empty one.
             Main.DynDB_A.DataGrid11.Select(1)
             Main.DynDB_A.Button43.PerformClick()
@@ -59,6 +61,15 @@ Public Class DatabaseATests
         Finally
             DatabaseDTests.EndMain()
         End Try
+    End Sub
+
+    ''' <summary>Moves the channel grid to a cell of the first bank and types Text there, as a click and keys do.</summary>
+    Private Shared Sub TypeInCell(Channel As Integer, Column As String, Text As String)
+        Dim Grid As MyDataGrid_A = Main.DynDB_A.DataGrid11
+        Dim Style As DataGridTextBoxColumn = CType(Grid.TableStyles(0).GridColumnStyles(Column), DataGridTextBoxColumn)
+        Grid.CurrentCell = New DataGridCell(Channel - 1, Grid.TableStyles(0).GridColumnStyles.IndexOf(Style))
+        Assert.Equal(Channel - 1, Grid.CurrentCell.RowNumber)
+        Style.TextBox.Text = Text
     End Sub
 
     <Fact>
