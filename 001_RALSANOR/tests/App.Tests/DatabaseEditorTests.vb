@@ -83,7 +83,10 @@ Public Class DatabaseDTests
             Editor.Dispose()
         End Try
 
-        ' The saved file is first in the recent files of the File menu, and opens from there.
+        ' After a restart the saved file is first in the recent files of the File menu, and opens from there.
+        Main.SaveOptions()
+        Main.MRUList_D = New List(Of String)
+        Main.LoadOptions()
         Editor = NewEditor()
         Try
             Dim FileMenu As ToolStripMenuItem = CType(CType(Editor.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items("FileMenuItem1"), ToolStripMenuItem)
@@ -248,6 +251,11 @@ Public Class DatabaseCTests
         Finally
             Close(Editor)
         End Try
+        ' A restart keeps the recent files.
+        Main.SaveOptions()
+        Main.MRUList_C = New List(Of String)
+        Main.LoadOptions()
+        Assert.Equal(FileName, Main.MRUList_C(0))
 
         Editor = OpenEditor(FileName)
         Try
