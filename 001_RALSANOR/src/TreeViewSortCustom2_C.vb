@@ -44,7 +44,7 @@ Public Class TreeViewSortCustom2_C
         Select Case Data(0)
             Case "C-Freq"
                 Select Case _DataPropertyName
-                    Case "ChannelName" : Index = 3
+                    Case "ChannelName", "Name" : Index = 3
                     Case "Avoid", "Lockout" : Index = 4
                     Case "Frequency" : Index = 5 : IsNumber = True
                     Case "Modulation" : Index = 6
@@ -52,11 +52,11 @@ Public Class TreeViewSortCustom2_C
                     Case "ServiceType" : Index = 8 : IsNumber = True
                     Case "Att", "Attenuator" : Index = 9
                     Case "Delay" : Index = 10 : IsNumber = True
-                    Case "VolOffset" : Index = 11 : IsNumber = True
+                    Case "VolOffset", "VolumeOffset" : Index = 11 : IsNumber = True
                     Case "AlertTone" : Index = 12
                     Case "AlertLevel", "AlertVolume" : Index = 13
-                    Case "AlertColor" : Index = 14
-                    Case "AlertLight" : Index = 15
+                    Case "AlertColor", "AlertLight" : Index = 14
+                    Case "AlertPattern" : Index = 15
                     Case "NumberTag" : Index = 16 : IsNumber = True
                     Case "Pri", "Priority" : Index = 17
                 End Select
@@ -70,17 +70,17 @@ Public Class TreeViewSortCustom2_C
                 End Select
             Case "TGID"
                 Select Case _DataPropertyName
-                    Case "ChannelName", "TGIDName" : Index = 3
+                    Case "ChannelName", "TGIDName", "Name" : Index = 3
                     Case "Avoid", "Lockout" : Index = 4
                     Case "TGID" : Index = 5 : IsNumber = True
                     Case "AudioType" : Index = 6
                     Case "ServiceType" : Index = 7 : IsNumber = True
                     Case "Delay" : Index = 8 : IsNumber = True
-                    Case "VolOffset" : Index = 9 : IsNumber = True
+                    Case "VolOffset", "VolumeOffset" : Index = 9 : IsNumber = True
                     Case "AlertTone" : Index = 10
                     Case "AlertLevel", "AlertVolume" : Index = 11
-                    Case "AlertColor" : Index = 12
-                    Case "AlertLight" : Index = 13
+                    Case "AlertColor", "AlertLight" : Index = 12
+                    Case "AlertPattern" : Index = 13
                     Case "NumberTag" : Index = 14 : IsNumber = True
                     Case "Pri", "Priority" : Index = 15
                     Case "TDMASlot" : Index = 16

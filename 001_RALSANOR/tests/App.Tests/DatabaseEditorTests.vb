@@ -377,7 +377,7 @@ Public Class DatabaseCTests
     <Fact>
     Public Sub GridMenuItemsChangeTheClickedColumnAndSortItsNodes()
         Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "alpha")}).Concat(FavoritesLines.Skip(6)))
+        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "alpha").Replace("154430000", "29700000")}).Concat(FavoritesLines.Skip(6)))
         Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
         Try
             Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
@@ -395,7 +395,15 @@ Public Class DatabaseCTests
             Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
             Member(Of ToolStripMenuItem)(Editor, "SortAscendingToolStripMenuItem").PerformClick()
             Assert.Equal({"ALPHA", "MAIN"}, Names(Group.Nodes))
+            Assert.Equal("ALPHA", Grid.Item("Name", 0).Value)
             Assert.EndsWith("*", Editor.Text)
+            ' Frequencies sort by their value: 154.43 MHz comes before 29.7 MHz in descending order.
+            Cell = Grid.GetCellDisplayRectangle(Grid.Columns("Frequency").Index, 0, False)
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
+                {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
+            Member(Of ToolStripMenuItem)(Editor, "SortDescendingToolStripMenuItem").PerformClick()
+            Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
+            Assert.Equal("MAIN", Grid.Item("Name", 0).Value)
         Finally
             Close(Editor)
         End Try
