@@ -89,7 +89,6 @@ Partial Class FrmFTP_C
         '
         'Button1
         '
-        Me.Button1.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Button1.Location = New System.Drawing.Point(90, 150)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(80, 28)

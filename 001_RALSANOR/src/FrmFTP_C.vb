@@ -27,13 +27,14 @@ Public Class FrmFTP_C
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If TextBox1.Text.Trim = String.Empty Then
-            DialogResult = DialogResult.None
             Message(Me, "Enter The Scanner's IP Address", False)
             Exit Sub
         End If
         _Address = TextBox1.Text.Trim
         _User = TextBox2.Text.Trim
         _Password = TextBox3.Text
+        ' OK is given only once the entries are checked: a modal dialog closes as soon as it has one.
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Function Request(Path As String, Method As String) As FtpWebRequest

@@ -51,4 +51,28 @@ Public Class FTPTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnEmptyAddressIsAskedForAndTheDialogStaysOpen()
+        If Main.dmMain Is Nothing Then Main.dmMain = New FrmMain
+        Using Frm As New FrmFTP_C, Answerer As New Timer With {.Interval = 200}, Clicker As New Timer With {.Interval = 300}
+            Dim Asked As Boolean
+            ' The user clicks OK with the address emptied, answers the message, then enters an address.
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
+                                              Asked = True
+                                              Box.DialogResult = DialogResult.OK
+                                          Next
+                                      End Sub
+            AddHandler Clicker.Tick, Sub()
+                                         If Not Frm.Visible Then Return
+                                         Frm.TextBox1.Text = If(Asked, "127.0.0.1", String.Empty)
+                                         Frm.Button1.PerformClick()
+                                     End Sub
+            Answerer.Start()
+            Clicker.Start()
+            Assert.Equal(DialogResult.OK, Frm.ShowDialog())
+            Assert.True(Asked)
+        End Using
+    End Sub
+
 End Class
