@@ -415,4 +415,63 @@ Partial Public Class DynamicDatabase_C
 
     End Sub
 
+    ''' <summary>
+    ''' A ProScan DMA database file (the records the DMA editor saves) goes into a new favorites
+    ''' list: each system, group, site, channel, talk group and site frequency as its favorites record.
+    ''' </summary>
+    Private Sub ImportDMAMenuItem_Click(sender As Object, e As EventArgs) Handles ImportDMAMenuItem.Click
+        If DBOpen = False Then Message(Me, DB_Fav_Msg1, False) : Exit Sub
+        Using d As New OpenFileDialog With {.Filter = "DMA Database File (*.xml)|*.xml"}
+            If d.ShowDialog(Me) = DialogResult.OK Then ImportDMA(d.FileName)
+        End Using
+    End Sub
+
+    Public Sub ImportDMA(ByVal FileName As String)
+        Dim Records As New List(Of String)
+        Try
+            For Each Record As String In XDocument.Load(FileName).Root.Elements("Record").Select(Function(r) r.Value)
+                Dim Node As TreeNode = DMARecordNode(Record.Split({vbCrLf}, StringSplitOptions.None)(0).Split(","c))
+                If Node IsNot Nothing Then Records.Add(Node.Tag.ToString)
+            Next
+        Catch ex As Exception
+            Message(Me, "Error Retriving Data From:" & vbCr & vbCr & FileName & vbCr & vbCr & ex.Message, False)
+            Exit Sub
+        End Try
+        If Records.Count > 0 Then Import(2, Nothing, Records, String.Empty, String.Empty)
+        UpdateCaption()
+    End Sub
+
+    ''' <summary>The favorites node of a DMA record (SIN, GIN, SIF, CIN, TIN or TFQ fields), or Nothing.</summary>
+    Private Function DMARecordNode(ByVal f() As String) As TreeNode
+        Dim Field As Func(Of Integer, String) = Function(i) If(i < f.Length, f(i).Trim, String.Empty)
+        ' DMA frequencies are in 100 Hz steps, favorites frequencies in Hz.
+        Dim Hz As Func(Of Integer, String) = Function(i) CStr(CLng(Val(Field(i))) * 100)
+        Select Case f(0)
+            Case "SIN"
+                If Field(2) = "CNV" Then Return NewDefaultNode(GetSystemConvDefaults_C, 3, Field(3))
+                Dim SystemType As String = If(Field(2).StartsWith("ED"), "Edacs", If(Field(2) = "LTR", "Ltr", If(Field(2).Contains("P25"), "P25Standard", "Motorola")))
+                Return AddNodeTrunk(Field(3), SystemType, String.Empty, String.Empty)
+            Case "GIN"
+                Return NewDefaultNode(If(Field(2) = "T", GetTGroupDefaults_C(), GetCGroupDefaults_C()), 3, Field(3))
+            Case "SIF"
+                Return AddNodeSite(Field(3), String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, String.Empty)
+            Case "CIN"
+                ' The DMA tone code as shown ("67.0 Hz", "DCS 023", "Search") becomes the favorites tone.
+                Dim Tone As String = ImportValidationToneConversion_B(Field(5))
+                If Tone.EndsWith(" Hz") Then
+                    Tone = "TONE=C" & Tone.Replace(" Hz", String.Empty)
+                ElseIf Tone.StartsWith("DCS ") Then
+                    Tone = "TONE=D" & Tone.Substring(4)
+                Else
+                    Tone = If(Tone = "Search", "TONE=Srch", String.Empty)
+                End If
+                Return AddNodeCFreq(Field(2), Hz(3), Tone, Field(4), String.Empty, String.Empty)
+            Case "TIN"
+                Return AddNodeTGID(Field(2), Field(3), String.Empty, String.Empty, String.Empty, String.Empty)
+            Case "TFQ"
+                Return AddNodeTFreq(Hz(2), Field(3), String.Empty, String.Empty)
+        End Select
+        Return Nothing
+    End Function
+
 End Class

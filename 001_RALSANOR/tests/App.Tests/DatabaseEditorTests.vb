@@ -304,6 +304,29 @@ Public Class DatabaseCTests
     End Sub
 
     <Fact>
+    Public Sub ADMADatabaseImportsAsANewFavoritesList()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim DMAFile As String = DatabaseDTests.TempFile("DMA.xml")
+        File.WriteAllText(DMAFile, "<DMA><Record>SIN,1,CNV,Fire</Record><Record>GIN,1,C,Dispatch</Record><Record>CIN,1,Main,01544300,NFM,64</Record>" &
+                          "<Record>SIN,2,MOT2,Metro</Record><Record>SIF,1,MOT,North</Record><Record>TFQ,1,08515625,3</Record><Record>GIN,2,T,Police</Record><Record>TIN,1,Patrol,1234</Record></DMA>")
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Editor.ImportDMA(DMAFile)
+            Dim List As TreeNode = Tree(Editor).Nodes(1)
+            Assert.Equal("Favorite Import", List.Text)
+            Assert.Equal({"Fire", "Metro"}, Names(List.Nodes))
+            Assert.Equal({"North", "Police"}, Names(List.Nodes(1).Nodes))
+            Dim Channel() As String = List.Nodes(0).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
+            Assert.Equal({"C-Freq", "Main", "154430000", "NFM", "TONE=C67.0"}, {Channel(0), Channel(3), Channel(5), Channel(6), Channel(7)})
+            Assert.Equal("851562500", List.Nodes(1).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))(5))
+            Assert.Equal("1234", List.Nodes(1).Nodes(1).Nodes(0).Tag.ToString.Split(vbTab(0))(5))
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub FavoritesReadFromTheCardAndEditedAreWrittenBack()
         ' The card in mass-storage mode: its list file names each list's own file.
         Dim Card As String = Path.GetDirectoryName(DatabaseDTests.TempFile("x"))
