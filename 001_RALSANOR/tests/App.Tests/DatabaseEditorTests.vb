@@ -83,7 +83,10 @@ Public Class DatabaseDTests
             Editor.Dispose()
         End Try
 
-        ' The saved file is first in the recent files of the File menu, and opens from there.
+        ' After a restart the saved file is first in the recent files of the File menu, and opens from there.
+        Main.SaveOptions()
+        Main.MRUList_D = New List(Of String)
+        Main.LoadOptions()
         Editor = NewEditor()
         Try
             Dim FileMenu As ToolStripMenuItem = CType(CType(Editor.Controls.Find("MenuStrip1", True)(0), MenuStrip).Items("FileMenuItem1"), ToolStripMenuItem)
@@ -248,6 +251,11 @@ Public Class DatabaseCTests
         Finally
             Close(Editor)
         End Try
+        ' A restart keeps the recent files.
+        Main.SaveOptions()
+        Main.MRUList_C = New List(Of String)
+        Main.LoadOptions()
+        Assert.Equal(FileName, Main.MRUList_C(0))
 
         Editor = OpenEditor(FileName)
         Try
@@ -290,6 +298,29 @@ Public Class DatabaseCTests
             ' A favorites list is always a top node.
             Assert.Equal(0, Editor.AddNodeAtLevel("Fav").Level)
             Assert.Equal(2, View.Nodes.Count)
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ADMADatabaseImportsAsANewFavoritesList()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines)
+        Dim DMAFile As String = DatabaseDTests.TempFile("DMA.xml")
+        File.WriteAllText(DMAFile, "<DMA><Record>SIN,1,CNV,Fire</Record><Record>GIN,1,C,Dispatch</Record><Record>CIN,1,Main,01544300,NFM,64</Record>" &
+                          "<Record>SIN,2,MOT2,Metro</Record><Record>SIF,1,MOT,North</Record><Record>TFQ,1,08515625,3</Record><Record>GIN,2,T,Police</Record><Record>TIN,1,Patrol,1234</Record></DMA>")
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Editor.ImportDMA(DMAFile)
+            Dim List As TreeNode = Tree(Editor).Nodes(1)
+            Assert.Equal("Favorite Import", List.Text)
+            Assert.Equal({"Fire", "Metro"}, Names(List.Nodes))
+            Assert.Equal({"North", "Police"}, Names(List.Nodes(1).Nodes))
+            Dim Channel() As String = List.Nodes(0).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
+            Assert.Equal({"C-Freq", "Main", "154430000", "NFM", "TONE=C67.0"}, {Channel(0), Channel(3), Channel(5), Channel(6), Channel(7)})
+            Assert.Equal("851562500", List.Nodes(1).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))(5))
+            Assert.Equal("1234", List.Nodes(1).Nodes(1).Nodes(0).Tag.ToString.Split(vbTab(0))(5))
         Finally
             Close(Editor)
         End Try
@@ -369,7 +400,7 @@ Public Class DatabaseCTests
     <Fact>
     Public Sub GridMenuItemsChangeTheClickedColumnAndSortItsNodes()
         Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "alpha")}).Concat(FavoritesLines.Skip(6)))
+        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "alpha").Replace("154430000", "29700000")}).Concat(FavoritesLines.Skip(6)))
         Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
         Try
             Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
@@ -387,7 +418,15 @@ Public Class DatabaseCTests
             Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
             Member(Of ToolStripMenuItem)(Editor, "SortAscendingToolStripMenuItem").PerformClick()
             Assert.Equal({"ALPHA", "MAIN"}, Names(Group.Nodes))
+            Assert.Equal("ALPHA", Grid.Item("Name", 0).Value)
             Assert.EndsWith("*", Editor.Text)
+            ' Frequencies sort by their value: 154.43 MHz comes before 29.7 MHz in descending order.
+            Cell = Grid.GetCellDisplayRectangle(Grid.Columns("Frequency").Index, 0, False)
+            GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
+                {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
+            Member(Of ToolStripMenuItem)(Editor, "SortDescendingToolStripMenuItem").PerformClick()
+            Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
+            Assert.Equal("MAIN", Grid.Item("Name", 0).Value)
         Finally
             Close(Editor)
         End Try
