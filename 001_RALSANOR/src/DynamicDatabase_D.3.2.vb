@@ -1,6 +1,43 @@
 Option Compare Text
 
 Partial Public Class DynamicDatabase_D : Inherits BaseForm
+    Public Disable_RowChangedFlag As Boolean
+    Friend WithEvents CopyPasteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GetClipboardMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControl1 As DMTabControl
+    Friend WithEvents TabPageBank1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank5 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank6 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank7 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank8 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank9 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageBank10 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageSettings As System.Windows.Forms.TabPage
+    Friend WithEvents TabControlSettings As DMTabControl
+    Friend WithEvents DeleteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Label902 As DMLabel
+    Public WithEvents DataGridViewCustomBands As MyDataGridView_D
+    Public WithEvents DataGridViewLockout As MyDataGridView_D
+    Friend WithEvents TextBox904 As MyTextBox_D
+    Friend WithEvents TextBox1204 As MyTextBox_D
+    Public WithEvents DataGridViewIFX As MyDataGridView_D
+    Public WithEvents Label1202 As DMLabel
+    Public WithEvents DataGridViewServiceList As MyDataGridView_D
+    Friend WithEvents TabControlChannels As DMTabControl
+    Friend WithEvents TabPageScanBanks As System.Windows.Forms.TabPage
+    Public WithEvents DataGridViewScanBanks As MyDataGridView_D
+    Public WithEvents DataGridViewSearchBanks As MyDataGridView_D
+    Public WithEvents CheckBox220 As DMCheckBox
+    Public WithEvents CheckBox219 As DMCheckBox
+    Public WithEvents CheckBox218 As DMCheckBox
+    Public WithEvents CheckBox217 As DMCheckBox
+    Public WithEvents CheckBox216 As DMCheckBox
+    Public WithEvents CheckBox221 As DMCheckBox
+    Friend WithEvents MoveSelectedRowsDownMenuItem As ToolStripMenuItem
+    Friend WithEvents MoveSelectedRowsUpMenuItem As ToolStripMenuItem
 
 #Region "CopyPaste"
     Private Sub MyDataGridView_D_TP1_MouseDown(sender As Object, e As MouseEventArgs) Handles _
@@ -32,7 +69,7 @@ Partial Public Class DynamicDatabase_D : Inherits BaseForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         ' Row copy, paste, delete and move do not apply on the Settings and Scan Banks tabs, so
         ' those menu items are turned off there and back on for every other tab.
         If TabControl1.SelectedTab Is TabPageSettings OrElse TabControl1.SelectedTab Is TabPageScanBanks Then
@@ -170,7 +207,7 @@ Partial Public Class DynamicDatabase_D : Inherits BaseForm
     Private Sub DataGridViewScanBanks_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewScanBanks.CellValueChanged
         ' Catch For Name Column Edits And Update Bank Tabs
         Select Case Main._RadioType
-            Case Main.RadioType.BCD996P2, Main.RadioType.BCD996XT, Main.RadioType.BCD396XT, Main.RadioType.BCD396XTm
+            Case Main.RadioType.BCD160DN, Main.RadioType.BCD260DN, Main.RadioType.UBCD160DN, Main.RadioType.UBCD260DN
             Case Else : Exit Sub
         End Select
 
@@ -207,8 +244,10 @@ Partial Public Class DynamicDatabase_D : Inherits BaseForm
 #End Region
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        CheckBoxes(True, DataGridViewScanBanks)
     End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        CheckBoxes(False, DataGridViewScanBanks)
     End Sub
     ''' <summary>
     ''' These buttons come in pairs. The first of each pair passes True and the second passes False

@@ -42,5 +42,9 @@ Partial Class DynamicDatabase_D
     Public WithEvents Label202_160 As DMLabel
     Public WithEvents Label203_160 As DMLabel
     Public WithEvents Label204_160 As DMLabel
+    ''' <summary>
+    ''' One row per channel, with channel n in row n-1. Imports overwrite rows in place and never
+    ''' add rows.
+    ''' </summary>
     Public WithEvents DtConvFreqs As DataTable
 End Class
