@@ -145,6 +145,11 @@ Partial Public Class DynamicDatabase_D
                 Application.DoEvents()
                 DLULPrepare(1)
                 If frmDLUL.DLCheckBox1.Checked Then
+                    For Each Bank As Integer In BanksToClear(frmDLUL.DLRadioButton1.Checked, frmDLUL.DLRadioButton2.Checked)
+                        Dim BeginRow, EndRow As Integer
+                        SelectRows(Bank, BeginRow, EndRow)
+                        ClearRows(Enumerable.Range(BeginRow, EndRow - BeginRow + 1))
+                    Next
                     DLChannels()
                 End If
                 If frmDLUL.DLCheckBox2.Checked Then
@@ -162,7 +167,7 @@ Partial Public Class DynamicDatabase_D
             If frmDLUL.ULCheckBox1.Checked OrElse frmDLUL.ULCheckBox2.Checked Then
                 frmDLUL.Label14.Text = "00:00:00"
 
-                If frmDLUL.ULCheckBox1.Checked Then UpLoadBar += (frmDLUL.CheckedListBox1.CheckedItems.Count * ChannelsPerBank)
+                If frmDLUL.ULCheckBox1.Checked Then UpLoadBar += ((frmDLUL.CheckedListBox1.CheckedItems.Count + BanksToClear(frmDLUL.ULRadioButton1.Checked, frmDLUL.ULRadioButton2.Checked).Count) * ChannelsPerBank)
 
                 If frmDLUL.ULCheckBox2.Checked Then
                     Select Case Main._RadioType
@@ -180,6 +185,9 @@ Partial Public Class DynamicDatabase_D
                 Application.DoEvents()
                 DLULPrepare(2)
                 If frmDLUL.ULCheckBox1.Checked Then
+                    For Each Bank As Integer In BanksToClear(frmDLUL.ULRadioButton1.Checked, frmDLUL.ULRadioButton2.Checked)
+                        DeleteScannerBank(Bank)
+                    Next
                     ULChannels()
                 End If
                 If frmDLUL.ULCheckBox2.Checked Then
@@ -326,6 +334,15 @@ Partial Public Class DynamicDatabase_D
         Else
             Return String.Empty
         End If
+    End Function
+
+    ''' <summary>
+    ''' The banks (1-based) that a clear option names: the checked ones, all of them, or none.
+    ''' </summary>
+    Private Function BanksToClear(Selected As Boolean, All As Boolean) As Integer()
+        If All Then Return Enumerable.Range(1, frmDLUL.CheckedListBox1.Items.Count).ToArray
+        If Selected Then Return frmDLUL.CheckedListBox1.CheckedIndices.Cast(Of Integer).Select(Function(i) i + 1).ToArray
+        Return New Integer() {}
     End Function
 
     Private Sub DeleteScannerBank(Bank As Integer)

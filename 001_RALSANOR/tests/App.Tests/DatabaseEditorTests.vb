@@ -169,12 +169,39 @@ Public Class DatabaseDTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ClearOptionsEmptyTheBanksTheyNameBeforeTheTransfer()
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BC125AT", Port)
+        Dim Editor As DynamicDatabase_D = Nothing
+        Try
+            StartMain("NONE")
+            DatabaseATests.OpenLink(Port)
+            Editor = NewEditor()
+            SetChannel(Editor.DtConvFreqs.Rows(0), "Bank one", "154.4300")
+            SetChannel(Editor.DtConvFreqs.Rows(50), "Bank two", "460.0250")
+            Transfer(Editor, 2, 32 Or 512 Or 1024 Or 2048)
+
+            ' Uploading bank 1 after clearing all banks leaves bank 2 of the scanner empty; then
+            ' downloading bank 2 after clearing all banks empties bank 1 of the editor.
+            Transfer(Editor, 2, 32 Or 256 Or 1024)
+            Transfer(Editor, 1, 1 Or 8 Or 2048)
+            Assert.Equal(DBNull.Value, Editor.DtConvFreqs.Rows(0)("NAME"))
+            Assert.Equal(String.Empty, Editor.DtConvFreqs.Rows(50)("NAME"))
+            Assert.Equal(String.Empty, Editor.DtConvFreqs.Rows(50)("FRQ"))
+        Finally
+            If Editor IsNot Nothing Then Editor.Dispose()
+            EndMain()
+            StandIn.Kill()
+        End Try
+    End Sub
+
     ''' <summary>
-    ''' Runs the download (1) or upload (2) dialog's transfer of bank 1 as its button does, with the
-    ''' dialog shown modeless; returns the bank count left unchecked, that is done.
+    ''' Runs the download (1) or upload (2) dialog's transfer of bank 1, or as Options say, as its
+    ''' button does, with the dialog shown modeless; returns the bank count left unchecked, that is done.
     ''' </summary>
-    Private Shared Function Transfer(Editor As DynamicDatabase_D, Type As Integer) As Integer
-        Main.DLULOptions_D = If(Type = 1, 1, 32) Or 1024
+    Private Shared Function Transfer(Editor As DynamicDatabase_D, Type As Integer, Optional Options As Integer = 0) As Integer
+        Main.DLULOptions_D = If(Options <> 0, Options, If(Type = 1, 1, 32) Or 1024)
         Using Dialog As New frmDLUL_D With {.Tag = Type}
             GetType(DynamicDatabase_D).GetField("frmDLUL", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Editor, Dialog)
             Dialog.Show()
