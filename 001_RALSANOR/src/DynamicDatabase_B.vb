@@ -30,6 +30,13 @@ Public Class DynamicDatabase_B
     Private _ScannerSystems As New Dictionary(Of String, String)
     Private _Errors As New StringBuilder
 
+    ''' <summary>
+    ''' The scanner's settings as it answers them (Get Settings, Send Settings) and its system quick
+    ''' key status (QSL), kept in the database file.
+    ''' </summary>
+    Private _Settings As New List(Of String)
+    Private Shared ReadOnly SettingCommands() As String = {"BLT", "BSV", "KBP", "OMS", "PRI", "AGV", "SCN"}
+
 #Region "Record layout"
 
     ''' <summary>
@@ -282,7 +289,9 @@ Public Class DynamicDatabase_B
     Public Sub OpenDBFile()
         If Not File.Exists(gsDBFile) Then Exit Sub
         Try
-            Dim Lines As IEnumerable(Of String) = XDocument.Load(gsDBFile).Root.Elements("Record").Select(Function(r) r.Value).ToList
+            Dim Root As XElement = XDocument.Load(gsDBFile).Root
+            Dim Lines As IEnumerable(Of String) = Root.Elements("Record").Select(Function(r) r.Value).ToList
+            _Settings = Root.Elements("Setting").Select(Function(r) r.Value).ToList
             TreeView101.BeginUpdate()
             TreeView101.ClearSelectedNodes()
             TreeView101.Nodes.Clear()
@@ -302,7 +311,7 @@ Public Class DynamicDatabase_B
     Public Sub SaveDBFile()
         FinishEdits()
         Try
-            Dim Root As New XElement("DMA", NodesToLines(TreeView101.Nodes).Select(Function(l) New XElement("Record", l)))
+            Dim Root As New XElement("DMA", NodesToLines(TreeView101.Nodes).Select(Function(l) New XElement("Record", l)), _Settings.Select(Function(l) New XElement("Setting", l)))
             Root.Save(gsDBFile)
             _Changed = False
         Catch ex As Exception
@@ -310,14 +319,27 @@ Public Class DynamicDatabase_B
         End Try
     End Sub
 
-    Public Sub CloseDBFile()
+    ''' <summary>
+    ''' Closes the file; with unsaved changes it first asks to save them. Returns True when the
+    ''' user cancels.
+    ''' </summary>
+    Public Function CloseDBFile() As Boolean
+        FinishEdits()
+        If DBOpen AndAlso _Changed Then
+            Select Case MessageBox.Show(Me, "Save the changes to " & gsDBFile & "?", fMain.Text, MessageBoxButtons.YesNoCancel)
+                Case DialogResult.Cancel : Return True
+                Case DialogResult.Yes : SaveDBFile()
+            End Select
+        End If
         TreeView101.ClearSelectedNodes()
         TreeView101.Nodes.Clear()
+        _Settings.Clear()
         DBOpen = False
         _Changed = False
         ShowNode(Nothing)
         fMain.StatusBarDatabase()
-    End Sub
+        Return False
+    End Function
 
     Private _Changed As Boolean
 
@@ -619,6 +641,8 @@ Public Class DynamicDatabase_B
             If Not IsNumericStr(Value) OrElse Val(Value) <= 0 Then
                 _Loading = True
                 Row.Cells(e.ColumnIndex).Value = CellValue(Column, GetField(Node.Tag.ToString, Map(Column)))
+                ' The cell's edit box takes the old value too, so the edit ends on it with no second message.
+                If DataGridView101.EditingControl IsNot Nothing AndAlso DataGridView101.CurrentCell Is Row.Cells(e.ColumnIndex) Then DataGridView101.EditingControl.Text = Row.Cells(e.ColumnIndex).Value.ToString
                 _Loading = False
                 Message(Me, "Invalid Frequency", False)
                 Exit Sub
@@ -1160,7 +1184,13 @@ Public Class DynamicDatabase_B
         _Errors.Clear()
         DLULPrepare(If(Download, 1, 2))
         Try
-            If Download Then DownloadSystems() Else UploadSystems()
+            If Download Then
+                If frmDLUL.DLCheckBox1.Checked Then DownloadSystems()
+                If frmDLUL.DLCheckBox2.Checked Then DownloadSettings()
+            Else
+                If frmDLUL.ULCheckBox1.Checked Then UploadSystems()
+                If frmDLUL.ULCheckBox2.Checked Then UploadSettings()
+            End If
         Catch ex As Exception
             _Errors.AppendLine(ex.Message)
         End Try
@@ -1189,8 +1219,8 @@ Public Class DynamicDatabase_B
             Dim Entry As MyList = TryCast(Item, MyList)
             If Entry IsNot Nothing Then Wanted.Add(Entry.Data)
         Next
-        If Not frmDLUL.DLCheckBox1.Checked Then Wanted = _ScannerSystems.Keys.ToList
         If frmDLUL.DLRadioButton1.Checked Then TreeView101.Nodes.Clear()
+        KeepSetting(Send("QSL"))
         frmDLUL.ProgressBar1.Maximum = Math.Max(1, Wanted.Count)
         frmDLUL.ProgressBar1.Value = 0
         For Each Index As String In Wanted
@@ -1199,6 +1229,8 @@ Public Class DynamicDatabase_B
             Dim SystemTag As String = Chain("SIN", Index, 14).FirstOrDefault
             If SystemTag Is Nothing Then Continue For
             Lines.Add(SystemTag)
+            Dim GroupQuickKeys As String = Send("QGL," & Index)
+            If GroupQuickKeys.StartsWith("QGL,") AndAlso Not GroupQuickKeys.EndsWith(",NG") Then Lines.Add(GroupQuickKeys)
             Count(frmDLUL.Label2)
             If GetField(SystemTag, 2) = "CNV" Then
                 For Each Group As String In Chain("GIN", GetField(SystemTag, 15), 7)
@@ -1258,8 +1290,8 @@ Public Class DynamicDatabase_B
         For Each Item As Object In frmDLUL.CheckedListBox1.CheckedItems
             Wanted.Add(Item.ToString)
         Next
-        Dim Systems As List(Of TreeNode) = TreeView101.Nodes.Cast(Of TreeNode).Where(Function(n) Not frmDLUL.ULCheckBox1.Checked OrElse Wanted.Contains(n.Text)).ToList
-        If frmDLUL.ULCheckBox1.Checked AndAlso Not frmDLUL.ULRadioButton3.Checked Then
+        Dim Systems As List(Of TreeNode) = TreeView101.Nodes.Cast(Of TreeNode).Where(Function(n) Wanted.Contains(n.Text)).ToList
+        If Not frmDLUL.ULRadioButton3.Checked Then
             ' Systems already in the scanner go first: all of them, or those with the same name.
             Dim InScanner As Dictionary(Of String, String) = GetSystemsFromScanner
             For Each Pair As KeyValuePair(Of String, String) In InScanner
@@ -1276,6 +1308,7 @@ Public Class DynamicDatabase_B
             Send("SIN," & SystemIndex & "," & SetPart(Tag, 3))
             Count(frmDLUL.Label2)
             Dim Trunk As String = Tag.Split(New String() {vbCrLf}, StringSplitOptions.None).FirstOrDefault(Function(l) RecordType(l) = "TRN")
+            Dim GroupQuickKeys As String = Tag.Split(New String() {vbCrLf}, StringSplitOptions.None).FirstOrDefault(Function(l) RecordType(l) = "QGL")
             If Trunk IsNot Nothing Then Send("TRN," & SystemIndex & "," & SetPart(Trunk, 1))
             For Each Child As TreeNode In System.Nodes
                 Dim ChildTag As String = Child.Tag.ToString
@@ -1295,7 +1328,47 @@ Public Class DynamicDatabase_B
                     Application.DoEvents()
                 Next
             Next
+            SendQuickKeys("QGL," & SystemIndex, GroupQuickKeys)
             frmDLUL.ProgressBar1.Value = Math.Min(frmDLUL.ProgressBar1.Maximum, frmDLUL.ProgressBar1.Value + 1)
+        Next
+        SendQuickKeys("QSL", _Settings.FirstOrDefault(Function(l) RecordType(l) = "QSL"))
+    End Sub
+
+    ''' <summary>
+    ''' Sends a quick key status (QSL, or QGL of a system): as the database keeps it, or as the
+    ''' scanner holds it with every key that is off turned on; or nothing, as the dialog chooses.
+    ''' </summary>
+    Private Sub SendQuickKeys(Command As String, Kept As String)
+        Dim AllOn As Boolean = frmDLUL.ULRadioButton5.Checked
+        If Not AllOn AndAlso Not frmDLUL.ULRadioButton4.Checked Then Exit Sub
+        Dim Status As String = If(AllOn, Send(Command), Kept)
+        If Status Is Nothing OrElse Not Status.StartsWith(RecordType(Command) & ",") OrElse Status.EndsWith(",NG") Then Exit Sub
+        Dim Digits As String = Status.Substring(4)
+        Send(Command & "," & If(AllOn, Digits.Replace("2", "1"), Digits))
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a settings reply of the scanner in the database in place of the one kept before.
+    ''' </summary>
+    Private Sub KeepSetting(Reply As String)
+        Dim Command As String = RecordType(Reply)
+        If Reply.Length = Command.Length OrElse Reply.EndsWith(",NG") Then Exit Sub
+        _Settings.RemoveAll(Function(l) RecordType(l) = Command)
+        _Settings.Add(Reply)
+        MarkChanged()
+    End Sub
+
+    Private Sub DownloadSettings()
+        For Each Command As String In SettingCommands
+            If DLULCancelFlag Then Exit For
+            KeepSetting(Send(Command))
+        Next
+    End Sub
+
+    Private Sub UploadSettings()
+        For Each Line As String In _Settings.Where(Function(l) SettingCommands.Contains(RecordType(l)))
+            If DLULCancelFlag Then Exit For
+            Send(Line)
         Next
     End Sub
 

@@ -647,6 +647,7 @@ Public Class FrmMain
 #Region "Menu"
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
+        If DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then Exit Sub
         Close()
     End Sub
 
@@ -660,6 +661,7 @@ Public Class FrmMain
         If DynDB_A Is Nothing AndAlso DynDB_B Is Nothing Then Exit Sub
         Using d As New SaveFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
             If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then Exit Sub
             gsDBFile = d.FileName
         End Using
         If DynDB_B IsNot Nothing Then DynDB_B.CloseDBFile() : DynDB_B.CreateDBFile() Else DynDB_A.CloseDBFile() : DynDB_A.CreateDBFile()
@@ -670,6 +672,7 @@ Public Class FrmMain
         If DynDB_A Is Nothing AndAlso DynDB_B Is Nothing Then Exit Sub
         Using d As New OpenFileDialog With {.Filter = "Database (*.xml)|*.xml", .FileName = Path.GetFileName(gsDBFile)}
             If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then Exit Sub
             gsDBFile = d.FileName
         End Using
         If DynDB_B IsNot Nothing Then DynDB_B.OpenDBFile() Else DynDB_A.OpenDBFile()

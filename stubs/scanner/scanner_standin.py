@@ -14,7 +14,7 @@ each family it supports:
   class 2  BCD996XT (and the other DMA models)              MDL/STS/GLG/VOL/SQL/PWR, KEY,<k>,<m>, and the
            DMA memory: systems, groups, sites, channels, talk groups and site frequencies kept as
            linked records (SIH, SIN/TRN/GIN/SIF/CIN/TIN/TFQ read and write, CSY/AST/AGC/AGT/ACC/
-           ACT/ACF create, DSY delete, MEM)
+           ACT/ACF create, DSY delete, MEM, QSL/QGL quick key status)
   class 3  BCD536HP                                         as class 2, plus GSI XML (GSI,<XML>,...)
   class 4  SDS100 (also BCD436HP)                           as class 3
   class 5  BC125AT (also BCD160DN, UBC125XLT ...)           as class 2, plus CIN channel memory
@@ -32,7 +32,10 @@ Replies, one line each, ended by CR:
       links kept by the stand-in (next record, first child); <REC>,<i>,<fields> -> <REC>,OK (the link
       fields written are ignored); CSY,<type> / AST|AGC|AGT,<system> / ACC|ACT,<group> / ACF,<site>
       -> <CMD>,<new index>; DSY,<i> -> DSY,OK; MEM -> MEM,<percent used>,<records>; a read or write
-      of an index the memory does not hold, or a CIN/TFQ frequency outside 25-1300 MHz -> <REC>,NG
+      of an index the memory does not hold, or a CIN/TFQ frequency outside 25-1300 MHz -> <REC>,NG;
+      QSL -> QSL,<10 pages of 10 digits> (system and site quick keys), QGL,<system> -> QGL,<10 digits>
+      (its group quick keys): 0 no record on the key, 1 on, 2 off; QSL,<pages> / QGL,<system>,<digits>
+      set the keys that have a record -> QSL,OK / QGL,OK
   any other "CMD,..." is kept (CMD,OK) and returned on "CMD" or "CMD,<index>" (SCN, CSP,<n> ...)
   class 1: LCD -> "LCD [row1][attr1][row2][attr2][row3][attr3][row4][attr4]" (16 characters each, the
       128-character screen the display takes); BC780XLT: "LINE1 [<92>]" CR "LINE2 [<34>]" (126 characters);
@@ -520,7 +523,7 @@ class Dma:
              "CIN": (13, None, 23), "TIN": (9, None, 20), "TFQ": (6, None, 16)}
     WRITE_FROM = {"SIN": 3, "GIN": 3, "SIF": 3, "CIN": 2, "TIN": 2, "TFQ": 2}
     CREATE = {"AST": "SIF", "AGC": "GIN", "AGT": "GIN", "ACC": "CIN", "ACT": "TIN", "ACF": "TFQ"}
-    COMMANDS = ["SIH", "MEM", "CSY", "DSY", "TRN"] + list(LINKS) + list(CREATE)
+    COMMANDS = ["SIH", "MEM", "CSY", "DSY", "TRN", "QSL", "QGL"] + list(LINKS) + list(CREATE)
     TRN_GROUPS = 17                 # field of the first talk-group group in a TRN reply
 
     def __init__(self):
@@ -529,6 +532,7 @@ class Dma:
         self.trunk = {}             # system index -> TRN reply fields, the name first
         self.tgroups = {}           # trunked system index -> its talk-group groups in order
         self.systems = []
+        self.quick_off = set()      # ("S", key) system/site and ("G", system, key) group quick keys set off
         self.next_index = 1
         system = self.create("CSY", "CNV")
         self.write(["SIN", system, "County Public Safety"])
@@ -599,8 +603,28 @@ class Dma:
         self.records.pop(index, None)
         self.trunk.pop(index, None)
 
+    def quick_keys(self, records, tag, pages, new=None):
+        """Quick key status of the records named (their quick key in field 4, 0-99): pages of ten
+        digits in key order 1-9, 0; 0 no record on the key, 1 on, 2 off. New pages set the keys
+        that have a record."""
+        keys = {int(self.records[r][4]) for r in records if self.records[r][4].isdigit()}
+        slots = [(p, i, p * 10 + (i + 1) % 10) for p in range(pages) for i in range(10)]
+        if new is not None:
+            for p, i, key in slots:
+                if key in keys and p < len(new) and i < len(new[p]) and new[p][i] in "12":
+                    (self.quick_off.add if new[p][i] == "2" else self.quick_off.discard)(tag + (key,))
+            return "OK"
+        digits = ["0" if key not in keys else "2" if tag + (key,) in self.quick_off else "1" for _, _, key in slots]
+        return ",".join("".join(digits[p * 10:p * 10 + 10]) for p in range(pages))
+
     def command(self, parts):
         cmd = parts[0].upper()
+        if cmd == "QSL":
+            sites = [c for s in self.systems for c in self.children[s] if self.records[c][0] == "SIF"]
+            return "QSL," + self.quick_keys(self.systems + sites, ("S",), 10, parts[1:] if len(parts) > 1 else None)
+        if cmd == "QGL" and len(parts) > 1 and parts[1] in self.systems:
+            groups = [c for c in self.children[parts[1]] + self.tgroups.get(parts[1], []) if self.records[c][0] == "GIN"]
+            return "QGL," + self.quick_keys(groups, ("G", parts[1]), 1, parts[2:] if len(parts) > 2 else None)
         if cmd == "SIH":
             return "SIH," + (self.systems[0] if self.systems else "-1")
         if cmd == "MEM":

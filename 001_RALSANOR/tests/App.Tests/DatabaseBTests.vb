@@ -91,7 +91,7 @@ Public Class DatabaseBTests
 
             ' What the scanner holds comes into the tree; then a channel is renamed and uploaded in
             ' place of the system of the same name, and an invalid frequency is refused and logged.
-            Main.DLULOptions_B = 4
+            Main.DLULOptions_B = 1 Or 4
             Transfer(Editor, "Button105")
             Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
             Assert.Equal("County Public Safety", Editor.TreeView101.Nodes(0).Text)
@@ -106,7 +106,7 @@ Public Class DatabaseBTests
             Assert.Contains("00100000", File.ReadAllText(Main.ProgramDataFilesPath & "Upload Errors.txt"))
 
             Editor.FindReplaceModifyRow(3, "ChannelName", "Changed here")
-            Main.DLULOptions_B = 4
+            Main.DLULOptions_B = 1 Or 4
             Dialog = Transfer(Editor, "Button105")
             Assert.Equal("0", Dialog.Label16.Text)
             Assert.False(File.Exists(Main.ProgramDataFilesPath & "Download Errors.txt"))
@@ -118,6 +118,52 @@ Public Class DatabaseBTests
             StandIn.Kill()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub SettingsAndQuickKeyStatusGoAsTheTransferOptionsSay()
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BCD996XT", Port)
+        Try
+            Dim Editor As DynamicDatabase_B = NewEditor()
+            DatabaseATests.OpenLink(Port)
+            Editor.CreateDBFile()
+            ' The scanner's group on quick key 1 is off, its backlight AO.
+            Ask(Port, "GIN,2,Dispatch,1")
+            Ask(Port, "QGL,1,2000000000")
+            Ask(Port, "BLT,AO")
+            Main.DLULOptions_B = 1 Or 2 Or 4
+            Transfer(Editor, "Button105")
+            Assert.EndsWith(vbCrLf & "QGL,2000000000", Editor.TreeView101.Nodes(0).Tag.ToString)
+            Editor.SaveDBFile()
+            Editor.CloseDBFile()
+            Editor.OpenDBFile()
+
+            ' Sent as the database keeps them, then with every quick key on.
+            Ask(Port, "BLT,AF")
+            Ask(Port, "QGL,1,1000000000")
+            Main.DLULOptions_B = 32 Or 64 Or 128 Or 2048
+            Transfer(Editor, "Button106")
+            Assert.Equal("BLT,AO", Ask(Port, "BLT"))
+            Dim System As String = Ask(Port, "SIH").Substring(4)
+            Assert.Equal("QGL,2000000000", Ask(Port, "QGL," & System))
+            Main.DLULOptions_B = 32 Or 128 Or 4096
+            Transfer(Editor, "Button106")
+            Assert.Equal("QGL,1000000000", Ask(Port, "QGL," & Ask(Port, "SIH").Substring(4)))
+        Finally
+            DatabaseDTests.EndMain()
+            StandIn.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>The stand-in's reply to a command sent straight to it.</summary>
+    Private Shared Function Ask(Port As Integer, Command As String) As String
+        Using Client As New Net.Sockets.UdpClient("127.0.0.1", Port)
+            Client.Client.ReceiveTimeout = 2000
+            Dim Data() As Byte = Text.Encoding.ASCII.GetBytes(Command & vbCr)
+            Client.Send(Data, Data.Length)
+            Return Text.Encoding.ASCII.GetString(Client.Receive(Nothing)).TrimEnd(ControlChars.Cr)
+        End Using
+    End Function
 
     ''' <summary>
     ''' Clicks the editor's Download or Upload button and, in its dialog, the transfer button with
