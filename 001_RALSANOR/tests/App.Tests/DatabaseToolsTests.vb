@@ -106,36 +106,31 @@ Public Class DatabaseToolsTests
         Frm.ComboBox2.Text = "C-Freq"
         Frm.ComboBox3.Text = "Name"
         Frm.CheckBox5.Checked = False
-        ' The user answers the "Not Found" message the search shows.
-        Dim Answerer As New Timer With {.Interval = 200}
-        AddHandler Answerer.Tick, Sub()
-                                      For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
-                                          Box.DialogResult = DialogResult.OK
-                                      Next
-                                  End Sub
-        Answerer.Start()
         Try
-            Frm.TextBoxFR1.Text = String.Empty
-            Frm.Button1.PerformClick()
-            Assert.True(Tree.SelectedNode Is Nothing OrElse Tree.SelectedNode.Level < 3)
+            ' The user answers the "Not Found" message the search shows.
+            AudioServerTests.AnsweringMessages(
+                Sub()
+                    Frm.TextBoxFR1.Text = String.Empty
+                    Frm.Button1.PerformClick()
+                    Assert.True(Tree.SelectedNode Is Nothing OrElse Tree.SelectedNode.Level < 3)
 
-            Frm.TextBoxFR1.Text = "fire*"
-            Frm.Button1.PerformClick()
-            Assert.Same(Group.Nodes(0), Tree.SelectedNode)
-            Frm.Button1.PerformClick()
-            Assert.Same(Group.Nodes(2), Tree.SelectedNode)
+                    Frm.TextBoxFR1.Text = "fire*"
+                    Frm.Button1.PerformClick()
+                    Assert.Same(Group.Nodes(0), Tree.SelectedNode)
+                    Frm.Button1.PerformClick()
+                    Assert.Same(Group.Nodes(2), Tree.SelectedNode)
 
-            Frm.TextBoxFR2.Text = "Engine"
-            Frm.Button4.PerformClick()
-            Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
-            Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag.ToString.Split(vbTab(0))(3)).ToArray)
-            Assert.Equal("Fire Net", Tree.Nodes(0).Nodes(0).Text)
-            ' The channel grid shown keeps its rows in step, the frequency in MHz.
-            Dim Channels As DataTable = CType(GetType(DynamicDatabase_C).GetProperty("DtConvFreqs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Editor), DataTable)
-            Assert.Equal({"Engine", "154.43000"}, {Channels.Rows(0)("Name").ToString, Channels.Rows(0)("Frequency").ToString})
-            Assert.EndsWith("*", Editor.Text)
+                    Frm.TextBoxFR2.Text = "Engine"
+                    Frm.Button4.PerformClick()
+                    Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
+                    Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag.ToString.Split(vbTab(0))(3)).ToArray)
+                    Assert.Equal("Fire Net", Tree.Nodes(0).Nodes(0).Text)
+                    ' The channel grid shown keeps its rows in step, the frequency in MHz.
+                    Dim Channels As DataTable = CType(GetType(DynamicDatabase_C).GetProperty("DtConvFreqs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Editor), DataTable)
+                    Assert.Equal({"Engine", "154.43000"}, {Channels.Rows(0)("Name").ToString, Channels.Rows(0)("Frequency").ToString})
+                    Assert.EndsWith("*", Editor.Text)
+                End Sub)
         Finally
-            Answerer.Dispose()
             Frm.Close()
             Editor.Dispose()
             Main.fMain.Close()
