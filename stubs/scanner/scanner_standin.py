@@ -712,6 +712,7 @@ def answer(scanner, pending, data):
 def serve_udp(scanner, address, port, verbose):
     sock = socket.socket(socket.AF_INET, socket.SOCK_DGRAM)
     sock.bind((address, port))
+    port = sock.getsockname()[1]
     print("scanner stand-in %s (class %d) on udp %s:%d" % (scanner.model, scanner.cls, address, port), flush=True)
     pending = {}
     while True:
@@ -729,7 +730,7 @@ def main():
     parser = argparse.ArgumentParser(description="Scanner stand-in for the scanner-control program.")
     parser.add_argument("--model", default="BCD996XT", help="model name answered to MDL (default BCD996XT)")
     parser.add_argument("--address", default="127.0.0.1", help="UDP address to listen on (default 127.0.0.1)")
-    parser.add_argument("--port", type=int, default=50536, help="UDP port to listen on (default 50536, the program's URLDataUDPScannerPort)")
+    parser.add_argument("--port", type=int, default=50536, help="UDP port to listen on (default 50536, the program's URLDataUDPScannerPort; 0 takes a free port, printed once listening)")
     parser.add_argument("--verbose", action="store_true", help="print every exchange")
     args = parser.parse_args()
     scanner = Scanner(args.model)

@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The class-1 database editor: its file round trip with a row deleted, and a download and upload
 ''' through its transfer dialog against the scanner stand-in.
@@ -8,15 +5,13 @@ Imports System.Net.Sockets
 <Collection("Main")>
 Public Class DatabaseATests
 
-    ''' <summary>Starts the scanner stand-in for the model on a free loopback port.</summary>
+    ''' <summary>Starts the scanner stand-in for the model on a free loopback port and waits until it listens.</summary>
     Friend Shared Function StartStandIn(Model As String, ByRef Port As Integer) As Process
-        Dim Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-        Port = CType(Probe.Client.LocalEndPoint, IPEndPoint).Port
-        Probe.Close()
         Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model " & Model & " --address 127.0.0.1 --port " & Port) With {
+        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model " & Model & " --address 127.0.0.1 --port 0") With {
             .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
-        Threading.Thread.Sleep(700)
+        ' It names the port it took once it listens.
+        Port = CInt(StandIn.StandardOutput.ReadLine().Split(":"c).Last)
         Return StandIn
     End Function
 

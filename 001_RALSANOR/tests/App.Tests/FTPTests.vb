@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The scanner's profile files over FTP (FrmFTP_C), against Debian's pyftpdlib serving a folder on
 ''' loopback in place of the scanner's FTP server.
@@ -14,13 +11,14 @@ Public Class FTPTests
         If Main.dmMain Is Nothing Then Main.dmMain = New FrmMain
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Folder)
-        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
-        Listener.Start()
-        Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
-        Listener.Stop()
-        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p {Port} -d ""{Folder}"" -w -u scanner -P secret") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim Server As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m pyftpdlib -i 127.0.0.1 -p 0 -d ""{Folder}"" -w -u scanner -P secret") With {.UseShellExecute = False, .RedirectStandardError = True})
         Try
-            Threading.Thread.Sleep(1500)
+            ' The server names the port it took once it listens.
+            Dim Started As String
+            Do
+                Started = Server.StandardError.ReadLine()
+            Loop Until Started.Contains("starting FTP server on")
+            Dim Port As String = Started.Substring(Started.IndexOf("server on ") + 10).Split(":"c, ","c)(1)
             Using Frm As New FrmFTP_C With {.Tag = "FTP Write Profile To The Scanner"}
                 Frm.Show()
                 Frm.TextBox1.Text = "127.0.0.1:" & Port
@@ -63,10 +61,13 @@ Public Class FTPTests
                                               Box.DialogResult = DialogResult.OK
                                           Next
                                       End Sub
+            ' One click at a time: the message box's own loop goes on running the timers.
             AddHandler Clicker.Tick, Sub()
                                          If Not Frm.Visible Then Return
+                                         Clicker.Stop()
                                          Frm.TextBox1.Text = If(Asked, "127.0.0.1", String.Empty)
                                          Frm.Button1.PerformClick()
+                                         Clicker.Start()
                                      End Sub
             Answerer.Start()
             Clicker.Start()

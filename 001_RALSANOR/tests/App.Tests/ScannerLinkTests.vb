@@ -225,17 +225,6 @@ Public Class ScannerLinkTests
         End Try
     End Sub
 
-    ''' <summary>Walks up from the test's folder to the checkout that holds stubs/.</summary>
-    Private Shared Function StandInPath() As String
-        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do While d IsNot Nothing
-            Dim p As String = Path.Combine(d.FullName, "stubs", "scanner", "scanner_standin.py")
-            If File.Exists(p) Then Return p
-            d = d.Parent
-        Loop
-        Throw New FileNotFoundException("scanner_standin.py")
-    End Function
-
     Private Shared Function FreeUdpPort() As Integer
         Using u As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
             Return CType(u.Client.LocalEndPoint, IPEndPoint).Port
@@ -278,22 +267,9 @@ Public Class ScannerLinkTests
 
     <Fact>
     Public Sub AKeyOfTheVirtualScannerReachesTheScannerAndTheDisplayFollows()
-        Dim Port As Integer = FreeUdpPort()
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", """" & StandInPath() & """ --model BCD536HP --address 127.0.0.1 --port " & Port) With {.UseShellExecute = False, .CreateNoWindow = True})
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BCD536HP", Port)
         Try
-            ' The stand-in is up once it answers a model query.
-            Using Probe As New UdpClient(New IPEndPoint(IPAddress.Loopback, 0))
-                Probe.Client.ReceiveTimeout = 200
-                Assert.True(WaitFor(Function()
-                                        Try
-                                            Probe.Send(Encoding.ASCII.GetBytes("MDL" & vbCr), 4, New IPEndPoint(IPAddress.Loopback, Port))
-                                            Dim From As New IPEndPoint(IPAddress.Any, 0)
-                                            Return Encoding.ASCII.GetString(Probe.Receive(From)).StartsWith("MDL,")
-                                        Catch ex As SocketException
-                                            Return False
-                                        End Try
-                                    End Function, 5000))
-            End Using
             StartProgram(Port)
             Try
                 Assert.True(WaitFor(Function() Main.ScannerData1.InfoMode = "Conventional Scan", 10000))
@@ -317,8 +293,8 @@ Public Class ScannerLinkTests
 
     <Fact>
     Public Sub AScannerOverIPControlClientsCommandReachesTheScannerAndItGetsTheStatus()
-        Dim Port As Integer = FreeUdpPort()
-        Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", """" & StandInPath() & """ --model BCD536HP --address 127.0.0.1 --port " & Port) With {.UseShellExecute = False, .CreateNoWindow = True})
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("BCD536HP", Port)
         Dim Listener As New TcpListener(IPAddress.Loopback, 0)
         Listener.Start()
         Main.SOIP_S_Port = CType(Listener.LocalEndpoint, IPEndPoint).Port

@@ -1,6 +1,7 @@
 using System;
 using System.Diagnostics;
 using System.IO;
+using System.Linq;
 using System.Windows.Forms;
 using Xunit;
 
@@ -83,7 +84,13 @@ namespace RALSANOR.Tests
                 }
                 done.Set();
             });
-            done.Wait();
+            // A body held up on the UI thread (a message box no one answers) fails its test
+            // instead of holding up the run.
+            if (!done.Wait(TimeSpan.FromMinutes(2)))
+            {
+                throw new TimeoutException("the UI thread did not finish the test; open windows: " +
+                    string.Join(", ", Application.OpenForms.Cast<Form>().Select(f => f.Text)));
+            }
             if (failure != null)
             {
                 throw new Exception(failure.Message, failure);
