@@ -158,7 +158,7 @@ Public Class DynamicCCHOutput
         End With
     End Sub
 
-    Private Sub TurnOn()
+    Public Sub TurnOn()
         Dim arr() As String = Nothing
 
         If fMain.Allow(1, Nothing) = False Then Exit Sub

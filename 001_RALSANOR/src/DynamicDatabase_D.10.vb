@@ -66,7 +66,8 @@ Partial Public Class DynamicDatabase_D
 
             data = Main.fMain.TxrxSerialPortDLULModes("MDL" & Chr(13)).Replace("MDL,", String.Empty)
             ' Enum.Parse throws if the MDL reply, after "MDL," is removed, is not a RadioType
-            ' member name.
+            ' member name; with Bypass Scanner Type Check the program's model is taken instead.
+            If Main.BypassScannerCheck AndAlso Not [Enum].IsDefined(GetType(Main.RadioType), data) Then data = Main._RadioType.ToString
             RealScannerType = CType([Enum].Parse(GetType(Main.RadioType), data), Main.RadioType)
 
         ElseIf Main.OperationMode = Main.OperationModes.ExtendedProgrammingMode Then

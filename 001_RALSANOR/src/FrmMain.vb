@@ -98,8 +98,39 @@ Public Class FrmMain
         If ViewType = ViewSizableWindow Then ViewVirtualScannerSizableToolStripMenuItem_Click(Me, EventArgs.Empty)
         StatusBarDatabase()
         TimerPollStart()
-        StartServers()
+        ' Turn Off C-CH Output as the program starts talking to the scanner; Minimize On Startup
+        ' (Taskbar, or Notification Area, where the program has no icon).
+        If ChangeCCLoad AndAlso DynCCH IsNot Nothing AndAlso Not DynCCH.IsDisposed Then DynCCH.TurnOff()
+        If MinimizeStartup > 0 Then WindowState = FormWindowState.Minimized
+        If WaitInternetConnection AndAlso (WSAutoStart OrElse SOIP_S_AutoStart OrElse SCAutoStart) AndAlso Not NetworkConnected() Then
+            StartServersOnceOnline()
+        Else
+            StartServers()
+        End If
     End Sub
+
+    ''' <summary>
+    ''' Wait For Internet Connection: the servers set to start wait for a network, five minutes at
+    ''' most, then start.
+    ''' </summary>
+    Private Sub StartServersOnceOnline()
+        Dim Waited As Stopwatch = Stopwatch.StartNew
+        Dim Waiter As New Windows.Forms.Timer With {.Interval = 1000}
+        StatusStrip1.Items(1).Text = "Waiting For Internet Connection"
+        AddHandler Waiter.Tick, Sub()
+                                    If Not ProgramClosing AndAlso Not NetworkConnected() AndAlso Waited.Elapsed.TotalMinutes < 5 Then Exit Sub
+                                    Waiter.Dispose()
+                                    StatusStrip1.Items(1).Text = String.Empty
+                                    If Not ProgramClosing Then StartServers()
+                                End Sub
+        Waiter.Start()
+    End Sub
+
+    ''' <summary>True while a network interface other than the loopback is up.</summary>
+    Private Shared Function NetworkConnected() As Boolean
+        Return Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces.Any(Function(n) n.OperationalStatus = Net.NetworkInformation.OperationalStatus.Up AndAlso
+                                                                                   n.NetworkInterfaceType <> Net.NetworkInformation.NetworkInterfaceType.Loopback)
+    End Function
 
     ''' <summary>
     ''' Loading has finished: the floating control box, kept hidden while the model was set up,
@@ -111,9 +142,30 @@ Public Class FrmMain
             ScannerControl1.Visible = True
             SetScannerControl_ABC_Location()
         End If
+        ' Load Database: the database last opened opens again; classes 3 to 5 open it in their editor.
+        If LoadDBStartUp Then
+            Select Case ScannerClass
+                Case 1 : DynDB_A.OpenDBFile(True)
+                Case 2 : DynDB_B.OpenDBFile()
+                Case 3, 4 : If MRUList_C.Count > 0 Then DBFile_C = MRUList_C(0) : FavoritesEditorToolStripMenuItem.PerformClick()
+                Case 5 : If MRUList_D.Count > 0 Then DBFile_D = MRUList_D(0) : FavoritesEditorToolStripMenuItem.PerformClick()
+            End Select
+        End If
+        If LoadPEStartUp AndAlso ProfileEditorToolStripMenuItem.Available Then ProfileEditorToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' The C-CH Output choice on exit: Off, On, or On with Extended Data.
+        If ChangeCCExit > 0 AndAlso DynCCH IsNot Nothing AndAlso Not DynCCH.IsDisposed Then
+            If ChangeCCExit = 1 Then
+                DynCCH.TurnOff()
+            Else
+                Dim Extended As Boolean = CCHExtendendData
+                DynCCH.CheckBox1.Checked = ChangeCCExit = 3
+                DynCCH.TurnOn()
+                CCHExtendendData = Extended
+            End If
+        End If
         ProgramClosing = True
         SerialPortClose()
         StopServers()
@@ -258,11 +310,18 @@ Public Class FrmMain
         UpdateLogGridRows()
         If OperationMode <> 0 AndAlso OperationMode <> 2 Then Exit Sub
         If SerialPort1 IsNot Nothing AndAlso SerialPort1.IsOpen Then
+            ' Update Scanner Clock: the HP and SDS scanners' clock is set with the first poll and once a day.
+            Static ClockSet As Date
+            If UpdateScannerClock AndAlso (ScannerClass = 3 OrElse ScannerClass = 4) AndAlso ClockSet <> Today Then
+                ClockSet = Today
+                KeyPressedFlag &= ClockCommand() & vbCr
+            End If
             RS_NormPolls()
             KeyPressedFlag = String.Empty
             Dim Reply As String = SerialPortSendReceivePoll(txPoll.ToString)
             RadioResponding = Reply <> String.Empty
             If RadioResponding Then
+                WriteScannerData(Reply)
                 rxReturnPoll = Reply
                 ProcessRXData()
                 TxServer("PS31," & Reply, String.Empty)
@@ -271,6 +330,27 @@ Public Class FrmMain
             StatusStrip1.Items(0).Text = CommPort & If(RadioResponding, String.Empty, " - No Reply")
         End If
         If Not ProgramClosing AndAlso (OperationMode = 0 OrElse OperationMode = 2) Then TimerPoll.Start()
+    End Sub
+
+    ''' <summary>The DTM command that sets the scanner's clock to this computer's: daylight saving, date and time.</summary>
+    Public Shared Function ClockCommand() As String
+        Return "DTM," & If(TimeZoneInfo.Local.IsDaylightSavingTime(Now), "1", "0") & "," & Now.ToString("yyyy,MM,dd,HH,mm,ss", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    ''' <summary>
+    ''' Scanner Data To "Scanner Data.txt" File: each poll's reply is added, All Data after a START
+    ''' line as the test replay (Test_Run_Scanner_Data) reads it, With ASCII Codes each control
+    ''' character as its code in angle brackets, GLG Only its GLG lines.
+    ''' </summary>
+    Private Shared Sub WriteScannerData(ByVal Reply As String)
+        Dim Text As String
+        Select Case WriteScannerDataToFile
+            Case 1 : Text = "START" & vbCrLf & Reply.Replace(vbCr, vbCrLf)
+            Case 2 : Text = "START" & vbCrLf & String.Concat(Reply.Select(Function(c) If(AscW(c) < 32, "<" & AscW(c) & ">" & If(c = vbCr, vbCrLf, String.Empty), c.ToString)))
+            Case 3 : Text = String.Concat(Reply.Split(CChar(vbCr)).Where(Function(Line) Line.StartsWith("GLG")).Select(Function(Line) Line & vbCrLf))
+            Case Else : Exit Sub
+        End Select
+        File.AppendAllText(ProgramDataFilesPath & "Scanner Data.txt", Text)
     End Sub
 
     ''' <summary>
@@ -356,6 +436,11 @@ Public Class FrmMain
         Dim Heard As String = If(ScannerData1.Activity, ScannerData1.SystemName & "|" & ScannerData1.ChannelName & "|" & ScannerData1.Frequency, String.Empty)
         If WebhookEnable AndAlso Heard <> String.Empty AndAlso Heard <> LastHeard Then
             Dim Posting As Task = Webhook.SendHttpPostJsonChannelInfo()
+        End If
+        ' Write Current Channel Information: each channel heard replaces "Current Channel.txt".
+        If WriteChannelInfo AndAlso Heard <> String.Empty AndAlso Heard <> LastHeard Then
+            File.WriteAllLines(ProgramDataFilesPath & "Current Channel.txt", {"System: " & ScannerData1.SystemName, "Group: " & ScannerData1.GroupName,
+                               "Channel: " & ScannerData1.ChannelName, "Frequency / TGID: " & Common_PS_RF.GetFreqTGID1()})
         End If
         ' In the channel and frequency modes each channel heard is recorded to a file of its own;
         ' VOX mode starts and stops on the audio level instead.

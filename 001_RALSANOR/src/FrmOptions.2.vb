@@ -1138,7 +1138,7 @@ Partial Public Class FrmOptions
 
     ''' <summary>Sets the scanner's clock (DTM: daylight saving, date and time) to this computer's with the next poll.</summary>
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        KEYtxPoll("DTM," & If(TimeZoneInfo.Local.IsDaylightSavingTime(Now), "1", "0") & "," & Now.ToString("yyyy,MM,dd,HH,mm,ss", System.Globalization.CultureInfo.InvariantCulture))
+        KEYtxPoll(FrmMain.ClockCommand())
     End Sub
 
     ''' <summary>A list's selection, or Value when nothing is selected.</summary>

@@ -517,11 +517,11 @@ Partial Public NotInheritable Class General
     Public Const LowestFrequency As Double = 25
     Public Const HighestFrequency As Double = 1300
 
-    ''' <summary>True when Freq (MHz) lies in the range the scanners receive, LowestFrequency to HighestFrequency.</summary>
+    ''' <summary>True when Freq (MHz) lies in the range the scanners receive, LowestFrequency to HighestFrequency; any number while Bypass Frequency Out Of Range Check is ticked.</summary>
     Public Shared Function ValidateFrequency(Freq As Object) As Boolean
         Dim Value As Double
         If Not ParseNumber(Freq, Value) Then Return False
-        Return Value >= LowestFrequency AndAlso Value <= HighestFrequency
+        Return Main.BypassFrequencyCheck OrElse (Value >= LowestFrequency AndAlso Value <= HighestFrequency)
     End Function
 
     ''' <summary>The message that names the valid frequency range.</summary>

@@ -543,7 +543,7 @@ Public Module Main
         "LeftLineInLevelSOIP RightLineInLevelSOIP LeftSpeakerOut RightSpeakerOut RecorderMode RecorderUIDMode " &
         "AudioLoopback AudioTestService URLAudioGain TestToneFrequency TestToneLevel TestToneType LevelMeters LevelIndicators ScopeMode " &
         "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
-        "MRUList_C MRUList_D " &
+        "MRUList_C MRUList_D gsDBFile " &
         "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
 
     ''' <summary>
