@@ -23,6 +23,8 @@ Partial Public Class DynamicDatabase_C
     ''' </summary>
     Private Function LookupTable(ByVal Type As String, ByVal SystemType As String) As ArrayList
         Dim Fields As String
+        ' The report names a system by its system type (field 6): a trunked one has the Trunk fields.
+        If Type = SystemType AndAlso Type <> String.Empty AndAlso Type <> "Conventional" Then Type = "Trunk"
         Select Case Type
             Case "F-List" : Fields = "Name:1:0:1:1|Monitor:4:0:1:1|Quick Key:5:0:1:2|Number Tag:6:0:1:2"
             Case "Conventional" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|System Type:6:0:1:1|Quick Key:7:0:1:2|Number Tag:8:0:1:2|Hold Time:9:0:0:2|Analog AGC:10:0:0:1|" &
@@ -678,8 +680,9 @@ Partial Public Class DynamicDatabase_C
 #Region "Statistics"
 
     ''' <summary>
-    ''' Counts of the tree: favorites, conventional and trunked systems, groups, sites, channels,
-    ''' TGIDs, trunk frequencies, avoided channels and unit IDs (ten counts, in that order).
+    ''' Counts of the tree: favorites, conventional and trunked systems, conventional and trunked
+    ''' groups, sites, conventional frequencies, TGIDs, trunk frequencies and unit IDs (ten counts,
+    ''' in the order of the report's rows).
     ''' </summary>
     Private Function EnumerateTreeViewGetStats() As Integer()
         Dim Stats(9) As Integer
@@ -691,14 +694,14 @@ Partial Public Class DynamicDatabase_C
                            Case "F-List" : Stats(0) += 1
                            Case "Conventional" : Stats(1) += 1
                            Case "Trunk" : Stats(2) += 1
-                           Case "C-Group", "T-Group" : Stats(3) += 1
-                           Case "Site" : Stats(4) += 1
-                           Case "C-Freq" : Stats(5) += 1
-                           Case "TGID" : Stats(6) += 1
-                           Case "T-Freq" : Stats(7) += 1
+                           Case "C-Group" : Stats(3) += 1
+                           Case "T-Group" : Stats(4) += 1
+                           Case "Site" : Stats(5) += 1
+                           Case "C-Freq" : Stats(6) += 1
+                           Case "TGID" : Stats(7) += 1
+                           Case "T-Freq" : Stats(8) += 1
                            Case "UnitIds" : Stats(9) += 1
                        End Select
-                       If ChannelTypes.Contains(f(0)) AndAlso f.Length > 4 AndAlso f(4) = "On" Then Stats(8) += 1
                        Walk(Node.Nodes)
                    Next
                End Sub

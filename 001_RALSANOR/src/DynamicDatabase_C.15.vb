@@ -295,6 +295,35 @@ Partial Public Class DynamicDatabase_C
         Form.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' Writes the report of the database to an HTML file: every section, and every favorites list
+    ''' and system chosen.
+    ''' </summary>
+    Private Sub ExportMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMenuItem.Click
+        If DBOpen = False Then Message(Me, DB_Fav_Msg1, False) : Exit Sub
+        Dim Selection As New TreeView
+        For Each List As TreeNode In TreeView101.Nodes
+            Dim Chosen As TreeNode = Selection.Nodes.Add(List.Text)
+            Chosen.Tag = CStr(List.GetHashCode)
+            Chosen.Checked = True
+            For Each System As TreeNode In List.Nodes
+                With Chosen.Nodes.Add(System.Text)
+                    .Tag = CStr(System.GetHashCode)
+                    .Checked = True
+                End With
+            Next
+        Next
+        Using d As New SaveFileDialog With {.Title = "Export To HTML File", .Filter = "HTML Files (*.html)|*.html", .InitialDirectory = Path.GetDirectoryName(ImportExportPathFile)}
+            If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            ImportExportPathFile = d.FileName
+            Try
+                File.WriteAllText(d.FileName, ExportHTML(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Selection))
+            Catch ex As Exception
+                Message(Me, "Error Accessing File" & vbCr & vbCr & d.FileName, False)
+            End Try
+        End Using
+    End Sub
+
     ''' <summary>The Sentinel database (HPDB) of the scanner's card chosen in FrmSelectScanner_C.</summary>
     Private Sub ImportSentinelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportSentinelToolStripMenuItem.Click
         Dim Drive As String = SelectScannerDrive()

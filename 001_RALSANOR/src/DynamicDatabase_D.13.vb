@@ -201,6 +201,24 @@ Partial Public Class DynamicDatabase_D
         UploadDownloadSelectedRows("Download")
     End Sub
 
+    ''' <summary>A grid menu item ends the cell's edit, then acts on the column's selected cells.</summary>
+    Private Sub GridMenuItem_Click(sender As Object, e As EventArgs) Handles CutToolStripMenuItem.Click, CopyToolStripMenuItem.Click, PasteToolStripMenuItem.Click,
+        FillDownToolStripMenuItem.Click, FillSeriesToolStripMenuItem.Click, AbcDefToolStripMenuItem1.Click, ABCDEFToolStripMenuItem2.Click, abcdefToolStripMenuItem3.Click
+        Dim Actions As New Dictionary(Of Object, String) From {{CutToolStripMenuItem, "Cut"}, {CopyToolStripMenuItem, "Copy"}, {PasteToolStripMenuItem, "Paste"},
+            {FillDownToolStripMenuItem, "Fill Down"}, {FillSeriesToolStripMenuItem, "Fill Series"}, {AbcDefToolStripMenuItem1, "Proper Case"},
+            {ABCDEFToolStripMenuItem2, "Upper Case"}, {abcdefToolStripMenuItem3, "Lower Case"}}
+        FinishEdits()
+        CommonContextMenuItem(Actions(sender))
+    End Sub
+
+    Private Sub SortAscendingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SortAscendingToolStripMenuItem.Click
+        SortColumn(System.ComponentModel.ListSortDirection.Ascending)
+    End Sub
+
+    Private Sub SortDescendingToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SortDescendingToolStripMenuItem.Click
+        SortColumn(System.ComponentModel.ListSortDirection.Descending)
+    End Sub
+
     ''' <summary>The table rows of the rows selected in the shown bank grid, in order.</summary>
     Private Function SelectedTableRows() As List(Of Integer)
         Dim DGV As DataGridView = GetDGV()

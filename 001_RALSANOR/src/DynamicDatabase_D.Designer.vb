@@ -747,7 +747,6 @@ Partial Class DynamicDatabase_D
         Me.MyDataGridView_D_TP1.Location = New System.Drawing.Point(0, 0)
         Me.MyDataGridView_D_TP1.Name = "MyDataGridView_D_TP1"
         Me.MyDataGridView_D_TP1.RowHeadersWidth = 20
-        Me.MyDataGridView_D_TP1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.MyDataGridView_D_TP1.Size = New System.Drawing.Size(1362, 556)
         Me.MyDataGridView_D_TP1.TabIndex = 4
         '

@@ -119,7 +119,8 @@ Public Class FrmImportCSV
 
     ''' <summary>
     ''' Hands the rows not ticked Ignore on to the DMA editor's import as channel rows (name,
-    ''' frequency or talk group, LCN, tone, mode), each taken from the column chosen for it.
+    ''' frequency or talk group, LCN, tone, mode), each taken from the column chosen for it; with
+    ''' "Text Tag Longer then 16 Characters Use Last" ticked a longer name keeps its last 16.
     ''' </summary>
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         If DynDB_B Is Nothing Then Exit Sub
@@ -128,7 +129,9 @@ Public Class FrmImportCSV
         For Each Row As DataGridViewRow In DataGridView14.Rows
             If Row.IsNewRow OrElse CBool(Row.Cells(9).Value) Then Continue For
             Dim Field As Func(Of String, String) = Function(Name) If(Array.FindIndex(Boxes, Function(b) b.Text = Name) = -1, String.Empty, CStr(Row.Cells(Array.FindIndex(Boxes, Function(b) b.Text = Name)).Value & String.Empty).Trim)
-            Rows.Add(Field("Text Tag") & vbTab & Field("Frequency") & Field("Talk Group ID") & vbTab & vbTab & Field("Tone") & vbTab & Field("Modulation"))
+            Dim TextTag As String = Field("Text Tag")
+            If CheckBox1.Checked AndAlso TextTag.Length > 16 Then TextTag = TextTag.Substring(TextTag.Length - 16)
+            Rows.Add(TextTag & vbTab & Field("Frequency") & Field("Talk Group ID") & vbTab & vbTab & Field("Tone") & vbTab & Field("Modulation"))
         Next
         If Rows.Count = 0 Then
             Message(Me, "Nothing Is Selected" & vbCr & vbCr & "Select Items To Import")
