@@ -47,6 +47,8 @@ Partial Public Class AudioControl
         If Service = AudioTestService Then Scopes.Add(AudioScope601)
         Dim Waves()() As Double = CType(Block(1), Double()())
         For Each Scope As AudioScope In Scopes
+            ' The scopes draw in the Audio Scopes Color of the options.
+            Scope.LineColor = AudioScopeColor
             ' DrawGraph scales the arrays it is given, so each scope takes its own copy.
             Scope.DrawGraph(CInt(Block(0))) = {CType(Waves(0).Clone, Double()), CType(Waves(1).Clone, Double())}
         Next

@@ -17,6 +17,7 @@ Public Class ConvertPCMToMP3
     Private _Reader As Thread
     Private _Disposed As Boolean
     Private _Type As Integer
+    Private _Output As MemoryStream
 
     ''' <summary>
     ''' Channels is "Stereo" or anything else for mono; BitRate is in kbit/s. VolumeHigh doubles the
@@ -37,6 +38,16 @@ Public Class ConvertPCMToMP3
         _Reader = New Thread(AddressOf ReadEncoded) With {.IsBackground = True, .Name = "MP3 encoder"}
         _Reader.Start()
     End Sub
+
+    ''' <summary>One block encoded on its own, as the recorder's audio is: the MP3 of Buffer.</summary>
+    Public Shared Function Encode(Buffer() As Short, Channels As String, SamplesPerSec As Integer, BitRate As Integer) As Byte()
+        Dim Output As New MemoryStream
+        Using Encoder As New ConvertPCMToMP3(MP3ConversionQuality.VolumeHigh, Channels, SamplesPerSec, BitRate, -1)
+            Encoder._Output = Output
+            Encoder.mp3Encode(Buffer)
+        End Using
+        Return Output.ToArray
+    End Function
 
     ''' <summary>
     ''' Queues one block of samples (interleaved left/right in stereo) for encoding.
@@ -59,6 +70,8 @@ Public Class ConvertPCMToMP3
                 Dim Piece(Count - 1) As Byte
                 Array.Copy(Block, Piece, Count)
                 Select Case _Type
+                    Case -1
+                        _Output.Write(Piece, 0, Count)
                     Case PlaybackRecord.SourceClient
                         Dim Client As SourceClient = fMain.SourceClient1
                         If Client IsNot Nothing Then Client.AudioMP3(Piece)

@@ -13,6 +13,9 @@ Public Class DynamicBandScope
     ''' </summary>
     Private ReadOnly _Levels As New SortedDictionary(Of Long, Integer)
 
+    ''' <summary>The frequencies heard with the squelch open (GLG), drawn in the squelch colour.</summary>
+    Private ReadOnly _Open As New HashSet(Of Long)
+
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -24,6 +27,7 @@ Public Class DynamicBandScope
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         _Levels.Clear()
+        _Open.Clear()
         Label1.Text = String.Empty
         PictureBox1.Invalidate()
     End Sub
@@ -44,6 +48,7 @@ Public Class DynamicBandScope
         Dim Percent As Integer = CInt(Math.Max(0, Math.Min(100, Level * 100 / 1023)))
         Dim Old As Integer
         If Not _Levels.TryGetValue(Hz, Old) OrElse Percent > Old Then _Levels(Hz) = Percent
+        If ScannerData1.Activity Then _Open.Add(Hz)
         Label1.Text = ScannerData1.Frequency & " MHz  " & Percent & "%"
         PictureBox1.Invalidate()
     End Sub
@@ -54,16 +59,17 @@ Public Class DynamicBandScope
         Dim Back As Color = If(BandScopeBackColor.IsEmpty, Color.Black, BandScopeBackColor)
         Dim Fore As Color = If(BandScopeForeColor.IsEmpty, Color.Lime, BandScopeForeColor)
         Dim TextColor As Color = If(BandScopeTextColor.IsEmpty, Color.White, BandScopeTextColor)
+        Dim Squelch As Color = If(BandScopeSquelchColor.IsEmpty, Color.Red, BandScopeSquelchColor)
         g.Clear(Back)
         If _Levels.Count = 0 Then Exit Sub
         Dim Low As Long = _Levels.Keys.First
         Dim High As Long = _Levels.Keys.Last
         Dim Span As Double = Math.Max(1, High - Low)
         Dim Bottom As Integer = Area.Height - 20
-        Using Pen As New Pen(Fore, 2), TextBrush As New SolidBrush(TextColor)
+        Using Pen As New Pen(Fore, 2), OpenPen As New Pen(Squelch, 2), TextBrush As New SolidBrush(TextColor)
             For Each Point As KeyValuePair(Of Long, Integer) In _Levels
                 Dim x As Integer = CInt(10 + (Point.Key - Low) / Span * (Area.Width - 20))
-                g.DrawLine(Pen, x, Bottom, x, Bottom - CInt(Point.Value / 100.0 * (Bottom - 10)))
+                g.DrawLine(If(_Open.Contains(Point.Key), OpenPen, Pen), x, Bottom, x, Bottom - CInt(Point.Value / 100.0 * (Bottom - 10)))
             Next
             g.DrawString((Low / 1000000.0).ToString("0.0000"), Font, TextBrush, 4, Bottom + 2)
             Dim HighText As String = (High / 1000000.0).ToString("0.0000")

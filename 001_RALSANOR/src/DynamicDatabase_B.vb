@@ -296,6 +296,7 @@ Public Class DynamicDatabase_B
             TreeView101.ClearSelectedNodes()
             TreeView101.Nodes.Clear()
             LinesToNodes(Lines, TreeView101.Nodes)
+            FrmRRDBChanges_B_C.ExpandToLevel(TreeView101.Nodes, DBOpenExpandLevel)
             DBOpen = True
             _Changed = False
         Catch ex As Exception

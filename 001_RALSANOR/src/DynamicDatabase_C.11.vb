@@ -244,6 +244,7 @@ Partial Public Class DynamicDatabase_C
             Exit Sub
         End If
         LoadFavorites(File.ReadAllLines(FileName))
+        FrmRRDBChanges_B_C.ExpandToLevel(TreeView101.Nodes, DBOpenExpandLevel)
     End Sub
 
     ''' <summary>Puts the lines of a favorites file into the tree, as ReadFavorites reads them.</summary>

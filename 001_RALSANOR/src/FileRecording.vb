@@ -100,6 +100,7 @@ Public Class FileRecording : Implements IDisposable
             Else
                 _FileStream = New FileStream(_Filename, FileMode.Create, FileAccess.Write, FileShare.None)
                 WriteWavHeader()
+                WriteTone()
             End If
 
             _FileOpen = True
@@ -115,12 +116,29 @@ Public Class FileRecording : Implements IDisposable
             Else
                 _FileStream = New FileStream(_Filename, FileMode.Create, FileAccess.Write)
                 WriteMP3ID3Header()
+                WriteTone()
             End If
 
             _FileOpen = True
         Catch ex As Exception
             _FileOpen = False
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Tone At Beginning Of Recording: a new file starts with half a second of a 1000 Hz tone, as
+    ''' samples in a WAV file and encoded like the recorder's audio in an MP3 file.
+    ''' </summary>
+    Private Sub WriteTone()
+        If Not WriteToneBegingRecording Then Exit Sub
+        Dim Stereo As Boolean = _ChannelMode = "Stereo"
+        Dim Tone(_SamplesperSec \ 2 * If(Stereo, 2, 1) - 1) As Short
+        DSP.ToneGenerator("Sine", Tone, 1000, -10, _SamplesperSec, False, 0, Stereo)
+        If _AudioFormatREC = 1 Then
+            FileStream_Write(ConvertShortsToBytes(Tone))
+        Else
+            FileStream_Write(ConvertPCMToMP3.Encode(Tone, _ChannelMode, _SamplesperSec, MP3BitRateREC))
+        End If
     End Sub
 
     Public Sub AudioPCM(buffer1 As Short())

@@ -114,6 +114,13 @@ Public Class FrmMain
     End Sub
 
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Closing stops the web server and scanner over IP: with listeners or clients connected the
+        ' user is asked first, unless the options say not to.
+        If Not DontShowClientsConnectedMessage AndAlso ((WebServer1 IsNot Nothing AndAlso CurrentListenersWS > 0) OrElse (SOIP_S1 IsNot Nothing AndAlso ListBox1.Items.Count > 0)) AndAlso
+            MyMessageBox.Show(Me, "Clients Connected" & vbCr & vbCr & "Stop The Servers And Close?", "Clients Connected", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
+            e.Cancel = True
+            Exit Sub
+        End If
         ProgramClosing = True
         SerialPortClose()
         StopServers()
@@ -634,7 +641,8 @@ Public Class FrmMain
 
     ''' <summary>
     ''' The recorder and unit ID grids show their lists in virtual mode: the selected rows leave
-    ''' the list, and their recording files are deleted with them.
+    ''' the list, and their recording files are deleted with them (to the recycle bin when the
+    ''' options say so).
     ''' </summary>
     Private Shared Sub DeleteSelectedRecordings(Of T)(ByVal Grid As DataGridView, ByVal List As List(Of T), ByVal FileOf As Func(Of T, String), ByVal NoPrompt As Boolean)
         If Grid.SelectedRows.Count = 0 Then Exit Sub
@@ -642,7 +650,11 @@ Public Class FrmMain
         For i As Integer = Math.Min(Grid.RowCount, List.Count) - 1 To 0 Step -1
             If Grid.Rows(i).Selected Then
                 Dim FileName As String = FileOf(List(i)).Replace("\"c, Path.DirectorySeparatorChar)
-                If File.Exists(FileName) Then File.Delete(FileName)
+                If File.Exists(FileName) AndAlso RecordingFilesDeleteRecycleBin Then
+                    FileIO.FileSystem.DeleteFile(FileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                ElseIf File.Exists(FileName) Then
+                    File.Delete(FileName)
+                End If
                 List.RemoveAt(i)
             End If
         Next

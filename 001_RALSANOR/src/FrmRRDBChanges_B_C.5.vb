@@ -441,12 +441,12 @@ Partial Public Class FrmRRDBChanges_B_C
 
 
     ''' <summary>
-    ''' Level 1 expands only the given nodes, and zero or less does nothing. Every node must be a
-    ''' DropDownTreeNode or the loop cast fails.
+    ''' Level 1 expands only the given nodes, and zero or less does nothing. The database editors
+    ''' open their trees to the level of the options with it.
     ''' </summary>
-    Private Sub ExpandToLevel(ByVal nodes As TreeNodeCollection, ByVal level As Integer)
+    Public Shared Sub ExpandToLevel(ByVal nodes As TreeNodeCollection, ByVal level As Integer)
         If level > 0 Then
-            For Each node As DropDownTreeNode In nodes
+            For Each node As TreeNode In nodes
                 node.Expand()
                 ExpandToLevel(node.Nodes, level - 1)
             Next node
