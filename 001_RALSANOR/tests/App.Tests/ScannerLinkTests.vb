@@ -367,6 +367,8 @@ Public Class ScannerLinkTests
                     Assert.True(Got("STS,011000, -- M E N U --"))
                     Assert.Equal("Menu tree", Main.ScannerData1.InfoMode)
                 End Using
+                ' The client has gone: the Remote tab drops it, so closing asks nothing.
+                Assert.True(WaitFor(Function() CType(Main.fMain.Controls.Find("ListBox1", True)(0), ListBox).Items.Count = 0, 3000))
             Finally
                 StopProgram()
             End Try
