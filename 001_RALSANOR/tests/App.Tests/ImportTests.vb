@@ -8,6 +8,7 @@ Imports System.Reflection
 ''' </summary>
 <Collection("Main")>
 Public Class ImportTests
+    Implements IDisposable
 
     Private Shared Function NewFolder() As String
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N"))
@@ -70,6 +71,12 @@ Public Class ImportTests
         End If
         Return Texts
     End Function
+
+    ''' <summary>A test's answerer stops with it, so that later tests answer their own messages.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Answerer IsNot Nothing Then Answerer.Dispose()
+        Answerer = Nothing
+    End Sub
 
     Private Shared Sub Raise(Target As Control, EventName As String, Args As EventArgs)
         GetType(Control).GetMethod("On" & EventName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
