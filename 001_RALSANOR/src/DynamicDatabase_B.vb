@@ -1275,6 +1275,8 @@ Public Class DynamicDatabase_B
             Dim Entry As MyList = TryCast(Item, MyList)
             If Entry IsNot Nothing Then Wanted.Add(Entry.Data)
         Next
+        ' The RadioReference stamps, which the scanner does not keep, come back by system name.
+        Get_ULDLRRDB_BeforeULDL_B(Nothing, "DL")
         If frmDLUL.DLRadioButton1.Checked Then TreeView101.Nodes.Clear()
         KeepSetting(Send("QSL"))
         frmDLUL.ProgressBar1.Maximum = Math.Max(1, Wanted.Count)
@@ -1320,6 +1322,8 @@ Public Class DynamicDatabase_B
             frmDLUL.ProgressBar1.Value = Math.Min(frmDLUL.ProgressBar1.Maximum, frmDLUL.ProgressBar1.Value + 1)
             Application.DoEvents()
         Next
+        Put_ULDLRRDB_AfterDL_B(Nothing, "From_UL")
+        Put_ULDLRRDB_AfterDL_B(Nothing, "From_DL")
         MarkChanged()
         ShowNode(Nothing)
     End Sub
@@ -1347,6 +1351,7 @@ Public Class DynamicDatabase_B
             Wanted.Add(Item.ToString)
         Next
         Dim Systems As List(Of TreeNode) = TreeView101.Nodes.Cast(Of TreeNode).Where(Function(n) Wanted.Contains(n.Text)).ToList
+        Get_ULDLRRDB_BeforeULDL_B(Systems.Select(Function(n) n.Text.ReplaceNoSpacesToLower).ToList, "UL")
         If Not frmDLUL.ULRadioButton3.Checked Then
             ' Systems already in the scanner go first: all of them, or those with the same name.
             Dim InScanner As Dictionary(Of String, String) = GetSystemsFromScanner

@@ -98,8 +98,10 @@ Partial Public Class DynamicDatabase_C
         BsSystems = New BindingSource With {.DataSource = DtSystems}
     End Sub
 
+    ''' <summary>The systems grid, with an RRDB Changes button a row (grayed for a system not imported from RadioReference).</summary>
     Private Sub FormatSystemsGrid()
         FormatGrid(MyDataGridView_C_TP1_1, BsSystems)
+        MyDataGridView_C_TP1_1.Columns.Insert(1, New DataGridViewButtonColumn With {.Name = "RRDBChanges", .HeaderText = "RRDB Changes", .Text = "RRDB Changes", .UseColumnTextForButtonValue = True})
     End Sub
 
     Private Sub SetupDepartmentsTable()
@@ -213,6 +215,12 @@ Partial Public Class DynamicDatabase_C
             Next
             Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
             Table.Rows.Add(Row)
+            If Table Is DtSystems Then
+                EnableRRDBChangesButton_C(Child, MyDataGridView_C_TP1_1)
+                ' Mono inserts a cell set in a row instead of replacing it: the replaced cell, now after it, goes.
+                Dim Cells As DataGridViewCellCollection = MyDataGridView_C_TP1_1.Rows(MyDataGridView_C_TP1_1.Rows.Count - 1).Cells
+                If Cells.Count > MyDataGridView_C_TP1_1.Columns.Count Then Cells.RemoveAt(Cells("RRDBChanges").ColumnIndex + 1)
+            End If
         Next
         For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
             If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is Table Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)

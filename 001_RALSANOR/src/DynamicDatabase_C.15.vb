@@ -186,6 +186,13 @@ Partial Public Class DynamicDatabase_C
 
 #Region "Grids"
 
+    ''' <summary>RRDB Changes on a system row compares that system with RadioReference.</summary>
+    Private Sub MyDataGridView_C_TP1_1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles MyDataGridView_C_TP1_1.CellContentClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf MyDataGridView_C_TP1_1.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewButtonCell Then Exit Sub
+        TreeView101.SelectedNode = FindNodeByHash(TreeView101.Nodes, CStr(MyDataGridView_C_TP1_1.Rows(e.RowIndex).Cells("NodeHashCode").Value))
+        CallFrmRRDBChanges(Me)
+    End Sub
+
     ''' <summary>A right click on a row opens the grid menu, whose items act on this grid and column.</summary>
     Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs) Handles MyDataGridView_C_TP1_1.MouseDown, MyDataGridView_C_TP4_1.MouseDown,
         MyDataGridView_C_TP5_1.MouseDown, MyDataGridView_C_TP6_1.MouseDown, MyDataGridView_C_TP9_1.MouseDown, MyDataGridView_C_TP14_1.MouseDown,

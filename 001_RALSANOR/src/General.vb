@@ -113,14 +113,10 @@ Partial Public NotInheritable Class General
         Return Result.Trim
     End Function
 
-    ''' <summary>A node tag of the class-C tree with each text field filtered as FilterText does, keeping the tab separators.</summary>
+    ''' <summary>A node tag of the class-C tree with each text field filtered as FilterText does, keeping the tab separators and the lines.</summary>
     Public Shared Function FilterNodeTags_C(Tag As String) As String
         If Tag Is Nothing Then Return String.Empty
-        Dim Fields() As String = Tag.Split(ControlChars.Tab)
-        For i As Integer = 0 To Fields.Length - 1
-            Fields(i) = FilterText(Fields(i))
-        Next
-        Return String.Join(ControlChars.Tab, Fields)
+        Return String.Join(vbCrLf, Tag.Split({vbCrLf}, StringSplitOptions.None).Select(Function(Line) String.Join(ControlChars.Tab, Line.Split(ControlChars.Tab).Select(AddressOf FilterText))))
     End Function
 
     ''' <summary>Text shortened to the text-tag length the scanner takes (Main.MaxTextLength, 16 when unset).</summary>

@@ -6,7 +6,7 @@
 Public Class DatabaseBTests
 
     ''' <summary>The editor on the main window's database tab, as the program shows it.</summary>
-    Private Shared Function NewEditor() As DynamicDatabase_B
+    Friend Shared Function NewEditor() As DynamicDatabase_B
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
         Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
         Dim Editor As DynamicDatabase_B = Main.DynDB_B
@@ -169,7 +169,7 @@ Public Class DatabaseBTests
     ''' Clicks the editor's Download or Upload button and, in its dialog, the transfer button with
     ''' every listed system checked, then Close; returns the closed dialog.
     ''' </summary>
-    Private Shared Function Transfer(Editor As DynamicDatabase_B, ButtonName As String) As frmDLUL_B
+    Friend Shared Function Transfer(Editor As DynamicDatabase_B, ButtonName As String) As frmDLUL_B
         Dim Dialog As frmDLUL_B = Nothing
         Using Answer As New Timer With {.Interval = 100}
             AddHandler Answer.Tick,

@@ -225,7 +225,7 @@ End Class
 <Collection("Main")>
 Public Class DatabaseCTests
 
-    Private Shared ReadOnly FavoritesLines As String() = {
+    Friend Shared ReadOnly FavoritesLines As String() = {
         "TargetModel" & vbTab & "BCDx36HP", "FormatVersion" & vbTab & "1.00",
         String.Join(vbTab, {"F-List", "County", "", "Off", "On", "Off", "Off"}),
         String.Join(vbTab, {"Conventional", "", "", "County Fire", "Off", "", "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8"}),
@@ -233,7 +233,7 @@ Public Class DatabaseCTests
         String.Join(vbTab, {"C-Freq", "", "", "Main", "Off", "154430000", "AUTO", "", "21", "Off", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off"}),
         String.Join(vbTab, {"Trunk", "", "", "Metro", "Off", "", "P25Standard", "Off", "Off", "Auto", "Ignore", "Srch", "Off", "Off", "0", "Off", "Off", "Analog", "On", "Off", "On", ""})}
 
-    Private Shared Function OpenEditor(FileName As String) As DynamicDatabase_C
+    Friend Shared Function OpenEditor(FileName As String) As DynamicDatabase_C
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
         Main.DBFile_C = FileName
         ' The window's bounds as the options file keeps them.
@@ -251,7 +251,7 @@ Public Class DatabaseCTests
         Return CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
     End Function
 
-    Private Shared Sub Close(Editor As DynamicDatabase_C)
+    Friend Shared Sub Close(Editor As DynamicDatabase_C)
         Editor.Dispose()
         DatabaseDTests.EndMain()
     End Sub
@@ -370,7 +370,10 @@ Public Class DatabaseCTests
             Assert.Equal({"County Fire", "Metro"}, Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
             Tree(Editor).SelectedNode = Nodes(0).Nodes(0).Nodes(0)
             Editor.AddNodeAtLevel("Freq")
-            Editor.ScannerWrite(Card)
+            Using Choice As New FrmSelectFavorites_C
+                CType(Choice.Controls.Find("TreeView1", True)(0), TreeView).Nodes.Add(New TreeNode("County") With {.Tag = Nodes(0), .Checked = True})
+                Editor.ScannerWrite(Card, Choice)
+            End Using
             Assert.Equal("f_000001.hpd", File.ReadAllLines(Path.Combine(Folder, "f_list.cfg"))(2).Split(vbTab(0))(2))
             Assert.Equal({FavoritesLines(6), FleetMap}, File.ReadAllLines(Path.Combine(Folder, "f_000001.hpd")).Skip(6))
             Assert.True(Editor.ScannerRead(Card))

@@ -18,7 +18,7 @@ Public Class ImportTests
     ''' <summary>
     ''' Starts the program for Model behind its trial splash, as the user does by pressing OK.
     ''' </summary>
-    Private Shared Sub StartProgram(Model As Main.RadioType)
+    Friend Shared Sub StartProgram(Model As Main.RadioType)
         Main.ProgramDataFilesPath = NewFolder()
         Main.fMain = Nothing
         Main.VirtualScanner1 = Nothing
@@ -88,7 +88,7 @@ Public Class ImportTests
     ''' Starts the RadioReference stand-in on a free loopback port and points the program's
     ''' service URL setting at it.
     ''' </summary>
-    Private Shared Function StartRadioReference() As Process
+    Friend Shared Function StartRadioReference() As Process
         Dim Listener As New TcpListener(IPAddress.Loopback, 0)
         Listener.Start()
         Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
@@ -210,7 +210,7 @@ Public Class ImportTests
     ''' In the RadioReference import window, as the stand-in's user: fetches Ohio's Franklin
     ''' County Fire system, ticks all of it and imports it.
     ''' </summary>
-    Private Shared Sub ImportCountySystem(Import As FrmImportRR_A_B_C_D)
+    Friend Shared Sub ImportCountySystem(Import As FrmImportRR_A_B_C_D)
         Import.Button1.PerformClick()
         Pick(Import.ComboBox111, "United States")
         Pick(Import.ComboBox121, "Ohio")
