@@ -61,8 +61,8 @@ Public Module DisplaySDSCommon
     ''' each in the colours of its layout entry (the pens and brushes given when the layout is 0);
     ''' the positions its attributes mark "*" are drawn inverse.
     ''' The three soft keys are drawn along the bottom when their flags are set, inverted while
-    ''' pressed. With UseAlertLightColor the background takes the alert light colour of the
-    ''' current transmission. The waterfall region, when given, is outlined.
+    ''' pressed. With UseAlertLightColor the background takes the alert light colour (or the service
+    ''' type's colour) of the current transmission. The waterfall region, when given, is outlined.
     ''' </summary>
     Public Sub DrawSDS100(g As Graphics, SpecialFont As Font, SmallFont As Font, LargeFont As Font,
                           SoftKeyFlag1 As Boolean, SoftKeyFlag2 As Boolean, SoftKeyFlag3 As Boolean,
@@ -79,7 +79,11 @@ Public Module DisplaySDSCommon
         Dim BackDefault As Color = If(TypeOf BackBrush Is SolidBrush, CType(BackBrush, SolidBrush).Color, Color.Black)
 
         If UseAlertLightColor AndAlso Main.ScannerData1 IsNot Nothing Then
+            ' The service type's colour with the Service Types choice; else the alert light's shade
+            ' from the options, or the light's own colour name where the options hold no shade.
             Dim AlertName As String = General.FindValueByKeyInList(Main.AlertColorsList, Main.ScannerData1.AlertColor1)
+            If AlertName = String.Empty Then AlertName = Main.ScannerData1.AlertColor1
+            If Main.UseAlertLightorServicesCodesBackColors = 2 Then AlertName = Main.ScannerData1.ServiceColor
             If AlertName <> String.Empty Then BackDefault = Color.FromName(AlertName)
         End If
         Using b As New SolidBrush(BackDefault)

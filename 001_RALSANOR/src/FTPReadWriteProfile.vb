@@ -141,7 +141,9 @@ Public Class FTPReadWriteProfile
     ''' <summary>
     ''' Reads a request the profile editor sent to the main window by WM_COPYDATA (its
     ''' InstancesChannels.SendMessageToProScan): ",From," in code page 28591, the bytes 1 2 3 4,
-    ''' then the message serialized with BinaryFormatter. The FTP requests are carried out here.
+    ''' then the message serialized with BinaryFormatter. The FTP requests are carried out here;
+    ''' the editor is told whether the scanner answers, its mass storage command goes to the scanner
+    ''' and its seconds are kept.
     ''' </summary>
     Public Shared Sub ReceiveFromProfileEditor(LParam As IntPtr)
         Dim cds As Native.COPYDATASTRUCT = CType(Runtime.InteropServices.Marshal.PtrToStructure(LParam, GetType(Native.COPYDATASTRUCT)), Native.COPYDATASTRUCT)
@@ -166,6 +168,13 @@ Public Class FTPReadWriteProfile
                 FTPRead(Message)
             Case "Profile Editor FTP Write"
                 FTPWrite(Message)
+            Case "Profile Editor GetRadioResponding"
+                SendMessageToProfileEditor("Profile Editor GetRadioResponding Sendback", RadioResponding.ToString)
+            Case "Profile Editor SendMSM"
+                ' The seconds come padded to three digits, as the program's own MSM command sends them.
+                SendToScannerOneTime("MSM," & Message & vbCr)
+            Case "Profile Editor SecondsMassStorageMode Changed"
+                SecondsMassStorageMode = CInt(Message)
         End Select
     End Sub
 

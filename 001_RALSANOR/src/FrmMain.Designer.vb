@@ -114,6 +114,9 @@ Partial Class FrmMain
     Friend WithEvents ToolStripStatusLabel3 As ToolStripStatusLabel
     Friend WithEvents TimerPoll As Timer
     Friend WithEvents TimerKeyDown As Timer
+    Friend WithEvents LabelCommPort As Label
+    Friend WithEvents ComboBoxCommPort As ComboBox
+    Friend WithEvents TimerReconnectSC As Timer
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -216,6 +219,9 @@ Partial Class FrmMain
         Me.ToolStripStatusLabel3 = New ToolStripStatusLabel()
         Me.TimerPoll = New Timer(Me.components)
         Me.TimerKeyDown = New Timer(Me.components)
+        Me.LabelCommPort = New Label()
+        Me.ComboBoxCommPort = New ComboBox()
+        Me.TimerReconnectSC = New Timer(Me.components)
         Me.MenuStrip1.SuspendLayout()
         Me.TabControl1.SuspendLayout()
         Me.StatusStrip1.SuspendLayout()
@@ -437,6 +443,17 @@ Partial Class FrmMain
         Me.TabPage1.AutoScroll = True
         Me.TabPage1.Controls.AddRange(New Control() {Me.CheckBox16, Me.ButtonWinMixer, Me.LabelFake, Me.ComboBox4, Me.AudioControl1})
         '
+        'Main tab: the scanner's port
+        '
+        Me.LabelCommPort.Name = "LabelCommPort"
+        Me.LabelCommPort.AutoSize = True
+        Me.LabelCommPort.Text = "Scanner Port"
+        Me.LabelCommPort.Location = New Point(10, 13)
+        Me.ComboBoxCommPort.Name = "ComboBoxCommPort"
+        Me.ComboBoxCommPort.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.ComboBoxCommPort.Location = New Point(100, 10)
+        Me.TabPage12.Controls.AddRange(New Control() {Me.LabelCommPort, Me.ComboBoxCommPort})
+        '
         'Remote tab
         '
         Me.Button5.Name = "Button5"
@@ -476,6 +493,7 @@ Partial Class FrmMain
         '
         Me.TimerPoll.Interval = 100
         Me.TimerKeyDown.Interval = 500
+        Me.TimerReconnectSC.Interval = 5000
         '
         'FrmMain
         '

@@ -92,6 +92,7 @@ Public Class FrmMain
         Dim Model As Main.RadioType
         If [Enum].TryParse(AskModel(), True, Model) Then _RadioType = Model
         RS_InitRadioType()
+        ShowCommPorts()
         CheckMenuView()
         ' The view saved at the last close opens again.
         If ViewType = ViewWindow Then ViewVirtualScannerToolStripMenuItem_Click(Me, EventArgs.Empty)
@@ -181,6 +182,35 @@ Public Class FrmMain
         Return Reply.Substring(x + 4).Split(CChar(vbCr))(0).Trim
     End Function
 
+    ''' <summary>
+    ''' Lists the ports on the Main tab (None, the serial ports by number and, for the network
+    ''' models, URL) with CommPort selected.
+    ''' </summary>
+    Private Sub ShowCommPorts() Handles ComboBoxCommPort.DropDown
+        GetComPorts(ComboBoxCommPort)
+        Dim Port As String = If(CommPort = "URL", CommPort, System.Text.RegularExpressions.Regex.Replace(If(CommPort, String.Empty), "[^0-9]", String.Empty))
+        If ComboBoxCommPort.Items.Contains(Port) Then ComboBoxCommPort.SelectedItem = Port
+    End Sub
+
+    ''' <summary>
+    ''' The port chosen on the Main tab becomes CommPort (a number is that COM port) and the link
+    ''' opens again on it; the model then follows the scanner's MDL reply, as at the start.
+    ''' </summary>
+    Private Sub ComboBoxCommPort_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboBoxCommPort.SelectionChangeCommitted
+        Dim Port As String = CStr(ComboBoxCommPort.SelectedItem)
+        CommPort = If(Port = "None", "NONE", If(Port = "URL", Port, "COM" & Port))
+        SerialPortOpen()
+        Dim Model As Main.RadioType
+        If [Enum].TryParse(AskModel(), True, Model) AndAlso Model <> _RadioType Then
+            _RadioType = Model
+            RS_InitRadioType()
+            CheckMenuView()
+        End If
+        ShowCommPorts()
+        DisplayCustomCaption()
+        TimerPollStart()
+    End Sub
+
     Public Sub SerialPortClose()
         TimerPoll.Stop()
         If SerialPort1 IsNot Nothing Then
@@ -267,7 +297,8 @@ Public Class FrmMain
                 ProcessRXData()
                 TxServer("PS31," & Reply, String.Empty)
             End If
-            If ProgramClosing Then Exit Sub
+            ' A port chosen while the poll waited has closed this link and started the polls again.
+            If ProgramClosing OrElse Not SerialPort1.IsOpen Then Exit Sub
             StatusStrip1.Items(0).Text = CommPort & If(RadioResponding, String.Empty, " - No Reply")
         End If
         If Not ProgramClosing AndAlso (OperationMode = 0 OrElse OperationMode = 2) Then TimerPoll.Start()
@@ -300,6 +331,9 @@ Public Class FrmMain
             Select Case Line.Split(","c, " "c)(0)
                 Case "STS"
                     DisplayData = CommaParser(Line.Substring(4))
+                    ' The status fields follow the display's text/attribute pairs; the sixth is the
+                    ' signal meter's bars.
+                    ScannerData1.Rssi2 = Field(f, 2 + 2 * Field(f, 1).Length + 5)
                     VirtualScanner1.Display1.Data = DisplayData
                 Case "GLG"
                     ScannerData1.Frequency = Field(f, 1)
@@ -342,6 +376,8 @@ Public Class FrmMain
             End Select
         Next
         StatusStrip1.Items(1).Text = If(ScannerData1.InfoMode <> String.Empty, ScannerData1.InfoMode.ToUpper, String.Empty)
+        ' The display takes its activity colours (alert light or service colour) from what was heard.
+        VirtualScanner1.Display1.Activity = ScannerData1.Activity
         DisplayCustomCaption()
         ChannelHeard()
     End Sub
@@ -443,6 +479,20 @@ Public Class FrmMain
         ScannerData1.UID3 = If(u Is Nothing, String.Empty, If(CStr(u.Attribute("U_Id")), String.Empty).Trim)
         ScannerData1.UID1 = ScannerData1.UID3
         ScannerData1.UID2 = If(u Is Nothing OrElse CStr(u.Attribute("Name")) = String.Empty, ScannerData1.UID3, CStr(u.Attribute("Name")))
+        ' The channel's service type (with the colour the options give it) and avoid state, the
+        ' system's type, and from the properties the digital status, TDMA slot, alert light and
+        ' signal bars. An alert light that is off gives the display no colour.
+        Dim Value = Function(el As XElement, Name As String) If(el Is Nothing, String.Empty, If(CStr(el.Attribute(Name)), String.Empty))
+        Dim Channel As XElement = If(t, c)
+        ScannerData1.ServiceType = Value(Channel, "SvcType")
+        ScannerData1.ServiceColor = General.FindValueByKeyInList(ServicesCodesColorsList, ScannerData1.ServiceType)
+        ScannerData1.LO = Value(Channel, "Avoid") <> String.Empty AndAlso Value(Channel, "Avoid") <> "Off"
+        ScannerData1.DisplayedSystemType = Value(Info.Element("System"), "SystemType")
+        ScannerData1.DigitalStatus = Value(p, "P25Status")
+        ScannerData1.DMRSlot = If(IsNumeric(Value(p, "TdmaSlot")), "/" & Value(p, "TdmaSlot"), String.Empty)
+        ScannerData1.AlertColor = Value(p, "A_Led")
+        ScannerData1.AlertColor1 = If(ScannerData1.AlertColor = "Off", String.Empty, ScannerData1.AlertColor)
+        ScannerData1.Rssi2 = Value(p, "Sig")
     End Sub
 
     ''' <summary>
@@ -914,15 +964,18 @@ Public Class FrmMain
             If [Error] <> String.Empty Then Common_PS_RF.Message(Me, [Error], False)
         End If
         If SOIP_S_AutoStart AndAlso SOIP_S1 Is Nothing Then SOIP_S1 = New SOIP_Server(SOIP_S_Port, SOIP_S_Password, 0)
-        If SCAutoStart AndAlso SourceClient1 Is Nothing Then
-            SourceClient1 = New SourceClient(SCServerType, SCAddress, WSTitle, WSStreamDesc, "Scanner", String.Empty, SCPort, SCPassword, SCMount, String.Empty,
-                                             False, mp3BitRateSC, ChannelsSC, SampleRateSC, False)
-        End If
+        If SCAutoStart AndAlso SourceClient1 Is Nothing Then SourceClient1 = NewSourceClient()
         StartWaveInSC(False)
         StartWaveInWS(False)
         StartWaveInSOIP(False)
         CheckWaveInError()
     End Sub
+
+    ''' <summary>A source client that connects with the settings kept in Options.xml.</summary>
+    Private Function NewSourceClient() As SourceClient
+        Return New SourceClient(SCServerType, SCAddress, WSTitle, WSStreamDesc, "Scanner", String.Empty, SCPort, SCPassword, SCMount, String.Empty,
+                                False, mp3BitRateSC, ChannelsSC, SampleRateSC, False)
+    End Function
 
     Public Sub StopServers()
         If WebServer1 IsNot Nothing Then
@@ -949,6 +1002,43 @@ Public Class FrmMain
         If Code <> 51 OrElse Not TypeOf Data Is String() OrElse ProgramClosing Then Exit Sub
         Dim Text1 As String = String.Join(": ", CType(Data, String()))
         BeginInvoke(Sub() StatusStrip1.Items(1).Text = Text1)
+    End Sub
+
+    ''' <summary>
+    ''' The source client asks for a new client when its connection fails or drops (code 48,
+    ''' "Reconnect"): after a pause a new one connects with the same settings. After "No Reconnect"
+    ''' (a refused password or mount) it is left as it is.
+    ''' </summary>
+    Private Sub SourceClient1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles SourceClient1.UpdateGUI
+        If Code <> 48 OrElse CStr(Data) <> "Reconnect" OrElse ProgramClosing Then Exit Sub
+        Dim Failed As SourceClient = SourceClient1
+        BeginInvoke(Sub() If SourceClient1 Is Failed Then TimerReconnectSC.Start())
+    End Sub
+
+    Private Sub TimerReconnectSC_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerReconnectSC.Tick
+        TimerReconnectSC.Stop()
+        If SourceClient1 Is Nothing OrElse ProgramClosing Then Exit Sub
+        SourceClient1.Dispose()
+        SourceClient1 = NewSourceClient()
+        StartWaveInSC(True)
+    End Sub
+
+    ''' <summary>
+    ''' The web server's port-in-use text (code 39) is shown; a server that stopped listening (47)
+    ''' is let go with its input, so that it can be started again.
+    ''' </summary>
+    Private Sub WebServer1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles WebServer1.UpdateGUI
+        If ProgramClosing Then Exit Sub
+        Dim Stopped As WebServer = WebServer1
+        Select Case Code
+            Case 39 : BeginInvoke(Sub() Common_PS_RF.Message(Me, CStr(Data), False))
+            Case 47 : BeginInvoke(Sub()
+                                      If WebServer1 Is Nothing OrElse WebServer1 IsNot Stopped Then Exit Sub
+                                      WebServer1.Dispose()
+                                      WebServer1 = Nothing
+                                      StartWaveInWS(True)
+                                  End Sub)
+        End Select
     End Sub
 
     ''' <summary>
@@ -1070,7 +1160,8 @@ Public Class FrmMain
 
     ''' <summary>Shows, once, why a service's input device could not be opened.</summary>
     Public Sub CheckWaveInError()
-        For Each Capture As KeyValuePair(Of String, AudioCapture) In WaveInCaptures
+        ' A copy: a server that stops while a message shows takes its capture out of the list.
+        For Each Capture As KeyValuePair(Of String, AudioCapture) In WaveInCaptures.ToList
             If Capture.Value.ErrorText <> String.Empty Then
                 Dim Text1 As String = Capture.Key & vbCr & vbCr & Capture.Value.ErrorText
                 Capture.Value.ErrorText = String.Empty

@@ -544,7 +544,8 @@ Public Module Main
         "AudioLoopback AudioTestService URLAudioGain TestToneFrequency TestToneLevel TestToneType LevelMeters LevelIndicators ScopeMode " &
         "WSPort WSTitle WSStreamDesc WSStreamName WSAudioStreamPassword WSScannerMonitorPassword WSScannerControlPassword WSFileFolderPassword WSMasterPassword WSServeFolder " &
         "MRUList_C MRUList_D " &
-        "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat").Trim.Split(" "c)
+        "SOIP_S_Port SOIP_S_Password SCServerType SCAddress SCPort SCPassword SCMount MetaDataSource MetadataCustomFormat " &
+        "MetaDataOtherProgramLocation MetaDataFile MetaDataFileOption MetaDataFilter MetaDataShowScanningTag MetaDataScanningTag BroadcastLockoutFlagSC BroadcastLockoutFlagWS").Trim.Split(" "c)
 
     ''' <summary>
     ''' Starts the program: sets up what the forms read, shows FrmSplash with the trial and

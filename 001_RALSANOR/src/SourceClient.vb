@@ -386,8 +386,14 @@ Public Class SourceClient
                     Test.d("SourceClient-URL KeepAlive-Timeout= " & Math.Round(_KeepAliveSW.Elapsed.TotalSeconds))
                     ' This array holds 1001 zero bytes.
                     Dim b(1000) As Byte
-                    _TcpClient.GetStream().Write(b, 0, b.Length)
-                    BytesTXSC += b.Length
+                    ' A server that went away fails the write; a new client is asked for, as for audio.
+                    Try
+                        _TcpClient.GetStream().Write(b, 0, b.Length)
+                        BytesTXSC += b.Length
+                    Catch ex As Exception
+                        RaiseEvent UpdateGUI(51, {"SC", "10 - " & ex.Message})
+                        RaiseEvent UpdateGUI(48, "Reconnect")
+                    End Try
                 End If
             End If
         End If

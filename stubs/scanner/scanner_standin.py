@@ -26,7 +26,8 @@ Replies, one line each, ended by CR:
   GLG,<freq as 0154.4300>,<mod>,0,0,<system>,<group>,<channel>,<sql>,0,1,<channel number>,  (empty fields
       while the squelch is closed)   PWR,<rssi>,<freq as 01544300>
   GSI,<XML>, then, on the following CR-separated lines, the <?xml?> header and a <ScannerInfo> element (with a <UnitID> while a channel is heard)
-      (MonitorList, System, Department, ConvFrequency, Property VOL/SQL/Sig/Rssi, ViewDescription)
+      (MonitorList, System, Department, ConvFrequency, Property VOL/SQL/Sig/Rssi/P25Status/TdmaSlot/A_Led,
+      ViewDescription; A_Led is Red while a channel is heard, City Police is a DMR channel on slot 1)
   CIN,<i> -> CIN,<i>,<fields as stored>   CIN,<i>,<fields> -> CIN,OK   (class 5 channel memory)
   class 2: SIH -> SIH,<first system or -1>; <REC>,<i> -> <REC>,<fields after the index> with the
       links kept by the stand-in (next record, first child); <REC>,<i>,<fields> -> <REC>,OK (the link
@@ -75,6 +76,9 @@ START_CHANNELS = [
     ("Airport Tower", 118.3, "AM"),
     ("NOAA Weather", 162.55, "FM"),
 ]
+
+# Start channels that GSI reports as digital: their P25Status and TdmaSlot.
+DIGITAL_CHANNELS = {"City Police": ("DMR", "1")}
 
 MENU_PAGES = ["SYSTEM DATA", "SYSTEM OPTION", "SELECT BANK", "SEARCH", "SETTINGS"]
 
@@ -238,6 +242,7 @@ class Scanner:
 
     def gsi(self):
         name, mhz, mod = self.current()
+        digital = DIGITAL_CHANNELS.get(name, ("None", ""))
         mode = {"scan": self.jump_mode or "Conventional Scan", "hold": "Conventional Scan", "menu": "Menu tree",
                 "direct": "Direct Entry"}[self.mode]
         return ("GSI,<XML>,\r"
@@ -251,12 +256,13 @@ class Scanner:
                 'SvcType="Fire Dispatch" />\r'
                 + ('<UnitID Name="Engine %d" U_Id="%d" />\r' % (self.channel + 1, 1000 + self.channel) if self.active() else "")
                 + '<Property F="Off" VOL="%d" SQL="%d" Sig="%d" Att="Off" Rec="Off" KeyLock="Off" '
-                'P25Status="None" Mute="Unmute" Backlight="100" A_Led="Off" Dir="%s" Rssi="%s" />\r'
+                'P25Status="%s" TdmaSlot="%s" Mute="Unmute" Backlight="100" A_Led="%s" Dir="%s" Rssi="%s" />\r'
                 '<ViewDescription>\r<InfoArea1 Text="F0:0-----8-" />\r<InfoArea2 Text="S0:-123456789" />\r'
                 '<PopupScreen Text="" Button="" />\r</ViewDescription>\r'
                 "</ScannerInfo>"
                 ) % (mode, name, self.channel + 1, mhz, mod, "On" if self.mode == "hold" else "Off",
-                     self.volume, self.squelch, self.signal(), "Up" if self.direction > 0 else "Down",
+                     self.volume, self.squelch, self.signal(), digital[0], digital[1],
+                     "Red" if self.active() else "Off", "Up" if self.direction > 0 else "Down",
                      "0.650" if self.active() else "0.000")
 
     def lockout_field(self):
