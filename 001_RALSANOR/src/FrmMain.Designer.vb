@@ -372,10 +372,11 @@ Partial Class FrmMain
         Dim RecPanel As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 60}
         SetupCheck(Me.RecorderCheckBox101, "RecorderCheckBox101", "Record")
         SetupCheck(Me.RecorderCheckBox103, "RecorderCheckBox103", "Play")
-        SetupCheck(Me.RecorderCheckBox104, "RecorderCheckBox104", "Pause")
-        SetupCheck(Me.RecorderCheckBox105, "RecorderCheckBox105", "Stop")
+        SetupCheck(Me.RecorderCheckBox104, "RecorderCheckBox104", "Stop")
+        SetupCheck(Me.RecorderCheckBox105, "RecorderCheckBox105", "Pause")
         Me.TrackBar3.Name = "TrackBar3"
         Me.TrackBar3.Size = New Size(260, 24)
+        Me.TrackBar3.UnLocked = False
         Me.ComboBox14.Name = "ComboBox14"
         Me.ComboBox14.DropDownStyle = ComboBoxStyle.DropDownList
         Me.Label6.Name = "Label6"
@@ -395,11 +396,12 @@ Partial Class FrmMain
         Dim UIDPanel As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 60}
         SetupCheck(Me.RecorderUIDCheckBox101, "RecorderUIDCheckBox101", "Record")
         SetupCheck(Me.RecorderUIDCheckBox103, "RecorderUIDCheckBox103", "Play")
-        SetupCheck(Me.RecorderUIDCheckBox104, "RecorderUIDCheckBox104", "Pause")
-        SetupCheck(Me.RecorderUIDCheckBox105, "RecorderUIDCheckBox105", "Stop")
+        SetupCheck(Me.RecorderUIDCheckBox104, "RecorderUIDCheckBox104", "Stop")
+        SetupCheck(Me.RecorderUIDCheckBox105, "RecorderUIDCheckBox105", "Pause")
         SetupCheck(Me.CheckBox5, "CheckBox5", "Auto Scroll")
         Me.TrackBar1.Name = "TrackBar1"
         Me.TrackBar1.Size = New Size(260, 24)
+        Me.TrackBar1.UnLocked = False
         Me.ComboBox15.Name = "ComboBox15"
         Me.ComboBox15.DropDownStyle = ComboBoxStyle.DropDownList
         Me.Label108.Name = "Label108"

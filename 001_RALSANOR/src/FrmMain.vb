@@ -83,8 +83,14 @@ Public Class FrmMain
         SetupLogGrid(DataGridView17, GetType(FTOData))
         Dim LogGridMenu As New DMContextMenuStrip
         LogGridMenu.Items.Add("Find && Replace", Nothing, AddressOf LogGridFindReplace_Click)
+        Dim ImportItem As ToolStripItem = LogGridMenu.Items.Add("Import Selected Rows To Editor", Nothing, AddressOf LogGridImport_Click)
+        AddHandler LogGridMenu.Opening, Sub() ImportItem.Visible = LogGridMenu.SourceControl IsNot DataGridView9 AndAlso ScannerClass <> 2
         For Each Grid As DataGridView In {DataGridView6, DataGridView9, DataGridView16, DataGridView17}
             Grid.ContextMenuStrip = LogGridMenu
+        Next
+        For Each Bar As MyTrackBarAudioHortizontal In {TrackBar3, TrackBar1}
+            AddHandler Bar.Button1.MouseDown, AddressOf PositionBar_MouseDown
+            AddHandler Bar.Button1.MouseUp, AddressOf PositionBar_MouseUp
         Next
         AudioControl1.SetupAudioControl()
 
@@ -512,6 +518,55 @@ Public Class FrmMain
         End If
         If DynDB_A IsNot Nothing AndAlso DynDB_A.Parent IsNot Nothing AndAlso DynDB_A.Parent Is TabPage11 Then DynDB_A.ReSize1()
     End Sub
+
+    ''' <summary>
+    ''' The selected rows of the History, UID or FTO grid (the History grid's also from its Add
+    ''' Selected Rows To Database button) go to the open editor's import of log rows: the class-1
+    ''' database and the class-5 editor fill the bank shown from its first channel, the favorites
+    ''' editor the favorites list of the selected node, else a new list.
+    ''' </summary>
+    Private Sub LogGridImport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button53.Click
+        Dim Grid As DataGridView = If(sender Is Button53, DataGridView6, TryCast(CType(CType(sender, ToolStripItem).Owner, ContextMenuStrip).SourceControl, DataGridView))
+        Dim Editor As Control = If(ScannerClass = 1, CType(DynDB_A, Control), If(ScannerClass = 5, DynDB_D, If(ScannerClass = 2, Nothing, CType(DynDB_C, Control))))
+        If Editor Is Nothing OrElse Editor.IsDisposed OrElse Not DBOpen Then
+            If ScannerClass <> 2 Then Common_PS_RF.Message(Me, DB_Fav_Msg1, False)
+            Exit Sub
+        End If
+        Dim Lines As ArrayList = LogRowLines(Grid, Editor Is DynDB_C)
+        If Lines.Count = 0 Then Common_PS_RF.Message(Me, "Select At Least One Row", False) : Exit Sub
+        If Editor Is DynDB_A Then
+            Dim Bank As Integer = If(DynDB_A.TabControl2.SelectedTab Is DynDB_A.TabPage24, DynDB_A.TabControl3.SelectedIndex, DynDB_A.TabControl5.SelectedIndex) + 1
+            DynDB_A.Import(4, Lines, Nothing, (Bank - 1) * (MaxChannels \ 11) + 1, General.GetEndingChannel_A_D(Bank), Bank, (Bank - 1) * 100 + 1, Bank * 100)
+        ElseIf Editor Is DynDB_D Then
+            DynDB_D.Import(4, Lines, Nothing, DynDB_D.TabControlChannels.SelectedIndex * DynDB_D.ChannelsPerBank + 1)
+        Else
+            Dim List As TreeNode = General.GetFirstLevelNode(DynDB_C.TreeView101.SelectedNode)
+            DynDB_C.Import(Array.IndexOf({DataGridView6, DataGridView16, DataGridView17}, Grid) + 4, Lines, Nothing, String.Empty, If(List Is Nothing, String.Empty, CStr(List.GetHashCode)))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The selected rows of a log grid in the line form the editors' imports read: for the
+    ''' favorites editor name, frequency or talk group, and tone, tab-separated; else "CIN,
+    ''' frequency, tone" or, for a talk group, "TIN, talk group".
+    ''' </summary>
+    Private Shared Function LogRowLines(ByVal Grid As DataGridView, ByVal Favorites As Boolean) As ArrayList
+        Dim Lines As New ArrayList
+        If Grid Is Nothing Then Return Lines
+        For Each Index As Integer In Grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct.OrderBy(Function(i) i)
+            Dim Row As DataGridViewRow = Grid.Rows(Index)
+            Dim Cell = Function(Column As String) If(Grid.Columns.Contains(Column), CStr(Row.Cells(Column).Value), String.Empty)
+            Dim Name As String = If(Grid.Columns.Contains("Name"), Cell("Name"), Cell("ChannelTextTag"))
+            If Favorites Then
+                Lines.Add(Name & vbTab & If(Cell("TalkGroup") <> String.Empty, Cell("TalkGroup"), Cell("Frequency")) & vbTab & Cell("Tone"))
+            ElseIf Cell("TalkGroup") <> String.Empty Then
+                Lines.Add("TIN," & Cell("TalkGroup"))
+            Else
+                Lines.Add("CIN," & Cell("Frequency") & "," & Cell("Tone"))
+            End If
+        Next
+        Return Lines
+    End Function
 
     Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
         If DynDB_A IsNot Nothing AndAlso DynDB_A.Parent IsNot Nothing AndAlso DynDB_A.Parent Is TabPage11 AndAlso Not NoResizeFlag Then DynDB_A.ReSize1()
@@ -1030,6 +1085,34 @@ Public Class FrmMain
             RecorderUID1.CheckOrChangeFolderLocation()
         End If
         StartAudioREC(False)
+    End Sub
+
+    ''' <summary>
+    ''' The Play, Stop and Pause boxes of the Recordings and UID tabs play the selected rows of
+    ''' their grid (Selector 1 play or stop, 2 stop, 3 pause).
+    ''' </summary>
+    Private Sub RecorderPlayer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecorderCheckBox103.Click, RecorderCheckBox104.Click, RecorderCheckBox105.Click
+        If Recorder1 Is Nothing Then Recorder1 = New Recorder
+        Recorder1.Selector(Array.IndexOf({RecorderCheckBox103, RecorderCheckBox104, RecorderCheckBox105}, sender) + 1)
+    End Sub
+
+    Private Sub RecorderUIDPlayer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RecorderUIDCheckBox103.Click, RecorderUIDCheckBox104.Click, RecorderUIDCheckBox105.Click
+        If RecorderUID1 Is Nothing Then RecorderUID1 = New RecorderUID
+        RecorderUID1.Selector(Array.IndexOf({RecorderUIDCheckBox103, RecorderUIDCheckBox104, RecorderUIDCheckBox105}, sender) + 1)
+    End Sub
+
+    ''' <summary>
+    ''' While a recording plays (its position bar unlocked), pressing the bar or its knob pauses it;
+    ''' releasing it plays on from there.
+    ''' </summary>
+    Private Sub PositionBar_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TrackBar3.MouseDown, TrackBar1.MouseDown
+        If TrackBar3.UnLocked AndAlso (sender Is TrackBar3 OrElse sender Is TrackBar3.Button1) Then Recorder1.TrackBarDown()
+        If TrackBar1.UnLocked AndAlso (sender Is TrackBar1 OrElse sender Is TrackBar1.Button1) Then RecorderUID1.TrackBarDown()
+    End Sub
+
+    Private Sub PositionBar_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TrackBar3.MouseUp, TrackBar1.MouseUp
+        If TrackBar3.UnLocked AndAlso (sender Is TrackBar3 OrElse sender Is TrackBar3.Button1) Then Recorder1.TrackBarUp()
+        If TrackBar1.UnLocked AndAlso (sender Is TrackBar1 OrElse sender Is TrackBar1.Button1) Then RecorderUID1.TrackBarUp()
     End Sub
 
     ''' <summary>The capture of each service's input device, by the service's name.</summary>
