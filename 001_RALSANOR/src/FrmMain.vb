@@ -26,6 +26,8 @@ Public Class FrmMain
     Public Recorder1 As Recorder
     ''' <summary>The recorder of the unit ID tab, made when its Record box is first checked.</summary>
     Public RecorderUID1 As RecorderUID
+    ''' <summary>Fills the History and FTO grids and keeps the four log grids (sort, copies, auto delete).</summary>
+    Public LogGrids1 As LogGrids
 
     ''' <summary>The last reply to a poll, parsed by ProcessRXData.</summary>
     Public rxReturnPoll As String = String.Empty
@@ -87,6 +89,8 @@ Public Class FrmMain
             Grid.ContextMenuStrip = LogGridMenu
         Next
         AudioControl1.SetupAudioControl()
+        LogGrids1 = New LogGrids
+        ShowLogControls()
 
         SerialPortOpen()
         Dim Model As Main.RadioType
@@ -117,6 +121,7 @@ Public Class FrmMain
         ProgramClosing = True
         SerialPortClose()
         StopServers()
+        If LogGrids1 IsNot Nothing Then LogGrids1.SaveGrids()
     End Sub
 
     ''' <summary>
@@ -371,6 +376,7 @@ Public Class FrmMain
             If UID <> String.Empty Then RecorderUID1.StartRecordLogging(1, Now, UID) Else RecorderUID1.StopRecordLogging(1)
         End If
         LastUID = UID
+        If LogGrids1 IsNot Nothing Then LogGrids1.Poll()
     End Sub
 
     ''' <summary>The texts between [ and ] in a class 1 reply.</summary>
@@ -463,14 +469,36 @@ Public Class FrmMain
 #Region "Window"
 
     ''' <summary>
-    ''' A log grid gets one column for each field of its row type. The recorder and unit ID
-    ''' grids show General.RecordList and General.UIDList in virtual mode.
+    ''' A log grid gets one column for each field of its row type, sorted by LogGrids on a header
+    ''' click; SetGridVisibles2 shows the columns the model lists. The grids show their lists
+    ''' (LogList) in virtual mode.
     ''' </summary>
     Private Shared Sub SetupLogGrid(ByVal Grid As DataGridView, ByVal RowType As Type)
         For Each p As Reflection.PropertyInfo In RowType.GetProperties
-            Grid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = p.Name, .HeaderText = p.Name, .Tag = p})
+            Grid.Columns.Add(New DataGridViewTextBoxColumn With {.Name = p.Name, .HeaderText = p.Name, .Tag = p, .SortMode = DataGridViewColumnSortMode.Programmatic, .Visible = False})
         Next
-        Grid.VirtualMode = Grid.Name = "DataGridView9" OrElse Grid.Name = "DataGridView16"
+        Grid.VirtualMode = True
+    End Sub
+
+    ''' <summary>The rows a log grid shows: General.HistoryList, RecordList, UIDList or FTOList.</summary>
+    Public Function LogList(ByVal Grid As DataGridView) As IList
+        If Grid Is DataGridView6 Then Return General.HistoryList
+        If Grid Is DataGridView9 Then Return General.RecordList
+        If Grid Is DataGridView16 Then Return General.UIDList
+        Return General.FTOList
+    End Function
+
+    ''' <summary>
+    ''' Hide Controls Right Side of the options: the controls beside each log grid are hidden, or
+    ''' shown again.
+    ''' </summary>
+    Public Sub ShowLogControls()
+        For Each Page As KeyValuePair(Of TabPage, Boolean) In {New KeyValuePair(Of TabPage, Boolean)(TabPage13, HideHistoryLoggingControls), New KeyValuePair(Of TabPage, Boolean)(TabPage3, HideRecorderControls),
+                                                               New KeyValuePair(Of TabPage, Boolean)(TabPage7, HideUIDRecorderControls), New KeyValuePair(Of TabPage, Boolean)(TabPage6, HideFTOLoggingControls)}
+            For Each c As Control In Page.Key.Controls
+                If Not TypeOf c Is DataGridView Then c.Visible = Not Page.Value
+            Next
+        Next
     End Sub
 
     ''' <summary>
@@ -483,17 +511,26 @@ Public Class FrmMain
         FrmFindReplace1.Show(Me)
     End Sub
 
-    Private Sub LogGrid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView9.CellValueNeeded, DataGridView16.CellValueNeeded
+    Private Sub LogGrid_CellValueNeeded(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValueNeeded, DataGridView9.CellValueNeeded, DataGridView16.CellValueNeeded, DataGridView17.CellValueNeeded
         Dim Grid As DataGridView = DirectCast(sender, DataGridView)
-        Dim List As IList = If(sender Is DataGridView9, CType(General.RecordList, IList), General.UIDList)
+        Dim List As IList = LogList(Grid)
         Dim p As Reflection.PropertyInfo = TryCast(Grid.Columns(e.ColumnIndex).Tag, Reflection.PropertyInfo)
         If p IsNot Nothing AndAlso e.RowIndex < List.Count Then e.Value = p.GetValue(List(e.RowIndex))
     End Sub
 
-    ''' <summary>Keeps the row counts of the virtual log grids in step with their lists.</summary>
-    Private Sub UpdateLogGridRows()
-        If DataGridView9.RowCount <> General.RecordList.Count Then DataGridView9.RowCount = General.RecordList.Count
-        If DataGridView16.RowCount <> General.UIDList.Count Then DataGridView16.RowCount = General.UIDList.Count
+    ''' <summary>A value typed or replaced in the History or FTO grid goes to its row.</summary>
+    Private Sub LogGrid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValuePushed, DataGridView17.CellValuePushed
+        Dim Grid As DataGridView = DirectCast(sender, DataGridView)
+        Dim p As Reflection.PropertyInfo = TryCast(Grid.Columns(e.ColumnIndex).Tag, Reflection.PropertyInfo)
+        If p IsNot Nothing AndAlso e.RowIndex < LogList(Grid).Count Then p.SetValue(LogList(Grid)(e.RowIndex), CStr(e.Value))
+    End Sub
+
+    ''' <summary>Keeps the row counts of the virtual log grids, and the UID count, in step with their lists.</summary>
+    Public Sub UpdateLogGridRows()
+        For Each Grid As DataGridView In {DataGridView6, DataGridView9, DataGridView16, DataGridView17}
+            If Grid.RowCount <> LogList(Grid).Count Then Grid.RowCount = LogList(Grid).Count
+        Next
+        If Label108.Text <> CStr(General.UIDList.Count) Then Label108.Text = CStr(General.UIDList.Count)
     End Sub
 
     ''' <summary>
@@ -617,50 +654,38 @@ Public Class FrmMain
         Button5.Text = If(Button5.Text = "Start", "Stop", "Start")
     End Sub
 
-    Private Shared Sub DeleteSelectedRows(ByVal Grid As DataGridView, ByVal NoPrompt As Boolean)
-        If Grid.SelectedRows.Count = 0 Then Exit Sub
-        If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & " selected rows?", "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
-        Dim List As IList = TryCast(Grid.DataSource, IList)
-        For i As Integer = Grid.Rows.Count - 1 To 0 Step -1
-            If Grid.Rows(i).Selected Then
-                If List IsNot Nothing Then List.RemoveAt(i) Else Grid.Rows.RemoveAt(i)
-            End If
-        Next
-    End Sub
-
     Public Sub DeleteHistoryRowsSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRows(DataGridView6, NoPrompt)
+        DeleteSelectedRows(DataGridView6, General.HistoryList, Nothing, NoPrompt)
     End Sub
 
     ''' <summary>
-    ''' The recorder and unit ID grids show their lists in virtual mode: the selected rows leave
-    ''' the list, and their recording files are deleted with them.
+    ''' The log grids show their lists in virtual mode: the selected rows leave the list, and the
+    ''' recording files of the recorder and unit ID rows are deleted with them.
     ''' </summary>
-    Private Shared Sub DeleteSelectedRecordings(Of T)(ByVal Grid As DataGridView, ByVal List As List(Of T), ByVal FileOf As Func(Of T, String), ByVal NoPrompt As Boolean)
+    Private Sub DeleteSelectedRows(Of T)(ByVal Grid As DataGridView, ByVal List As List(Of T), ByVal FileOf As Func(Of T, String), ByVal NoPrompt As Boolean)
         If Grid.SelectedRows.Count = 0 Then Exit Sub
-        If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & " selected recordings and their files?", "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
+        If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & If(FileOf Is Nothing, " selected rows?", " selected recordings and their files?"), "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
         For i As Integer = Math.Min(Grid.RowCount, List.Count) - 1 To 0 Step -1
             If Grid.Rows(i).Selected Then
-                Dim FileName As String = FileOf(List(i)).Replace("\"c, Path.DirectorySeparatorChar)
-                If File.Exists(FileName) Then File.Delete(FileName)
+                If FileOf IsNot Nothing Then General.DeleteRecordingFile(FileOf(List(i)))
                 List.RemoveAt(i)
             End If
         Next
         Grid.ClearSelection()
-        Grid.RowCount = List.Count
+        UpdateLogGridRows()
         Grid.Invalidate()
     End Sub
 
     Public Sub DeleteRecordFilesSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRecordings(DataGridView9, General.RecordList, Function(r) r.Path & r.Filename, NoPrompt)
+        DeleteSelectedRows(DataGridView9, General.RecordList, Function(r) r.Path & r.Filename, NoPrompt)
     End Sub
 
     Public Sub DeleteUIDRowsSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRecordings(DataGridView16, General.UIDList, Function(r) r.Path & r.Filename, NoPrompt)
+        DeleteSelectedRows(DataGridView16, General.UIDList, Function(r) r.Path & r.Filename, NoPrompt)
     End Sub
 
     Public Sub DeleteFTORowsSelected(ByVal NoPrompt As Boolean)
-        DeleteSelectedRows(DataGridView17, NoPrompt)
+        DeleteSelectedRows(DataGridView17, General.FTOList, Nothing, NoPrompt)
     End Sub
 
 #End Region

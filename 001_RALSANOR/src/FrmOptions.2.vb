@@ -1122,6 +1122,7 @@ Partial Public Class FrmOptions
             Main.VirtualScanner1.Display1.DisplayActiveBorderColor = Main.DisplayActiveBorderColor
         End If
         If Main.fMain IsNot Nothing Then
+            Main.fMain.ShowLogControls()
             Try
                 RadioSpecific.SetGridVisibles2()
             Catch ex As Exception

@@ -257,13 +257,15 @@ Partial Public NotInheritable Class General
         Return Result
     End Function
 
-    ''' <summary>The text tag of what the scanner receives now: the channel name, else the talk group, else the frequency.</summary>
+    ''' <summary>
+    ''' The system's text tag of what the scanner receives now, as the log grids' "Favorite / System
+    ''' / Site" columns show it: the favorites list, the system and the site that are known, e.g.
+    ''' "County Public Safety" or "Full Database / Metro Trunk / Site 1".
+    ''' </summary>
     Public Shared Function GetTextTag() As String
         Dim Data As ScannerData = Main.ScannerData1
         If Data Is Nothing Then Return String.Empty
-        If Data.ChannelName.Trim <> String.Empty Then Return Data.ChannelName.Trim
-        If Data.TalkGroup.Trim <> String.Empty Then Return Data.TalkGroup.Trim
-        Return Data.Frequency.Trim
+        Return String.Join(" / ", {Data.FavoriteName, Data.SystemName, Data.SiteName}.Select(Function(t) t.Trim).Where(Function(t) t <> String.Empty))
     End Function
 
     ''' <summary>
@@ -331,11 +333,16 @@ Partial Public NotInheritable Class General
         Return Count
     End Function
 
-    ''' <summary>The unit ID of the transmission being recorded: the scanner's first unit ID, else its second.</summary>
+    ''' <summary>The unit ID of the transmission being recorded, from the recorder's UID Column option.</summary>
     Public Shared Function GetRecordUID() As String
+        Return GetUID(Main.RecordUIDColumn)
+    End Function
+
+    ''' <summary>The unit ID a UID Column option chooses: 0 before the look-up (UID1), 1 after it (UID2), 2 the unit number (UID3).</summary>
+    Public Shared Function GetUID(Column As Integer) As String
         Dim Data As ScannerData = Main.ScannerData1
         If Data Is Nothing Then Return String.Empty
-        Return If(Data.UID1.Trim <> String.Empty, Data.UID1.Trim, Data.UID2.Trim)
+        Return {Data.UID1, Data.UID2, Data.UID3}(Math.Max(0, Math.Min(2, Column))).Trim
     End Function
 
     ''' <summary>A frequency with the DMR slot that follows it dropped: the leading digits and period, e.g. "451.1250 S1" gives "451.1250".</summary>
@@ -863,6 +870,16 @@ Partial Public NotInheritable Class General
     Public Shared RecordList As New SortedRowList(Of RecordingData)
     ''' <summary>The rows of the unit ID recorder grid (FrmMain.DataGridView16).</summary>
     Public Shared UIDList As New SortedRowList(Of UIDData)
+    ''' <summary>The rows of the History grid (FrmMain.DataGridView6), filled by LogGrids.</summary>
+    Public Shared HistoryList As New SortedRowList(Of HistoryData)
+    ''' <summary>The rows of the fire tone-out grid (FrmMain.DataGridView17), filled by LogGrids.</summary>
+    Public Shared FTOList As New SortedRowList(Of FTOData)
+
+    ''' <summary>Deletes a recording's file, its path written with \ as the recorders write it.</summary>
+    Public Shared Sub DeleteRecordingFile(FileName As String)
+        FileName = FileName.Replace("\"c, IO.Path.DirectorySeparatorChar)
+        If IO.File.Exists(FileName) Then IO.File.Delete(FileName)
+    End Sub
 
     Public Shared Function RecordFindStyle(Styles() As String) As Integer
         Return RecordList.FindIndex(Function(r) Styles.Contains(r.Style))

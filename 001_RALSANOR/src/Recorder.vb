@@ -334,6 +334,12 @@ Public Class Recorder : Implements IDisposable
             End If
         End If
 
+        ' Delete < N Seconds From Grid And File: a shorter recording leaves the grid with its file.
+        If RecordRow > -1 AndAlso RecordRow < RecordList.Count AndAlso GetSecondsFromDuration(RecordList(RecordRow).Duration) < Val(RecordSecondsDelete) Then
+            DeleteRecordingFile(RecordList(RecordRow).Path & RecordList(RecordRow).Filename)
+            RecordList.RemoveAt(RecordRow)
+        End If
+
     End Sub
 
     ''' <summary>

@@ -22,7 +22,7 @@ Public Class RecorderUID
     Private _CancelallPlays As Boolean
 
     ''' <summary>Hits of each unit ID this session: "UID,system,count" entries.</summary>
-    Private UIDHitsList As New List(Of String)
+    Friend UIDHitsList As New List(Of String)
     Private _TimerRecord As New System.Timers.Timer
     Private _TimerPlay As New System.Windows.Forms.Timer
 
@@ -300,6 +300,12 @@ Public Class RecorderUID
             End If
 
             If Not File.Exists(UIDList(RowIndex).Path & UIDList(RowIndex).Filename) Then UIDList(RowIndex).Style = "FileMissing"
+        End If
+
+        ' Delete < N Seconds From Grid And File: a shorter recording leaves the grid with its file.
+        If General.GetSecondsFromDuration(UIDList(RowIndex).Duration) < Val(RecordSecondsDelete) Then
+            General.DeleteRecordingFile(UIDList(RowIndex).Path & UIDList(RowIndex).Filename)
+            UIDList.RemoveAt(RowIndex)
         End If
     End Sub
 
