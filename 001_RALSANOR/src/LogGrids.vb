@@ -45,7 +45,7 @@ Public Class LogGrids
             RecordUIDChangeStyle({"Record", "Record Blank", "Playback"}, String.Empty)
         End If
         _Timer.Start()
-        AddHandler fMain.FormClosed, Sub() _Timer.Stop()
+        AddHandler fMain.Disposed, Sub() _Timer.Dispose()
     End Sub
 
 #Region "History and FTO logging"
