@@ -638,6 +638,8 @@ Public Class DynamicDatabase_B
             Value = If(CBool(If(Proposed, False)), "1", "0")
         ElseIf Column = "Frequency" Then
             Value = FormatFreq2(If(Proposed, String.Empty).ToString)
+            ' A frequency left as it was (a new record's 0.0000 too) is no change, and gets no message here.
+            If Value = FormatFreq2(GetField(Node.Tag.ToString, Map(Column))) Then Exit Sub
             If Not IsNumericStr(Value) OrElse Val(Value) <= 0 Then
                 _Loading = True
                 Row.Cells(e.ColumnIndex).Value = CellValue(Column, GetField(Node.Tag.ToString, Map(Column)))

@@ -50,9 +50,11 @@ Partial Public Class DynamicDatabase_D
     Private Sub SetupSettingsGrids()
         SetupGrid(DataGridViewScanBanks, 10, "BankName", "Status", "P25Phase2", "Sysid", "WACN")
         SetupGrid(DataGridViewSearchBanks, 10, "SearchName", "LowerFrequency", "UpperFrequency", "Modulation", "Step", "Delay", "Att", "Record", "D_WAITING", "Status")
-        SetupGrid(DataGridViewServiceList, ServiceList.Count, "Name", "Status", "Record", "Bank1", "Bank2", "Bank3", "Bank4", "Bank5", "Bank6", "Bank7", "Bank8", "Bank9", "Bank10")
+        ' The BCD160DN family keeps 14 service lists of ten services each (SLS 1 to 14); the others one row a service.
+        Dim DN As Boolean = {Main.RadioType.BCD160DN, Main.RadioType.BCD260DN, Main.RadioType.UBCD160DN, Main.RadioType.UBCD260DN}.Contains(Main._RadioType)
+        SetupGrid(DataGridViewServiceList, If(DN, 14, ServiceList.Count), "Name", "Status", "Record", "Bank1", "Bank2", "Bank3", "Bank4", "Bank5", "Bank6", "Bank7", "Bank8", "Bank9", "Bank10")
         For i As Integer = 0 To ServiceList.Count - 1
-            DataGridViewServiceList.Rows(i).Cells("Name").Value = ServiceList(i)
+            If Not DN Then DataGridViewServiceList.Rows(i).Cells("Name").Value = ServiceList(i)
         Next
         SetupGrid(DataGridViewCustomBands, 10, "LowerFrequency", "UpperFrequency", "Status")
         SetupGrid(DataGridViewSearchKeys, 10, "SearchRange")
@@ -65,7 +67,7 @@ Partial Public Class DynamicDatabase_D
     End Sub
 
     Private Shared Sub SetupGrid(Grid As DataGridView, Rows As Integer, ParamArray Columns() As String)
-        Dim CheckBoxColumns As String() = {"Status", "P25Phase2", "Att", "Record", "Bank1", "Bank2", "Bank3", "Bank4", "Bank5", "Bank6", "Bank7", "Bank8", "Bank9", "Bank10"}
+        Dim CheckBoxColumns As String() = {"Status", "P25Phase2", "Att", "Record"}
         Grid.Columns.Clear()
         If Rows > 0 Then Grid.Columns.Add("Index", "No.")
         For Each Name As String In Columns

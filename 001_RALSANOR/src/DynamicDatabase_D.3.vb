@@ -223,6 +223,7 @@ Partial Public Class DynamicDatabase_D
                     sb.Append("SLS" + Comma + row.Cells("Index").Value.ToString + Comma + row.Cells("Name").Value.ToString + Comma + SLSHelper(row.Cells("Bank1").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank2").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank3").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank4").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank5").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank6").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank7").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank8").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank9").Value.ToString, False) + Comma + SLSHelper(row.Cells("Bank10").Value.ToString, False) + CRLF)
                     tmpString = tmpString + ToBoolString(Not ToBool(row.Cells("Status").Value))
                 Next
+                sb.Append("SSG" + Comma + tmpString + CRLF)
 
                 tmpString = String.Empty
                 ' SHK always has three fields, one for each of the first three search-key rows; a

@@ -407,7 +407,7 @@ Public Class FrmImportHPDB_C
 
         If File.Exists(FilePath) Then
             Test.d("ReadStateFile=" & FilePath)
-            Dim Lines As String() = File.ReadAllLines(FilePath)
+            Dim Lines As String() = File.ReadAllLines(FilePath).Concat({"Dummy"}).ToArray
             Dim SystemName As String = String.Empty
             Dim SystemInfo As String = String.Empty
             Dim LineCollect As New List(Of String)
@@ -418,10 +418,9 @@ Public Class FrmImportHPDB_C
             For LineNum = 0 To Lines.Length - 1
                 Dim Line As String() = Lines(LineNum).Split(ControlChars.Tab)
 
-                ' Replacing the last line's type with "Dummy" forces one more flush, so the final
+                ' The "Dummy" line after the file's last line forces one more flush, so the final
                 ' system block is placed. Each system is otherwise flushed only when the next
                 ' header arrives.
-                If LineNum = Lines.Length - 1 Then Line(0) = "Dummy"
 
                 Select Case Line(0)
                     ' A header line flushes the previously collected system block. On the first

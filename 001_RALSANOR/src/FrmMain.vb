@@ -114,6 +114,11 @@ Public Class FrmMain
     End Sub
 
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+        ' File > Exit and the close box ask to save a changed DMA database; Cancel keeps the program open.
+        If Not ProgramClosing AndAlso DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then
+            e.Cancel = True
+            Exit Sub
+        End If
         ProgramClosing = True
         SerialPortClose()
         StopServers()
@@ -567,6 +572,8 @@ Public Class FrmMain
     End Sub
 
     Public Sub StatusBarDatabase()
+        ' An editor closed after this window, as the program ends, finds no status bar.
+        If IsDisposed Then Exit Sub
         Dim Text1 As String
         Select Case ScannerClass
             Case 1, 2
@@ -668,7 +675,6 @@ Public Class FrmMain
 #Region "Menu"
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
-        If DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then Exit Sub
         Close()
     End Sub
 

@@ -733,6 +733,7 @@ Partial Public Class FrmOptions
         Me.TextBox2.Text = Main.RecordCustomFormat
         Me.TextBox11.Text = Main.RecordingUIDOrganize
         TempRecordingUIDFolder = Main.RecordingUIDFolder
+        TempSDSProfileLocation = Main.SDSProfileLocation
         Me.TextBox12.Text = Main.RecordUIDCustomFormat
         ' ComboBox5 offers 0 to 90 and ComboBox15 offers 0 to 23, and both default to "0" before
         ' the saved value is read.
@@ -1074,6 +1075,7 @@ Partial Public Class FrmOptions
         Main.RecordCustomFormat = Me.TextBox2.Text
         Main.RecordingUIDOrganize = Me.TextBox11.Text
         Main.RecordingUIDFolder = TempRecordingUIDFolder
+        Main.SDSProfileLocation = TempSDSProfileLocation
         Main.RecordUIDCustomFormat = Me.TextBox12.Text
         Main.RecordGridLoop = Me.ComboBox5.Text & ":" & Me.ComboBox15.Text
         Main.RecordAutoSort = Me.CheckBox23.Checked
@@ -1168,7 +1170,7 @@ Partial Public Class FrmOptions
         ElseIf sender Is Me.Button10 Then
             Folder = TempRecordingUIDFolder
         Else
-            Folder = Main.SDSProfileLocation
+            Folder = TempSDSProfileLocation
         End If
         Using Dialog As New FolderBrowserDialog With {.Description = CType(sender, Button).Text, .SelectedPath = Folder, .ShowNewFolderButton = True}
             If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -1182,7 +1184,7 @@ Partial Public Class FrmOptions
         ElseIf sender Is Me.Button10 Then
             TempRecordingUIDFolder = Folder
         Else
-            Main.SDSProfileLocation = Folder
+            TempSDSProfileLocation = Folder
         End If
     End Sub
 End Class

@@ -17,6 +17,7 @@ Partial Public Class FrmOptions
     Private TempRecordingFolder As String
     Private TempRecordingUIDFolder As String
     Private TempHistoryFolder As String
+    Private TempSDSProfileLocation As String
     ''' <summary>
     ''' A Boolean field starts as False until something assigns it, so an unassigned scroll bar
     ''' setting reads as off.

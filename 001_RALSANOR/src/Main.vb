@@ -557,7 +557,13 @@ Public Module Main
         ' The loop ends once the main window has closed and the loop is idle again: a quit message
         ' posted while the poll's DoEvents runs would be taken by DoEvents, and one posted to the
         ' closed main window would be lost.
-        AddHandler fMain.FormClosed, Sub() AddHandler Application.Idle, Sub() Application.ExitThread()
+        ' The handler removes itself, so a later message loop on this thread is not ended too.
+        Dim ExitLoop As EventHandler = Nothing
+        ExitLoop = Sub()
+                       RemoveHandler Application.Idle, ExitLoop
+                       Application.ExitThread()
+                   End Sub
+        AddHandler fMain.FormClosed, Sub() AddHandler Application.Idle, ExitLoop
         fMain.Show()
         Application.Run()
         SaveOptions()

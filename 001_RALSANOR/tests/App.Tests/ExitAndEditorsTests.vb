@@ -1,0 +1,165 @@
+Imports System.Reflection
+
+''' <summary>
+''' Ending the program with an editor open, the BCD160DN family's class-5 database, a new DMA
+''' channel's frequency cell and the favourites editor's Sentinel database import.
+''' </summary>
+<Collection("Main")>
+Public Class ExitAndEditorsTests
+
+    Private Shared Function MenuItem(Form As Form, Name As String) As ToolStripMenuItem
+        Return CType(Form.GetType.GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+    End Function
+
+    <Fact>
+    Public Sub ExitWithTheFavoritesEditorOpenWritesTheOptions()
+        Main.ProgramDataFilesPath = Path.GetDirectoryName(DatabaseDTests.TempFile("x")) & Path.DirectorySeparatorChar
+        Main.fMain = Nothing
+        Main.VirtualScanner1 = Nothing
+        Main._RadioType = Main.RadioType.BCD536HP
+        Main.CommPort = "NONE"
+        Main.MRUList_C = New List(Of String) From {"Fire.hpd"}
+        ' The user passes the splash, opens the favourites editor and chooses File > Exit.
+        Dim User As New Timer With {.Interval = 200}
+        AddHandler User.Tick, Sub()
+                                  Dim Splash As FrmSplash = Application.OpenForms.OfType(Of FrmSplash).FirstOrDefault
+                                  If Splash IsNot Nothing Then CType(Splash.Controls.Find("Button2", True)(0), Button).PerformClick()
+                                  If Main.fMain Is Nothing OrElse Not Main.fMain.Visible Then Exit Sub
+                                  User.Stop()
+                                  MenuItem(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+                                  MenuItem(Main.fMain, "ExitToolStripMenuItem").PerformClick()
+                              End Sub
+        User.Start()
+        Main.Main()
+        User.Dispose()
+        Assert.Null(Main.DynDB_C)
+        Assert.Contains("<Item>Fire.hpd</Item>", File.ReadAllText(Main.ProgramDataFilesPath & Main.OptionsFileName))
+    End Sub
+
+    <Fact>
+    Public Sub ABCD160DNDatabaseIsMadeSavedAndReopenedWithItsServiceLists()
+        Dim FileName As String = DatabaseDTests.TempFile("BCD160DN.txt")
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD160DN)
+        ' An error while the editor loads fails the test rather than waiting on Mono's error dialog.
+        Dim Failure As Exception = Nothing
+        Dim Catcher As Threading.ThreadExceptionEventHandler = Sub(s, e) Failure = e.Exception
+        AddHandler Application.ThreadException, Catcher
+        MenuItem(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        RemoveHandler Application.ThreadException, Catcher
+        Dim Editor As DynamicDatabase_D = Main.DynDB_D
+        Try
+            Assert.Null(Failure)
+            MenuItem(Editor, "NewMenuItem").PerformClick()
+            Dim Lists As DataGridView = Editor.DataGridViewServiceList
+            Assert.Equal(14, Lists.Rows.Count)
+            Lists.Rows(11).Cells("Bank1").Value = "Racing"
+            Lists.Rows(12).Cells("Status").Value = False
+            Editor.SaveDBFile(FileName)
+            ' Racing is the 22nd service, sent as 23; a bank left unassigned as 1.
+            Assert.Contains("SLS,12,Custom 1,23,1,1,1,1,1,1,1,1,1", File.ReadAllLines(FileName))
+
+            MenuItem(Editor, "NewMenuItem").PerformClick()
+            Editor.OpenDBFile(FileName)
+            Assert.Equal("Pub.Safety LOW", Lists.Rows(0).Cells("Bank1").Value)
+            Assert.Equal("Racing", Lists.Rows(11).Cells("Bank1").Value)
+            Assert.False(CBool(Lists.Rows(12).Cells("Status").Value))
+            Assert.True(CBool(Lists.Rows(13).Cells("Status").Value))
+        Finally
+            Editor.Dispose()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    ''' <summary>Runs Action while each message box is answered OK, and returns the texts shown.</summary>
+    Private Shared Function MessagesShown(Action As Action) As List(Of String)
+        Dim Texts As New List(Of String)
+        Using Answerer As New Timer With {.Interval = 100}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
+                                              If Box.DialogResult = DialogResult.OK Then Continue For
+                                              Texts.Add(Box.Controls.OfType(Of Label).First.Text)
+                                              Box.DialogResult = DialogResult.OK
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            Action()
+            Dim Waited As Stopwatch = Stopwatch.StartNew
+            Do While Waited.ElapsedMilliseconds < 500
+                Application.DoEvents()
+            Loop
+        End Using
+        Return Texts
+    End Function
+
+    <Fact>
+    Public Sub LeavingANewChannelsFrequencyAtZeroGivesOneMessage()
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+        Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
+        Dim Editor As DynamicDatabase_B = Main.DynDB_B
+        CType(Editor.Parent.Parent, TabControl).SelectedTab = CType(Editor.Parent, TabPage)
+        Try
+            Editor.CreateDBFile()
+            Dim System As TreeNode = Editor.AddSystem("County", "Conventional", String.Empty, String.Empty)
+            Editor.TreeView101.Nodes.Add(System)
+            Dim Group As TreeNode = Editor.AddGroup("Fire", "C", String.Empty, String.Empty, String.Empty)
+            System.Nodes.Add(Group)
+            Editor.TreeView101.SelectedNode = Group
+            CType(Editor.Controls.Find("Button110", True)(0), Button).PerformClick()
+            Application.DoEvents()
+
+            ' The new channel's frequency cell is edited and left for the tree, unchanged.
+            Dim Grid As DataGridView = Editor.DataGridView101
+            Grid.CurrentCell = Grid.Rows(0).Cells("Frequency")
+            Grid.Focus()
+            Grid.BeginEdit(True)
+            Grid.EditingControl.Focus()
+            Application.DoEvents()
+            Dim Texts As List(Of String) = MessagesShown(Sub() Editor.TreeView101.Focus())
+            Assert.Equal(1, Texts.Count)
+            Assert.Equal("00000000", Group.Nodes(0).Tag.ToString.Split(","c)(3))
+        Finally
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheLastLineOfAStateFileIsImported()
+        DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+        MenuItem(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Dim Folder As String = Path.GetDirectoryName(DatabaseDTests.TempFile("hpdb.cfg"))
+        File.WriteAllLines(Path.Combine(Folder, "hpdb.cfg"), {
+            String.Join(vbTab, "StateInfo", "StateId=5", "CountryId=1", "California", "CA"),
+            String.Join(vbTab, "CountyInfo", "CountyId=7", "StateId=5", "Alameda")})
+        File.WriteAllText(Path.Combine(Folder, "s_000000.hpd"), String.Empty)
+        Dim Last As String = String.Join(vbTab, "C-Freq", "CFreqId=101", "CGroupId=10", "EMS 1", "Off", "155340000", "FM")
+        File.WriteAllLines(Path.Combine(Folder, "s_000005.hpd"), {
+            String.Join(vbTab, "Conventional", "AgencyId=1", "StateId=5", "Alameda County", "Off", "", "Conventional"),
+            String.Join(vbTab, "AreaState", "AgencyId=1", "StateId=5"),
+            String.Join(vbTab, "AreaCounty", "AgencyId=1", "CountyId=7"),
+            String.Join(vbTab, "C-Group", "CGroupId=10", "AgencyId=1", "Fire", "Off"),
+            String.Join(vbTab, "C-Freq", "CFreqId=100", "CGroupId=10", "Fire Dispatch", "Off", "154430000", "FM"),
+            Last})
+        Main.FrmImportHPDB_C1 = New FrmImportHPDB_C(Folder)
+        Try
+            Main.FrmImportHPDB_C1.Show(Main.DynDB_C)
+            Dim Tree As TreeView = CType(Main.FrmImportHPDB_C1.Controls.Find("TreeView1", True)(0), TreeView)
+            Dim County As TreeNode = Tree.Nodes(0).Nodes(0).Nodes(0)
+            Tree.Nodes(0).Expand()
+            Tree.Nodes(0).Nodes(0).Expand()
+            ' Under Mono a county's scopes are laid out only after its first expand, so the user
+            ' expands it a second time.
+            County.Expand()
+            Application.DoEvents()
+            County.Collapse()
+            County.Expand()
+            Dim Fire As TreeNode = County.Nodes(2).Nodes(0).Nodes(0)
+            Assert.Equal("Fire", Fire.Text)
+            Assert.EndsWith(vbCrLf & Last, Fire.Tag.ToString)
+        Finally
+            Main.FrmImportHPDB_C1.Close()
+            Main.DynDB_C.Dispose()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+End Class
