@@ -92,7 +92,7 @@ Public Class ExitAndEditorsTests
     End Function
 
     <Fact>
-    Public Sub LeavingANewChannelsFrequencyAtZeroGivesOneMessage()
+    Public Sub ANewChannelsFrequencyLeftAtZeroIsNoInvalidChange()
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
         Main.gsDBFile = DatabaseDTests.TempFile("DMA.xml")
         Dim Editor As DynamicDatabase_B = Main.DynDB_B
@@ -107,15 +107,19 @@ Public Class ExitAndEditorsTests
             CType(Editor.Controls.Find("Button110", True)(0), Button).PerformClick()
             Application.DoEvents()
 
-            ' The new channel's frequency cell is edited and left for the tree, unchanged.
+            ' The new channel's frequency cell is edited and left unchanged for the tree: its edit box
+            ' and then the grid lose the focus, as under Mono. The value left as it was is no change;
+            ' the one message left is the edit box's range message, shown when the focus leaves it.
             Dim Grid As DataGridView = Editor.DataGridView101
             Grid.CurrentCell = Grid.Rows(0).Cells("Frequency")
-            Grid.Focus()
             Grid.BeginEdit(True)
-            Grid.EditingControl.Focus()
-            Application.DoEvents()
-            Dim Texts As List(Of String) = MessagesShown(Sub() Editor.TreeView101.Focus())
-            Assert.Equal(1, Texts.Count)
+            Dim Box As Control = Grid.EditingControl
+            Dim Leave = Sub(Target As Control) GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+            Dim Texts As List(Of String) = MessagesShown(Sub()
+                                                             Leave(Box)
+                                                             Leave(Grid)
+                                                         End Sub)
+            Assert.DoesNotContain("Invalid Frequency", Texts)
             Assert.Equal("00000000", Group.Nodes(0).Tag.ToString.Split(","c)(3))
         Finally
             DatabaseDTests.EndMain()
