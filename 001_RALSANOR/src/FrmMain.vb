@@ -168,8 +168,13 @@ Public Class FrmMain
     Private Sub FrmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Closing stops the web server and scanner over IP: with listeners or clients connected the
         ' user is asked first, unless the options say not to.
-        If Not DontShowClientsConnectedMessage AndAlso ((WebServer1 IsNot Nothing AndAlso CurrentListenersWS > 0) OrElse (SOIP_S1 IsNot Nothing AndAlso ListBox1.Items.Count > 0)) AndAlso
+        If Not ProgramClosing AndAlso Not DontShowClientsConnectedMessage AndAlso ((WebServer1 IsNot Nothing AndAlso CurrentListenersWS > 0) OrElse (SOIP_S1 IsNot Nothing AndAlso ListBox1.Items.Count > 0)) AndAlso
             MyMessageBox.Show(Me, "Clients Connected" & vbCr & vbCr & "Stop The Servers And Close?", "Clients Connected", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        ' File > Exit and the close box ask to save a changed DMA database; Cancel keeps the program open.
+        If Not ProgramClosing AndAlso DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then
             e.Cancel = True
             Exit Sub
         End If
@@ -801,6 +806,8 @@ Public Class FrmMain
     End Sub
 
     Public Sub StatusBarDatabase()
+        ' An editor closed after this window, as the program ends, finds no status bar.
+        If IsDisposed Then Exit Sub
         Dim Text1 As String
         Select Case ScannerClass
             Case 1, 2
@@ -891,7 +898,6 @@ Public Class FrmMain
 #Region "Menu"
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ExitToolStripMenuItem.Click
-        If DynDB_B IsNot Nothing AndAlso DynDB_B.CloseDBFile() Then Exit Sub
         Close()
     End Sub
 
