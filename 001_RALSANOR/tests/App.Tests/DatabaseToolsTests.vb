@@ -77,7 +77,7 @@ Public Class DatabaseToolsTests
         Frm.Button4.PerformClick()
         Assert.Equal({"Engine", "Police", "Engine"}, Group.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray)
         Frm.Close()
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     ''' <summary>
@@ -133,7 +133,7 @@ Public Class DatabaseToolsTests
         Finally
             Frm.Close()
             Editor.Dispose()
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         End Try
     End Sub
 
@@ -161,7 +161,7 @@ Public Class DatabaseToolsTests
         Finally
             Main.FrmUpdateTextTags1.Close()
             Editor.Dispose()
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         End Try
     End Sub
 
@@ -177,7 +177,7 @@ Public Class DatabaseToolsTests
             Frm.ComboBox2.Text = "Frequencies - Conventional"
             Assert.Equal("Duplicates: 2", Frm.Label3.Text)
         End Using
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     ''' <summary>
@@ -207,7 +207,7 @@ Public Class DatabaseToolsTests
         Assert.Equal("City Fire", CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C).SelectedNode.Text)
         Frm.Close()
         Editor.Dispose()
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     <Fact>
@@ -241,7 +241,7 @@ Public Class DatabaseToolsTests
             Assert.Equal("Text Tags Updated: 1", Tags.Label2.Text)
         End Using
         Assert.Equal({"COUNTY FIRE", "", "city police"}, Enumerable.Range(0, 3).Select(Function(i) Rows(i)("Text Tag").ToString).ToArray)
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
 End Class

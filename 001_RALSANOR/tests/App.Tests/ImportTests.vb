@@ -158,7 +158,7 @@ Public Class ImportTests
             Assert.Equal("OSP Disp", Imported("Text Tag").ToString)
             Import.Close()
         Finally
-            If Main.fMain IsNot Nothing Then Main.fMain.Close()
+            If Main.fMain IsNot Nothing Then DatabaseDTests.EndMain()
             Server.Kill()
         End Try
     End Sub
@@ -208,7 +208,7 @@ Public Class ImportTests
             Assert.Equal({"Franklin County", "Highway Patrol"}, Missing.OrderBy(Function(n) n).ToArray)
             Frm.Close()
         Finally
-            If Main.fMain IsNot Nothing Then Main.fMain.Close()
+            If Main.fMain IsNot Nothing Then DatabaseDTests.EndMain()
             Server.Kill()
         End Try
     End Sub
@@ -262,7 +262,7 @@ Public Class ImportTests
             Dim Channel() As String = Fields(Group.Nodes(0))
             Assert.Equal({"FC Fire Disp", "01544300", "NFM", "93"}, Channel.Skip(2).Take(4).ToArray)
             Assert.Equal("1", Channel(17))
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         Finally
             Server.Kill()
         End Try
@@ -298,7 +298,7 @@ Public Class ImportTests
             Assert.Equal({"FG 1,01538300,NFM,0"}, Channels(Editor.TreeView101.Nodes(0).Nodes(1)))
             Assert.Equal("No Differences Found", Find(Of Label)(Frm, "Label3").Text)
             Frm.Close()
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         Finally
             Server.Kill()
         End Try
@@ -339,7 +339,7 @@ Public Class ImportTests
             Dim Channel() As String = System.Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
             Assert.Equal({"C-Freq", "FC Fire Disp", "154430000", "NFM", "TONE=C167.9"}, {Channel(0), Channel(3), Channel(5), Channel(6), Channel(7)})
             Editor.Dispose()
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         Finally
             Chooser.Dispose()
             Server.Kill()
@@ -372,7 +372,7 @@ Public Class ImportTests
         Assert.Equal(460.125D, CDec(Rows(5)("Frequency")))
         ' The heading row is no channel.
         Assert.Equal(0D, CDec(Rows(6)("Frequency")))
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     ''' <summary>
@@ -420,7 +420,7 @@ Public Class ImportTests
         Assert.Equal("FD Dispatch", Lines(2).Split(ControlChars.Tab)(3))
         Assert.Equal("EMS 1", Lines(3).Split(ControlChars.Tab)(3))
         Assert.Equal({"NFM", "NFM"}, {Lines(2).Split(ControlChars.Tab)(6), Lines(3).Split(ControlChars.Tab)(6)})
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     ''' <summary>
@@ -456,7 +456,7 @@ Public Class ImportTests
         Dim Trunks = File.ReadAllLines(Database).Where(Function(l) l.StartsWith("Trunk")).Select(Function(l) l.Split(ControlChars.Tab)(7))
         Assert.Equal({"On", "On"}, Trunks)
         Assert.Equal({"Avoid" & vbTab & "StateId=0" & vbTab & "TrunkId=7"}, File.ReadAllLines(Path.Combine(Main.SDSProfileLocation, "avoid_000000.cfg")))
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     <Fact>
@@ -494,7 +494,7 @@ Public Class ImportTests
         Dim Channel As TreeNode = Imported.Nodes(0).Nodes.Cast(Of TreeNode).Single
         Assert.Equal("Fire Tac", Channel.Text)
         Assert.Equal("01542800", Channel.Tag.ToString.Split(","c)(3))
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
     <Fact>
@@ -528,7 +528,7 @@ Public Class ImportTests
             Assert.StartsWith("""2"",""460.1250"",", Lines(3))
             Assert.Equal(String.Empty, Lines(4))
         End Using
-        Main.fMain.Close()
+        DatabaseDTests.EndMain()
     End Sub
 
 End Class

@@ -72,7 +72,7 @@ Public Class RRDBTransferTests
             Assert.Equal("FG 1", Fireground.Nodes(0).Text)
             Frm.Close()
             Editor.Dispose()
-            Main.fMain.Close()
+            DatabaseDTests.EndMain()
         Finally
             Chooser.Dispose()
             Server.Kill()
