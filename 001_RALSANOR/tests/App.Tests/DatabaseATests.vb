@@ -107,6 +107,9 @@ Public Class DatabaseATests
     ''' channels 1 to 3 only, then Close once the transfer is complete.
     ''' </summary>
     Private Shared Sub Transfer(Button As Button)
+        ' The poll that the last transfer restarted waits: the dialogs are answered at once, and a
+        ' poll's late reply would be read as the transfer's.
+        CType(GetType(FrmMain).GetProperty("TimerPoll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main.fMain), Timer).Stop()
         Dim Answered As Boolean = False
         Using Answer As New Timer With {.Interval = 100}
             AddHandler Answer.Tick,

@@ -110,6 +110,7 @@ Public Class ExitAndEditorsTests
             ' The new channel's frequency cell is edited and left unchanged for the tree: its edit box
             ' and then the grid lose the focus, as under Mono. The value left as it was is no change;
             ' the one message left is the edit box's range message, shown when the focus leaves it.
+            ' The grid ends the edit once the focus is on the tree, as after a click there.
             Dim Grid As DataGridView = Editor.DataGridView101
             Grid.CurrentCell = Grid.Rows(0).Cells("Frequency")
             Grid.BeginEdit(True)
@@ -117,7 +118,8 @@ Public Class ExitAndEditorsTests
             Dim Leave = Sub(Target As Control) GetType(Control).GetMethod("OnLeave", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
             Dim Texts As List(Of String) = MessagesShown(Sub()
                                                              Leave(Box)
-                                                             Leave(Grid)
+                                                             Editor.TreeView101.Focus()
+                                                             If Grid.IsCurrentCellInEditMode Then Leave(Grid)
                                                          End Sub)
             Assert.DoesNotContain("Invalid Frequency", Texts)
             Assert.Equal("00000000", Group.Nodes(0).Tag.ToString.Split(","c)(3))

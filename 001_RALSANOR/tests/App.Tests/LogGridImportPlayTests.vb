@@ -71,7 +71,9 @@ Public Class LogGridImportPlayTests
             Assert.Equal({"TGID", "Police TG", "2001"}, {TalkGroup(0), TalkGroup(3), TalkGroup(5)})
             Assert.Empty(Lists(0).Nodes)
             ' The recordings grid's menu offers Find & Replace only.
-            Assert.False(ImportItem(Find(Of DataGridView)(Main.fMain, "DataGridView9")).Available)
+            Dim Recordings As DataGridView = Find(Of DataGridView)(Main.fMain, "DataGridView9")
+            Assert.False(ImportItem(Recordings).Available)
+            Recordings.ContextMenuStrip.Close()
         Finally
             General.UIDList.Clear()
             Editor.Dispose()

@@ -6,6 +6,7 @@ using System.Windows.Forms;
 using Xunit;
 
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
+[assembly: RALSANOR.Tests.FinalizeAfterEachTest]
 
 namespace RALSANOR.Tests
 {
@@ -117,6 +118,20 @@ namespace RALSANOR.Tests
         public static T Field<T>(object owner, string name)
         {
             return (T)owner.GetType().GetField(name, System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(owner);
+        }
+    }
+
+    /// <summary>
+    /// After each test the fonts and bitmaps its windows leave are finalized at once, while
+    /// nothing draws: finalized later on the finalizer thread, they race the next test's drawing
+    /// in libgdiplus, which is not safe across threads.
+    /// </summary>
+    public sealed class FinalizeAfterEachTest : Xunit.Sdk.BeforeAfterTestAttribute
+    {
+        public override void After(System.Reflection.MethodInfo methodUnderTest)
+        {
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
         }
     }
 
