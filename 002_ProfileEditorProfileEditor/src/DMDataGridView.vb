@@ -36,6 +36,20 @@ Public Class DMDataGridView
         MyBase.New()
     End Sub
 
+    ''' <summary>
+    ''' A right click on a cell keeps the selection for the grid menu's items: Mono selects the
+    ''' clicked cell, Windows keeps the selection.
+    ''' </summary>
+    Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+        Dim Selected As DataGridViewCell() = SelectedCells.Cast(Of DataGridViewCell).ToArray
+        MyBase.OnMouseDown(e)
+        If e.Button <> MouseButtons.Right OrElse Selected.Length = 0 OrElse HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
+        ClearSelection()
+        For Each Cell As DataGridViewCell In Selected
+            Cell.Selected = True
+        Next
+    End Sub
+
     Private Sub Me_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If General.IsDesignMode() Then
             Exit Sub

@@ -7,20 +7,20 @@ Imports System.Reflection
 Public Class EditorMenuTests
 
     ''' <summary>
-    ''' Right-clicks the Column cell of the first row, as the user opens the grid menu, selects the
-    ''' cells of Rows in that column (Mono selects only the clicked cell), then clicks Item.
+    ''' Selects the cells of Rows in Column, right-clicks the Column cell of the last row (the
+    ''' first row with none), as the user opens the grid menu, then clicks Item.
     ''' </summary>
     Private Shared Sub GridMenu(Editor As DynamicDatabase_D, Column As String, Item As String, ParamArray Rows() As Integer)
         Dim Grid As DataGridView = Editor.GetDGV()
-        Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, 0, False)
-        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
-            {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
-        Dim Menu As ContextMenuStrip = CType(GetType(DynamicDatabase_D).GetProperty("ContextMenuStrip2", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Editor), ContextMenuStrip)
-        Menu.Close()
         Grid.ClearSelection()
         For Each Row As Integer In Rows
             Grid.Item(Column, Row).Selected = True
         Next
+        Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, If(Rows.Length = 0, 0, Rows.Last), False)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
+            {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
+        Dim Menu As ContextMenuStrip = CType(GetType(DynamicDatabase_D).GetProperty("ContextMenuStrip2", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Editor), ContextMenuStrip)
+        Menu.Close()
         Menu.Items(Item).PerformClick()
     End Sub
 
