@@ -178,6 +178,16 @@ Public Class FrmMain
             e.Cancel = True
             Exit Sub
         End If
+        ' The favourites and class-5 editors ask to save as they close, which Mono skips when the
+        ' program ends with them open: they are closed first, and one kept open keeps the program.
+        For Each Editor As Form In New Form() {DynDB_C, DynDB_D}
+            If ProgramClosing OrElse Editor Is Nothing OrElse Editor.IsDisposed OrElse Not Editor.Visible Then Continue For
+            Editor.Close()
+            If Not Editor.IsDisposed AndAlso Editor.Visible Then
+                e.Cancel = True
+                Exit Sub
+            End If
+        Next
         ' The C-CH Output choice on exit: Off, On, or On with Extended Data.
         If ChangeCCExit > 0 AndAlso DynCCH IsNot Nothing AndAlso Not DynCCH.IsDisposed Then
             If ChangeCCExit = 1 Then

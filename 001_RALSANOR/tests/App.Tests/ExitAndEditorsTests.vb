@@ -37,6 +37,30 @@ Public Class ExitAndEditorsTests
     End Sub
 
     <Fact>
+    Public Sub ClosingTheMainWindowAsksTheFavoritesEditorToSaveItsChanges()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Tree As MyTreeView_C = CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
+        Tree.SelectedNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+        Editor.AddNodeAtLevel("Freq")
+        Dim Asked As Boolean = False
+        ' The user closes the main window and answers Yes to the editor's save question.
+        Using Answer As New Timer With {.Interval = 100}
+            AddHandler Answer.Tick, Sub()
+                                        Dim Question As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
+                                        If Question IsNot Nothing Then Asked = True : Question.Controls.OfType(Of Button).Single(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                    End Sub
+            Answer.Start()
+            Main.fMain.Close()
+        End Using
+        Assert.True(Asked)
+        Assert.True(Editor.IsDisposed)
+        Assert.Contains("New Channel", File.ReadAllText(FileName))
+        DatabaseDTests.EndMain()
+    End Sub
+
+    <Fact>
     Public Sub ABCD160DNDatabaseIsMadeSavedAndReopenedWithItsServiceLists()
         Dim FileName As String = DatabaseDTests.TempFile("BCD160DN.txt")
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD160DN)
