@@ -91,6 +91,7 @@ Partial Public Class DynamicDatabase_D
         MeClosing = True
         Main.DBOpen = False
         If Main.fMain IsNot Nothing Then Main.fMain.FavoritesEditorToolStripMenuItem.Checked = False
+        If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
     End Sub
 
     ''' <summary>Empties every channel and sets the settings to the scanner's defaults.</summary>
@@ -123,6 +124,7 @@ Partial Public Class DynamicDatabase_D
         DBHashCode = GetDB.ToString.GetHashCode
         RefreshEdits()
         AddToMRU_D(FileName)
+        If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
     End Sub
 
     Public Sub SaveDBFile(FileName As String)
@@ -134,6 +136,7 @@ Partial Public Class DynamicDatabase_D
         DBHashCode = Text.GetHashCode
         UpdateCaption(False)
         AddToMRU_D(FileName)
+        If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
     End Sub
 
     Private Sub ClearRows(RowIndexes As IEnumerable(Of Integer))

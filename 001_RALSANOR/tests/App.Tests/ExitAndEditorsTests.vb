@@ -84,6 +84,7 @@ Public Class ExitAndEditorsTests
 
             MenuItem(Editor, "NewMenuItem").PerformClick()
             Editor.OpenDBFile(FileName)
+            Assert.Equal("Database: " & FileName, CType(Main.fMain.Controls.Find("StatusStrip1", True)(0), StatusStrip).Items(2).Text)
             Assert.Equal("Pub.Safety LOW", Lists.Rows(0).Cells("Bank1").Value)
             Assert.Equal("Racing", Lists.Rows(11).Cells("Bank1").Value)
             Assert.False(CBool(Lists.Rows(12).Cells("Status").Value))
