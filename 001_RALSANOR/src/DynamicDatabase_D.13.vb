@@ -90,8 +90,10 @@ Partial Public Class DynamicDatabase_D
         End If
         MeClosing = True
         Main.DBOpen = False
-        If Main.fMain IsNot Nothing Then Main.fMain.FavoritesEditorToolStripMenuItem.Checked = False
-        If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
+        If Main.fMain IsNot Nothing Then
+            Main.fMain.FavoritesEditorToolStripMenuItem.Checked = False
+            Main.fMain.StatusBarDatabase()
+        End If
     End Sub
 
     ''' <summary>Empties every channel and sets the settings to the scanner's defaults.</summary>

@@ -96,7 +96,7 @@ Public Class ExitAndEditorsTests
     End Sub
 
     ''' <summary>Runs Action while each message box is answered OK, and returns the texts shown.</summary>
-    Private Shared Function MessagesShown(Action As Action) As List(Of String)
+    Friend Shared Function MessagesShown(Action As Action) As List(Of String)
         Dim Texts As New List(Of String)
         Using Answerer As New Timer With {.Interval = 100}
             AddHandler Answerer.Tick, Sub()

@@ -94,27 +94,19 @@ Public Class PortAndMessagesTests
         Taken.Start()
         Main.WSAutoStart = True
         Main.WSPort = CType(Taken.LocalEndpoint, IPEndPoint).Port
-        Dim Shown As New List(Of String)
-        Using Answerer As New Timer With {.Interval = 100}
-            AddHandler Answerer.Tick, Sub()
-                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
-                                              Shown.Add(String.Join(" ", Box.Controls.OfType(Of Label).Select(Function(l) l.Text)))
-                                              Box.DialogResult = DialogResult.OK
-                                          Next
-                                      End Sub
-            Answerer.Start()
-            Try
-                DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
-                WaitFor(Function() Main.fMain.WebServer1 Is Nothing)
-                Assert.Contains(Shown, Function(t) t.Contains("Port " & Main.WSPort & " In Use"))
-                ' The server that could not listen is let go, so that it can start again.
-                Assert.Null(Main.fMain.WebServer1)
-            Finally
-                Main.WSAutoStart = False
-                DatabaseDTests.EndMain()
-                Taken.Stop()
-            End Try
-        End Using
+        Try
+            Dim Shown As List(Of String) = ExitAndEditorsTests.MessagesShown(Sub()
+                                                                                 DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
+                                                                                 WaitFor(Function() Main.fMain.WebServer1 Is Nothing)
+                                                                             End Sub)
+            Assert.Contains(Shown, Function(t) t.Contains("Port " & Main.WSPort & " In Use"))
+            ' The server that could not listen is let go, so that it can start again.
+            Assert.Null(Main.fMain.WebServer1)
+        Finally
+            Main.WSAutoStart = False
+            DatabaseDTests.EndMain()
+            Taken.Stop()
+        End Try
     End Sub
 
     <Fact>

@@ -70,28 +70,19 @@ Public Class StartScannerOptionsTests
 
     <Fact>
     Public Sub LoadProfileEditorStartsItForTheModelsThatOfferIt()
-        Dim Shown As New List(Of String)
         Main.LoadPEStartUp = True
-        Using Answerer As New Timer With {.Interval = 50}
-            AddHandler Answerer.Tick, Sub()
-                                          For Each Box As MyMessageBoxForm In Application.OpenForms.OfType(Of MyMessageBoxForm).ToList
-                                              Shown.Add(Box.Controls.OfType(Of Label).First.Text)
-                                              Box.DialogResult = DialogResult.OK
-                                          Next
-                                      End Sub
-            Answerer.Start()
-            Try
-                ' The DMA models have no profile editor; the HP and SDS models start it from beside the program.
-                DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
-                DatabaseDTests.EndMain()
-                Assert.Empty(Shown)
-                DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
-                Assert.Equal({"The Profile Editor was not found: " & Path.Combine(Application.StartupPath, "ProfileEditor.exe")}, Shown)
-            Finally
-                DatabaseDTests.EndMain()
-                Main.LoadPEStartUp = False
-            End Try
-        End Using
+        Try
+            ' The DMA models have no profile editor; the HP and SDS models start it from beside the program.
+            Assert.Empty(ExitAndEditorsTests.MessagesShown(Sub()
+                                                               DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
+                                                               DatabaseDTests.EndMain()
+                                                           End Sub))
+            Assert.Equal({"The Profile Editor was not found: " & Path.Combine(Application.StartupPath, "ProfileEditor.exe")},
+                         ExitAndEditorsTests.MessagesShown(Sub() DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)))
+        Finally
+            DatabaseDTests.EndMain()
+            Main.LoadPEStartUp = False
+        End Try
     End Sub
 
     <Fact>
