@@ -370,7 +370,7 @@ Partial Class FrmMain
         Me.CheckBox12.Text = "Auto Scroll"
         Me.Label59.Name = "Label59"
         Me.Label59.AutoSize = True
-        HistoryPanel.Controls.AddRange(New Control() {Me.Button49, Me.Button53, Me.CheckBox12, Me.Label59})
+        HistoryPanel.Controls.AddRange(New Control() {Me.Button49, Me.Button53, Me.CheckBox12})
         Me.TabPage13.Controls.Add(HistoryPanel)
         '
         'Recordings tab: player and recorder settings
@@ -394,7 +394,7 @@ Partial Class FrmMain
         Me.Label145.Name = "Label145"
         Me.Label145.AutoSize = True
         RecPanel.Controls.AddRange(New Control() {Me.RecorderCheckBox101, Me.RecorderCheckBox103, Me.RecorderCheckBox104, Me.RecorderCheckBox105,
-                                   Me.TrackBar3, Me.ComboBox14, Me.Label6, Me.Label7, Me.Label27, Me.Label145})
+                                   Me.TrackBar3, Me.ComboBox14, Me.Label59, Me.Label6, Me.Label7, Me.Label27, Me.Label145})
         Me.TabPage3.Controls.Add(RecPanel)
         '
         'UID log tab: player and recorder settings
