@@ -477,6 +477,18 @@ Public Class FrmMain
                     ' pieces, 128 characters together.
                     DisplayData = String.Concat(Bracketed(Line))
                     VirtualScanner1.Display1.Data = DisplayData
+                Case "RIF"
+                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300).
+                    Dim r() As String = Line.Split(" "c)
+                    If r.Length > 2 AndAlso r(2).Length = 9 Then
+                        ScannerData1.Channel = r(1).Substring(1)
+                        ScannerData1.Frequency = r(2).Substring(1).Insert(4, ".")
+                    End If
+                Case "SQ"
+                    ' Class 1: "SQ 1" while the squelch is open, and "SG 4" the signal.
+                    ScannerData1.Activity = Line = "SQ 1"
+                Case "SG"
+                    ScannerData1.Rssi1 = Line.Substring(2).Trim
                 Case "MOT", "EDW", "EDN", "LTR", "P25", "DMR"
                     ' Control-channel output goes to the C-CH Output tab while its output is on.
                     If DynCCH IsNot Nothing AndAlso DynCCH.IsOn Then DynCCH.AddCCHOutput(Line)
