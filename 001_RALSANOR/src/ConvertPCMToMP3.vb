@@ -27,7 +27,7 @@ Public Class ConvertPCMToMP3
         _Type = Type
         Dim ChannelCount As Integer = If(Channels = "Stereo", 2, 1)
         Dim Info As New ProcessStartInfo("ffmpeg", String.Format(Globalization.CultureInfo.InvariantCulture,
-            "-hide_banner -loglevel error -probesize 32 -analyzeduration 0 -f s16le -ar {0} -ac {1} -i pipe:0 {3}-c:a libmp3lame -b:a {2}k -f mp3 pipe:1",
+            "-hide_banner -loglevel error -probesize 32 -analyzeduration 0 -f s16le -ar {0} -ac {1} -i pipe:0 {3}-c:a libmp3lame -b:a {2}k -id3v2_version 0 -write_xing 0 -f mp3 pipe:1",
             SamplesPerSec, ChannelCount, BitRate, If(Quality = MP3ConversionQuality.VolumeHigh, "-af volume=2 ", String.Empty)))
         Info.UseShellExecute = False
         Info.RedirectStandardInput = True
