@@ -31,7 +31,7 @@ Partial Public Class DynamicDatabase_C
                 "Digital AGC:11:0:0:1|Digital Waiting Time:12:0:0:2|Digital Threshold Mode:13:0:0:1|Digital Threshold Level:14:0:0:2"
             Case "Trunk" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|System Type:6:0:1:1|ID Search:7:0:0:1|Emergency Alert:8:0:0:1|S Bit:10:0:0:1|NAC:11:0:0:1|Quick Key:12:0:1:2|" &
                 "Number Tag:13:0:1:2|Hold Time:14:0:0:2|Analog AGC:15:0:0:1|Digital AGC:16:0:0:1|End Code:17:0:0:1|Priority ID Scan:18:0:0:1|Emergency Alert Light:19:0:0:1|TGID Format:21:0:0:1"
-            Case "C-Group", "T-Group" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Quick Key:9:0:1:2|Filter:10:0:0:1"
+            Case "C-Group", "T-Group" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Quick Key:9:0:1:2" & If(Type = "C-Group", "|Filter:10:0:0:1", String.Empty)
             Case "Site" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Modulation:8:0:0:1|Band Type:9:0:0:1|Attenuator:12:0:0:1|" &
                 "Digital Waiting Time:13:0:0:2|Digital Threshold Mode:14:0:0:1|Digital Threshold Level:15:0:0:2|Quick Key:16:0:1:2|NAC:17:0:0:1|Filter:18:0:0:1"
             Case "C-Freq" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Frequency:5:0:1:2|Modulation:6:0:1:1|Tone:7:3:1:1|Service Type:8:0:1:1|Attenuator:9:0:0:1|Delay:10:2:0:2|" &
@@ -217,15 +217,23 @@ Partial Public Class DynamicDatabase_C
             Next
             Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
             Table.Rows.Add(Row)
-            If Table Is DtSystems Then
-                EnableRRDBChangesButton_C(Child, MyDataGridView_C_TP1_1)
-                ' Mono inserts a cell set in a row instead of replacing it: the replaced cell, now after it, goes.
-                Dim Cells As DataGridViewCellCollection = MyDataGridView_C_TP1_1.Rows(MyDataGridView_C_TP1_1.Rows.Count - 1).Cells
-                If Cells.Count > MyDataGridView_C_TP1_1.Columns.Count Then Cells.RemoveAt(Cells("RRDBChanges").ColumnIndex + 1)
-            End If
         Next
+        If Table Is DtSystems Then SetRRDBChangesButtons()
         For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
             If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is Table Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The RRDB Changes cell of each Systems row, a button only for a system imported from
+    ''' RadioReference. The rows of a sorted grid take their sorted places, and a column sort
+    ''' makes them again, so the cells are set once the rows are all there.
+    ''' </summary>
+    Private Sub SetRRDBChangesButtons() Handles MyDataGridView_C_TP1_1.Sorted
+        For Each Row As DataGridViewRow In MyDataGridView_C_TP1_1.Rows
+            EnableRRDBChangesButton_C(FindNodeByHash(TreeView101.Nodes, CStr(Row.Cells("NodeHashCode").Value)), MyDataGridView_C_TP1_1, Row)
+            ' Mono inserts a cell set in a row instead of replacing it: the replaced cell, now after it, goes.
+            If Row.Cells.Count > MyDataGridView_C_TP1_1.Columns.Count Then Row.Cells.RemoveAt(Row.Cells("RRDBChanges").ColumnIndex + 1)
         Next
     End Sub
 
@@ -314,9 +322,12 @@ Partial Public Class DynamicDatabase_C
     Private Function CloseDBFile() As Boolean
         FinishEdits()
         If DBOpen AndAlso GetDBHashCode_C() <> DBHashCode Then
-            Select Case MessageBox.Show(Me, "Save the changes to " & DBFile_C & "?", Text, MessageBoxButtons.YesNoCancel)
+            Select Case MessageBox.Show(Me, "Save the changes" & If(DBFile_C = String.Empty, String.Empty, " to " & DBFile_C) & "?", Text, MessageBoxButtons.YesNoCancel)
                 Case DialogResult.Cancel : Return True
-                Case DialogResult.Yes : File.WriteAllText(DBFile_C, GetFavoritesText)
+                Case DialogResult.Yes
+                    ' A file with no name yet goes through Save As; cancelling it keeps the file open.
+                    SaveMenuItem_Click(Nothing, EventArgs.Empty)
+                    If GetDBHashCode_C() <> DBHashCode Then Return True
             End Select
         End If
         TreeView101.Nodes.Clear()
@@ -719,26 +730,22 @@ Partial Public Class DynamicDatabase_C
     End Function
 
     ''' <summary>
-    ''' The quick key names: (f, 0, 0) a favorites list, (f, s, 0) its systems, (f, s, d) their
-    ''' groups and sites.
+    ''' The quick key names, each at its node's own quick key: (f, 0, 0) the favorites list with
+    ''' quick key f, (f, s + 1, 0) its system with quick key s, (f, s + 1, d + 1) that system's
+    ''' group or site with quick key d. A node with no quick key is left out, with what is under it.
     ''' </summary>
     Private Function EnumerateTreeViewGetSystemSiteKeys() As String(,,)
-        Dim F As Integer = TreeView101.Nodes.Count
-        Dim S As Integer = 0, D As Integer = 0
-        For Each List As TreeNode In TreeView101.Nodes
-            S = Math.Max(S, List.Nodes.Count)
-            For Each Sys As TreeNode In List.Nodes
-                D = Math.Max(D, Sys.Nodes.Count)
-            Next
-        Next
-        Dim Keys(Math.Max(F - 1, 0), S, D) As String
-        For fi As Integer = 0 To F - 1
-            Dim List As TreeNode = TreeView101.Nodes(fi)
-            Keys(fi, 0, 0) = List.Text
-            For si As Integer = 0 To List.Nodes.Count - 1
-                Keys(fi, si + 1, 0) = List.Nodes(si).Text
-                For di As Integer = 0 To List.Nodes(si).Nodes.Count - 1
-                    Keys(fi, si + 1, di + 1) = List.Nodes(si).Nodes(di).Text
+        Dim Keys(99, 100, 100) As String
+        Dim Key As Func(Of TreeNode, Integer) = Function(Node)
+                                                    Dim k As Integer
+                                                    Return If(Integer.TryParse(FindReplaceField(Node, "Quick Key"), k) AndAlso k >= 0 AndAlso k <= 99, k, -1)
+                                                End Function
+        For Each List As TreeNode In TreeView101.Nodes.Cast(Of TreeNode).Where(Function(n) Key(n) >= 0)
+            Keys(Key(List), 0, 0) = List.Text
+            For Each Sys As TreeNode In List.Nodes.Cast(Of TreeNode).Where(Function(n) Key(n) >= 0)
+                Keys(Key(List), Key(Sys) + 1, 0) = Sys.Text
+                For Each Dep As TreeNode In Sys.Nodes.Cast(Of TreeNode).Where(Function(n) Key(n) >= 0)
+                    Keys(Key(List), Key(Sys) + 1, Key(Dep) + 1) = Dep.Text
                 Next
             Next
         Next

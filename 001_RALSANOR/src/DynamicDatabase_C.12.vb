@@ -20,7 +20,7 @@ Partial Public Class DynamicDatabase_C
         TreeView101.Nodes.Add(AddNodeFList(GetNewNodeName_C("Favorites List")))
         DBOpen = True
         Label2.Visible = False
-        DBHashCode = 0
+        DBHashCode = GetDBHashCode_C()
         UpdateCaption()
         fMain.StatusBarDatabase()
     End Sub
@@ -37,6 +37,7 @@ Partial Public Class DynamicDatabase_C
         DBHashCode = GetDBHashCode_C()
         UpdateCaption()
         AddToMRU_C(FileName)
+        fMain.StatusBarDatabase()
     End Sub
 
     Private Sub NewMenuItem_Click(sender As Object, e As EventArgs) Handles NewMenuItem.Click

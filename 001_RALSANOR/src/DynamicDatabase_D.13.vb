@@ -106,6 +106,7 @@ Partial Public Class DynamicDatabase_D
         Main.DBOpen = True
         DBHashCode = GetDB.ToString.GetHashCode
         UpdateCaption(True)
+        If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
     End Sub
 
     ''' <summary>

@@ -32,9 +32,9 @@ Module RRDBChangesCommonRoutines
     End If
   End Sub
 
-  Public Sub EnableRRDBChangesButton_C(Node As TreeNode, DVG As MyDataGridView_C)
+  Public Sub EnableRRDBChangesButton_C(Node As TreeNode, DVG As MyDataGridView_C, Row As DataGridViewRow)
     Test.d(vbCrLf & "RRDB Changes Feature #2 - Enable RRDB Changes Button")
-    Dim lastRowIndexBeforeAdd As Integer = DVG.Rows.Count
+    Dim lastRowIndexBeforeAdd As Integer = Row.Index + 1
     Dim flagEnableRRDB As Boolean = False
     ' An empty grid has no row to gray out.
     If lastRowIndexBeforeAdd > 0 Then
@@ -45,7 +45,7 @@ Module RRDBChangesCommonRoutines
       End If
       If Not flagEnableRRDB Then
         Dim gray As Color = DMColors.GridBackColorGray
-        ' Without an import line, the last row's cell is replaced by a read-only text cell. Every
+        ' Without an import line, the row's cell is replaced by a read-only text cell. Every
         ' color is set to gray, so the cell looks empty even when selected.
         DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges") = New DataGridViewTextBoxCell
         DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").ReadOnly = True

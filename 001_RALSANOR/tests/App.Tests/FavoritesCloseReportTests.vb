@@ -1,0 +1,136 @@
+Imports System.ComponentModel
+Imports System.Reflection
+
+''' <summary>
+''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
+''' after a Systems column sort, and the Export / Print report's quick keys and filters.
+''' </summary>
+<Collection("Main")>
+Public Class FavoritesCloseReportTests
+
+    Private Shared Function Find(Of T As Control)(Parent As Control, Name As String) As T
+        Return CType(Parent.Controls.Find(Name, True)(0), T)
+    End Function
+
+    Private Shared Function MenuItem(Editor As DynamicDatabase_C, Name As String) As ToolStripMenuItem
+        Return CType(GetType(DynamicDatabase_C).GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Editor), ToolStripMenuItem)
+    End Function
+
+    ''' <summary>
+    ''' Runs Action while each question is answered Yes and each file dialog is given FileName
+    ''' (cancelled when it is empty); returns the questions asked.
+    ''' </summary>
+    Private Shared Function Answering(FileName As String, Action As Action) As List(Of String)
+        Dim Questions As New List(Of String)
+        Dim Answered As New HashSet(Of Form)
+        Using Answerer As New Timer With {.Interval = 100}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Answered.Add(f)).ToList
+                                              Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button).ToList
+                                              If Dialog.GetType.Name = "MessageBoxForm" Then
+                                                  Questions.Add(Dialog.Text)
+                                                  Buttons.Single(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                              ElseIf Dialog.GetType.Name = "DialogForm" AndAlso FileName = String.Empty Then
+                                                  Buttons.Single(Function(b) b.Text = "Cancel").PerformClick()
+                                              ElseIf Dialog.GetType.Name = "DialogForm" Then
+                                                  Dialog.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                                                  Buttons.Single(Function(b) b.Text = "Save").PerformClick()
+                                              Else
+                                                  Answered.Remove(Dialog)
+                                              End If
+                                          Next
+                                      End Sub
+            Answerer.Start()
+            Action()
+        End Using
+        Return Questions
+    End Function
+
+    ''' <summary>
+    ''' An untouched new file closes without a question. A changed one answered Yes at the main
+    ''' window's close goes to Save As: cancelled there, the editor and the program stay open;
+    ''' given a name, the file is written there and the editor closes.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewFavoritesFileAnsweredYesAtTheCloseIsSavedThroughSaveAs()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(String.Empty)
+        Try
+            MenuItem(Editor, "NewMenuItem").PerformClick()
+            Assert.Empty(Answering(String.Empty, Sub() MenuItem(Editor, "CloseMenuItem").PerformClick()))
+            MenuItem(Editor, "NewMenuItem").PerformClick()
+            Editor.AddNodeAtLevel("Fav")
+            Assert.Single(Answering(String.Empty, Sub() Main.fMain.Close()))
+            Assert.False(Editor.IsDisposed)
+            Assert.False(Main.fMain.IsDisposed)
+
+            Dim FileName As String = DatabaseDTests.TempFile("New.hpd")
+            Answering(FileName, Sub() Editor.Close())
+            Assert.True(Editor.IsDisposed)
+            Assert.Contains("F-List" & vbTab & "Favorites List 2", File.ReadAllLines(FileName).Select(Function(l) String.Join(vbTab, l.Split(vbTab(0)).Take(2))))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' After a column sort of the Systems grid, and after the list is selected again with the rows
+    ''' put in their sorted places, the RRDB Changes button is on the imported system only.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterASystemsSortTheRRDBChangesButtonStaysOnTheImportedSystem()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim List As TreeNode = Tree.Nodes(0)
+            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
+            Tree.SelectedNode = List.Nodes(0)
+            Tree.SelectedNode = List
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
+            Dim Buttons As Func(Of String()) = Function() Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+            Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
+            Assert.Equal({"Metro", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Equal({"County Fire"}, Buttons())
+            Tree.SelectedNode = List.Nodes(0)
+            Tree.SelectedNode = List
+            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal(Grid.Columns.Count, Grid.Rows(0).Cells.Count)
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Export / Print gives each list, system and group its own quick key, and a RadioReference
+    ''' group no filter read from its stamp line.
+    ''' </summary>
+    <Fact>
+    Public Sub TheReportPrintsEachNodesOwnQuickKeyAndFilter()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        Dim Lines As New List(Of String)(DatabaseCTests.FavoritesLines)
+        Lines(2) = Lines(2).Replace("County" & vbTab & vbTab & "Off" & vbTab & "On" & vbTab & "Off", "County" & vbTab & vbTab & "Off" & vbTab & "On" & vbTab & "3")
+        Lines(3) = Lines(3).Replace("Conventional" & vbTab & "Off" & vbTab & "Off" & vbTab & "0", "Conventional" & vbTab & "7" & vbTab & "Off" & vbTab & "0")
+        Lines(4) = Lines(4).Replace("Circle" & vbTab & "Off" & vbTab & "Global", "Circle" & vbTab & "4" & vbTab & "Global")
+        Lines.Add(String.Join(vbTab, {"T-Group", "", "", "Police", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off"}))
+        Lines.Add(String.Join(vbTab, {"F-List", "Marina", "", "Off", "On", "5", "Off"}))
+        File.WriteAllLines(FileName, Lines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Police As TreeNode = Find(Of MyTreeView_C)(Editor, "TreeView101").Nodes(0).Nodes(1).Nodes(0)
+            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Police, "RR=3,tgid=9"})
+            Dim Report As String = DatabaseDTests.TempFile("Report.html")
+            Answering(Report, Sub() MenuItem(Editor, "ExportMenuItem").PerformClick())
+            Dim Html As String = File.ReadAllText(Report).Replace(vbCrLf, String.Empty)
+            Assert.Contains("<td class='td2'>3</td><td></td><td colspan='7'>County</td>", Html)
+            Assert.Contains("<td class='td2'>5</td><td></td><td colspan='7'>Marina</td>", Html)
+            Assert.Contains("<td>7</td><td></td><td colspan='4'>County Fire</td>", Html)
+            Assert.Contains("<td>4</td><td></td><td>Dispatch</td>", Html)
+            Assert.Contains("Global", Html)
+            Assert.DoesNotContain("RDB", Html)
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+End Class
