@@ -641,13 +641,23 @@ Partial Public Class DynamicDatabase_C
     End Function
 
     ''' <summary>
-    ''' Adds log rows (Name, Frequency or TGID, Tone, ...) as channels of a new conventional or
-    ''' trunked system of the favorites list.
+    ''' Adds log rows (Name, Frequency or TGID, Tone, Modulation, Unit ID, Unit ID name) as
+    ''' channels of a new conventional or trunked system of the favorites list, and their unit IDs
+    ''' to the trunked system's group.
     ''' </summary>
     Private Sub ImportLogRows(ByVal Rows As ArrayList, ByVal FavoriteList As String, ByVal NodeHashCode As String, ByVal SystemName As String)
         If Rows Is Nothing OrElse Rows.Count = 0 Then Exit Sub
         Dim Target As TreeNode = ImportTarget(FavoriteList, NodeHashCode)
         Dim Conv As TreeNode = Nothing, ConvGroup As TreeNode = Nothing, Trunk As TreeNode = Nothing, TrunkGroup As TreeNode = Nothing
+        Dim Trunked As Func(Of TreeNode) = Function()
+                                               If Trunk Is Nothing Then
+                                                   Trunk = NewNode(NewRecord("Trunk", String.Empty, String.Empty, SystemName, "Off", String.Empty, "P25Standard", "Off"))
+                                                   TrunkGroup = NewNode(NewRecord("T-Group", String.Empty, String.Empty, SystemName, "Off", "0", "0", "0", "Circle", "Off"))
+                                                   Trunk.Nodes.Add(TrunkGroup)
+                                                   Target.Nodes.Add(Trunk)
+                                               End If
+                                               Return TrunkGroup
+                                           End Function
         For Each Row As String In Rows
             Dim f() As String = Row.Split({vbTab, ","}, StringSplitOptions.None)
             If f.Length < 2 Then Continue For
@@ -659,16 +669,11 @@ Partial Public Class DynamicDatabase_C
                     Conv.Nodes.Add(ConvGroup)
                     Target.Nodes.Add(Conv)
                 End If
-                ConvGroup.Nodes.Add(AddNodeCFreq(Name, FormatFreq4_C(FreqTGID), If(f.Length > 2, f(2).Trim, String.Empty), String.Empty, String.Empty, String.Empty))
+                ConvGroup.Nodes.Add(AddNodeCFreq(Name, FormatFreq4_C(FreqTGID), If(f.Length > 2, f(2).Trim, String.Empty), If(f.Length > 3, f(3).Trim, String.Empty), String.Empty, String.Empty))
             ElseIf FreqTGID <> String.Empty Then
-                If Trunk Is Nothing Then
-                    Trunk = NewNode(NewRecord("Trunk", String.Empty, String.Empty, SystemName, "Off", String.Empty, "P25Standard", "Off"))
-                    TrunkGroup = NewNode(NewRecord("T-Group", String.Empty, String.Empty, SystemName, "Off", "0", "0", "0", "Circle", "Off"))
-                    Trunk.Nodes.Add(TrunkGroup)
-                    Target.Nodes.Add(Trunk)
-                End If
-                TrunkGroup.Nodes.Add(AddNodeTGID(Name, FreqTGID, String.Empty, String.Empty, String.Empty, String.Empty))
+                Trunked().Nodes.Add(AddNodeTGID(Name, FreqTGID, String.Empty, String.Empty, String.Empty, String.Empty))
             End If
+            If f.Length > 5 AndAlso f(4).Trim <> String.Empty Then Trunked().Nodes.Add(AddNodeUID(f(5).Trim, f(4).Trim))
         Next
     End Sub
 

@@ -740,9 +740,11 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' The selected rows of a log grid in the line form the editors' imports read: for the
-    ''' favorites editor name, frequency or talk group, and tone, tab-separated; else "CIN,
-    ''' frequency, tone" or, for a talk group, "TIN, talk group".
+    ''' The selected rows of a log grid in the line form the editors' imports read, the frequency
+    ''' without its DMR slot and a tone code that means none left out: for the favorites editor
+    ''' name, frequency or talk group, tone as its audio option, modulation and, from the UID grid,
+    ''' unit ID and its name, tab-separated; else "CIN, frequency, tone" or, for a talk group,
+    ''' "TIN, talk group".
     ''' </summary>
     Private Shared Function LogRowLines(ByVal Grid As DataGridView, ByVal Favorites As Boolean) As ArrayList
         Dim Lines As New ArrayList
@@ -751,12 +753,15 @@ Public Class FrmMain
             Dim Row As DataGridViewRow = Grid.Rows(Index)
             Dim Cell = Function(Column As String) If(Grid.Columns.Contains(Column), CStr(Row.Cells(Column).Value), String.Empty)
             Dim Name As String = If(Grid.Columns.Contains("Name"), Cell("Name"), Cell("ChannelTextTag"))
+            Dim Frequency As String = RemoveSlot(Cell("Frequency")), Tone As String = LogGrids.ToneHeard(Cell("Tone"))
             If Favorites Then
-                Lines.Add(Name & vbTab & If(Cell("TalkGroup") <> String.Empty, Cell("TalkGroup"), Cell("Frequency")) & vbTab & Cell("Tone"))
+                Dim Shown As String = ImportValidationToneConversion_B(Tone)
+                Tone = If(Shown.EndsWith(" Hz"), "TONE=C" & Shown.Replace(" Hz", String.Empty), If(Shown.StartsWith("DCS "), "TONE=D" & Shown.Substring(4), If(Shown = "Search", "TONE=Srch", Tone)))
+                Lines.Add(String.Join(vbTab, Name, If(Cell("TalkGroup") <> String.Empty, Cell("TalkGroup"), Frequency), Tone, Cell("Mod1"), If(Grid.Columns.Contains("UIDAfter"), Cell("UIDNumber") & vbTab & Cell("UIDAfter"), String.Empty)))
             ElseIf Cell("TalkGroup") <> String.Empty Then
                 Lines.Add("TIN," & Cell("TalkGroup"))
             Else
-                Lines.Add("CIN," & Cell("Frequency") & "," & Cell("Tone"))
+                Lines.Add("CIN," & Frequency & "," & Tone)
             End If
         Next
         Return Lines

@@ -32,6 +32,7 @@ Public Class LogGrids
     Public Sub New()
         For Each Grid As DataGridView In {fMain.DataGridView6, fMain.DataGridView9, fMain.DataGridView16, fMain.DataGridView17}
             AddHandler Grid.ColumnHeaderMouseClick, AddressOf Grid_ColumnHeaderMouseClick
+            AddHandler Grid.MouseDown, AddressOf Grid_MouseDown
         Next
         If LoadHisStartUp Then
             LoadRows(HistoryList, "History")
@@ -78,8 +79,8 @@ Public Class LogGrids
     Private Sub StartHit()
         Dim Data As ScannerData = ScannerData1
         Dim Conventional As Boolean = Data.TalkGroup = String.Empty
-        If HistoryWaitForTone AndAlso Conventional AndAlso Data.Tone = String.Empty AndAlso Now < _HeardStart.AddSeconds(If(ScannerClass = 1, 20, 5)) Then Exit Sub
-        _Row = HistoryList.Find(Function(r) If(Conventional, r.TalkGroup = String.Empty AndAlso RemoveSlot(r.Frequency) = _Key AndAlso (Not HistoryWaitForTone OrElse r.Tone = Data.Tone), r.TalkGroup = _Key))
+        If HistoryWaitForTone AndAlso Conventional AndAlso ToneHeard(Data.Tone) = String.Empty AndAlso Now < _HeardStart.AddSeconds(If(ScannerClass = 1, 20, 5)) Then Exit Sub
+        _Row = HistoryList.Find(Function(r) If(Conventional, r.TalkGroup = String.Empty AndAlso RemoveSlot(r.Frequency) = _Key AndAlso (Not HistoryWaitForTone OrElse r.Tone = ToneHeard(Data.Tone)), r.TalkGroup = _Key))
         Dim IsNew As Boolean = _Row Is Nothing
         If IsNew Then _Row = New HistoryData With {.StartDateTime = GetCurrentDateTime(2, _HeardStart), .Duration = "00:00:00"}
         _Row.Hits = CStr(Val(_Row.Hits) + 1)
@@ -108,7 +109,7 @@ Public Class LogGrids
             .Channel = Data.Channel
             .TalkGroup = Data.TalkGroup
             .Frequency = Data.Frequency & Data.DMRSlot
-            If Data.Tone <> String.Empty Then .Tone = Data.Tone
+            If ToneHeard(Data.Tone) <> String.Empty Then .Tone = ToneHeard(Data.Tone)
             .Mod1 = Data.Modulation
             .Duration = FormatDuration(_HeardStart.AddSeconds(-_Seconds))
             .EndDateTime = GetCurrentDateTime(2)
@@ -123,6 +124,11 @@ Public Class LogGrids
         End With
         fMain.DataGridView6.Invalidate()
     End Sub
+
+    ''' <summary>The tone the scanner reports, empty where its code means none (0 None, 240 No Tone).</summary>
+    Public Shared Function ToneHeard(Tone As String) As String
+        Return If({"None", "No Tone"}.Contains(ImportValidationToneConversion_B(Tone)), String.Empty, Tone)
+    End Function
 
     ''' <summary>
     ''' The transmission has ended: with Logging To "History Log.txt" the row goes to that file,
@@ -172,6 +178,22 @@ Public Class LogGrids
     End Function
 
 #End Region
+
+    ''' <summary>
+    ''' A right click on a row keeps the selection for the grid menu's items: Mono selects the
+    ''' row clicked once this event has run, Windows keeps the selection.
+    ''' </summary>
+    Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs)
+        Dim Grid As DataGridView = CType(sender, DataGridView)
+        Dim Selected As Drawing.Point() = Grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) New Drawing.Point(c.ColumnIndex, c.RowIndex)).ToArray
+        If e.Button <> MouseButtons.Right OrElse Selected.Length = 0 OrElse Grid.HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
+        Grid.BeginInvoke(Sub()
+                             Grid.ClearSelection()
+                             For Each Cell As Drawing.Point In Selected
+                                 Grid(Cell.X, Cell.Y).Selected = True
+                             Next
+                         End Sub)
+    End Sub
 
 #Region "Sorting"
 

@@ -18,7 +18,7 @@ Public Class LogGridImportPlayTests
     ''' </summary>
     Private Shared Function UIDGrid() As DataGridView
         General.UIDList.Clear()
-        General.UIDList.Add(New UIDData("1001", "Engine 2", "1001", "", "1", "00:00:02", "", "", "", "", "", "", "Fire Disp", "154.4300", "", "", "False"))
+        General.UIDList.Add(New UIDData("1001", "Engine 2", "1001", "", "1", "00:00:02", "", "", "", "", "", "", "Fire Disp", "154.4300/1", "", "", "False"))
         General.UIDList.Add(New UIDData("1002", "Car 7", "1002", "2001", "1", "00:00:02", "", "", "", "", "", "", "Police TG", "", "", "", "False"))
         Main.fMain.InitiateUIDLookup()
         Return CType(GetType(FrmMain).GetProperty("DataGridView16", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), DataGridView)
@@ -35,13 +35,15 @@ Public Class LogGridImportPlayTests
     End Function
 
     ''' <summary>
-    ''' Imports every row of the grid on its page from its menu. The rows are selected once the
-    ''' menu is open: Mono's grid selects the row right-clicked, where Windows keeps the selection.
+    ''' Opens the menu of the grid on its page, selects every row, right-clicks the first where the
+    ''' window holds the grid (the selection stays), and imports the rows from the menu.
     ''' </summary>
-    Private Shared Sub ImportAllRows(Grid As DataGridView)
+    Friend Shared Sub ImportAllRows(Grid As DataGridView)
         If TypeOf Grid.Parent.Parent Is TabControl Then CType(Grid.Parent.Parent, TabControl).SelectedTab = CType(Grid.Parent, TabPage)
         Dim Item As ToolStripItem = ImportItem(Grid)
         Grid.SelectAll()
+        If Grid.FindForm() IsNot Nothing Then GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Right, 1, 5, 30, 0)})
+        Application.DoEvents()
         Assert.True(Item.Available)
         Item.PerformClick()
         Grid.ContextMenuStrip.Close()
@@ -67,8 +69,9 @@ Public Class LogGridImportPlayTests
             Assert.All(Systems, Sub(n) Assert.Equal("UID Log", n.Text))
             Dim Channel() As String = Systems(0).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
             Assert.Equal({"C-Freq", "Fire Disp", "154430000"}, {Channel(0), Channel(3), Channel(5)})
-            Dim TalkGroup() As String = Systems(1).Nodes(0).Nodes(0).Tag.ToString.Split(vbTab(0))
-            Assert.Equal({"TGID", "Police TG", "2001"}, {TalkGroup(0), TalkGroup(3), TalkGroup(5)})
+            ' Each unit ID heard goes to the unit IDs of the trunked system, beside the talk group.
+            Dim Records As String()() = Systems(1).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag.ToString.Split(vbTab(0))).ToArray
+            Assert.Equal({"UnitIds:Engine 2:1001", "TGID:Police TG:2001", "UnitIds:Car 7:1002"}, Records.Select(Function(r) r(0) & ":" & r(3) & ":" & If(r(0) = "TGID", r(5), r(4))).ToArray)
             Assert.Empty(Lists(0).Nodes)
             ' The recordings grid's menu offers Find & Replace only.
             Dim Recordings As DataGridView = Find(Of DataGridView)(Main.fMain, "DataGridView9")
@@ -116,7 +119,7 @@ Public Class LogGridImportPlayTests
 
             ' The talk group is no channel of this editor: only the frequency comes in.
             Assert.Equal("History Log", Editor.DtConvFreqs.Rows(Editor.ChannelsPerBank)("NAME"))
-            Assert.Equal(154.43, Val(Editor.DtConvFreqs.Rows(Editor.ChannelsPerBank)("FRQ")))
+            Assert.Equal("154.4300", Editor.DtConvFreqs.Rows(Editor.ChannelsPerBank)("FRQ"))
             Assert.Equal(String.Empty, Editor.DtConvFreqs.Rows(Editor.ChannelsPerBank + 1)("NAME").ToString)
         Finally
             General.UIDList.Clear()

@@ -84,10 +84,10 @@ Public Class LogGridsTests
             Hear("Metro", "1201", True)
             Hear("Metro", "1201", False)
             Assert.Equal({"1201:1", "0154.4300:2"}, General.HistoryList.Select(Function(r) If(r.TalkGroup <> String.Empty, r.TalkGroup, r.Frequency) & ":" & r.Hits).ToArray)
-            ' With Wait For Tones a conventional channel waits for its tone, and each tone has its row.
+            ' With Wait For Tones a conventional channel waits for its tone (code 0 is none), and each tone has its row.
             General.HistoryList.Clear()
             Main.HistoryWaitForTone = True
-            Hear("Fire", "0154.4300", True)
+            Hear("Fire", "0154.4300", True, "0")
             Assert.Empty(General.HistoryList)
             Hear("Fire", "0154.4300", True, "100.0")
             Hear("Fire", "0154.4300", False)
