@@ -17,6 +17,7 @@ Public Class LogRowImportToneTests
             Application.DoEvents()
             Dim Tree As MyTreeView_C = CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
             Tree.SelectedNode = Tree.Nodes(0)
+            General.HistoryList.Clear()
             General.HistoryList.Add(New HistoryData With {.ChannelTextTag = "City Police", .Frequency = "0460.1250/1", .Tone = "0", .Mod1 = "NFM"})
             General.HistoryList.Add(New HistoryData With {.ChannelTextTag = "Fire", .Frequency = "0154.4300", .Tone = "64", .Mod1 = "FM"})
             Main.fMain.UpdateLogGridRows()
