@@ -7,7 +7,7 @@ Imports System.Reflection
 <Collection("Main")>
 Public Class ExitAndEditorsTests
 
-    Private Shared Function MenuItem(Form As Form, Name As String) As ToolStripMenuItem
+    Friend Shared Function MenuItem(Form As Form, Name As String) As ToolStripMenuItem
         Return CType(Form.GetType.GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
     End Function
 

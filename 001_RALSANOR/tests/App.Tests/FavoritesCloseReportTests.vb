@@ -1,5 +1,4 @@
 Imports System.ComponentModel
-Imports System.Reflection
 
 ''' <summary>
 ''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
@@ -10,10 +9,6 @@ Public Class FavoritesCloseReportTests
 
     Private Shared Function Find(Of T As Control)(Parent As Control, Name As String) As T
         Return CType(Parent.Controls.Find(Name, True)(0), T)
-    End Function
-
-    Private Shared Function MenuItem(Editor As DynamicDatabase_C, Name As String) As ToolStripMenuItem
-        Return CType(GetType(DynamicDatabase_C).GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Editor), ToolStripMenuItem)
     End Function
 
     ''' <summary>
@@ -55,9 +50,9 @@ Public Class FavoritesCloseReportTests
     Public Sub ANewFavoritesFileAnsweredYesAtTheCloseIsSavedThroughSaveAs()
         Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(String.Empty)
         Try
-            MenuItem(Editor, "NewMenuItem").PerformClick()
-            Assert.Empty(Answering(String.Empty, Sub() MenuItem(Editor, "CloseMenuItem").PerformClick()))
-            MenuItem(Editor, "NewMenuItem").PerformClick()
+            ExitAndEditorsTests.MenuItem(Editor, "NewMenuItem").PerformClick()
+            Assert.Empty(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "CloseMenuItem").PerformClick()))
+            ExitAndEditorsTests.MenuItem(Editor, "NewMenuItem").PerformClick()
             Editor.AddNodeAtLevel("Fav")
             Assert.Single(Answering(String.Empty, Sub() Main.fMain.Close()))
             Assert.False(Editor.IsDisposed)
@@ -120,7 +115,7 @@ Public Class FavoritesCloseReportTests
             Dim Police As TreeNode = Find(Of MyTreeView_C)(Editor, "TreeView101").Nodes(0).Nodes(1).Nodes(0)
             GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Police, "RR=3,tgid=9"})
             Dim Report As String = DatabaseDTests.TempFile("Report.html")
-            Answering(Report, Sub() MenuItem(Editor, "ExportMenuItem").PerformClick())
+            Answering(Report, Sub() ExitAndEditorsTests.MenuItem(Editor, "ExportMenuItem").PerformClick())
             Dim Html As String = File.ReadAllText(Report).Replace(vbCrLf, String.Empty)
             Assert.Contains("<td class='td2'>3</td><td></td><td colspan='7'>County</td>", Html)
             Assert.Contains("<td class='td2'>5</td><td></td><td colspan='7'>Marina</td>", Html)
