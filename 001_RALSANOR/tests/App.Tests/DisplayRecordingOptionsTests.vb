@@ -157,11 +157,13 @@ Public Class DisplayRecordingOptionsTests
                 Recording.AudioPCM(Silence)
                 Recording.StopRecording(String.Empty, String.Empty, String.Empty)
             Next
-            ' MP3: the tone is encoded ahead of the audio as the recorder's own.
+            ' MP3: the program's tag, then the tone encoded ahead of the audio as the recorder's own.
+            Main.RecTagMp3TIT2Tag = "Dispatch"
             Recording = New FileRecording("Mono", 8000, AudioQuality.MP3)
             Assert.True(Recording.StartRecord(Mp3))
             Recording.StopRecording(String.Empty, String.Empty, String.Empty)
         Finally
+            Main.RecTagMp3TIT2Tag = String.Empty
             Main.WriteToneBegingRecording = False
             Main.fMain.WaveInRec.Dispose()
             Main.fMain.Dispose()
@@ -186,6 +188,14 @@ Public Class DisplayRecordingOptionsTests
             Loop
         End Using
         Assert.InRange(Seconds, 0.45, 0.7)
+        ' Only audio frames follow the program's tag (10 bytes and its syncsafe size): no encoder tag or Xing frame.
+        Dim Mp3Bytes() As Byte = File.ReadAllBytes(Mp3)
+        Dim Text As String = System.Text.Encoding.ASCII.GetString(Mp3Bytes)
+        Assert.StartsWith("ID3" & ChrW(3), Text)
+        Assert.Equal(1, Text.Split({"ID3"}, StringSplitOptions.None).Length - 1)
+        Assert.DoesNotContain("Xing", Text)
+        Dim TagEnd As Integer = 10 + Mp3Bytes(6) * 2097152 + Mp3Bytes(7) * 16384 + Mp3Bytes(8) * 128 + Mp3Bytes(9)
+        Assert.Equal(&HFF, CInt(Mp3Bytes(TagEnd)))
     End Sub
 
     <Fact>
