@@ -480,7 +480,7 @@ Public Class FrmMain
                 Case "RIF"
                     ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300).
                     Dim r() As String = Line.Split(" "c)
-                    If r.Length > 2 AndAlso r(2).Length = 9 Then
+                    If r.Length > 2 AndAlso r(1).Length > 1 AndAlso r(2).Length = 9 AndAlso (r(1).Substring(1) & r(2).Substring(1)).All(AddressOf Char.IsDigit) Then
                         ScannerData1.Channel = r(1).Substring(1)
                         ScannerData1.Frequency = r(2).Substring(1).Insert(4, ".")
                     End If
@@ -756,7 +756,8 @@ Public Class FrmMain
     ''' without its DMR slot and a tone code that means none left out: for the favorites editor
     ''' name, frequency or talk group, tone as its audio option, modulation and, from the UID grid,
     ''' unit ID and its name, tab-separated; else "CIN, frequency, tone" or, for a talk group,
-    ''' "TIN, talk group".
+    ''' "TIN, talk group", with the tone as the class-1 database reads it ("67.0", "023") or as
+    ''' the class-5 editor reads it ("C 67.0", "D 023").
     ''' </summary>
     Private Shared Function LogRowLines(ByVal Grid As DataGridView, ByVal Favorites As Boolean) As ArrayList
         Dim Lines As New ArrayList
@@ -766,14 +767,15 @@ Public Class FrmMain
             Dim Cell = Function(Column As String) If(Grid.Columns.Contains(Column), CStr(Row.Cells(Column).Value), String.Empty)
             Dim Name As String = If(Grid.Columns.Contains("Name"), Cell("Name"), Cell("ChannelTextTag"))
             Dim Frequency As String = RemoveSlot(Cell("Frequency")), Tone As String = LogGrids.ToneHeard(Cell("Tone"))
+            Dim Shown As String = ImportValidationToneConversion_B(Tone)
+            Dim Kind As String = If(Shown.EndsWith(" Hz"), "C", If(Shown.StartsWith("DCS "), "D", String.Empty)), Value As String = Shown.Replace(" Hz", String.Empty).Replace("DCS ", String.Empty)
             If Favorites Then
-                Dim Shown As String = ImportValidationToneConversion_B(Tone)
-                Tone = If(Shown.EndsWith(" Hz"), "TONE=C" & Shown.Replace(" Hz", String.Empty), If(Shown.StartsWith("DCS "), "TONE=D" & Shown.Substring(4), If(Shown = "Search", "TONE=Srch", Tone)))
+                Tone = If(Kind <> String.Empty, "TONE=" & Kind & Value, If(Shown = "Search", "TONE=Srch", Tone))
                 Lines.Add(String.Join(vbTab, Name, If(Cell("TalkGroup") <> String.Empty, Cell("TalkGroup"), Frequency), Tone, Cell("Mod1"), If(Grid.Columns.Contains("UIDAfter"), Cell("UIDNumber") & vbTab & Cell("UIDAfter"), String.Empty)))
             ElseIf Cell("TalkGroup") <> String.Empty Then
                 Lines.Add("TIN," & Cell("TalkGroup"))
             Else
-                Lines.Add("CIN," & Frequency & "," & Tone)
+                Lines.Add("CIN," & Frequency & "," & If(Kind = String.Empty, Tone, If(ScannerClass = 1, Value, Kind & " " & Value)))
             End If
         Next
         Return Lines

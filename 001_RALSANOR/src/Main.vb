@@ -703,9 +703,9 @@ Public Module Main
         Return Math.Round(Value).ToString("00000000", Globalization.CultureInfo.InvariantCulture)
     End Function
 
-    ''' <summary>The scanner's code for an analog tone shown as Text in the class-5 editor (the first entry of the DynDB_D.AnalogCodes pair whose second entry is Text).</summary>
+    ''' <summary>The scanner's code for an analog tone shown as Text in the class-5 editor (the first entry of the DynDB_D.AnalogCodes pair whose second entry is Text), also as the imports write a CTCSS tone ("CTCSS 67.0 Hz").</summary>
     Public Function FindAnalogCodesBy2nd(ByVal Text As String) As String
-        Return General.FindValueByValueInList(DynDB_D.AnalogCodes, Text)
+        Return General.FindValueByValueInList(DynDB_D.AnalogCodes, Text.Replace("CTCSS ", String.Empty))
     End Function
 
     ''' <summary>The scanner's code for a digital code shown as Text, from DynDB_D.DigitalCodes.</summary>
