@@ -330,6 +330,7 @@ Partial Public Class DynamicDatabase_C
                     If GetDBHashCode_C() <> DBHashCode Then Return True
             End Select
         End If
+        TreeView101.SelectedNode = Nothing
         TreeView101.Nodes.Clear()
         DBOpen = False
         Controls_DB_Close()
@@ -341,10 +342,15 @@ Partial Public Class DynamicDatabase_C
     Private Sub Controls_DB_Close()
         Label2.Text = DB_Fav_Msg1
         Label2.Visible = True
+        ClearTables()
+        UpdateCaption()
+    End Sub
+
+    ''' <summary>Empties the grids, so none keeps a row of a node no longer in the tree.</summary>
+    Private Sub ClearTables()
         For Each Table As DataTable In {DtSystems, DtDepartments, DtSites, DtUnitIDs, DtConvFreqs, DtTrunkingFreqs, DtTGIDChannels}
             If Table IsNot Nothing Then Table.Rows.Clear()
         Next
-        UpdateCaption()
     End Sub
 
     ''' <summary>The title: the file and a star while it holds unsaved changes.</summary>
@@ -575,10 +581,13 @@ Partial Public Class DynamicDatabase_C
         Dim Nodes As New List(Of TreeNode)(TreeView101.SelectedNodes)
         If Nodes.Count = 0 Then Exit Sub
         If Prompt AndAlso MessageBox.Show(Me, "Delete " & If(Nodes.Count = 1, Nodes(0).Text, Nodes.Count & " Nodes") & "?", Text, MessageBoxButtons.OKCancel) <> DialogResult.OK Then Exit Sub
+        Dim Parent As TreeNode = Nodes.OrderBy(Function(n) n.Level)(0).Parent
         TreeView101.SelectedNode = Nothing
         For Each Node As TreeNode In Nodes
             Node.Remove()
         Next
+        ClearTables()
+        UpdateGrid(Parent)
         UpdateCaption()
     End Sub
 

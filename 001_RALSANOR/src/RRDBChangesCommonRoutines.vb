@@ -34,10 +34,10 @@ Module RRDBChangesCommonRoutines
 
   Public Sub EnableRRDBChangesButton_C(Node As TreeNode, DVG As MyDataGridView_C, Row As DataGridViewRow)
     Test.d(vbCrLf & "RRDB Changes Feature #2 - Enable RRDB Changes Button")
-    Dim lastRowIndexBeforeAdd As Integer = Row.Index + 1
+    Dim rowIndex As Integer = Row.Index
     Dim flagEnableRRDB As Boolean = False
-    ' An empty grid has no row to gray out.
-    If lastRowIndexBeforeAdd > 0 Then
+    ' A shared row (index -1) has no cell of its own to gray out.
+    If rowIndex >= 0 Then
       If Node.Tag.ToString.StartsWith("Conventional") OrElse Node.Tag.ToString.StartsWith("Trunk") Then
         If Node.Tag.ToString.Contains(vbCrLf & "RDB" & vbTab & "TimeImported=") Then
           flagEnableRRDB = True
@@ -47,13 +47,13 @@ Module RRDBChangesCommonRoutines
         Dim gray As Color = DMColors.GridBackColorGray
         ' Without an import line, the row's cell is replaced by a read-only text cell. Every
         ' color is set to gray, so the cell looks empty even when selected.
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges") = New DataGridViewTextBoxCell
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").ReadOnly = True
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").Style.BackColor = gray
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").Style.ForeColor = gray
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").Style.SelectionBackColor = gray
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").Style.SelectionForeColor = gray
-        DVG.Rows(lastRowIndexBeforeAdd - 1).Cells("RRDBChanges").Tag = String.Empty
+        DVG.Rows(rowIndex).Cells("RRDBChanges") = New DataGridViewTextBoxCell
+        DVG.Rows(rowIndex).Cells("RRDBChanges").ReadOnly = True
+        DVG.Rows(rowIndex).Cells("RRDBChanges").Style.BackColor = gray
+        DVG.Rows(rowIndex).Cells("RRDBChanges").Style.ForeColor = gray
+        DVG.Rows(rowIndex).Cells("RRDBChanges").Style.SelectionBackColor = gray
+        DVG.Rows(rowIndex).Cells("RRDBChanges").Style.SelectionForeColor = gray
+        DVG.Rows(rowIndex).Cells("RRDBChanges").Tag = String.Empty
       End If
     End If
   End Sub

@@ -2,7 +2,8 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
-''' after a Systems column sort, and the Export / Print report's quick keys and filters.
+''' after a Systems column sort and after a delete, Add System after a close and reopen, and the
+''' Export / Print report's quick keys and filters.
 ''' </summary>
 <Collection("Main")>
 Public Class FavoritesCloseReportTests
@@ -12,7 +13,7 @@ Public Class FavoritesCloseReportTests
     End Function
 
     ''' <summary>
-    ''' Runs Action while each question is answered Yes and each file dialog is given FileName
+    ''' Runs Action while each question is answered Yes or OK and each file dialog is given FileName
     ''' (cancelled when it is empty); returns the questions asked.
     ''' </summary>
     Private Shared Function Answering(FileName As String, Action As Action) As List(Of String)
@@ -24,7 +25,10 @@ Public Class FavoritesCloseReportTests
                                               Dim Buttons As List(Of Button) = Dialog.Controls.OfType(Of Button).ToList
                                               If Dialog.GetType.Name = "MessageBoxForm" Then
                                                   Questions.Add(Dialog.Text)
-                                                  Buttons.Single(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                  Buttons.Single(Function(b) {"Yes", "OK"}.Contains(b.Text.Replace("&", ""))).PerformClick()
+                                              ElseIf TypeOf Dialog Is MyMessageBoxForm Then
+                                                  Questions.Add(Dialog.Text)
+                                                  Dialog.DialogResult = DialogResult.OK
                                               ElseIf Dialog.GetType.Name = "DialogForm" AndAlso FileName = String.Empty Then
                                                   Buttons.Single(Function(b) b.Text = "Cancel").PerformClick()
                                               ElseIf Dialog.GetType.Name = "DialogForm" Then
@@ -68,11 +72,12 @@ Public Class FavoritesCloseReportTests
     End Sub
 
     ''' <summary>
-    ''' After a column sort of the Systems grid, and after the list is selected again with the rows
-    ''' put in their sorted places, the RRDB Changes button is on the imported system only.
+    ''' After a column sort of the Systems grid, after the list is selected again with the rows
+    ''' put in their sorted places, and after Delete Selected Nodes on a shown system then a sort,
+    ''' the grid holds the systems left and the RRDB Changes button is on the imported one only.
     ''' </summary>
     <Fact>
-    Public Sub AfterASystemsSortTheRRDBChangesButtonStaysOnTheImportedSystem()
+    Public Sub AfterASystemsSortOrADeleteTheRRDBChangesButtonStaysOnTheImportedSystem()
         Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
         File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
         Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
@@ -91,6 +96,35 @@ Public Class FavoritesCloseReportTests
             Tree.SelectedNode = List
             Assert.Equal({"County Fire"}, Buttons())
             Assert.Equal(Grid.Columns.Count, Grid.Rows(0).Cells.Count)
+
+            ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
+            Tree.SelectedNode = List.Nodes(1)
+            Assert.Single(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "DeleteMenuItem").PerformClick()))
+            Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
+            Assert.Equal({"New System", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Equal({"County Fire"}, Buttons())
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' After File > Close with a node selected and the file opened again, Add System with no click
+    ''' in the tree adds a system to the list the tree's focus selects, as on a file just opened.
+    ''' </summary>
+    <Fact>
+    Public Sub AfterCloseAndReopenAddSystemAddsAsOnAFileJustOpened()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "CloseMenuItem").PerformClick()
+            Editor.OpenFavorites(FileName)
+            Tree.Focus()
+            Assert.Empty(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()))
+            Assert.Equal({"County Fire", "Metro", "New System"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
