@@ -693,18 +693,19 @@ Public Class FrmMain
         If p IsNot Nothing AndAlso e.RowIndex < List.Count Then e.Value = p.GetValue(List(e.RowIndex))
     End Sub
 
-    ''' <summary>A value typed or replaced in the History or FTO grid goes to its row.</summary>
-    Private Sub LogGrid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValuePushed, DataGridView17.CellValuePushed
+    ''' <summary>A value typed or replaced in the History, UID or FTO grid goes to its row, but for the file name of a UID recording.</summary>
+    Private Sub LogGrid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValuePushed, DataGridView16.CellValuePushed, DataGridView17.CellValuePushed
         Dim Grid As DataGridView = DirectCast(sender, DataGridView)
         Dim p As Reflection.PropertyInfo = TryCast(Grid.Columns(e.ColumnIndex).Tag, Reflection.PropertyInfo)
-        If p IsNot Nothing AndAlso e.RowIndex < LogList(Grid).Count Then p.SetValue(LogList(Grid)(e.RowIndex), CStr(e.Value))
+        If p IsNot Nothing AndAlso p.Name <> "Filename" AndAlso e.RowIndex < LogList(Grid).Count Then p.SetValue(LogList(Grid)(e.RowIndex), CStr(e.Value))
     End Sub
 
-    ''' <summary>Keeps the row counts of the virtual log grids, and the UID count, in step with their lists.</summary>
+    ''' <summary>Keeps the row counts of the virtual log grids, and the Recordings and UID counts, in step with their lists.</summary>
     Public Sub UpdateLogGridRows()
         For Each Grid As DataGridView In {DataGridView6, DataGridView9, DataGridView16, DataGridView17}
             If Grid.RowCount <> LogList(Grid).Count Then Grid.RowCount = LogList(Grid).Count
         Next
+        If Label59.Text <> CStr(General.RecordList.Count) Then Label59.Text = CStr(General.RecordList.Count)
         If Label108.Text <> CStr(General.UIDList.Count) Then Label108.Text = CStr(General.UIDList.Count)
     End Sub
 

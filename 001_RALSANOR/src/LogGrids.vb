@@ -5,7 +5,7 @@ Imports System.IO
 ''' <summary>
 ''' Keeps the four log grids of the main window. The History grid (DataGridView6) gets a row for
 ''' each channel or talk group the scanner reports active, or a hit on the row it has already; the
-''' fire tone-out grid (DataGridView17) one for each pair of tones the scanner data holds. A click
+''' fire tone-out grid (DataGridView17) one for each pair of tones the scanner data holds. A left click
 ''' on a column header sorts a grid's rows on that column. Each second the grids' timed options
 ''' run, and the rows are kept when the program closes, for Load Logging Data and Load Recordings
 ''' at the next start.
@@ -185,12 +185,12 @@ Public Class LogGrids
     ''' </summary>
     Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs)
         Dim Grid As DataGridView = CType(sender, DataGridView)
-        Dim Selected As Drawing.Point() = Grid.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) New Drawing.Point(c.ColumnIndex, c.RowIndex)).ToArray
+        Dim Selected As Integer() = Grid.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray
         If e.Button <> MouseButtons.Right OrElse Selected.Length = 0 OrElse Grid.HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
         Grid.BeginInvoke(Sub()
                              Grid.ClearSelection()
-                             For Each Cell As Drawing.Point In Selected
-                                 Grid(Cell.X, Cell.Y).Selected = True
+                             For Each Row As Integer In Selected
+                                 Grid.Rows(Row).Selected = True
                              Next
                          End Sub)
     End Sub
@@ -198,6 +198,7 @@ Public Class LogGrids
 #Region "Sorting"
 
     Private Sub Grid_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+        If e.Button <> MouseButtons.Left Then Exit Sub
         Dim Grid As DataGridView = CType(sender, DataGridView)
         Dim Name As String = Grid.Columns(e.ColumnIndex).Name
         Select Case Grid.Name

@@ -42,11 +42,17 @@ Public Class LogGridImportPlayTests
         If TypeOf Grid.Parent.Parent Is TabControl Then CType(Grid.Parent.Parent, TabControl).SelectedTab = CType(Grid.Parent, TabPage)
         Dim Item As ToolStripItem = ImportItem(Grid)
         Grid.SelectAll()
-        If Grid.FindForm() IsNot Nothing Then GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Right, 1, 5, 30, 0)})
-        Application.DoEvents()
+        If Grid.FindForm() IsNot Nothing Then RightClick(Grid)
         Assert.True(Item.Available)
         Item.PerformClick()
         Grid.ContextMenuStrip.Close()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A right-click on the first row of the grid, on its page shown.</summary>
+    Friend Shared Sub RightClick(Grid As DataGridView)
+        If TypeOf Grid.Parent.Parent Is TabControl Then CType(Grid.Parent.Parent, TabControl).SelectedTab = CType(Grid.Parent, TabPage)
+        GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Right, 1, 5, 30, 0)})
         Application.DoEvents()
     End Sub
 
@@ -62,7 +68,10 @@ Public Class LogGridImportPlayTests
             Application.DoEvents()
             Dim Lists As TreeNodeCollection = Find(Of TreeView)(Editor, "TreeView101").Nodes
             Find(Of MyTreeView_C)(Editor, "TreeView101").SelectedNode = Lists(1)
-            ImportAllRows(UIDGrid())
+            ' A name typed in the UID After Lookup column goes to its row.
+            Dim Grid As DataGridView = UIDGrid()
+            Grid.Rows(1).Cells("UIDAfter").Value = "Car 9"
+            ImportAllRows(Grid)
 
             Dim Systems As TreeNode() = Lists(1).Nodes.Cast(Of TreeNode).ToArray
             Assert.Equal({"Conventional", "Trunk"}, Systems.Select(Function(n) n.Tag.ToString.Split(vbTab(0))(0)).ToArray)
@@ -71,7 +80,7 @@ Public Class LogGridImportPlayTests
             Assert.Equal({"C-Freq", "Fire Disp", "154430000"}, {Channel(0), Channel(3), Channel(5)})
             ' Each unit ID heard goes to the unit IDs of the trunked system, beside the talk group.
             Dim Records As String()() = Systems(1).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Tag.ToString.Split(vbTab(0))).ToArray
-            Assert.Equal({"UnitIds:Engine 2:1001", "TGID:Police TG:2001", "UnitIds:Car 7:1002"}, Records.Select(Function(r) r(0) & ":" & r(3) & ":" & If(r(0) = "TGID", r(5), r(4))).ToArray)
+            Assert.Equal({"UnitIds:Engine 2:1001", "TGID:Police TG:2001", "UnitIds:Car 9:1002"}, Records.Select(Function(r) r(0) & ":" & r(3) & ":" & If(r(0) = "TGID", r(5), r(4))).ToArray)
             Assert.Empty(Lists(0).Nodes)
             ' The recordings grid's menu offers Find & Replace only.
             Dim Recordings As DataGridView = Find(Of DataGridView)(Main.fMain, "DataGridView9")

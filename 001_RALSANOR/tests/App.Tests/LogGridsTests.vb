@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The log grids of the main window: the History grid filled from the scanner's polls, its hit and
 ''' row rules, the timed options (auto delete, seconds delete, midnight reset), the lines written
-''' to file, the rows kept for the next start, and the header-click sort of the four grids.
+''' to file, the rows kept for the next start, the header-click sort of the four grids, and the rows
+''' a right-click keeps selected for the grid menu.
 ''' </summary>
 <Collection("Main")>
 Public Class LogGridsTests
@@ -16,9 +17,9 @@ Public Class LogGridsTests
         Return CType(Main.fMain.Controls.Find(Name, True)(0), DataGridView)
     End Function
 
-    ''' <summary>A left click on a column header of the grid.</summary>
-    Private Shared Sub ClickHeader(Grid As DataGridView, Column As String)
-        Dim e As New DataGridViewCellMouseEventArgs(Grid.Columns(Column).Index, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    ''' <summary>A click on a column header of the grid, a left one unless told.</summary>
+    Private Shared Sub ClickHeader(Grid As DataGridView, Column As String, Optional Button As MouseButtons = MouseButtons.Left)
+        Dim e As New DataGridViewCellMouseEventArgs(Grid.Columns(Column).Index, -1, 5, 5, New MouseEventArgs(Button, 1, 5, 5, 0))
         GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {e})
     End Sub
 
@@ -35,7 +36,7 @@ Public Class LogGridsTests
         Main.HistoryAutoSort = False : Main.HistoryWaitForTone = False : Main.DisableLoggingHistory = False
         Main.HistorySecondsDelete = "Off" : Main.RecordSecondsDelete = "Off" : Main.HistoryGridLoop = "Off" : Main.RecordGridLoop = "0:0"
         Main.ResetHitCounterHistory = False : Main.HistoryLogToFile = False : Main.HistoryGridLogToFile = False : Main.RecorderGridLogToFile = False
-        Main.ToFileDelimiter = 0 : Main.ToFileCustomDelimiter = String.Empty : Main.ToFileDontPadTrailingSpaces = False : Main.LoadHisStartUp = False
+        Main.ToFileDelimiter = 0 : Main.ToFileCustomDelimiter = String.Empty : Main.ToFileDontPadTrailingSpaces = False : Main.LoadHisStartUp = False : Main.LoadRecStartUp = False
     End Sub
 
     Private Shared Sub ClearLists()
@@ -186,15 +187,17 @@ Public Class LogGridsTests
     End Sub
 
     <Fact>
-    Public Sub LoadLoggingDataBringsTheRowsBackAfterARestart()
+    Public Sub LoadLoggingDataAndLoadRecordingsBringTheRowsAndTheirCountBackAfterARestart()
         StartLogging()
         Dim Folder As String = Main.ProgramDataFilesPath
         Try
             Hear("Fire Dispatch", "0154.4300", True)
             Hear("Fire Dispatch", "0154.4300", False)
+            General.RecordList.AddRange({New RecordingData("a.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), New RecordingData("b.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")})
             DatabaseDTests.EndMain()
             ClearLists()
             Main.LoadHisStartUp = True
+            Main.LoadRecStartUp = True
             Main.ProgramDataFilesPath = Folder
             Main.fMain = New FrmMain
             Main.dmMain = Main.fMain
@@ -205,28 +208,60 @@ Public Class LogGridsTests
             Assert.Equal("Fire Dispatch", Row.ChannelTextTag)
             Assert.Equal("1", Row.Hits)
             Assert.Equal(1, Grid("DataGridView6").RowCount)
+            Assert.Equal("2", CType(Main.fMain.Controls.Find("Label59", True)(0), Label).Text)
         Finally
             EndLogging()
         End Try
     End Sub
 
     <Fact>
-    Public Sub DeleteRowsSelectedTakesTheRowsFromTheHistoryAndUIDListsAndCountsTheUIDRows()
+    Public Sub DeleteRowsSelectedTakesTheRowsFromTheHistoryRecordingsAndUIDListsAndCountsTheRecordingsAndUIDRows()
         StartLogging()
         Try
             General.HistoryList.AddRange({New HistoryData With {.Frequency = "1"}, New HistoryData With {.Frequency = "2"}})
+            General.RecordList.AddRange({New RecordingData("1", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), New RecordingData("2", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")})
             General.UIDList.AddRange({New UIDData("1", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), New UIDData("2", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")})
             Main.fMain.UpdateLogGridRows()
             Assert.Equal("2", CType(Main.fMain.Controls.Find("Label108", True)(0), Label).Text)
-            For Each Name As String In {"DataGridView6", "DataGridView16"}
+            For Each Name As String In {"DataGridView6", "DataGridView9", "DataGridView16"}
                 Grid(Name).ClearSelection()
                 Grid(Name).Rows(0).Selected = True
             Next
             Main.fMain.DeleteHistoryRowsSelected(True)
+            Main.fMain.DeleteRecordFilesSelected(True)
             Main.fMain.DeleteUIDRowsSelected(True)
             Assert.Equal("2", General.HistoryList.Single.Frequency)
             Assert.Equal("2", General.UIDList.Single.UIDBefore)
-            Assert.Equal("1", CType(Main.fMain.Controls.Find("Label108", True)(0), Label).Text)
+            Assert.Equal("2", General.RecordList.Single.Filename)
+            Assert.Equal({"1", "1"}, {"Label59", "Label108"}.Select(Function(n) CType(Main.fMain.Controls.Find(n, True)(0), Label).Text).ToArray)
+        Finally
+            EndLogging()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ARightClickKeepsTheSelectedRowsForReplaceAndDeleteAndAHeaderRightClickSortsNothing()
+        StartLogging()
+        Try
+            General.HistoryList.AddRange({New HistoryData With {.Frequency = "3"}, New HistoryData With {.Frequency = "1"}, New HistoryData With {.Frequency = "2"}})
+            Main.fMain.UpdateLogGridRows()
+            Dim History As DataGridView = Grid("DataGridView6")
+            ClickHeader(History, "Frequency", MouseButtons.Right)
+            Assert.Equal("3", General.HistoryList(0).Frequency)
+            History.ClearSelection()
+            History.Rows(0).Selected = True
+            History.Rows(2).Selected = True
+            LogGridImportPlayTests.RightClick(History)
+            History.ContextMenuStrip.Items(0).PerformClick()
+            Dim Frm As FrmFindReplace = Main.FrmFindReplace1
+            Application.DoEvents()
+            Frm.ComboBox3.SelectedItem = Frm.ComboBox3.Items.Cast(Of MyList).First(Function(i) i.HiddenData = "ChannelTextTag")
+            Frm.TextBoxFR2.Text = "Dispatch"
+            AudioServerTests.AnsweringMessages(Sub() Frm.Button6.PerformClick())
+            Assert.Equal({"Dispatch", "", "Dispatch"}, General.HistoryList.Select(Function(r) r.ChannelTextTag).ToArray)
+            AudioServerTests.AnsweringMessages(Sub() Frm.Button7.PerformClick())
+            Frm.Close()
+            Assert.Equal("1", General.HistoryList.Single.Frequency)
         Finally
             EndLogging()
         End Try
