@@ -46,7 +46,9 @@ namespace RALSANOR.Tests
         /// <summary>
         /// Runs a test body on the one UI thread that all tests share, with the WinForms
         /// synchronisation context that the program's awaits return to; WinForms under Mono
-        /// serves that context from the first thread that uses it.
+        /// serves that context from the first thread that uses it. The test ends once the status
+        /// loads that its forms' constructors start (async void, so no test can await them) have
+        /// finished, so that none runs on into the next test.
         /// </summary>
         public static void OnUiThread(Action body)
         {
@@ -56,15 +58,25 @@ namespace RALSANOR.Tests
                 {
                     uiThread = new System.Threading.Thread(() =>
                     {
-                        System.Threading.SynchronizationContext.SetSynchronizationContext(new WindowsFormsSynchronizationContext());
-                        while (true)
+                        try
                         {
-                            Action next;
-                            if (uiWork.TryTake(out next, 10))
+                            System.Threading.SynchronizationContext.SetSynchronizationContext(uiContext = new UiContext());
+                            // Else each new control puts a plain WinForms context back.
+                            WindowsFormsSynchronizationContext.AutoInstall = false;
+                            while (true)
                             {
-                                next();
+                                Action next;
+                                if (uiWork.TryTake(out next, 10))
+                                {
+                                    next();
+                                }
+                                Application.DoEvents();
                             }
-                            Application.DoEvents();
+                        }
+                        catch (Exception ex)
+                        {
+                            // Most often WinForms could not open the display.
+                            uiFailure = uiFailure ?? new Exception("the UI thread could not run: " + ex.GetBaseException().Message, ex);
                         }
                     }) { IsBackground = true };
                     uiThread.SetApartmentState(System.Threading.ApartmentState.STA);
@@ -78,6 +90,7 @@ namespace RALSANOR.Tests
                 try
                 {
                     body();
+                    PumpUntil(() => uiContext.Running == 0);
                 }
                 catch (Exception ex)
                 {
@@ -86,16 +99,48 @@ namespace RALSANOR.Tests
                 done.Set();
             });
             // A body held up on the UI thread (a message box no one answers) fails its test
-            // instead of holding up the run.
-            if (!done.Wait(TimeSpan.FromMinutes(2)))
+            // instead of holding up the run, and every later test then fails at once.
+            var watch = Stopwatch.StartNew();
+            while (!done.Wait(100))
             {
-                throw new TimeoutException("the UI thread did not finish the test; open windows: " +
-                    string.Join(", ", Application.OpenForms.Cast<Form>().Select(f => f.Text)));
+                if (uiFailure != null)
+                {
+                    throw uiFailure;
+                }
+                if (watch.Elapsed > TimeSpan.FromMinutes(2))
+                {
+                    throw uiFailure = new TimeoutException("the UI thread did not finish the test; open windows: " +
+                        string.Join(", ", Application.OpenForms.Cast<Form>().Select(f => f.Text)));
+                }
             }
             if (failure != null)
             {
                 throw new Exception(failure.Message, failure);
             }
+        }
+
+        private static volatile Exception uiFailure;
+
+        private static UiContext uiContext;
+
+        /// <summary>
+        /// The WinForms context, counting the async void methods started on it.
+        /// </summary>
+        private sealed class UiContext : System.Threading.SynchronizationContext
+        {
+            private readonly WindowsFormsSynchronizationContext windows = new WindowsFormsSynchronizationContext();
+
+            public int Running;
+
+            public override void Post(System.Threading.SendOrPostCallback d, object state) => windows.Post(d, state);
+
+            public override void Send(System.Threading.SendOrPostCallback d, object state) => windows.Send(d, state);
+
+            public override void OperationStarted() => System.Threading.Interlocked.Increment(ref Running);
+
+            public override void OperationCompleted() => System.Threading.Interlocked.Decrement(ref Running);
+
+            public override System.Threading.SynchronizationContext CreateCopy() => this;
         }
 
         private static System.Threading.Thread uiThread;
