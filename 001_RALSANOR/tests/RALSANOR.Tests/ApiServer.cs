@@ -5,6 +5,9 @@ using System.Linq;
 using System.Windows.Forms;
 using Xunit;
 
+// The tests run in the test host's own application domain (xunit.runner.json): under Mono a
+// separate domain's test discovery can stall, and its unload waits for ever on a UI thread held
+// in a message box.
 [assembly: CollectionBehavior(DisableTestParallelization = true)]
 [assembly: RALSANOR.Tests.FinalizeAfterEachTest]
 
@@ -20,7 +23,7 @@ namespace RALSANOR.Tests
 
         public ApiServer()
         {
-            string dir = AppDomain.CurrentDomain.BaseDirectory;
+            string dir = Path.GetDirectoryName(typeof(ApiServer).Assembly.Location);
             while (!File.Exists(Path.Combine(dir, "stubs", "ralsanor-api", "server.py")))
             {
                 dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar));
