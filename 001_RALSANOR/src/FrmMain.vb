@@ -693,8 +693,8 @@ Public Class FrmMain
         If p IsNot Nothing AndAlso e.RowIndex < List.Count Then e.Value = p.GetValue(List(e.RowIndex))
     End Sub
 
-    ''' <summary>A value typed or replaced in the History, UID or FTO grid goes to its row, but for the file name of a UID recording.</summary>
-    Private Sub LogGrid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValuePushed, DataGridView16.CellValuePushed, DataGridView17.CellValuePushed
+    ''' <summary>A value typed or replaced in a log grid goes to its row, but for the file name of a recording, which nothing renames.</summary>
+    Private Sub LogGrid_CellValuePushed(ByVal sender As Object, ByVal e As DataGridViewCellValueEventArgs) Handles DataGridView6.CellValuePushed, DataGridView9.CellValuePushed, DataGridView16.CellValuePushed, DataGridView17.CellValuePushed
         Dim Grid As DataGridView = DirectCast(sender, DataGridView)
         Dim p As Reflection.PropertyInfo = TryCast(Grid.Columns(e.ColumnIndex).Tag, Reflection.PropertyInfo)
         If p IsNot Nothing AndAlso p.Name <> "Filename" AndAlso e.RowIndex < LogList(Grid).Count Then p.SetValue(LogList(Grid)(e.RowIndex), CStr(e.Value))

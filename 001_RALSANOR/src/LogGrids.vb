@@ -180,14 +180,18 @@ Public Class LogGrids
 #End Region
 
     ''' <summary>
-    ''' A right click on a row keeps the selection for the grid menu's items: Mono selects the
-    ''' row clicked once this event has run, Windows keeps the selection.
+    ''' A right click on a row opens the grid menu only and keeps the selection for its items:
+    ''' once this event has run, Mono selects the row clicked and opens the editor of the cell
+    ''' clicked when it is the current one, where Windows does neither. The editor closes
+    ''' unsaved, so that no later click writes its text into the row then standing at its place.
     ''' </summary>
     Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs)
         Dim Grid As DataGridView = CType(sender, DataGridView)
         Dim Selected As Integer() = Grid.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Index).ToArray
-        If e.Button <> MouseButtons.Right OrElse Selected.Length = 0 OrElse Grid.HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
+        If e.Button <> MouseButtons.Right OrElse Grid.HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
         Grid.BeginInvoke(Sub()
+                             Grid.CancelEdit()
+                             If Selected.Length = 0 Then Exit Sub
                              Grid.ClearSelection()
                              For Each Row As Integer In Selected
                                  Grid.Rows(Row).Selected = True

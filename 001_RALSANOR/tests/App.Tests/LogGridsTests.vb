@@ -1,8 +1,8 @@
 ''' <summary>
 ''' The log grids of the main window: the History grid filled from the scanner's polls, its hit and
 ''' row rules, the timed options (auto delete, seconds delete, midnight reset), the lines written
-''' to file, the rows kept for the next start, the header-click sort of the four grids, and the rows
-''' a right-click keeps selected for the grid menu.
+''' to file, the rows kept for the next start, the header-click sort of the four grids, the rows
+''' a right-click keeps selected for the grid menu, and the values typed or replaced in a grid.
 ''' </summary>
 <Collection("Main")>
 Public Class LogGridsTests
@@ -22,6 +22,26 @@ Public Class LogGridsTests
         Dim e As New DataGridViewCellMouseEventArgs(Grid.Columns(Column).Index, -1, 5, 5, New MouseEventArgs(Button, 1, 5, 5, 0))
         GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {e})
     End Sub
+
+    ''' <summary>A mouse button pressed on a cell of the grid's first row, its page shown.</summary>
+    Private Shared Sub ClickCell(Grid As DataGridView, Column As String, Button As MouseButtons)
+        CType(Grid.Parent.Parent, TabControl).SelectedTab = CType(Grid.Parent, TabPage)
+        Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, 0, False)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(Button, 1, Cell.X + 5, Cell.Y + 5, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Replace Rows Selected of Find &amp; Replace, opened from the grid's menu: Value goes to Column of the rows selected.</summary>
+    Private Shared Function ReplaceRowsSelected(Grid As DataGridView, Column As String, Value As String) As FrmFindReplace
+        CType(Grid.Parent.Parent, TabControl).SelectedTab = CType(Grid.Parent, TabPage)
+        Grid.ContextMenuStrip.Items(0).PerformClick()
+        Dim Frm As FrmFindReplace = Main.FrmFindReplace1
+        Application.DoEvents()
+        Frm.ComboBox3.SelectedItem = Frm.ComboBox3.Items.Cast(Of MyList).First(Function(i) i.HiddenData = Column)
+        Frm.TextBoxFR2.Text = Value
+        AudioServerTests.AnsweringMessages(Sub() Frm.Button6.PerformClick())
+        Return Frm
+    End Function
 
     Private Shared Sub StartLogging()
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP)
@@ -248,20 +268,39 @@ Public Class LogGridsTests
             Dim History As DataGridView = Grid("DataGridView6")
             ClickHeader(History, "Frequency", MouseButtons.Right)
             Assert.Equal("3", General.HistoryList(0).Frequency)
-            History.ClearSelection()
-            History.Rows(0).Selected = True
+            ' The first row's frequency is clicked, the third row added to the selection, and the
+            ' frequency right-clicked, which under Mono opens the current cell's editor.
+            ClickCell(History, "Frequency", MouseButtons.Left)
             History.Rows(2).Selected = True
-            LogGridImportPlayTests.RightClick(History)
-            History.ContextMenuStrip.Items(0).PerformClick()
-            Dim Frm As FrmFindReplace = Main.FrmFindReplace1
-            Application.DoEvents()
-            Frm.ComboBox3.SelectedItem = Frm.ComboBox3.Items.Cast(Of MyList).First(Function(i) i.HiddenData = "ChannelTextTag")
-            Frm.TextBoxFR2.Text = "Dispatch"
-            AudioServerTests.AnsweringMessages(Sub() Frm.Button6.PerformClick())
+            ClickCell(History, "Frequency", MouseButtons.Right)
+            Dim Frm As FrmFindReplace = ReplaceRowsSelected(History, "ChannelTextTag", "Dispatch")
             Assert.Equal({"Dispatch", "", "Dispatch"}, General.HistoryList.Select(Function(r) r.ChannelTextTag).ToArray)
             AudioServerTests.AnsweringMessages(Sub() Frm.Button7.PerformClick())
             Frm.Close()
+            ' A click elsewhere writes no deleted row's text into the row now first.
+            ClickCell(History, "Tone", MouseButtons.Left)
             Assert.Equal("1", General.HistoryList.Single.Frequency)
+        Finally
+            EndLogging()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NotesTypedAndReplacedOnTheRecordingsGridStayWithTheirRows()
+        StartLogging()
+        Try
+            General.RecordList.AddRange({New RecordingData("a.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), New RecordingData("b.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")})
+            Main.fMain.UpdateLogGridRows()
+            Dim Recordings As DataGridView = Grid("DataGridView9")
+            Recordings.CurrentCell = Recordings.Rows(0).Cells("Notes")
+            Recordings.BeginEdit(True)
+            Recordings.EditingControl.Text = "Siren"
+            Recordings.EndEdit()
+            Recordings.ClearSelection()
+            Recordings.Rows(1).Selected = True
+            ReplaceRowsSelected(Recordings, "Notes", "Engine 2").Close()
+            Assert.Equal({"Siren", "Engine 2"}, General.RecordList.Select(Function(r) r.Notes).ToArray)
+            Assert.Equal("Siren", Recordings.Rows(0).Cells("Notes").Value)
         Finally
             EndLogging()
         End Try
