@@ -292,6 +292,7 @@ Public Class LogGridsTests
             General.RecordList.AddRange({New RecordingData("a.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), New RecordingData("b.wav", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")})
             Main.fMain.UpdateLogGridRows()
             Dim Recordings As DataGridView = Grid("DataGridView9")
+            ' Notes typed in the first row, then Replace Rows Selected on the second.
             Recordings.CurrentCell = Recordings.Rows(0).Cells("Notes")
             Recordings.BeginEdit(True)
             Recordings.EditingControl.Text = "Siren"
