@@ -900,6 +900,8 @@ Public Class FrmMain
     Private Sub DeleteSelectedRows(Of T)(ByVal Grid As DataGridView, ByVal List As List(Of T), ByVal FileOf As Func(Of T, String), ByVal NoPrompt As Boolean)
         If Grid.SelectedRows.Count = 0 Then Exit Sub
         If Not NoPrompt AndAlso MessageBox.Show("Delete " & Grid.SelectedRows.Count & If(FileOf Is Nothing, " selected rows?", " selected recordings and their files?"), "Delete", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
+        ' An open cell edit goes to its own row before the rows below it move up.
+        Grid.EndEdit()
         For i As Integer = Math.Min(Grid.RowCount, List.Count) - 1 To 0 Step -1
             If Grid.Rows(i).Selected Then
                 If FileOf IsNot Nothing Then General.DeleteRecordingFile(FileOf(List(i)))
