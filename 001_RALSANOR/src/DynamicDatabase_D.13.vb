@@ -14,14 +14,15 @@ Partial Public Class DynamicDatabase_D
 
     ''' <summary>
     ''' Builds the channel table with a view of ChannelsPerBank rows for each bank grid, the tone
-    ''' codes of the scanner, and the settings defaults, then opens the last database or a new one.
+    ''' codes of the scanner (code 0 shown as the grid's "Off"), and the settings defaults, then
+    ''' opens the last database or a new one.
     ''' </summary>
     Private Sub DynamicDatabase_D_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Common_PS_RF.SetFormIcon(Me)
         ChannelsPerBank = Main.MaxChannels \ 11
         AnalogCodes = New List(Of String())
         For Each Code As Integer In {0}.Concat(Enumerable.Range(64, 50)).Concat({127}).Concat(Enumerable.Range(128, 104)).Concat({240})
-            AnalogCodes.Add({CStr(Code), General.ImportValidationToneConversion_B(CStr(Code))})
+            AnalogCodes.Add({CStr(Code), If(Code = 0, "Off", General.ImportValidationToneConversion_B(CStr(Code)))})
         Next
         DigitalCodes = New List(Of String())
         ' The band plan is kept by its position, as BPL numbers it.

@@ -478,15 +478,20 @@ Public Class FrmMain
                     DisplayData = String.Concat(Bracketed(Line))
                     VirtualScanner1.Display1.Data = DisplayData
                 Case "RIF"
-                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300).
+                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300);
+                    ' a reply that is not read leaves the poll with neither.
                     Dim r() As String = Line.Split(" "c)
                     If r.Length > 2 AndAlso r(1).Length > 1 AndAlso r(2).Length = 9 AndAlso (r(1).Substring(1) & r(2).Substring(1)).All(AddressOf Char.IsDigit) Then
                         ScannerData1.Channel = r(1).Substring(1)
                         ScannerData1.Frequency = r(2).Substring(1).Insert(4, ".")
+                    Else
+                        ScannerData1.Channel = String.Empty
+                        ScannerData1.Frequency = String.Empty
                     End If
                 Case "SQ"
-                    ' Class 1: "SQ 1" while the squelch is open, and "SG 4" the signal.
-                    ScannerData1.Activity = Line = "SQ 1"
+                    ' Class 1: "SQ 1" while the squelch is open, and "SG 4" the signal; with no channel
+                    ' read from the poll's RIF, nothing was heard.
+                    ScannerData1.Activity = Line = "SQ 1" AndAlso ScannerData1.Frequency <> String.Empty
                 Case "SG"
                     ScannerData1.Rssi1 = Line.Substring(2).Trim
                 Case "MOT", "EDW", "EDN", "LTR", "P25", "DMR"

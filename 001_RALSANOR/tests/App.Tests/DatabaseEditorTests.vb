@@ -73,9 +73,12 @@ Public Class DatabaseDTests
             Assert.EndsWith("[unnamed file]", Editor.Text)
             SetChannel(Editor.DtConvFreqs.Rows(0), "Fire Main", "154.4300")
             SetChannel(Editor.DtConvFreqs.Rows(60), "Ops", "460.0250")
+            Editor.DtConvFreqs.Rows(60)("CTCSS_DCS") = "Off"
             Editor.ComboBox107.Text = "Plus On"
             Editor.ComboBox110.Text = "Off"
             Editor.SaveDBFile(FileName)
+            ' A tone of Off is the scanner's code 0.
+            Assert.Equal("0", File.ReadAllLines(FileName).First(Function(l) l.StartsWith("CIN,61,")).Split(","c)(5))
             Assert.False(Editor.Text.EndsWith("(Changed)"))
             Editor.DtConvFreqs.Rows(1)("NAME") = "Edit"
             Assert.EndsWith("(Changed)", Editor.Text)
@@ -102,6 +105,7 @@ Public Class DatabaseDTests
             Assert.Equal("2 Sec.", Row("DLY"))
             Assert.True(CBool(Row("PRI")))
             Assert.Equal("Ops", Editor.DtConvFreqs.Rows(60)("NAME"))
+            Assert.Equal("Off", Editor.DtConvFreqs.Rows(60)("CTCSS_DCS"))
             ' The second bank's grid shows its own 50 channels, the row of channel 61 among them.
             Dim Bank2 As DataGridView = CType(Editor.Controls.Find("MyDataGridView_D_TP2", True)(0), DataGridView)
             Assert.Equal(50, Bank2.Rows.Count)
