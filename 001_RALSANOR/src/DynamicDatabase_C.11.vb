@@ -215,7 +215,7 @@ Partial Public Class DynamicDatabase_C
             For Each Field As Object() In LookupTable(f(0), String.Empty)
                 If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = If(CStr(Field(5)) = "Frequency", FormatFreq1_C(f(CInt(Field(1)))), f(CInt(Field(1))))
             Next
-            Row("NodeHashCode") = CStr(Child.Tag.ToString.GetHashCode)
+            Row("NodeHashCode") = CStr(Child.GetHashCode)
             Table.Rows.Add(Row)
         Next
         If Table Is DtSystems Then SetRRDBChangesButtons()
@@ -231,7 +231,7 @@ Partial Public Class DynamicDatabase_C
     ''' </summary>
     Private Sub SetRRDBChangesButtons() Handles MyDataGridView_C_TP1_1.Sorted
         For Each Row As DataGridViewRow In MyDataGridView_C_TP1_1.Rows
-            EnableRRDBChangesButton_C(FindNodeByHash(TreeView101.Nodes, CStr(Row.Cells("NodeHashCode").Value)), MyDataGridView_C_TP1_1, Row)
+            EnableRRDBChangesButton_C(General.FindNodeByHashCode(TreeView101.Nodes, CStr(Row.Cells("NodeHashCode").Value)), MyDataGridView_C_TP1_1, Row)
             ' Mono inserts a cell set in a row instead of replacing it: the replaced cell, now after it, goes.
             If Row.Cells.Count > MyDataGridView_C_TP1_1.Columns.Count Then Row.Cells.RemoveAt(Row.Cells("RRDBChanges").ColumnIndex + 1)
         Next

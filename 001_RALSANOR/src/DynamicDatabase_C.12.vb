@@ -179,7 +179,7 @@ Partial Public Class DynamicDatabase_C
     Private Sub AnyTable_RowChanged(sender As Object, e As DataRowChangeEventArgs) Handles DtSystems.RowChanged, DtDepartments.RowChanged,
         DtSites.RowChanged, DtUnitIDs.RowChanged, DtConvFreqs.RowChanged, DtTrunkingFreqs.RowChanged, DtTGIDChannels.RowChanged
         If RowChangedBusy OrElse e.Action <> DataRowAction.Change Then Exit Sub
-        Dim Node As TreeNode = FindNodeByHash(TreeView101.Nodes, CStr(e.Row("NodeHashCode")))
+        Dim Node As TreeNode = General.FindNodeByHashCode(TreeView101.Nodes, CStr(e.Row("NodeHashCode")))
         If Node Is Nothing Then Exit Sub
         Dim f() As String = RecordFields(Node)
         For Each Field As Object() In LookupTable(f(0), String.Empty)
@@ -190,20 +190,8 @@ Partial Public Class DynamicDatabase_C
         Dim Updated As TreeNode = NewNode(String.Join(vbCrLf, Lines))
         Node.Tag = Updated.Tag
         Node.Text = Updated.Text
-        RowChangedBusy = True
-        e.Row("NodeHashCode") = CStr(Node.Tag.ToString.GetHashCode)
-        RowChangedBusy = False
         UpdateCaption()
     End Sub
-
-    Private Shared Function FindNodeByHash(ByVal Nodes As TreeNodeCollection, ByVal Hash As String) As TreeNode
-        For Each Node As TreeNode In Nodes
-            If Node.Tag IsNot Nothing AndAlso CStr(Node.Tag.ToString.GetHashCode) = Hash Then Return Node
-            Dim Found As TreeNode = FindNodeByHash(Node.Nodes, Hash)
-            If Found IsNot Nothing Then Return Found
-        Next
-        Return Nothing
-    End Function
 
     Private Sub ImportRRMenuItem_Click(sender As Object, e As EventArgs) Handles ImportRRMenuItem.Click
         If Main.FrmImportRR1 Is Nothing OrElse Main.FrmImportRR1.IsDisposed Then Main.FrmImportRR1 = New FrmImportRR_A_B_C_D

@@ -65,7 +65,12 @@ Partial Public Class DynamicDatabase_C
     ''' </summary>
     Public Function PasteNodes() As Boolean
         If Not DBOpen OrElse Not Clipboard.ContainsText Then Return False
-        Dim Records As List(Of String) = Clipboard.GetText.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList
+        Dim Records As New List(Of String)
+        ' A line of another type (the RadioReference stamp, a band plan, a fleet map, an area) stays with the record above it.
+        For Each Line As String In Clipboard.GetText.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Dim Type As String = Line.Split(vbTab(0))(0)
+            If Records.Count > 0 AndAlso Type <> "F-List" AndAlso RecordLevel(Type) = 0 Then Records(Records.Count - 1) &= vbCrLf & Line Else Records.Add(Line)
+        Next
         If Records.Count = 0 Then Return False
         Dim Level As Integer = RecordLevel(Records(0).Split(vbTab(0))(0))
         Dim Parent As TreeNode = TreeView101.SelectedNode
@@ -103,8 +108,7 @@ Partial Public Class DynamicDatabase_C
         Dim Place As Integer = 0
         For Each Node As TreeNode In SelectedNodesInTreeOrder()
             If RecordType(Node) = "T-Freq" Then Continue For
-            Node.Tag = ReplaceArray_C(Node.Tag.ToString, If(RecordType(Node) = "F-List", 1, 3), NewName(Node.Text, Place))
-            Node.Text = NewNode(Node.Tag.ToString).Text
+            SetNodeTag(Node, ReplaceArray_C(Node.Tag.ToString, If(RecordType(Node) = "F-List", 1, 3), NewName(Node.Text, Place)))
             Place += 1
         Next
         UpdateGrid(TreeView101.SelectedNode)
@@ -189,7 +193,7 @@ Partial Public Class DynamicDatabase_C
     ''' <summary>RRDB Changes on a system row compares that system with RadioReference.</summary>
     Private Sub MyDataGridView_C_TP1_1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles MyDataGridView_C_TP1_1.CellContentClick
         If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf MyDataGridView_C_TP1_1.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewButtonCell Then Exit Sub
-        TreeView101.SelectedNode = FindNodeByHash(TreeView101.Nodes, CStr(MyDataGridView_C_TP1_1.Rows(e.RowIndex).Cells("NodeHashCode").Value))
+        TreeView101.SelectedNode = General.FindNodeByHashCode(TreeView101.Nodes, CStr(MyDataGridView_C_TP1_1.Rows(e.RowIndex).Cells("NodeHashCode").Value))
         CallFrmRRDBChanges(Me)
     End Sub
 

@@ -39,11 +39,11 @@ Partial Public Class DynamicDatabase_C
     End Function
 
     ''' <summary>
-    ''' Gives the node a new Tag. The grid row that shows it keeps finding it: its hash and values
-    ''' follow the new record.
+    ''' Gives the node a new Tag. The grid row that shows it keeps finding it by the node's own
+    ''' hash, and its values follow the new record.
     ''' </summary>
     Private Sub SetNodeTag(ByVal Node As TreeNode, ByVal Tag As String)
-        Dim OldHash As String = CStr(Node.Tag.ToString.GetHashCode)
+        Dim Hash As String = CStr(Node.GetHashCode)
         Node.Tag = Tag
         Node.Text = NewNode(Tag).Text
         Dim f() As String = RecordFields(Node)
@@ -51,11 +51,10 @@ Partial Public Class DynamicDatabase_C
         For Each Table As DataTable In {DtSystems, DtDepartments, DtSites, DtUnitIDs, DtConvFreqs, DtTrunkingFreqs, DtTGIDChannels}
             If Table Is Nothing Then Continue For
             For Each Row As DataRow In Table.Rows
-                If CStr(Row("NodeHashCode")) <> OldHash Then Continue For
+                If CStr(Row("NodeHashCode")) <> Hash Then Continue For
                 For Each Field As Object() In LookupTable(f(0), String.Empty)
                     If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = If(CStr(Field(5)) = "Frequency", FormatFreq1_C(f(CInt(Field(1)))), f(CInt(Field(1))))
                 Next
-                Row("NodeHashCode") = CStr(Tag.GetHashCode)
             Next
         Next
         RowChangedBusy = False

@@ -274,12 +274,12 @@ Partial Public Class DynamicDatabase_C
 
         If TreeView101.Nodes.Count > 0 Then
             ' If nothing is selected, the first root node is selected. A level 2 node is then
-            ' expanded, and a level 3 node refreshes the grid.
+            ' expanded, and any other node refreshes the grid, so a list shows its imported systems.
             If TreeView101.IsSelectedNodes = False Then TreeView101.SelectedNode = TreeView101.Nodes(0)
 
             Select Case TreeView101.SelectedNode.Level
                 Case 2 : TreeView101.SelectedNode.ExpandAll()
-                Case 3 : UpdateGrid(TreeView101.SelectedNode)
+                Case Else : UpdateGrid(TreeView101.SelectedNode)
             End Select
         End If
 

@@ -2,8 +2,9 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
-''' after a Systems column sort and after a delete, Add System after a close and reopen, and the
-''' Export / Print report's quick keys and filters.
+''' after a Systems column sort and after a delete, Add System after a close and reopen, grid
+''' rows tied each to its own node, imported nodes copied and pasted, and the Export / Print
+''' report's quick keys and filters.
 ''' </summary>
 <Collection("Main")>
 Public Class FavoritesCloseReportTests
@@ -125,6 +126,84 @@ Public Class FavoritesCloseReportTests
             Tree.Focus()
             Assert.Empty(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()))
             Assert.Equal({"County Fire", "Metro", "New System"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    Private Shared Function Names(Nodes As TreeNodeCollection) As String()
+        Return Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Two equal New System records renamed in the Systems grid each rename their own node. A
+    ''' system renamed ABC DEF from the tree menu keeps its Systems row, which a sort then finds
+    ''' with the RRDB Changes button on the imported system only. Log rows imported into the
+    ''' selected list show in its Systems grid at once.
+    ''' </summary>
+    <Fact>
+    Public Sub SystemsRowsStayTiedToTheirOwnNodes()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim List As TreeNode = Tree.Nodes(0)
+            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
+            Dim Rename As Action(Of Integer, String) = Sub(Row, Name) CType(Grid.Rows(Row).DataBoundItem, DataRowView).Row("Name") = Name
+            Tree.SelectedNode = List
+            ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
+            ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
+            Rename(3, "Second")
+            Rename(2, "First")
+            Assert.Equal({"County Fire", "Metro", "First", "Second"}, Names(List.Nodes))
+
+            Tree.SelectedNode = List
+            Tree.SelectedNode = List.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "ABCDEFContextMenuStrip2").PerformClick()
+            Grid.Sort(Grid.Columns("Name"), ListSortDirection.Ascending)
+            Assert.Equal({"COUNTY FIRE", "First", "Metro", "Second"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Equal({"COUNTY FIRE"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)))
+
+            Tree.SelectedNode = List
+            Editor.Import(4, New ArrayList From {"Fire" & vbTab & "154.4300"}, Nothing, String.Empty, CStr(List.GetHashCode))
+            Assert.Contains("History Log", Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An imported system and an imported channel copy and paste with their RadioReference stamp;
+    ''' the pasted system has its RRDB Changes button, and renamed in its grid it leaves the original.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportedNodesPasteWithTheirStamp()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim List As TreeNode = Tree.Nodes(0)
+            Dim Group As TreeNode = List.Nodes(0).Nodes(0)
+            Dim Append As Reflection.MethodInfo = GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode")
+            Append.Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
+            Append.Invoke(Nothing, {Group.Nodes(0), "RR=3,fid=7"})
+            Tree.SelectedNode = Group.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "CopyMenuItem").PerformClick()
+            Assert.True(Editor.PasteNodes())
+            Assert.Equal(Group.Nodes(0).Tag, Group.Nodes(1).Tag)
+
+            Tree.SelectedNode = List.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "CopyMenuItem").PerformClick()
+            Tree.SelectedNode = List
+            Assert.True(Editor.PasteNodes())
+            Assert.Equal(List.Nodes(0).Tag, List.Nodes(2).Tag)
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
+            CType(Grid.Rows(2).DataBoundItem, DataRowView).Row("Name") = "Copy"
+            Assert.Equal({"County Fire", "Metro", "Copy"}, Names(List.Nodes))
+            Assert.Equal({"County Fire", "Copy"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
