@@ -72,6 +72,25 @@ Public Class FavoritesCloseReportTests
         End Try
     End Sub
 
+    ''' <summary>Opens the favourites file with its first system, County Fire, stamped as imported from RadioReference.</summary>
+    Private Shared Function OpenWithImportedSystem(ByRef Tree As MyTreeView_C) As DynamicDatabase_C
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Tree = Find(Of MyTreeView_C)(Editor, "TreeView101")
+        GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Tree.Nodes(0).Nodes(0), "RR=3,ctid=2052,cid=501"})
+        Return Editor
+    End Function
+
+    Private Shared Function RowNames(Grid As DataGridView) As String()
+        Return Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
+    ''' <summary>The names of the Systems rows with an RRDB Changes button.</summary>
+    Private Shared Function ButtonRows(Grid As DataGridView) As String()
+        Return Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
     ''' <summary>
     ''' After a column sort of the Systems grid, after the list is selected again with the rows
     ''' put in their sorted places, and after Delete Selected Nodes on a shown system then a sort,
@@ -79,31 +98,27 @@ Public Class FavoritesCloseReportTests
     ''' </summary>
     <Fact>
     Public Sub AfterASystemsSortOrADeleteTheRRDBChangesButtonStaysOnTheImportedSystem()
-        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
-        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
         Try
-            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
             Dim List As TreeNode = Tree.Nodes(0)
-            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
             Tree.SelectedNode = List.Nodes(0)
             Tree.SelectedNode = List
             Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
-            Dim Buttons As Func(Of String()) = Function() Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
             Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
-            Assert.Equal({"Metro", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"Metro", "County Fire"}, RowNames(Grid))
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
             Tree.SelectedNode = List.Nodes(0)
             Tree.SelectedNode = List
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
             Assert.Equal(Grid.Columns.Count, Grid.Rows(0).Cells.Count)
 
             ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
             Tree.SelectedNode = List.Nodes(1)
             Assert.Single(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "DeleteMenuItem").PerformClick()))
             Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
-            Assert.Equal({"New System", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"New System", "County Fire"}, RowNames(Grid))
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
@@ -131,10 +146,6 @@ Public Class FavoritesCloseReportTests
         End Try
     End Sub
 
-    Private Shared Function Names(Nodes As TreeNodeCollection) As String()
-        Return Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray
-    End Function
-
     ''' <summary>
     ''' Two equal New System records renamed in the Systems grid each rename their own node. A
     ''' system renamed ABC DEF from the tree menu keeps its Systems row, which a sort then finds
@@ -143,13 +154,10 @@ Public Class FavoritesCloseReportTests
     ''' </summary>
     <Fact>
     Public Sub SystemsRowsStayTiedToTheirOwnNodes()
-        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
-        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
         Try
-            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
             Dim List As TreeNode = Tree.Nodes(0)
-            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
             Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
             Dim Rename As Action(Of Integer, String) = Sub(Row, Name) CType(Grid.Rows(Row).DataBoundItem, DataRowView).Row("Name") = Name
             Tree.SelectedNode = List
@@ -157,18 +165,18 @@ Public Class FavoritesCloseReportTests
             ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
             Rename(3, "Second")
             Rename(2, "First")
-            Assert.Equal({"County Fire", "Metro", "First", "Second"}, Names(List.Nodes))
+            Assert.Equal({"County Fire", "Metro", "First", "Second"}, List.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
 
             Tree.SelectedNode = List
             Tree.SelectedNode = List.Nodes(0)
             ExitAndEditorsTests.MenuItem(Editor, "ABCDEFContextMenuStrip2").PerformClick()
             Grid.Sort(Grid.Columns("Name"), ListSortDirection.Ascending)
-            Assert.Equal({"COUNTY FIRE", "First", "Metro", "Second"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
-            Assert.Equal({"COUNTY FIRE"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Equal({"COUNTY FIRE", "First", "Metro", "Second"}, RowNames(Grid))
+            Assert.Equal({"COUNTY FIRE"}, ButtonRows(Grid))
 
             Tree.SelectedNode = List
             Editor.Import(4, New ArrayList From {"Fire" & vbTab & "154.4300"}, Nothing, String.Empty, CStr(List.GetHashCode))
-            Assert.Contains("History Log", Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Contains("History Log", RowNames(Grid))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
@@ -180,16 +188,12 @@ Public Class FavoritesCloseReportTests
     ''' </summary>
     <Fact>
     Public Sub ImportedNodesPasteWithTheirStamp()
-        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
-        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
         Try
-            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
             Dim List As TreeNode = Tree.Nodes(0)
             Dim Group As TreeNode = List.Nodes(0).Nodes(0)
-            Dim Append As Reflection.MethodInfo = GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode")
-            Append.Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
-            Append.Invoke(Nothing, {Group.Nodes(0), "RR=3,fid=7"})
+            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Group.Nodes(0), "RR=3,fid=7"})
             Tree.SelectedNode = Group.Nodes(0)
             ExitAndEditorsTests.MenuItem(Editor, "CopyMenuItem").PerformClick()
             Assert.True(Editor.PasteNodes())
@@ -202,8 +206,8 @@ Public Class FavoritesCloseReportTests
             Assert.Equal(List.Nodes(0).Tag, List.Nodes(2).Tag)
             Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
             CType(Grid.Rows(2).DataBoundItem, DataRowView).Row("Name") = "Copy"
-            Assert.Equal({"County Fire", "Metro", "Copy"}, Names(List.Nodes))
-            Assert.Equal({"County Fire", "Copy"}, Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)))
+            Assert.Equal({"County Fire", "Metro", "Copy"}, List.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Assert.Equal({"County Fire", "Copy"}, ButtonRows(Grid))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
