@@ -2,8 +2,9 @@ Imports System.ComponentModel
 
 ''' <summary>
 ''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
-''' after a Systems column sort and after a delete, Add System after a close and reopen, and the
-''' Export / Print report's quick keys and filters.
+''' after a Systems column sort and after a delete, Add System after a close and reopen, grid
+''' rows tied each to its own node, imported nodes copied and pasted, and the Export / Print
+''' report's quick keys and filters.
 ''' </summary>
 <Collection("Main")>
 Public Class FavoritesCloseReportTests
@@ -71,6 +72,25 @@ Public Class FavoritesCloseReportTests
         End Try
     End Sub
 
+    ''' <summary>Opens the favourites file with its first system, County Fire, stamped as imported from RadioReference.</summary>
+    Private Shared Function OpenWithImportedSystem(ByRef Tree As MyTreeView_C) As DynamicDatabase_C
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Tree = Find(Of MyTreeView_C)(Editor, "TreeView101")
+        GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Tree.Nodes(0).Nodes(0), "RR=3,ctid=2052,cid=501"})
+        Return Editor
+    End Function
+
+    Private Shared Function RowNames(Grid As DataGridView) As String()
+        Return Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
+    ''' <summary>The names of the Systems rows with an RRDB Changes button.</summary>
+    Private Shared Function ButtonRows(Grid As DataGridView) As String()
+        Return Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
     ''' <summary>
     ''' After a column sort of the Systems grid, after the list is selected again with the rows
     ''' put in their sorted places, and after Delete Selected Nodes on a shown system then a sort,
@@ -78,31 +98,27 @@ Public Class FavoritesCloseReportTests
     ''' </summary>
     <Fact>
     Public Sub AfterASystemsSortOrADeleteTheRRDBChangesButtonStaysOnTheImportedSystem()
-        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
-        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
         Try
-            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
             Dim List As TreeNode = Tree.Nodes(0)
-            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {List.Nodes(0), "RR=3,ctid=2052,cid=501"})
             Tree.SelectedNode = List.Nodes(0)
             Tree.SelectedNode = List
             Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
-            Dim Buttons As Func(Of String()) = Function() Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) TypeOf r.Cells("RRDBChanges") Is DataGridViewButtonCell).Select(Function(r) CStr(r.Cells("Name").Value)).ToArray
             Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
-            Assert.Equal({"Metro", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"Metro", "County Fire"}, RowNames(Grid))
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
             Tree.SelectedNode = List.Nodes(0)
             Tree.SelectedNode = List
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
             Assert.Equal(Grid.Columns.Count, Grid.Rows(0).Cells.Count)
 
             ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
             Tree.SelectedNode = List.Nodes(1)
             Assert.Single(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "DeleteMenuItem").PerformClick()))
             Grid.Sort(Grid.Columns("Name"), ListSortDirection.Descending)
-            Assert.Equal({"New System", "County Fire"}, Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
-            Assert.Equal({"County Fire"}, Buttons())
+            Assert.Equal({"New System", "County Fire"}, RowNames(Grid))
+            Assert.Equal({"County Fire"}, ButtonRows(Grid))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
@@ -125,6 +141,73 @@ Public Class FavoritesCloseReportTests
             Tree.Focus()
             Assert.Empty(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()))
             Assert.Equal({"County Fire", "Metro", "New System"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Two equal New System records renamed in the Systems grid each rename their own node. A
+    ''' system renamed ABC DEF from the tree menu keeps its Systems row, which a sort then finds
+    ''' with the RRDB Changes button on the imported system only. Log rows imported into the
+    ''' selected list show in its Systems grid at once.
+    ''' </summary>
+    <Fact>
+    Public Sub SystemsRowsStayTiedToTheirOwnNodes()
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
+        Try
+            Dim List As TreeNode = Tree.Nodes(0)
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
+            Dim Rename As Action(Of Integer, String) = Sub(Row, Name) CType(Grid.Rows(Row).DataBoundItem, DataRowView).Row("Name") = Name
+            Tree.SelectedNode = List
+            ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
+            ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()
+            Rename(3, "Second")
+            Rename(2, "First")
+            Assert.Equal({"County Fire", "Metro", "First", "Second"}, List.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+
+            Tree.SelectedNode = List
+            Tree.SelectedNode = List.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "ABCDEFContextMenuStrip2").PerformClick()
+            Grid.Sort(Grid.Columns("Name"), ListSortDirection.Ascending)
+            Assert.Equal({"COUNTY FIRE", "First", "Metro", "Second"}, RowNames(Grid))
+            Assert.Equal({"COUNTY FIRE"}, ButtonRows(Grid))
+
+            Tree.SelectedNode = List
+            Editor.Import(4, New ArrayList From {"Fire" & vbTab & "154.4300"}, Nothing, String.Empty, CStr(List.GetHashCode))
+            Assert.Contains("History Log", RowNames(Grid))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An imported system and an imported channel copy and paste with their RadioReference stamp;
+    ''' the pasted system has its RRDB Changes button, and renamed in its grid it leaves the original.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportedNodesPasteWithTheirStamp()
+        Dim Tree As MyTreeView_C = Nothing
+        Dim Editor As DynamicDatabase_C = OpenWithImportedSystem(Tree)
+        Try
+            Dim List As TreeNode = Tree.Nodes(0)
+            Dim Group As TreeNode = List.Nodes(0).Nodes(0)
+            GetType(FrmMain).Assembly.GetType("RRDBChangesCommonRoutines").GetMethod("AppendRRNode").Invoke(Nothing, {Group.Nodes(0), "RR=3,fid=7"})
+            Tree.SelectedNode = Group.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "CopyMenuItem").PerformClick()
+            Assert.True(Editor.PasteNodes())
+            Assert.Equal(Group.Nodes(0).Tag, Group.Nodes(1).Tag)
+
+            Tree.SelectedNode = List.Nodes(0)
+            ExitAndEditorsTests.MenuItem(Editor, "CopyMenuItem").PerformClick()
+            Tree.SelectedNode = List
+            Assert.True(Editor.PasteNodes())
+            Assert.Equal(List.Nodes(0).Tag, List.Nodes(2).Tag)
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")
+            CType(Grid.Rows(2).DataBoundItem, DataRowView).Row("Name") = "Copy"
+            Assert.Equal({"County Fire", "Metro", "Copy"}, List.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            Assert.Equal({"County Fire", "Copy"}, ButtonRows(Grid))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
