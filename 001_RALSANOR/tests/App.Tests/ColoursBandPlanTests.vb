@@ -152,6 +152,8 @@ Public Class ColoursBandPlanTests
             AddHandler User.Tick, Sub()
                                       User.Stop()
                                       For Each Dialog As FrmBandScopeCustomSearch In Application.OpenForms.OfType(Of FrmBandScopeCustomSearch).ToList
+                                          ' A dialog closed on an earlier tick stands until its modal loop ends.
+                                          If Dialog.DialogResult <> DialogResult.None Then Continue For
                                           Dim Grid As DataGridView = Find(Of DataGridView)(Dialog, "DataGridView12")
                                           ' The dialog reads the scanner while it loads.
                                           If Grid.Rows.Count < 10 AndAlso Waited.ElapsedMilliseconds < 20000 Then Continue For

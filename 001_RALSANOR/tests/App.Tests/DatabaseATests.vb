@@ -7,7 +7,7 @@ Public Class DatabaseATests
 
     ''' <summary>Starts the scanner stand-in for the model on a free loopback port and waits until it listens.</summary>
     Friend Shared Function StartStandIn(Model As String, ByRef Port As Integer) As Process
-        Dim Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", ".."))
+        Dim Root As String = Path.GetFullPath(Path.Combine(Path.GetDirectoryName(GetType(DatabaseATests).Assembly.Location), "..", "..", "..", "..", "..", ".."))
         Dim StandIn As Process = Process.Start(New ProcessStartInfo("python3", "stubs/scanner/scanner_standin.py --model " & Model & " --address 127.0.0.1 --port 0") With {
             .WorkingDirectory = Root, .UseShellExecute = False, .RedirectStandardOutput = True})
         ' It names the port it took once it listens.

@@ -84,7 +84,7 @@ Public Class ImportTests
 
     ''' <summary>The checkout's root, found from the test's own folder.</summary>
     Private Shared Function RepositoryRoot() As String
-        Dim Folder As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim Folder As New DirectoryInfo(Path.GetDirectoryName(GetType(ImportTests).Assembly.Location))
         Do Until Folder Is Nothing OrElse Directory.Exists(Path.Combine(Folder.FullName, "stubs", "radioreference"))
             Folder = Folder.Parent
         Loop
