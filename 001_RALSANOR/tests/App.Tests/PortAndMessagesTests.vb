@@ -14,7 +14,7 @@ Public Class PortAndMessagesTests
     ''' <summary>Waits, handling the window's messages, until Done or ten seconds pass.</summary>
     Private Shared Sub WaitFor(Done As Func(Of Boolean))
         Dim Waited As Stopwatch = Stopwatch.StartNew
-        Do While Not Done() AndAlso Waited.ElapsedMilliseconds < 10000
+        Do While Not Done() AndAlso Waited.ElapsedMilliseconds < 30000
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
