@@ -1222,18 +1222,19 @@ Public Class FrmMain
 
     ''' <summary>
     ''' The source client asks for a new client when its connection fails or drops (code 48,
-    ''' "Reconnect"): after a pause a new one connects with the same settings. After "No Reconnect"
-    ''' (a refused password or mount) it is left as it is.
+    ''' "Reconnect"): after a pause a new one connects with the same settings, again each pause
+    ''' until one logs in (code 50), as a new client's first failure can come before this handler
+    ''' is attached to it. After "No Reconnect" (a refused password or mount) it is left as it is.
     ''' </summary>
     Private Sub SourceClient1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles SourceClient1.UpdateGUI
+        If Code = 50 OrElse (Code = 48 AndAlso CStr(Data) = "No Reconnect") Then BeginInvoke(Sub() TimerReconnectSC.Stop())
         If Code <> 48 OrElse CStr(Data) <> "Reconnect" OrElse ProgramClosing Then Exit Sub
         Dim Failed As SourceClient = SourceClient1
         BeginInvoke(Sub() If SourceClient1 Is Failed Then TimerReconnectSC.Start())
     End Sub
 
     Private Sub TimerReconnectSC_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerReconnectSC.Tick
-        TimerReconnectSC.Stop()
-        If SourceClient1 Is Nothing OrElse ProgramClosing Then Exit Sub
+        If SourceClient1 Is Nothing OrElse ProgramClosing Then TimerReconnectSC.Stop() : Exit Sub
         SourceClient1.Dispose()
         SourceClient1 = NewSourceClient()
         StartWaveInSC(True)
