@@ -38,13 +38,18 @@ Public Class DMDataGridView
 
     ''' <summary>
     ''' A right click on a cell keeps the selection for the grid menu's items: Mono selects the
-    ''' clicked cell, Windows keeps the selection.
+    ''' clicked cell, Windows keeps the selection. Selected rows are selected again as rows, so
+    ''' they stay in SelectedRows.
     ''' </summary>
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
         Dim Selected As DataGridViewCell() = SelectedCells.Cast(Of DataGridViewCell).ToArray
+        Dim SelectedRowsBefore As DataGridViewRow() = SelectedRows.Cast(Of DataGridViewRow).ToArray
         MyBase.OnMouseDown(e)
         If e.Button <> MouseButtons.Right OrElse Selected.Length = 0 OrElse HitTest(e.X, e.Y).RowIndex = -1 Then Exit Sub
         ClearSelection()
+        For Each Row As DataGridViewRow In SelectedRowsBefore
+            Row.Selected = True
+        Next
         For Each Cell As DataGridViewCell In Selected
             Cell.Selected = True
         Next

@@ -32,6 +32,34 @@ Public Class LocationTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A left click on one POI, then a right-click on another: the grid menu's Recall and Remove
+    ''' act on the first.
+    ''' </summary>
+    <Fact>
+    Public Sub GridMenuActsOnTheRowSelectedBeforeTheRightClick()
+        Using e As New Editor()
+            For Each Poi As String In {"98101Seattle Pier", "10001NY Office", "94103SF Mission"}
+                EnterZip(e, Poi.Substring(0, 5))
+                Editor.Answer(Of FrmPoiName)(Sub(d)
+                                                 d.FileNameTextBox.Text = Poi.Substring(5)
+                                                 Editor.Find(Of Button)(d, "button1").PerformClick()
+                                             End Sub)
+                Editor.Press(e.Form.AppendPoi_Button)
+            Next
+            Dim Grid As DataGridView_Poi = e.Form.DGV_Poi
+            For Each Click In {(MouseButtons.Left, 1), (MouseButtons.Right, 2)}
+                Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(0, Click.Item2, False)
+                GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid,
+                    {New MouseEventArgs(Click.Item1, 1, Cell.X + 5, Cell.Y + 5, 0)})
+            Next
+            Grid.ToolStripMenuItemRecall.PerformClick()
+            Assert.StartsWith("CurrentLocation" & vbTab & "40.750600", e.Line("CurrentLocation"))
+            Grid.ToolStripMenuItemRemove.PerformClick()
+            Assert.Equal({"Seattle Pier", "SF Mission"}, Main.PfList.Where(Function(l) l.StartsWith("InterestingLocation")).Select(Function(l) l.Split(ControlChars.Tab)(1)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MapPageServesTheCurrentLocation()
         Using e As New Editor()
