@@ -1262,7 +1262,7 @@ Public Class DynamicDatabase_B
             If _Errors.Length > 0 Then File.WriteAllText(ProgramDataFilesPath & FileName, _Errors.ToString) Else File.Delete(ProgramDataFilesPath & FileName)
         Catch ex As Exception
         End Try
-        frmDLUL.Label16.Text = _Errors.ToString.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries).Length.ToString
+        frmDLUL.Label16.Text = _Errors.ToString.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries).Length.ToString
         frmDLUL.Label20.Text = If(_Errors.Length > 0, If(Download, "Download", "Upload") & " Errors - View The Log File """ & FileName & """", If(Cancelled, "Cancelled", "Finished"))
         frmDLUL.Button5.Text = "View """ & FileName & """ file"
         frmDLUL.Button5.Visible = _Errors.Length > 0

@@ -89,8 +89,8 @@ Public Class DatabaseBTests
             DatabaseATests.OpenLink(Port)
             Editor.CreateDBFile()
 
-            ' What the scanner holds comes into the tree; then a channel is renamed and uploaded in
-            ' place of the system of the same name, and an invalid frequency is refused and logged.
+            ' What the scanner holds comes into the tree; then a channel is renamed and uploaded in place
+            ' of the system of the same name, and two invalid frequencies are refused, logged and counted.
             Main.DLULOptions_B = 1 Or 4
             Transfer(Editor, "Button105")
             Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
@@ -99,10 +99,11 @@ Public Class DatabaseBTests
             Editor.TreeView101.SelectedNode = Group.Nodes(0)
             Application.DoEvents()
             Editor.FindReplaceModifyRow(3, "ChannelName", "Fire Tac 2")
+            Group.Nodes(3).Tag = DynamicDatabase_B.SetField(Group.Nodes(3).Tag.ToString, 3, "00100000")
             Group.Nodes(4).Tag = DynamicDatabase_B.SetField(Group.Nodes(4).Tag.ToString, 3, "00100000")
             Main.DLULOptions_B = 32 Or 256
             Dim Dialog As frmDLUL_B = Transfer(Editor, "Button106")
-            Assert.Equal("1", Dialog.Label16.Text)
+            Assert.Equal("2", Dialog.Label16.Text)
             Assert.Contains("00100000", File.ReadAllText(Main.ProgramDataFilesPath & "Upload Errors.txt"))
 
             Editor.FindReplaceModifyRow(3, "ChannelName", "Changed here")
@@ -112,7 +113,7 @@ Public Class DatabaseBTests
             Assert.False(File.Exists(Main.ProgramDataFilesPath & "Download Errors.txt"))
             Assert.Single(Editor.TreeView101.Nodes)
             Group = Editor.TreeView101.Nodes(0).Nodes(0)
-            Assert.Equal({"Fire Tac 2", "Sheriff Dispatch", "City Police", "Airport Tower"}, Group.Nodes.Cast(Of TreeNode).Take(4).Select(Function(n) n.Text).ToArray)
+            Assert.Equal({"Fire Tac 2", "Sheriff Dispatch", "City Police"}, Group.Nodes.Cast(Of TreeNode).Take(3).Select(Function(n) n.Text).ToArray)
         Finally
             DatabaseDTests.EndMain()
             StandIn.Kill()
