@@ -86,8 +86,9 @@ Partial Public Class DynamicDatabase_C
 
     Private Shared Sub FormatGrid(ByVal Grid As DataGridView, ByVal Source As BindingSource)
         Grid.AutoGenerateColumns = True
+        ' The columns of a grid not shown yet may come only when it shows: each is hidden as it comes.
+        AddHandler Grid.ColumnAdded, Sub(sender, e) If e.Column.Name = "NodeHashCode" Then e.Column.Visible = False
         Grid.DataSource = Source
-        If Grid.Columns.Contains("NodeHashCode") Then Grid.Columns("NodeHashCode").Visible = False
     End Sub
 
     Private Sub SetupMisc()

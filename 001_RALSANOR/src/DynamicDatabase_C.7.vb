@@ -282,6 +282,7 @@ Partial Public Class DynamicDatabase_C
                 Case Else : UpdateGrid(TreeView101.SelectedNode)
             End Select
         End If
+        UpdateCaption()
 
         fMain.Cursor = System.Windows.Forms.Cursors.Arrow
         Cursor = System.Windows.Forms.Cursors.Arrow

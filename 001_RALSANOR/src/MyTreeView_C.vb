@@ -102,6 +102,13 @@ Public Class MyTreeView_C
         Invalidate()
     End Sub
 
+    ''' <summary>The top node that the focus selects when none is selected shows its records, as a click on it does.</summary>
+    Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
+        Dim Before As TreeNode = SelectedNode
+        MyBase.OnGotFocus(e)
+        If Before Is Nothing AndAlso SelectedNode IsNot Nothing Then OnAfterSelect(New TreeViewEventArgs(SelectedNode))
+    End Sub
+
     ''' <summary>
     ''' Runs after MyTreeView_B's handler, which clears the row but draws no text for a tab
     ''' separated tag. The system type is drawn under System, the kind of a department or site

@@ -125,8 +125,9 @@ Public Class FavoritesCloseReportTests
     End Sub
 
     ''' <summary>
-    ''' After File > Close with a node selected and the file opened again, Add System with no click
-    ''' in the tree adds a system to the list the tree's focus selects, as on a file just opened.
+    ''' After File > Close with a node selected and the file opened again, the list the tree's focus
+    ''' selects shows its systems, and Add System with no click in the tree adds a system to it, as on
+    ''' a file just opened.
     ''' </summary>
     <Fact>
     Public Sub AfterCloseAndReopenAddSystemAddsAsOnAFileJustOpened()
@@ -139,8 +140,35 @@ Public Class FavoritesCloseReportTests
             ExitAndEditorsTests.MenuItem(Editor, "CloseMenuItem").PerformClick()
             Editor.OpenFavorites(FileName)
             Tree.Focus()
+            Assert.Equal({"County Fire", "Metro"}, RowNames(Find(Of DataGridView)(Editor, "MyDataGridView_C_TP1_1")))
             Assert.Empty(Answering(String.Empty, Sub() ExitAndEditorsTests.MenuItem(Editor, "AddMenuItemSysLevel1").PerformClick()))
             Assert.Equal({"County Fire", "Metro", "New System"}, Tree.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' No grid shows the NodeHashCode column, though a grid makes its columns when its tab first
+    ''' shows; an import marks the title as changed.
+    ''' </summary>
+    <Fact>
+    Public Sub NoGridShowsTheNodeColumnAndAnImportMarksTheTitle()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tabs As TabControl = Find(Of TabControl)(Editor, "TabControl1")
+            For Each Page As TabPage In Tabs.TabPages
+                Tabs.SelectedTab = Page
+                Application.DoEvents()
+                For Each Grid As DataGridView In Page.Controls.OfType(Of DataGridView)
+                    Assert.DoesNotContain(Grid.Columns.Cast(Of DataGridViewColumn), Function(c) c.Visible AndAlso c.Name = "NodeHashCode")
+                Next
+            Next
+            Dim List As TreeNode = Find(Of MyTreeView_C)(Editor, "TreeView101").Nodes(0)
+            Editor.Import(4, New ArrayList From {"Fire" & vbTab & "154.4300"}, Nothing, String.Empty, CStr(List.GetHashCode))
+            Assert.EndsWith(" *", Editor.Text)
         Finally
             DatabaseCTests.Close(Editor)
         End Try
