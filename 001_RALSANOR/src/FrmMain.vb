@@ -1180,7 +1180,7 @@ Public Class FrmMain
             If [Error] <> String.Empty Then Common_PS_RF.Message(Me, [Error], False)
         End If
         If SOIP_S_AutoStart AndAlso SOIP_S1 Is Nothing Then SOIP_S1 = New SOIP_Server(SOIP_S_Port, SOIP_S_Password, 0)
-        If SCAutoStart AndAlso SourceClient1 Is Nothing Then SourceClient1 = NewSourceClient()
+        If SCAutoStart AndAlso SourceClient1 Is Nothing Then SourceClient1 = NewSourceClient() : TimerReconnectSC.Start()
         StartWaveInSC(False)
         StartWaveInWS(False)
         StartWaveInSOIP(False)
@@ -1224,7 +1224,8 @@ Public Class FrmMain
     ''' The source client asks for a new client when its connection fails or drops (code 48,
     ''' "Reconnect"): after a pause a new one connects with the same settings, again each pause
     ''' until one logs in (code 50), as a new client's first failure can come before this handler
-    ''' is attached to it. After "No Reconnect" (a refused password or mount) it is left as it is.
+    ''' is attached to it; a client still connecting or logging in is left to finish. After "No
+    ''' Reconnect" (a refused password or mount) it is left as it is.
     ''' </summary>
     Private Sub SourceClient1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles SourceClient1.UpdateGUI
         If Code = 50 OrElse (Code = 48 AndAlso CStr(Data) = "No Reconnect") Then BeginInvoke(Sub() TimerReconnectSC.Stop())
@@ -1235,6 +1236,7 @@ Public Class FrmMain
 
     Private Sub TimerReconnectSC_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerReconnectSC.Tick
         If SourceClient1 Is Nothing OrElse ProgramClosing Then TimerReconnectSC.Stop() : Exit Sub
+        If SourceClient1.Connecting Then Exit Sub
         SourceClient1.Dispose()
         SourceClient1 = NewSourceClient()
         StartWaveInSC(True)

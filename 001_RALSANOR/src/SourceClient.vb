@@ -24,6 +24,9 @@ Public Class SourceClient
 
     Private _KeepAliveSW As Stopwatch
 
+    ''' <summary>True until this client's connect and log-in have ended, logged in or not.</summary>
+    Public ReadOnly Property Connecting As Boolean = True
+
     'Occurs when information needs to be passed
     Public Event UpdateGUI(Code As Integer, Data As Object)
 
@@ -244,6 +247,8 @@ Public Class SourceClient
         Catch ex As Exception
             RaiseEvent UpdateGUI(51, {"SC", "Unable To Connect To " & _ServerType & " - 9 - " & ex.ToString})
             RaiseEvent UpdateGUI(48, "Reconnect")
+        Finally
+            _Connecting = False
         End Try
     End Sub
     Public Sub AudioMP3(Bytes() As Byte)

@@ -88,6 +88,41 @@ Public Class PortAndMessagesTests
     End Sub
 
     <Fact>
+    Public Sub TheSourceClientLogsInToAServerThatAnswersSevenSecondsLate()
+        Dim Server As New TcpListener(IPAddress.Loopback, 0)
+        Server.Start()
+        Main.SCAutoStart = True
+        Main.SCAddress = "127.0.0.1"
+        Main.SCPort = CStr(CType(Server.LocalEndpoint, IPEndPoint).Port)
+        Main.SCMount = "/scanner"
+        Try
+            AudioServerTests.AnsweringMessages(Sub() DatabaseDTests.StartMain("NONE", Main.RadioType.BCD536HP))
+            ' The client made at start is closed unanswered; the one that connects again is answered 7 s after its log-in.
+            Dim Accepting As Task(Of TcpClient) = Server.AcceptTcpClientAsync()
+            WaitFor(Function() Accepting.IsCompleted)
+            Accepting.Result.Close()
+            Accepting = Server.AcceptTcpClientAsync()
+            WaitFor(Function() Accepting.IsCompleted)
+            Using Source As TcpClient = Accepting.Result
+                Dim Buffer(8191) As Byte
+                Assert.StartsWith("SOURCE /scanner", Encoding.ASCII.GetString(Buffer, 0, Source.GetStream.Read(Buffer, 0, Buffer.Length)))
+                Dim Asked As Stopwatch = Stopwatch.StartNew
+                WaitFor(Function() Asked.ElapsedMilliseconds > 7000)
+                Dim Ok() As Byte = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                Source.GetStream.Write(Ok, 0, Ok.Length)
+                ' Logged in, the client stays and sends its keep-alive.
+                Dim Reading As Task(Of Integer) = Source.GetStream.ReadAsync(Buffer, 0, Buffer.Length)
+                WaitFor(Function() Reading.IsCompleted)
+                Assert.True(Reading.Result > 0)
+            End Using
+        Finally
+            Main.SCAutoStart = False
+            DatabaseDTests.EndMain()
+            Server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AWebServerWhosePortIsInUseSaysSo()
         Dim Taken As New TcpListener(IPAddress.IPv6Any, 0)
         Taken.Server.DualMode = True
