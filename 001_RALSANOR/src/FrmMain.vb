@@ -438,6 +438,8 @@ Public Class FrmMain
         If String.IsNullOrEmpty(rxReturnPoll) Then Exit Sub
         Dim Lines() As String = rxReturnPoll.Replace(vbLf, String.Empty).Split(CChar(vbCr))
         Dim Line1 As String = String.Empty
+        ' Class 1: a poll whose RIF reply is not read, malformed or missing, carries no channel or frequency.
+        If ScannerClass = 1 Then ScannerData1.Channel = String.Empty : ScannerData1.Frequency = String.Empty
         For Each Line As String In Lines
             If Line = String.Empty Then Continue For
             Dim f() As String = Line.Split(","c)
@@ -478,15 +480,11 @@ Public Class FrmMain
                     DisplayData = String.Concat(Bracketed(Line))
                     VirtualScanner1.Display1.Data = DisplayData
                 Case "RIF"
-                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300);
-                    ' a reply that is not read leaves the poll with neither.
+                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300).
                     Dim r() As String = Line.Split(" "c)
                     If r.Length > 2 AndAlso r(1).Length > 1 AndAlso r(2).Length = 9 AndAlso (r(1).Substring(1) & r(2).Substring(1)).All(AddressOf Char.IsDigit) Then
                         ScannerData1.Channel = r(1).Substring(1)
                         ScannerData1.Frequency = r(2).Substring(1).Insert(4, ".")
-                    Else
-                        ScannerData1.Channel = String.Empty
-                        ScannerData1.Frequency = String.Empty
                     End If
                 Case "SQ"
                     ' Class 1: "SQ 1" while the squelch is open, and "SG 4" the signal; with no channel
