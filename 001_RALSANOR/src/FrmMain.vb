@@ -438,6 +438,8 @@ Public Class FrmMain
         If String.IsNullOrEmpty(rxReturnPoll) Then Exit Sub
         Dim Lines() As String = rxReturnPoll.Replace(vbLf, String.Empty).Split(CChar(vbCr))
         Dim Line1 As String = String.Empty
+        ' Class 1: a poll whose RIF reply is not read, malformed or missing, carries no channel or frequency.
+        If ScannerClass = 1 Then ScannerData1.Channel = String.Empty : ScannerData1.Frequency = String.Empty
         For Each Line As String In Lines
             If Line = String.Empty Then Continue For
             Dim f() As String = Line.Split(","c)
@@ -478,15 +480,11 @@ Public Class FrmMain
                     DisplayData = String.Concat(Bracketed(Line))
                     VirtualScanner1.Display1.Data = DisplayData
                 Case "RIF"
-                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300);
-                    ' a reply that is not read leaves the poll with neither.
+                    ' Class 1: "RIF C001 F01544300", the channel and the frequency (as GLG gives it, 0154.4300).
                     Dim r() As String = Line.Split(" "c)
                     If r.Length > 2 AndAlso r(1).Length > 1 AndAlso r(2).Length = 9 AndAlso (r(1).Substring(1) & r(2).Substring(1)).All(AddressOf Char.IsDigit) Then
                         ScannerData1.Channel = r(1).Substring(1)
                         ScannerData1.Frequency = r(2).Substring(1).Insert(4, ".")
-                    Else
-                        ScannerData1.Channel = String.Empty
-                        ScannerData1.Frequency = String.Empty
                     End If
                 Case "SQ"
                     ' Class 1: "SQ 1" while the squelch is open, and "SG 4" the signal; with no channel
@@ -1180,7 +1178,7 @@ Public Class FrmMain
             If [Error] <> String.Empty Then Common_PS_RF.Message(Me, [Error], False)
         End If
         If SOIP_S_AutoStart AndAlso SOIP_S1 Is Nothing Then SOIP_S1 = New SOIP_Server(SOIP_S_Port, SOIP_S_Password, 0)
-        If SCAutoStart AndAlso SourceClient1 Is Nothing Then SourceClient1 = NewSourceClient()
+        If SCAutoStart AndAlso SourceClient1 Is Nothing Then SourceClient1 = NewSourceClient() : TimerReconnectSC.Start()
         StartWaveInSC(False)
         StartWaveInWS(False)
         StartWaveInSOIP(False)
@@ -1224,7 +1222,8 @@ Public Class FrmMain
     ''' The source client asks for a new client when its connection fails or drops (code 48,
     ''' "Reconnect"): after a pause a new one connects with the same settings, again each pause
     ''' until one logs in (code 50), as a new client's first failure can come before this handler
-    ''' is attached to it. After "No Reconnect" (a refused password or mount) it is left as it is.
+    ''' is attached to it; a client still connecting or logging in is left to finish. After "No
+    ''' Reconnect" (a refused password or mount) it is left as it is.
     ''' </summary>
     Private Sub SourceClient1_UpdateGUI(ByVal Code As Integer, ByVal Data As Object) Handles SourceClient1.UpdateGUI
         If Code = 50 OrElse (Code = 48 AndAlso CStr(Data) = "No Reconnect") Then BeginInvoke(Sub() TimerReconnectSC.Stop())
@@ -1235,6 +1234,7 @@ Public Class FrmMain
 
     Private Sub TimerReconnectSC_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerReconnectSC.Tick
         If SourceClient1 Is Nothing OrElse ProgramClosing Then TimerReconnectSC.Stop() : Exit Sub
+        If SourceClient1.Connecting Then Exit Sub
         SourceClient1.Dispose()
         SourceClient1 = NewSourceClient()
         StartWaveInSC(True)
