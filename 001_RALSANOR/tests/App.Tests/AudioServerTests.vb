@@ -611,13 +611,15 @@ Public Class AudioServerTests
                 Dim Noise As New Random(1)
                 Noise.NextBytes(Audio)
                 Client.AudioMP3(Audio)
+                ' Zero-byte keep-alive padding goes out first when this thread is slower than 2 s
+                ' to send the audio; the audio's first byte is not zero.
                 Dim Received As New List(Of Byte)
-                Do While Received.Count < Audio.Length
+                Do While Received.SkipWhile(Function(B) B = 0).Count < Audio.Length
                     Dim Count As Integer = Stream.Read(Buffer, 0, Buffer.Length)
                     If Count <= 0 Then Exit Do
                     Received.AddRange(Buffer.Take(Count))
                 Loop
-                Assert.Equal(Audio, Received.ToArray)
+                Assert.Equal(Audio, Received.SkipWhile(Function(B) B = 0).Take(Audio.Length).ToArray)
             End Using
         Finally
             Client.Dispose()
