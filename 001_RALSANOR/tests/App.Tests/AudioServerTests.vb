@@ -605,6 +605,8 @@ Public Class AudioServerTests
                 Dim Ok() As Byte = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
                 Stream.Write(Ok, 0, Ok.Length)
                 Assert.True(Connected.Wait(5000))
+                ' Code 50 comes just before the client takes audio, which it does once it is no longer connecting.
+                Assert.True(Threading.SpinWait.SpinUntil(Function() Not Client.Connecting, 5000))
 
                 ' Less than the metadata interval, so it arrives as it was given.
                 Dim Audio(499) As Byte
@@ -614,7 +616,7 @@ Public Class AudioServerTests
                 ' Zero-byte keep-alive padding goes out first when this thread is slower than 2 s
                 ' to send the audio; the audio's first byte is not zero.
                 Dim Received As New List(Of Byte)
-                Do While Received.SkipWhile(Function(B) B = 0).Count < Audio.Length
+                Do While Received.SkipWhile(Function(B) B = 0).Count < Audio.Length AndAlso Received.Count < 5000
                     Dim Count As Integer = Stream.Read(Buffer, 0, Buffer.Length)
                     If Count <= 0 Then Exit Do
                     Received.AddRange(Buffer.Take(Count))
