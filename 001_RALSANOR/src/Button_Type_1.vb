@@ -92,7 +92,9 @@ Public Class Button_Type_1
 
             ' The control is clipped to the outline, so clicks and drawing outside it are ignored.
             ' It is rebuilt on every paint, so the hit area also shrinks while the button is
-            ' pressed.
+            ' pressed. The outline is closed first: libgdiplus clips later paints to nothing
+            ' with a Region made from an open figure.
+            TempPath.CloseFigure()
             Region = New Region(TempPath)
 
             ' This comes after the fill, outline and Region, so the symbols below start from an

@@ -266,6 +266,19 @@ Public Class ScannerLinkTests
     End Function
 
     <Fact>
+    Public Sub AKeyOfTheClassOneKeypadStillHasItsFaceToPaintOnOnceItsOutlineClipsIt()
+        ' A paint sets the key's Region to its outline, and every later paint is clipped to it.
+        Using Key As New Button_Type_1 With {.Style = 1, .Text = "SCAN", .Size = New Size(57, 20)}, Picture As New Bitmap(57, 20)
+            Key.CreateControl()
+            Key.DrawToBitmap(Picture, Key.ClientRectangle)
+            Using Face As New Region(Key.ClientRectangle), G As Graphics = Graphics.FromImage(Picture)
+                Face.Intersect(Key.Region)
+                Assert.True(Face.IsVisible(28, 10, G))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AKeyOfTheVirtualScannerReachesTheScannerAndTheDisplayFollows()
         Dim Port As Integer
         Dim StandIn As Process = DatabaseATests.StartStandIn("BCD536HP", Port)
