@@ -189,28 +189,37 @@ Partial Public Class DynamicDatabase_C
         Next
     End Sub
 
+    ''' <summary>The table of the grid that shows records of Type.</summary>
+    Private Function TableOf(ByVal Type As String) As DataTable
+        Select Case Type
+            Case "Conventional", "Trunk" : Return DtSystems
+            Case "C-Group", "T-Group" : Return DtDepartments
+            Case "Site" : Return DtSites
+            Case "UnitIds" : Return DtUnitIDs
+            Case "C-Freq" : Return DtConvFreqs
+            Case "T-Freq" : Return DtTrunkingFreqs
+            Case "TGID" : Return DtTGIDChannels
+            Case Else : Return Nothing
+        End Select
+    End Function
+
     ''' <summary>
-    ''' Shows the records under a node in the grid of their type, and selects that grid's tab.
+    ''' Shows the records under a node (a leaf: beside it) each in the grid of its type, and selects
+    ''' the tab of the leaf's type, or of the first record's.
     ''' </summary>
     Private Sub UpdateGrid(ByVal Node As TreeNode)
         If Node Is Nothing Then Exit Sub
         Dim Children As IEnumerable(Of TreeNode) = Node.Nodes.Cast(Of TreeNode)
-        If Node.Nodes.Count = 0 AndAlso Node.Parent IsNot Nothing Then Children = Node.Parent.Nodes.Cast(Of TreeNode)
-        Dim Type As String = RecordType(Children.FirstOrDefault)
-        Dim Table As DataTable
-        Select Case Type
-            Case "Conventional", "Trunk" : Table = DtSystems
-            Case "C-Group", "T-Group" : Table = DtDepartments
-            Case "Site" : Table = DtSites
-            Case "UnitIds" : Table = DtUnitIDs
-            Case "C-Freq" : Table = DtConvFreqs
-            Case "T-Freq" : Table = DtTrunkingFreqs
-            Case "TGID" : Table = DtTGIDChannels
-            Case Else : Exit Sub
-        End Select
-        If Table Is Nothing Then Exit Sub
-        Table.Rows.Clear()
+        Dim Shown As TreeNode = Children.FirstOrDefault
+        If Node.Nodes.Count = 0 AndAlso Node.Parent IsNot Nothing Then Children = Node.Parent.Nodes.Cast(Of TreeNode) : Shown = Node
+        Dim Level As String() = {SystemTypes, GroupTypes, ChannelTypes}.FirstOrDefault(Function(Types) Types.Contains(RecordType(Shown)))
+        If Level Is Nothing OrElse TableOf(RecordType(Shown)) Is Nothing Then Exit Sub
+        For Each Type As String In Level
+            If TableOf(Type) IsNot Nothing Then TableOf(Type).Rows.Clear()
+        Next
         For Each Child As TreeNode In Children
+            Dim Table As DataTable = TableOf(RecordType(Child))
+            If Table Is Nothing Then Continue For
             Dim f() As String = RecordFields(Child)
             Dim Row As DataRow = Table.NewRow
             For Each Field As Object() In LookupTable(f(0), String.Empty)
@@ -219,9 +228,9 @@ Partial Public Class DynamicDatabase_C
             Row("NodeHashCode") = CStr(Child.GetHashCode)
             Table.Rows.Add(Row)
         Next
-        If Table Is DtSystems Then SetRRDBChangesButtons()
+        If Level Is SystemTypes Then SetRRDBChangesButtons()
         For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
-            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is Table Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
+            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is TableOf(RecordType(Shown)) Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
         Next
     End Sub
 

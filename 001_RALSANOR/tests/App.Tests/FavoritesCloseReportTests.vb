@@ -3,8 +3,8 @@ Imports System.ComponentModel
 ''' <summary>
 ''' The favourites editor: the save question of a file with no name yet, the RRDB Changes cell
 ''' after a Systems column sort and after a delete, Add System after a close and reopen, grid
-''' rows tied each to its own node, imported nodes copied and pasted, and the Export / Print
-''' report's quick keys and filters.
+''' rows tied each to its own node, each grid with its own type's records, imported nodes copied
+''' and pasted, and the Export / Print report's quick keys and filters.
 ''' </summary>
 <Collection("Main")>
 Public Class FavoritesCloseReportTests
@@ -236,6 +236,49 @@ Public Class FavoritesCloseReportTests
             CType(Grid.Rows(2).DataBoundItem, DataRowView).Row("Name") = "Copy"
             Assert.Equal({"County Fire", "Metro", "Copy"}, List.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
             Assert.Equal({"County Fire", "Copy"}, ButtonRows(Grid))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>The Name of each record that a grid's table holds.</summary>
+    Private Shared Function TableNames(Editor As DynamicDatabase_C, Grid As String) As String()
+        Return CType(Find(Of DataGridView)(Editor, Grid).DataSource, BindingSource).Cast(Of DataRowView).Select(Function(r) CStr(r("Name"))).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Each grid shows only the records of its own type: a trunked system's groups in Departments
+    ''' and its sites in Sites, a group's talk groups in Channels and its unit IDs in Unit IDs; a
+    ''' selected leaf's tab is its type's, and an edit in the Unit IDs grid goes to the unit ID.
+    ''' </summary>
+    <Fact>
+    Public Sub EachGridShowsOnlyTheRecordsOfItsOwnType()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        Dim Lines As New List(Of String)(DatabaseCTests.FavoritesLines)
+        Lines.Add(String.Join(vbTab, {"Site", "", "", "North", "Off", "00.000000N", "000.000000W", "0.0", "AUTO", "Standard", "Wide", "Circle", "Off", "400", "Manual", "8", "Off", "Srch", "Global"}))
+        Lines.Add(String.Join(vbTab, {"T-Group", "", "", "Police", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off"}))
+        Lines.Add(String.Join(vbTab, {"TGID", "", "", "Patrol", "Off", "100", "ALL", "21", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off", "Any"}))
+        Lines.Add(String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "Off", "Auto", "Off", "On"}))
+        File.WriteAllLines(FileName, Lines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim Tabs As TabControl = Find(Of TabControl)(Editor, "TabControl1")
+            Dim Metro As TreeNode = Tree.Nodes(0).Nodes(1)
+            Tree.SelectedNode = Metro
+            Assert.Equal({"Police"}, TableNames(Editor, "MyDataGridView_C_TP4_1"))
+            Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
+            Tree.SelectedNode = Metro.Nodes(1).Nodes(1)
+            Assert.Equal("Unit IDs", Tabs.SelectedTab.Text)
+            Assert.Equal({"Chief"}, TableNames(Editor, "MyDataGridView_C_TP6_1"))
+            Assert.Equal({"Patrol"}, TableNames(Editor, "MyDataGridView_C_TP15_1"))
+            Tree.SelectedNode = Metro.Nodes(0)
+            Assert.Equal("Sites", Tabs.SelectedTab.Text)
+            Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
+
+            Tree.SelectedNode = Metro.Nodes(1)
+            CType(Find(Of DataGridView)(Editor, "MyDataGridView_C_TP6_1").DataSource, BindingSource).Cast(Of DataRowView).Single.Row("UnitID") = "42"
+            Assert.Equal("42", Metro.Nodes(1).Nodes(1).Tag.ToString.Split(vbTab(0))(4))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
