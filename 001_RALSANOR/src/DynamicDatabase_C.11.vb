@@ -13,6 +13,8 @@ Partial Public Class DynamicDatabase_C
     Private Shared ReadOnly SystemTypes As String() = {"Conventional", "Trunk"}
     Private Shared ReadOnly GroupTypes As String() = {"C-Group", "T-Group", "Site"}
     Private Shared ReadOnly ChannelTypes As String() = {"C-Freq", "TGID", "T-Freq", "UnitIds"}
+    ''' <summary>The grid columns that show two fields of a record, the one named and the next, as "first,second".</summary>
+    Private Shared ReadOnly PairColumns As String() = {"EmergencyAlert", "EmergencyAlertLight", "AlertTone", "AlertLight"}
 
 #Region "Record layout"
 
@@ -223,7 +225,7 @@ Partial Public Class DynamicDatabase_C
             Dim f() As String = RecordFields(Child)
             Dim Row As DataRow = Table.NewRow
             For Each Field As Object() In LookupTable(f(0), String.Empty)
-                If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = If(CStr(Field(5)) = "Frequency", FormatFreq1_C(f(CInt(Field(1)))), f(CInt(Field(1))))
+                If Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then Row(CStr(Field(5))) = If(CStr(Field(5)) = "Frequency", FormatFreq1_C(f(CInt(Field(1)))), String.Join(",", f.Skip(CInt(Field(1))).Take(If(PairColumns.Contains(CStr(Field(5))), 2, 1))))
             Next
             Row("NodeHashCode") = CStr(Child.GetHashCode)
             Table.Rows.Add(Row)

@@ -183,7 +183,10 @@ Partial Public Class DynamicDatabase_C
         If Node Is Nothing Then Exit Sub
         Dim f() As String = RecordFields(Node)
         For Each Field As Object() In LookupTable(f(0), String.Empty)
-            If e.Row.Table.Columns.Contains(CStr(Field(5))) AndAlso CInt(Field(1)) < f.Length Then f(CInt(Field(1))) = If(CStr(Field(5)) = "Frequency", FormatFreq2_C(e.Row(CStr(Field(5))).ToString), e.Row(CStr(Field(5))).ToString)
+            If Not e.Row.Table.Columns.Contains(CStr(Field(5))) OrElse CInt(Field(1)) >= f.Length Then Continue For
+            Dim Value As String = If(CStr(Field(5)) = "Frequency", FormatFreq2_C(e.Row(CStr(Field(5))).ToString), e.Row(CStr(Field(5))).ToString)
+            Dim Values() As String = If(PairColumns.Contains(CStr(Field(5))), Value.Split(","c), {Value})
+            Array.Copy(Values, 0, f, CInt(Field(1)), Math.Min(Values.Length, f.Length - CInt(Field(1))))
         Next
         Dim Lines() As String = Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)
         Lines(0) = String.Join(vbTab, f)

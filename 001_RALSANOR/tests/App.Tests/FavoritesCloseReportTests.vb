@@ -249,7 +249,8 @@ Public Class FavoritesCloseReportTests
     ''' <summary>
     ''' Each grid shows only the records of its own type: a trunked system's groups in Departments
     ''' and its sites in Sites, a group's talk groups in Channels and its unit IDs in Unit IDs; a
-    ''' selected leaf's tab is its type's, and an edit in the Unit IDs grid goes to the unit ID.
+    ''' selected leaf's tab is its type's, and an edit in the Unit IDs grid goes to the unit ID, its
+    ''' alert tone and level shown and set as one "tone,level" cell.
     ''' </summary>
     <Fact>
     Public Sub EachGridShowsOnlyTheRecordsOfItsOwnType()
@@ -258,7 +259,7 @@ Public Class FavoritesCloseReportTests
         Lines.Add(String.Join(vbTab, {"Site", "", "", "North", "Off", "00.000000N", "000.000000W", "0.0", "AUTO", "Standard", "Wide", "Circle", "Off", "400", "Manual", "8", "Off", "Srch", "Global"}))
         Lines.Add(String.Join(vbTab, {"T-Group", "", "", "Police", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off"}))
         Lines.Add(String.Join(vbTab, {"TGID", "", "", "Patrol", "Off", "100", "ALL", "21", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off", "Any"}))
-        Lines.Add(String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "Off", "Auto", "Off", "On"}))
+        Lines.Add(String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "3", "5", "Off", "On"}))
         File.WriteAllLines(FileName, Lines)
         Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
         Try
@@ -271,14 +272,17 @@ Public Class FavoritesCloseReportTests
             Tree.SelectedNode = Metro.Nodes(1).Nodes(1)
             Assert.Equal("Unit IDs", Tabs.SelectedTab.Text)
             Assert.Equal({"Chief"}, TableNames(Editor, "MyDataGridView_C_TP6_1"))
+            Assert.Equal("Tone=3 / Level=5", Find(Of DataGridView)(Editor, "MyDataGridView_C_TP6_1").Rows(0).Cells("AlertTone").FormattedValue)
             Assert.Equal({"Patrol"}, TableNames(Editor, "MyDataGridView_C_TP15_1"))
             Tree.SelectedNode = Metro.Nodes(0)
             Assert.Equal("Sites", Tabs.SelectedTab.Text)
             Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
 
             Tree.SelectedNode = Metro.Nodes(1)
-            CType(Find(Of DataGridView)(Editor, "MyDataGridView_C_TP6_1").DataSource, BindingSource).Cast(Of DataRowView).Single.Row("UnitID") = "42"
-            Assert.Equal("42", Metro.Nodes(1).Nodes(1).Tag.ToString.Split(vbTab(0))(4))
+            Dim UnitID As DataRow = CType(Find(Of DataGridView)(Editor, "MyDataGridView_C_TP6_1").DataSource, BindingSource).Cast(Of DataRowView).Single.Row
+            UnitID("UnitID") = "42"
+            UnitID("AlertTone") = "Off,Auto"
+            Assert.Equal({"UnitIds", "", "", "Chief", "42", "Off", "Auto", "Off", "On"}, Metro.Nodes(1).Nodes(1).Tag.ToString.Split(vbTab(0)))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
