@@ -48,9 +48,6 @@ Partial Public Class DynamicDatabase_C
     Private WithEvents BsTGIDChannels As BindingSource
 
     Private Sub DynamicDatabase_C_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The form stays hidden while its saved state, bounds and splitter are restored, so the
-        ' user never sees it jump.
-        Me.Visible = False
         Me.WindowState = Main.DynamicDatabaseWindowState_C
         Me.Location = Main.DynamicDatabaseLocation_C
         ' A new install has no saved size yet and keeps the designed one.

@@ -165,6 +165,41 @@ Public Class DatabaseToolsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The favorites editor opened again from the main window's menu after its File &gt; Exit
+    ''' shows its tree: after File &gt; New the tree draws its list, a click on the list selects
+    ''' it and Add System adds a system under it.
+    ''' </summary>
+    <Fact>
+    Public Sub FavoritesEditorOpenedAgainDrawsAndUsesItsTree()
+        StartProgram(Main.RadioType.BCD536HP)
+        Dim Item = Function(Form As Form, Name As String) CType(Form.GetType.GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
+        Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Item(Main.DynDB_C, "ExitMenuItem").PerformClick()
+        Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
+        Dim Editor As DynamicDatabase_C = Main.DynDB_C
+        Dim Tree As MyTreeView_C = CType(Editor.Controls.Find("TreeView101", True)(0), MyTreeView_C)
+        Try
+            Item(Editor, "NewMenuItem").PerformClick()
+            Dim Drawn As New List(Of TreeNode)
+            AddHandler Tree.DrawNode, Sub(sender, e) Drawn.Add(e.Node)
+            Tree.Invalidate()
+            Application.DoEvents()
+            Assert.Contains(Tree.Nodes(0), Drawn)
+
+            Dim At As New MouseEventArgs(MouseButtons.Left, 1, Tree.Nodes(0).Bounds.X + 5, Tree.Nodes(0).Bounds.Y + 5, 0)
+            For Each Handler As String In {"OnMouseDown", "OnMouseUp"}
+                GetType(MyTreeView_B).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Tree, {At})
+            Next
+            Assert.Same(Tree.Nodes(0), Tree.SelectedNode)
+            Item(Editor, "AddMenuItemSysLevel1").PerformClick()
+            Assert.Equal("New System", Tree.Nodes(0).Nodes(0).Text)
+        Finally
+            Editor.Dispose()
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DuplicateFrequenciesAreCountedAcrossTheDatabase()
         OpenDMAEditor("Fire Disp", "154.1300", "Police", "155.5650", "Fire Mutual", "154.1300")
