@@ -184,7 +184,8 @@ Public Class RRDBTransferTests
                                           FTP.TextBox3.Text = String.Empty
                                           FTP.Button1.PerformClick()
                                       Next
-                                      For Each Choice As FrmSelectFavorites_C In Application.OpenForms.OfType(Of FrmSelectFavorites_C).Where(Function(f) f.Visible).ToList
+                                      ' A user sees the dialog once its Load has ticked the saved options and ended its wait cursor.
+                                      For Each Choice As FrmSelectFavorites_C In Application.OpenForms.OfType(Of FrmSelectFavorites_C).Where(Function(f) f.Visible AndAlso f.Cursor IsNot Cursors.WaitCursor).ToList
                                           Find(Of TreeView)(Choice, "TreeView1").Nodes(1).Checked = False
                                           Choice.Button4.PerformClick()
                                       Next
