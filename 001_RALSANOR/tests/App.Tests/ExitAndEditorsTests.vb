@@ -19,12 +19,14 @@ Public Class ExitAndEditorsTests
         Main._RadioType = Main.RadioType.BCD536HP
         Main.CommPort = "NONE"
         Main.MRUList_C = New List(Of String) From {"Fire.hpd"}
-        ' The user passes the splash, opens the favourites editor and chooses File > Exit.
+        Main.ProgramFinishedLoading = False
+        ' The user passes the splash, then, once the main window has loaded and shows, opens the
+        ' favourites editor and chooses File > Exit.
         Dim User As New Timer With {.Interval = 200}
         AddHandler User.Tick, Sub()
                                   Dim Splash As FrmSplash = Application.OpenForms.OfType(Of FrmSplash).FirstOrDefault
                                   If Splash IsNot Nothing Then CType(Splash.Controls.Find("Button2", True)(0), Button).PerformClick()
-                                  If Main.fMain Is Nothing OrElse Not Main.fMain.Visible Then Exit Sub
+                                  If Not Main.ProgramFinishedLoading Then Exit Sub
                                   User.Stop()
                                   MenuItem(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
                                   MenuItem(Main.fMain, "ExitToolStripMenuItem").PerformClick()
