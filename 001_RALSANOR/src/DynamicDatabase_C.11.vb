@@ -215,7 +215,8 @@ Partial Public Class DynamicDatabase_C
         Dim Shown As TreeNode = Children.FirstOrDefault
         If Node.Nodes.Count = 0 AndAlso Node.Parent IsNot Nothing Then Children = Node.Parent.Nodes.Cast(Of TreeNode) : Shown = Node
         Dim Level As String() = {SystemTypes, GroupTypes, ChannelTypes}.FirstOrDefault(Function(Types) Types.Contains(RecordType(Shown)))
-        If Level Is Nothing OrElse TableOf(RecordType(Shown)) Is Nothing Then Exit Sub
+        Dim ShownTable As DataTable = TableOf(RecordType(Shown))
+        If Level Is Nothing OrElse ShownTable Is Nothing Then Exit Sub
         For Each Type As String In Level
             If TableOf(Type) IsNot Nothing Then TableOf(Type).Rows.Clear()
         Next
@@ -232,7 +233,7 @@ Partial Public Class DynamicDatabase_C
         Next
         If Level Is SystemTypes Then SetRRDBChangesButtons()
         For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
-            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is TableOf(RecordType(Shown)) Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
+            If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is ShownTable Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
         Next
     End Sub
 
