@@ -90,6 +90,8 @@ Partial Public Class DynamicDatabase_C
         Grid.AutoGenerateColumns = True
         ' The columns of a grid not shown yet may come only when it shows: each is hidden as it comes.
         AddHandler Grid.ColumnAdded, Sub(sender, e) If e.Column.Name = "NodeHashCode" Then e.Column.Visible = False
+        ' A cell whose value a dialog sets (MyDataGridView_C's CellContentClick) is not opened for typing.
+        AddHandler Grid.CellBeginEdit, Sub(sender, e) e.Cancel = PairColumns.Contains(Grid.Columns(e.ColumnIndex).Name) OrElse Grid.Columns(e.ColumnIndex).Name = "AudioType"
         Grid.DataSource = Source
     End Sub
 
@@ -206,21 +208,21 @@ Partial Public Class DynamicDatabase_C
     End Function
 
     ''' <summary>
-    ''' Shows the records under a node (a leaf: beside it) each in the grid of its type, and selects
-    ''' the tab of the leaf's type, or of the first record's.
+    ''' Shows the records under a node and those beside it and beside each of its parents, each in
+    ''' the grid of its type, and selects the tab of a leaf's type, or of its first record's.
     ''' </summary>
     Private Sub UpdateGrid(ByVal Node As TreeNode)
         If Node Is Nothing Then Exit Sub
-        Dim Children As IEnumerable(Of TreeNode) = Node.Nodes.Cast(Of TreeNode)
-        Dim Shown As TreeNode = Children.FirstOrDefault
-        If Node.Nodes.Count = 0 AndAlso Node.Parent IsNot Nothing Then Children = Node.Parent.Nodes.Cast(Of TreeNode) : Shown = Node
-        Dim Level As String() = {SystemTypes, GroupTypes, ChannelTypes}.FirstOrDefault(Function(Types) Types.Contains(RecordType(Shown)))
+        Dim Shown As TreeNode = If(Node.Nodes.Count = 0, Node, Node.Nodes(0))
         Dim ShownTable As DataTable = TableOf(RecordType(Shown))
-        If Level Is Nothing OrElse ShownTable Is Nothing Then Exit Sub
-        For Each Type As String In Level
-            If TableOf(Type) IsNot Nothing Then TableOf(Type).Rows.Clear()
-        Next
-        For Each Child As TreeNode In Children
+        Dim Records As New List(Of TreeNode)(Node.Nodes.Cast(Of TreeNode))
+        Dim Above As TreeNode = Node
+        Do While Above.Parent IsNot Nothing
+            Records.AddRange(Above.Parent.Nodes.Cast(Of TreeNode))
+            Above = Above.Parent
+        Loop
+        ClearTables()
+        For Each Child As TreeNode In Records
             Dim Table As DataTable = TableOf(RecordType(Child))
             If Table Is Nothing Then Continue For
             Dim f() As String = RecordFields(Child)
@@ -231,7 +233,8 @@ Partial Public Class DynamicDatabase_C
             Row("NodeHashCode") = CStr(Child.GetHashCode)
             Table.Rows.Add(Row)
         Next
-        If Level Is SystemTypes Then SetRRDBChangesButtons()
+        SetRRDBChangesButtons()
+        If ShownTable Is Nothing Then Exit Sub
         For Each Grid As DataGridView In {MyDataGridView_C_TP1_1, MyDataGridView_C_TP4_1, MyDataGridView_C_TP5_1, MyDataGridView_C_TP6_1, MyDataGridView_C_TP9_1, MyDataGridView_C_TP14_1, MyDataGridView_C_TP15_1}
             If TypeOf Grid.DataSource Is BindingSource AndAlso CType(Grid.DataSource, BindingSource).DataSource Is ShownTable Then TabControl1.SelectedTab = CType(Grid.Parent, TabPage)
         Next

@@ -118,6 +118,7 @@ Partial Public Class DynamicDatabase_C
         If Node Is Nothing Then Return Nothing
         If Parent Is Nothing Then TreeView101.Nodes.Add(Node) Else Parent.Nodes.Add(Node)
         TreeView101.SelectedNode = Node
+        Node.EnsureVisible()
         UpdateCaption()
         Return Node
     End Function

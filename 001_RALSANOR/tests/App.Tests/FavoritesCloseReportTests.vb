@@ -254,14 +254,7 @@ Public Class FavoritesCloseReportTests
     ''' </summary>
     <Fact>
     Public Sub EachGridShowsOnlyTheRecordsOfItsOwnType()
-        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
-        Dim Lines As New List(Of String)(DatabaseCTests.FavoritesLines)
-        Lines.Add(String.Join(vbTab, {"Site", "", "", "North", "Off", "00.000000N", "000.000000W", "0.0", "AUTO", "Standard", "Wide", "Circle", "Off", "400", "Manual", "8", "Off", "Srch", "Global"}))
-        Lines.Add(String.Join(vbTab, {"T-Group", "", "", "Police", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off"}))
-        Lines.Add(String.Join(vbTab, {"TGID", "", "", "Patrol", "Off", "100", "ALL", "21", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off", "Any"}))
-        Lines.Add(String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "3", "5", "Off", "On"}))
-        File.WriteAllLines(FileName, Lines)
-        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile(String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "3", "5", "Off", "On"})))
         Try
             Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
             Dim Tabs As TabControl = Find(Of TabControl)(Editor, "TabControl1")
@@ -283,6 +276,78 @@ Public Class FavoritesCloseReportTests
             UnitID("UnitID") = "42"
             UnitID("AlertTone") = "Off,Auto"
             Assert.Equal({"UnitIds", "", "", "Chief", "42", "Off", "Auto", "Off", "On"}, Metro.Nodes(1).Nodes(1).Tag.ToString.Split(vbTab(0)))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>The favourites file of DatabaseCTests with a site, a group and a talk group in Metro, then More.</summary>
+    Private Shared Function MetroFile(ParamArray More() As String) As String
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        Dim Lines As New List(Of String)(DatabaseCTests.FavoritesLines)
+        Lines.Add(String.Join(vbTab, {"Site", "", "", "North", "Off", "00.000000N", "000.000000W", "0.0", "AUTO", "Standard", "Wide", "Circle", "Off", "400", "Manual", "8", "Off", "Srch", "Global"}))
+        Lines.Add(String.Join(vbTab, {"T-Group", "", "", "Police", "Off", "00.000000N", "000.000000W", "0.0", "Circle", "Off"}))
+        Lines.Add(String.Join(vbTab, {"TGID", "", "", "Patrol", "Off", "100", "ALL", "21", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off", "Any"}))
+        File.WriteAllLines(FileName, Lines.Concat(More))
+        Return FileName
+    End Function
+
+    ''' <summary>
+    ''' The grids hold only the selected node's branch: the records beside it and beside each of its
+    ''' parents, and those under it; an empty list selected shows no systems.
+    ''' </summary>
+    <Fact>
+    Public Sub EachGridHoldsOnlyTheSelectedNodesBranch()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile(String.Join(vbTab, {"F-List", "Empty", "", "Off", "On", "Off", "Off"})))
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
+            Assert.Equal({"County Fire", "Metro"}, TableNames(Editor, "MyDataGridView_C_TP1_1"))
+            Assert.Equal({"Police"}, TableNames(Editor, "MyDataGridView_C_TP4_1"))
+            Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
+            Tree.SelectedNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Assert.Equal({"Dispatch"}, TableNames(Editor, "MyDataGridView_C_TP4_1"))
+            Assert.Equal({"Main"}, TableNames(Editor, "MyDataGridView_C_TP14_1"))
+            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP5_1"))
+            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP15_1"))
+            Tree.SelectedNode = Tree.Nodes(1)
+            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP1_1"))
+            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP4_1"))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An alert tone cell clicked again once it is current opens its dialog and no text box:
+    ''' Cancel leaves the record as it was, and OK puts the pick into its two fields.
+    ''' </summary>
+    <Fact>
+    Public Sub AnAlertToneCellClickedAgainTakesOnlyTheDialogsPick()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile())
+        Try
+            Dim Channel As TreeNode = Find(Of MyTreeView_C)(Editor, "TreeView101").Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Find(Of MyTreeView_C)(Editor, "TreeView101").SelectedNode = Channel
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP14_1")
+            Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns("AlertTone").Index, 0, False)
+            For Each Answer As String() In {({"3", "OK"}), ({"5", "Cancel"}), ({"7", "OK"})}
+                Using Answerer As New Timer With {.Interval = 100}
+                    AddHandler Answerer.Tick, Sub()
+                                                  For Each Dialog As FrmEmergAlert_C_D In Application.OpenForms.OfType(Of FrmEmergAlert_C_D).Where(Function(f) f.Visible).ToList
+                                                      Dialog.ComboBox1.SelectedItem = Answer(0)
+                                                      Dialog.DialogResult = If(Answer(1) = "OK", DialogResult.OK, DialogResult.Cancel)
+                                                  Next
+                                              End Sub
+                    Answerer.Start()
+                    For Each Handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+                        GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Left, 1, Cell.X + 5, Cell.Y + 5, 0)})
+                    Next
+                End Using
+                Assert.False(Grid.IsCurrentCellInEditMode)
+            Next
+            Grid.CurrentCell = Grid.Rows(0).Cells("Name")
+            CType(Grid.DataSource, BindingSource).EndEdit()
+            Assert.Equal({"7", "Auto"}, Channel.Tag.ToString.Split(vbTab(0)).Skip(12).Take(2))
         Finally
             DatabaseCTests.Close(Editor)
         End Try
