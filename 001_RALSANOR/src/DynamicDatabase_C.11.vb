@@ -36,7 +36,7 @@ Partial Public Class DynamicDatabase_C
             Case "C-Group", "T-Group" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Quick Key:9:0:1:2" & If(Type = "C-Group", "|Filter:10:0:0:1", String.Empty)
             Case "Site" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Latitude:5:0:0:2|Longitude:6:0:0:2|Range:7:0:0:2|Modulation:8:0:0:1|Band Type:9:0:0:1|Attenuator:12:0:0:1|" &
                 "Digital Waiting Time:13:0:0:2|Digital Threshold Mode:14:0:0:1|Digital Threshold Level:15:0:0:2|Quick Key:16:0:1:2|NAC:17:0:0:1|Filter:18:0:0:1"
-            Case "C-Freq" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Frequency:5:0:1:2|Modulation:6:0:1:1|Tone:7:3:1:1|Service Type:8:0:1:1|Attenuator:9:0:0:1|Delay:10:2:0:2|" &
+            Case "C-Freq" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|Frequency:5:0:1:2|Modulation:6:0:1:1|Audio Type:7:3:1:1|Service Type:8:0:1:1|Attenuator:9:0:0:1|Delay:10:2:0:2|" &
                 "Volume Offset:11:0:0:2|Alert Tone:12:0:0:1|Alert Light:14:0:0:1|Number Tag:16:0:0:2|Priority:17:0:0:1"
             Case "TGID" : Fields = "Name:3:0:1:1|Avoid:4:0:1:1|TGID:5:0:1:2|Audio Type:6:0:1:1|Service Type:7:0:1:1|Delay:8:2:0:2|Volume Offset:9:0:0:2|Alert Tone:10:0:0:1|" &
                 "Alert Light:12:0:0:1|Number Tag:14:0:0:2|Priority:15:0:0:1|TDMA Slot:16:0:0:2"
@@ -144,7 +144,7 @@ Partial Public Class DynamicDatabase_C
     End Sub
 
     Private Sub FormatConvFrequenciesGrid()
-        FormatGrid(MyDataGridView_C_TP14_1, BsConvFreqs)
+        FormatGrid(MyDataGridView_C_TP15_1, BsConvFreqs)
     End Sub
 
     Private Sub SetupTrunkingFrequenciesTable()
@@ -162,7 +162,7 @@ Partial Public Class DynamicDatabase_C
     End Sub
 
     Private Sub FormatTGIDChannelsGrid()
-        FormatGrid(MyDataGridView_C_TP15_1, BsTGIDChannels)
+        FormatGrid(MyDataGridView_C_TP14_1, BsTGIDChannels)
     End Sub
 
     ''' <summary>The P25 band plan of a site: 16 plans (0 to F) of base frequency and spacing.</summary>
@@ -221,6 +221,8 @@ Partial Public Class DynamicDatabase_C
             Records.AddRange(Above.Parent.Nodes.Cast(Of TreeNode))
             Above = Above.Parent
         Loop
+        ' An open cell edit ends here, while its row is still there to take it.
+        FinishEdits()
         ClearTables()
         For Each Child As TreeNode In Records
             Dim Table As DataTable = TableOf(RecordType(Child))

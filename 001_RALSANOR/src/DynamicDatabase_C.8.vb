@@ -138,7 +138,8 @@ Partial Public Class DynamicDatabase_C
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Search"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TGID") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "0"
-                                ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
+                                ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP14_1" AndAlso
+                                    CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "All"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TDMASlot") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Any"
@@ -406,7 +407,8 @@ Partial Public Class DynamicDatabase_C
                                             ' TGID is not range-checked. Quotes are removed, the
                                             ' text is trimmed and at most 10 characters are kept.
                                             CurrentMyDataGridView_C.Item(X, R).Value = Mid(S, 1, 10)
-                                        ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
+                                        ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP14_1" AndAlso
+                                            CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
                                             S = Data(I).Replace("""", String.Empty)
                                             S = StrConv(S.Trim, VbStrConv.ProperCase)
                                             ' "Analog" is tested before "Digital", so text

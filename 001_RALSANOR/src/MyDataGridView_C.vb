@@ -10,6 +10,8 @@ Public Class MyDataGridView_C
     ''' </summary>
     Private _MouseMove As Boolean
     Private _LocationRecursion As Boolean
+    ''' <summary>The button of the mouse click being handled; Left outside a click.</summary>
+    Private _ClickButton As MouseButtons = MouseButtons.Left
 
 #Region "Single Left Click Edit"
     ''' <summary>
@@ -705,10 +707,20 @@ Public Class MyDataGridView_C
         End Select
     End Sub
 
+    ''' <summary>Mono raises CellContentClick for a click of any button, Windows for the left one only.</summary>
+    Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+        _ClickButton = e.Button
+        Try
+            MyBase.OnMouseClick(e)
+        Finally
+            _ClickButton = MouseButtons.Left
+        End Try
+    End Sub
+
     ' Combo Box Column Click Event
     Private Sub MyDataGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellContentClick
-        ' Clicks on the row header or column header are ignored.
-        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 Then
+        ' Clicks on the row header or column header, and those of another button than the left, are ignored.
+        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 OrElse _ClickButton <> MouseButtons.Left Then
             Exit Sub
         End If
         Dim StrTemp As String
@@ -762,6 +774,8 @@ Public Class MyDataGridView_C
                 EA.Dispose()
                 EA = Nothing
             Case "AudioType"
+                ' Only the conventional channels' grid holds an audio option; a talk group's audio type is no tone.
+                If Me.Name <> "MyDataGridView_C_TP15_1" Then Exit Sub
                 Dim AT As New FrmAudioOption_C()
                 AT.Tag = Me.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                 If AT.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then

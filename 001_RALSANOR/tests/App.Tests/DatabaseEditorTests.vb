@@ -439,7 +439,7 @@ Public Class DatabaseCTests
         Try
             Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
             Tree(Editor).SelectedNode = Group
-            Dim Grid As MyDataGridView_C = CType(Editor.Controls.Find("MyDataGridView_C_TP14_1", True)(0), MyDataGridView_C)
+            Dim Grid As MyDataGridView_C = CType(Editor.Controls.Find("MyDataGridView_C_TP15_1", True)(0), MyDataGridView_C)
             Application.DoEvents()
             Assert.Equal(2, Grid.Rows.Count)
             ' The right click that opens the grid menu on the Name column; Mono's grid then
@@ -461,6 +461,39 @@ Public Class DatabaseCTests
             Member(Of ToolStripMenuItem)(Editor, "SortDescendingToolStripMenuItem").PerformClick()
             Assert.Equal({"MAIN", "ALPHA"}, Names(Group.Nodes))
             Assert.Equal("MAIN", Grid.Item("Name", 0).Value)
+        Finally
+            Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A name typed, then a grid menu opened on a cell open for typing: each Sort ends that edit,
+    ''' orders the nodes and the rows, and leaves no text box over them.
+    ''' </summary>
+    <Fact>
+    Public Sub EachSortAfterTypedCellsOrdersTheRows()
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, FavoritesLines.Take(6).Concat({FavoritesLines(5).Replace("Main", "delta"), FavoritesLines(5).Replace("Main", "charlie")}).Concat(FavoritesLines.Skip(6)))
+        Dim Editor As DynamicDatabase_C = OpenEditor(FileName)
+        Try
+            Dim Group As TreeNode = Tree(Editor).Nodes(0).Nodes(0).Nodes(0)
+            Tree(Editor).SelectedNode = Group
+            Dim Grid As MyDataGridView_C = CType(Editor.Controls.Find("MyDataGridView_C_TP15_1", True)(0), MyDataGridView_C)
+            Grid.CurrentCell = Grid.Item("Name", 1)
+            Grid.BeginEdit(True)
+            Grid.EditingControl.Text = "bravo"
+            Grid.CurrentCell = Grid.Item("Name", 2)
+            Grid.BeginEdit(True)
+            For Each Sort As String() In {({"SortAscendingToolStripMenuItem", "bravo", "charlie", "Main"}), ({"SortDescendingToolStripMenuItem", "Main", "charlie", "bravo"}),
+                                          ({"SortAscendingToolStripMenuItem", "bravo", "charlie", "Main"}), ({"SortDescendingToolStripMenuItem", "Main", "charlie", "bravo"})}
+                Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns("Name").Index, 2, False)
+                GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Grid,
+                    {New MouseEventArgs(MouseButtons.Right, 1, Cell.X + 5, Cell.Y + 5, 0)})
+                Member(Of ToolStripMenuItem)(Editor, Sort(0)).PerformClick()
+                Assert.Equal(Sort.Skip(1), Names(Group.Nodes))
+                Assert.Equal(Sort.Skip(1), Grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Name").Value)))
+                Assert.Null(Grid.EditingControl)
+            Next
         Finally
             Close(Editor)
         End Try

@@ -266,7 +266,7 @@ Public Class FavoritesCloseReportTests
             Assert.Equal("Unit IDs", Tabs.SelectedTab.Text)
             Assert.Equal({"Chief"}, TableNames(Editor, "MyDataGridView_C_TP6_1"))
             Assert.Equal("Tone=3 / Level=5", Find(Of DataGridView)(Editor, "MyDataGridView_C_TP6_1").Rows(0).Cells("AlertTone").FormattedValue)
-            Assert.Equal({"Patrol"}, TableNames(Editor, "MyDataGridView_C_TP15_1"))
+            Assert.Equal({"Patrol"}, TableNames(Editor, "MyDataGridView_C_TP14_1"))
             Tree.SelectedNode = Metro.Nodes(0)
             Assert.Equal("Sites", Tabs.SelectedTab.Text)
             Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
@@ -307,9 +307,9 @@ Public Class FavoritesCloseReportTests
             Assert.Equal({"North"}, TableNames(Editor, "MyDataGridView_C_TP5_1"))
             Tree.SelectedNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
             Assert.Equal({"Dispatch"}, TableNames(Editor, "MyDataGridView_C_TP4_1"))
-            Assert.Equal({"Main"}, TableNames(Editor, "MyDataGridView_C_TP14_1"))
+            Assert.Equal({"Main"}, TableNames(Editor, "MyDataGridView_C_TP15_1"))
             Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP5_1"))
-            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP15_1"))
+            Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP14_1"))
             Tree.SelectedNode = Tree.Nodes(1)
             Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP1_1"))
             Assert.Empty(TableNames(Editor, "MyDataGridView_C_TP4_1"))
@@ -328,8 +328,7 @@ Public Class FavoritesCloseReportTests
         Try
             Dim Channel As TreeNode = Find(Of MyTreeView_C)(Editor, "TreeView101").Nodes(0).Nodes(0).Nodes(0).Nodes(0)
             Find(Of MyTreeView_C)(Editor, "TreeView101").SelectedNode = Channel
-            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP14_1")
-            Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns("AlertTone").Index, 0, False)
+            Dim Grid As DataGridView = Find(Of DataGridView)(Editor, "MyDataGridView_C_TP15_1")
             For Each Answer As String() In {({"3", "OK"}), ({"5", "Cancel"}), ({"7", "OK"})}
                 Using Answerer As New Timer With {.Interval = 100}
                     AddHandler Answerer.Tick, Sub()
@@ -339,15 +338,64 @@ Public Class FavoritesCloseReportTests
                                                   Next
                                               End Sub
                     Answerer.Start()
-                    For Each Handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-                        GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(MouseButtons.Left, 1, Cell.X + 5, Cell.Y + 5, 0)})
-                    Next
+                    ClickCell(Grid, "AlertTone", MouseButtons.Left)
                 End Using
                 Assert.False(Grid.IsCurrentCellInEditMode)
             Next
             Grid.CurrentCell = Grid.Rows(0).Cells("Name")
             CType(Grid.DataSource, BindingSource).EndEdit()
             Assert.Equal({"7", "Auto"}, Channel.Tag.ToString.Split(vbTab(0)).Skip(12).Take(2))
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>A click of Button on a cell of the first row, as the grid gets it from the mouse.</summary>
+    Private Shared Sub ClickCell(Grid As DataGridView, Column As String, Button As MouseButtons)
+        Dim Cell As Drawing.Rectangle = Grid.GetCellDisplayRectangle(Grid.Columns(Column).Index, 0, False)
+        For Each Handler As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(Control).GetMethod(Handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, {New MouseEventArgs(Button, 1, Cell.X + 5, Cell.Y + 5, 0)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Conventional channels sit in the second Channels grid and talk groups in the first. A
+    ''' channel's audio option is picked in its dialog, shown readable and kept in its record, and a
+    ''' right click there opens only the grid menu, whose Cut gives All (empty); a talk group's audio
+    ''' type opens no dialog, and Cut gives it All.
+    ''' </summary>
+    <Fact>
+    Public Sub OnlyAConventionalChannelsAudioTypeTakesTheDialogsTone()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile())
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim Channel As TreeNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Dim TalkGroup As TreeNode = Tree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
+            Dim Dialogs As New HashSet(Of Form)
+            Using Answerer As New Timer With {.Interval = 100}
+                AddHandler Answerer.Tick, Sub()
+                                              For Each Dialog As FrmAudioOption_C In Application.OpenForms.OfType(Of FrmAudioOption_C).Where(Function(f) f.Visible AndAlso Dialogs.Add(f)).ToList
+                                                  Dialog.ComboBox1.SelectedIndex = 1
+                                                  Dialog.ComboBox2.SelectedItem = "CTCSS 71.9Hz"
+                                                  Dialog.DialogResult = DialogResult.OK
+                                              Next
+                                          End Sub
+                Answerer.Start()
+                For Each Node As TreeNode In {Channel, TalkGroup}
+                    Tree.SelectedNode = Node
+                    Dim Grid As DataGridView = Find(Of DataGridView)(Editor, If(Node Is Channel, "MyDataGridView_C_TP15_1", "MyDataGridView_C_TP14_1"))
+                    Dim Field As Integer = If(Node Is Channel, 7, 6)
+                    ClickCell(Grid, "AudioType", MouseButtons.Left)
+                    CType(Grid.DataSource, BindingSource).EndEdit()
+                    Assert.Equal(If(Node Is Channel, "CTCSS 71.9Hz", "ALL"), Grid.Rows(0).Cells("AudioType").FormattedValue)
+                    Assert.Equal(If(Node Is Channel, "TONE=C71.9", "ALL"), Node.Tag.ToString.Split(vbTab(0))(Field))
+                    ClickCell(Grid, "AudioType", MouseButtons.Right)
+                    ExitAndEditorsTests.MenuItem(Editor, "CutToolStripMenuItem").PerformClick()
+                    CType(Grid.DataSource, BindingSource).EndEdit()
+                    Assert.Equal(If(Node Is Channel, String.Empty, "All"), Node.Tag.ToString.Split(vbTab(0))(Field))
+                Next
+            End Using
+            Assert.Equal(1, Dialogs.Count)
         Finally
             DatabaseCTests.Close(Editor)
         End Try
