@@ -158,7 +158,7 @@ Partial Public Class DynamicDatabase_C
                                     CurrentMyDataGridView_C.Item(X, R).Value = "False"
                                 ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP15_1" AndAlso
                                     CurrentMyDataGridView_C.Columns(X).Name.Equals("Attenuator") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "False"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "Off"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = String.Empty
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Contains("Name") Then
@@ -488,9 +488,9 @@ Partial Public Class DynamicDatabase_C
                                             CurrentMyDataGridView_C.Columns(X).Name.Equals("Attenuator") Then
                                             S = Data(I).Replace("""", String.Empty).Trim.ToLower
                                             If S = "true" OrElse S = "on" OrElse S = "1" Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "True"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "On"
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "False"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "Off"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Contains("Name") Then
                                             ' Name text is not trimmed and quotes are not removed.
