@@ -707,7 +707,10 @@ Public Class MyDataGridView_C
         End Select
     End Sub
 
-    ''' <summary>Mono raises CellContentClick for a click of any button, Windows for the left one only.</summary>
+    ''' <summary>
+    ''' Mono raises CellContentClick for a click of any button, Windows for the left one only: the
+    ''' button is kept while the click is handled, and only the left one's content click is raised.
+    ''' </summary>
     Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
         _ClickButton = e.Button
         Try
@@ -717,10 +720,14 @@ Public Class MyDataGridView_C
         End Try
     End Sub
 
+    Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
+        If _ClickButton = MouseButtons.Left Then MyBase.OnCellContentClick(e)
+    End Sub
+
     ' Combo Box Column Click Event
     Private Sub MyDataGridView_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellContentClick
-        ' Clicks on the row header or column header, and those of another button than the left, are ignored.
-        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 OrElse _ClickButton <> MouseButtons.Left Then
+        ' Clicks on the row header or column header are ignored.
+        If e.RowIndex = -1 OrElse e.ColumnIndex = -1 Then
             Exit Sub
         End If
         Dim StrTemp As String
