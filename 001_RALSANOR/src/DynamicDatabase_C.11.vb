@@ -90,7 +90,8 @@ Partial Public Class DynamicDatabase_C
         Grid.AutoGenerateColumns = True
         ' The columns of a grid not shown yet may come only when it shows: each is hidden as it comes.
         AddHandler Grid.ColumnAdded, Sub(sender, e) If e.Column.Name = "NodeHashCode" Then e.Column.Visible = False
-        ' A cell whose value a dialog sets (MyDataGridView_C's CellContentClick) is not opened for typing.
+        ' A cell whose value a dialog sets (MyDataGridView_C's CellContentClick), or the grid menu
+        ' alone (a talk group's audio type), is not opened for typing.
         AddHandler Grid.CellBeginEdit, Sub(sender, e) e.Cancel = PairColumns.Contains(Grid.Columns(e.ColumnIndex).Name) OrElse Grid.Columns(e.ColumnIndex).Name = "AudioType"
         Grid.DataSource = Source
     End Sub
