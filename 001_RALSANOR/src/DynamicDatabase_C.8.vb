@@ -99,7 +99,7 @@ Partial Public Class DynamicDatabase_C
                                     CurrentMyDataGridView_C.Item(X, R).Value = False
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("QuickKey") OrElse
                                     CurrentMyDataGridView_C.Columns(X).Name.Equals("NumberTag") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "None"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "Off"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("IDSearch") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = False
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("HoldTime") Then
@@ -144,9 +144,9 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TDMASlot") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Any"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ServiceType") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "Custom 1"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = General.FindValueByValueInList(General.ServiceCodes(), "Custom 1")
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Delay") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "2 Sec."
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "2"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("VolumeOffset") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "0"
                                 ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP1_1" AndAlso CurrentMyDataGridView_C.Columns(X).Name.Equals("Record") Then
@@ -193,12 +193,12 @@ Partial Public Class DynamicDatabase_C
                                             CurrentMyDataGridView_C.Columns(X).Name.Equals("NumberTag") Then
                                             ' All non-digits are removed, including a minus sign,
                                             ' so "Key 07" becomes 7 and "-5" becomes 5. Values
-                                            ' outside 0 to 99 become "None".
+                                            ' outside 0 to 99 become "Off".
                                             S = Regex.Replace(Data(I), "[^0-9]", String.Empty)
                                             If Common_PS_RF.IsNumericStr(S) AndAlso CInt(S) > -1 AndAlso CInt(S) < 100 Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S))
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "None"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "Off"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("IDSearch") Then
                                             S = Data(I).Replace("""", String.Empty).Trim.ToLower
@@ -208,13 +208,13 @@ Partial Public Class DynamicDatabase_C
                                                 CurrentMyDataGridView_C.Item(X, R).Value = False
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("HoldTime") Then
-                                            ' Digits only, kept if 0 to 255 and stored with the "
-                                            ' Sec." suffix. "12s" becomes "12 Sec.".
+                                            ' Digits only, kept if 0 to 255 and stored as the
+                                            ' number. "12s" becomes "12".
                                             S = Regex.Replace(Data(I), "[^0-9]", String.Empty)
                                             If Common_PS_RF.IsNumericStr(S) AndAlso CInt(S) > -1 AndAlso CInt(S) < 256 Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S)) & " Sec."
+                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S))
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "0 Sec."
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "0"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("EmergencyAlert") OrElse
                                             CurrentMyDataGridView_C.Columns(X).Name.Equals("AlertTone") Then
@@ -430,20 +430,23 @@ Partial Public Class DynamicDatabase_C
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ServiceType") Then
                                             S = Data(I).Replace("""", String.Empty)
                                             S = StrConv(S.Trim, VbStrConv.ProperCase)
+                                            ' A service type is kept by its code: a name or a listed code.
                                             If General.FindValueByValueInList(General.ServiceCodes(), S) <> String.Empty Then
+                                                CurrentMyDataGridView_C.Item(X, R).Value = General.FindValueByValueInList(General.ServiceCodes(), S)
+                                            ElseIf General.FindValueByKeyInList(General.ServiceCodes(), S) <> String.Empty Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Custom 1"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = General.FindValueByValueInList(General.ServiceCodes(), "Custom 1")
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Delay") Then
-                                            ' The minus sign is kept here, so "-5 sec" becomes "-5
-                                            ' Sec.". Only the listed delays are accepted; "05"
-                                            ' does not match and falls back to "2 Sec.".
+                                            ' The minus sign is kept here, so "-5 sec" becomes "-5".
+                                            ' Only the listed delays are accepted; "05" does not
+                                            ' match and falls back to "2".
                                             S = Regex.Replace(Data(I), "[^0-9-]", String.Empty)
                                             If S = "-10" OrElse S = "-5" OrElse S = "0" OrElse S = "1" OrElse S = "2" OrElse S = "3" OrElse S = "4" OrElse S = "5" OrElse S = "10" OrElse S = "30" Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S)) & " Sec."
+                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S))
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "2 Sec."
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "2"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("VolumeOffset") Then
                                             S = Regex.Replace(Data(I), "[^0-9-]", String.Empty)

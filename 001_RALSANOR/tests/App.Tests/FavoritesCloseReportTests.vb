@@ -402,6 +402,41 @@ Public Class FavoritesCloseReportTests
     End Sub
 
     ''' <summary>
+    ''' The grid menu's Cut and Paste leave a record's fields in the file's forms: a service type by
+    ''' its code, a delay or hold time by its number, a quick key or number tag out of range as Off.
+    ''' </summary>
+    <Fact>
+    Public Sub GridMenuCutAndPasteKeepTheFilesForms()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile())
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            Dim Channel As TreeNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
+            Dim TalkGroup As TreeNode = Tree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
+            Dim CountyFire As TreeNode = Tree.Nodes(0).Nodes(0)
+            ' Node, grid, column, clipboard text (Nothing to Cut), field and the form it must hold.
+            For Each Edit As Object() In {
+                New Object() {Channel, "MyDataGridView_C_TP15_1", "ServiceType", "Fire Dispatch", 8, "3"},
+                New Object() {Channel, "MyDataGridView_C_TP15_1", "Delay", "5 sec", 10, "5"},
+                New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "ServiceType", "zz", 7, "208"},
+                New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "Delay", Nothing, 8, "2"},
+                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "HoldTime", "12 Sec.", 9, "12"},
+                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "QuickKey", "100", 7, "Off"},
+                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "NumberTag", Nothing, 8, "Off"}}
+                Tree.SelectedNode = CType(Edit(0), TreeNode)
+                Dim Grid As DataGridView = Find(Of DataGridView)(Editor, CStr(Edit(1)))
+                Grid.CurrentCell = Grid.Rows(0).Cells(CStr(Edit(2)))
+                If Edit(3) IsNot Nothing Then Clipboard.SetDataObject(Edit(3), False)
+                ClickCell(Grid, CStr(Edit(2)), MouseButtons.Right)
+                ExitAndEditorsTests.MenuItem(Editor, If(Edit(3) Is Nothing, "CutToolStripMenuItem", "PasteToolStripMenuItem")).PerformClick()
+                CType(Grid.DataSource, BindingSource).EndEdit()
+                Assert.Equal(Edit(5), CType(Edit(0), TreeNode).Tag.ToString.Split(vbTab(0))(CInt(Edit(4))))
+            Next
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Export / Print gives each list, system and group its own quick key, and a RadioReference
     ''' group no filter read from its stamp line.
     ''' </summary>
