@@ -144,7 +144,7 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TDMASlot") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Any"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ServiceType") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = General.FindValueByValueInList(General.ServiceCodes(), "Custom 1")
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "208" ' Custom 1
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Delay") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "2"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("VolumeOffset") Then
@@ -436,7 +436,7 @@ Partial Public Class DynamicDatabase_C
                                             ElseIf General.FindValueByKeyInList(General.ServiceCodes(), S) <> String.Empty Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = General.FindValueByValueInList(General.ServiceCodes(), "Custom 1")
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "208" ' Custom 1
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Delay") Then
                                             ' The minus sign is kept here, so "-5 sec" becomes "-5".
