@@ -23,7 +23,7 @@ Partial Public Class DynamicDatabase_C
     ''' conversion (as ExportConvertValues reads it), 1 when shown without all values, alignment
     ''' (1 left, 2 right) and the grid column name.
     ''' </summary>
-    Private Function LookupTable(ByVal Type As String, ByVal SystemType As String) As ArrayList
+    Friend Shared Function LookupTable(ByVal Type As String, ByVal SystemType As String) As ArrayList
         Dim Fields As String
         ' The report names a system by its system type (field 6): a trunked one has the Trunk fields.
         If Type = SystemType AndAlso Type <> String.Empty AndAlso Type <> "Conventional" Then Type = "Trunk"

@@ -115,7 +115,7 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("EndCode") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Analog"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("DigitalWaitingTime") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "400 ms"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "400"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("DigitalThresholdMode") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Auto"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("DigitalThresholdLevel") Then
@@ -127,7 +127,7 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("BandType") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Wide"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Modulation") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "Auto"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "AUTO"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("UnitID") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "1"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("Frequency") Then
@@ -135,12 +135,12 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("LCN") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = String.Empty
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ColorCode") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "Search"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "Srch"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TGID") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "0"
                                 ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP14_1" AndAlso
                                     CurrentMyDataGridView_C.Columns(X).Name.Equals("AudioType") Then
-                                    CurrentMyDataGridView_C.Item(X, R).Value = "All"
+                                    CurrentMyDataGridView_C.Item(X, R).Value = "ALL"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TDMASlot") Then
                                     CurrentMyDataGridView_C.Item(X, R).Value = "Any"
                                 ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ServiceType") Then
@@ -284,23 +284,23 @@ Partial Public Class DynamicDatabase_C
                                                 CurrentMyDataGridView_C.Item(X, R).Value = "Analog"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("DigitalWaitingTime") Then
-                                            S = Data(I).Replace("""", String.Empty).Trim.ToLower
-                                            ' The value must match one of these exactly after
-                                            ' lower-casing, with one space before "ms". 400 ms is
-                                            ' absent because it is the fallback.
-                                            If S = "0 ms" OrElse
-                                                S = "100 ms" OrElse
-                                                S = "200 ms" OrElse
-                                                S = "300 ms" OrElse
-                                                S = "500 ms" OrElse
-                                                S = "600 ms" OrElse
-                                                S = "700 ms" OrElse
-                                                S = "800 ms" OrElse
-                                                S = "900 ms" OrElse
-                                                S = "1000 ms" Then
+                                            S = Data(I).Replace("""", String.Empty).ToLower.Replace("ms", String.Empty).Trim
+                                            ' The number must be one of these, with or without
+                                            ' "ms", and is stored as the number. 400 is absent
+                                            ' because it is the fallback.
+                                            If S = "0" OrElse
+                                                S = "100" OrElse
+                                                S = "200" OrElse
+                                                S = "300" OrElse
+                                                S = "500" OrElse
+                                                S = "600" OrElse
+                                                S = "700" OrElse
+                                                S = "800" OrElse
+                                                S = "900" OrElse
+                                                S = "1000" Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "400 ms"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "400"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("DigitalThresholdMode") Then
                                             S = Data(I).Replace("""", String.Empty)
@@ -359,7 +359,7 @@ Partial Public Class DynamicDatabase_C
                                             If S = "NFM" OrElse S = "FM" Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Auto"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "AUTO"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Name = "MyDataGridView_C_TP15_1" AndAlso
                                             CurrentMyDataGridView_C.Columns(X).Name.Equals("Modulation") Then
@@ -368,7 +368,7 @@ Partial Public Class DynamicDatabase_C
                                             If S = "AM" OrElse S = "NFM" OrElse S = "FM" OrElse S = "WFM" OrElse S = "FMB" Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Auto"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "AUTO"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("UnitID") Then
                                             S = Regex.Replace(Data(I), "[^0-9]", String.Empty)
@@ -400,7 +400,7 @@ Partial Public Class DynamicDatabase_C
                                             If Common_PS_RF.IsNumericStr(S) AndAlso CInt(S) > -1 AndAlso CInt(S) < 16 Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S))
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Search"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "Srch"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TGID") Then
                                             S = Data(I).Replace("""", String.Empty).Trim
@@ -412,13 +412,13 @@ Partial Public Class DynamicDatabase_C
                                             S = Data(I).Replace("""", String.Empty)
                                             S = StrConv(S.Trim, VbStrConv.ProperCase)
                                             ' "Analog" is tested before "Digital", so text
-                                            ' containing both is stored as "Analog".
+                                            ' containing both is stored as "ANALOG".
                                             If S.Contains("Analog") Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Analog"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "ANALOG"
                                             ElseIf S.Contains("Digital") Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "Digital"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "DIGITAL"
                                             Else
-                                                CurrentMyDataGridView_C.Item(X, R).Value = "All"
+                                                CurrentMyDataGridView_C.Item(X, R).Value = "ALL"
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("TDMASlot") Then
                                             S = Data(I).Replace("""", String.Empty).Trim

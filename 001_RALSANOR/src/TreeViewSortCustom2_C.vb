@@ -1,9 +1,8 @@
 Option Compare Text
 
 ''' <summary>
-''' Compares the third scanner family's channel nodes (C-Freq, T-Freq, TGID) by the value of one
-''' grid column, taken from each node's tab separated Tag. A column with no field in the node's
-''' record compares by the node text.
+''' Compares the third scanner family's nodes by the value of one grid column, taken from each
+''' node's tab separated Tag. A column with no field in the node's record compares by the node text.
 ''' </summary>
 Public Class TreeViewSortCustom2_C
     Implements IComparer(Of TreeNode)
@@ -39,59 +38,13 @@ Public Class TreeViewSortCustom2_C
 
     Private Function FieldValue(ByVal Node As TreeNode, ByRef IsNumber As Boolean) As String
         If Node.Tag Is Nothing Then Return Node.Text
-        Dim Data() As String = Node.Tag.ToString.Split(New String() {vbTab}, StringSplitOptions.None)
-        Dim Index As Integer = -1
-        Select Case Data(0)
-            Case "C-Freq"
-                Select Case _DataPropertyName
-                    Case "ChannelName", "Name" : Index = 3
-                    Case "Avoid", "Lockout" : Index = 4
-                    Case "Frequency" : Index = 5 : IsNumber = True
-                    Case "Modulation" : Index = 6
-                    Case "Tone", "AudioOption" : Index = 7
-                    Case "ServiceType" : Index = 8 : IsNumber = True
-                    Case "Att", "Attenuator" : Index = 9
-                    Case "Delay" : Index = 10 : IsNumber = True
-                    Case "VolOffset", "VolumeOffset" : Index = 11 : IsNumber = True
-                    Case "AlertTone" : Index = 12
-                    Case "AlertLevel", "AlertVolume" : Index = 13
-                    Case "AlertColor", "AlertLight" : Index = 14
-                    Case "AlertPattern" : Index = 15
-                    Case "NumberTag" : Index = 16 : IsNumber = True
-                    Case "Pri", "Priority" : Index = 17
-                End Select
-            Case "T-Freq"
-                Select Case _DataPropertyName
-                    Case "ChannelName" : Index = 3
-                    Case "Avoid", "Lockout" : Index = 4
-                    Case "Frequency" : Index = 5 : IsNumber = True
-                    Case "LCN" : Index = 6 : IsNumber = True
-                    Case "ColorCode" : Index = 7 : IsNumber = True
-                End Select
-            Case "TGID"
-                Select Case _DataPropertyName
-                    Case "ChannelName", "TGIDName", "Name" : Index = 3
-                    Case "Avoid", "Lockout" : Index = 4
-                    Case "TGID" : Index = 5 : IsNumber = True
-                    Case "AudioType" : Index = 6
-                    Case "ServiceType" : Index = 7 : IsNumber = True
-                    Case "Delay" : Index = 8 : IsNumber = True
-                    Case "VolOffset", "VolumeOffset" : Index = 9 : IsNumber = True
-                    Case "AlertTone" : Index = 10
-                    Case "AlertLevel", "AlertVolume" : Index = 11
-                    Case "AlertColor", "AlertLight" : Index = 12
-                    Case "AlertPattern" : Index = 13
-                    Case "NumberTag" : Index = 14 : IsNumber = True
-                    Case "Pri", "Priority" : Index = 15
-                    Case "TDMASlot" : Index = 16
-                End Select
-        End Select
-        If Index < 0 OrElse Index >= Data.Length Then
-            IsNumber = False
-            Return Node.Text
-        End If
-        If IsNumber AndAlso Not IsNumeric(Data(Index)) Then IsNumber = False
-        Return Data(Index)
+        Dim Data() As String = Node.Tag.ToString.Split({vbCrLf}, StringSplitOptions.None)(0).Split(vbTab(0))
+        ' The clicked column's field in the record layout the grids show; a value that is a number
+        ' compares by value.
+        Dim Field As Object() = DynamicDatabase_C.LookupTable(Data(0), String.Empty).Cast(Of Object()).FirstOrDefault(Function(f) CStr(f(5)) = _DataPropertyName)
+        If Field Is Nothing OrElse CInt(Field(1)) >= Data.Length Then Return Node.Text
+        IsNumber = IsNumeric(Data(CInt(Field(1))))
+        Return Data(CInt(Field(1)))
     End Function
 
 End Class

@@ -362,7 +362,7 @@ Public Class FavoritesCloseReportTests
     ''' Conventional channels sit in the second Channels grid and talk groups in the first. A
     ''' channel's audio option is picked in its dialog, shown readable and kept in its record, and a
     ''' right click there opens only the grid menu, whose Cut gives All (empty); a talk group's audio
-    ''' type opens no dialog, and Cut gives it All.
+    ''' type opens no dialog, and Cut gives it ALL.
     ''' </summary>
     <Fact>
     Public Sub OnlyAConventionalChannelsAudioTypeTakesTheDialogsTone()
@@ -392,7 +392,7 @@ Public Class FavoritesCloseReportTests
                     ClickCell(Grid, "AudioType", MouseButtons.Right)
                     ExitAndEditorsTests.MenuItem(Editor, "CutToolStripMenuItem").PerformClick()
                     CType(Grid.DataSource, BindingSource).EndEdit()
-                    Assert.Equal(If(Node Is Channel, String.Empty, "All"), Node.Tag.ToString.Split(vbTab(0))(Field))
+                    Assert.Equal(If(Node Is Channel, String.Empty, "ALL"), Node.Tag.ToString.Split(vbTab(0))(Field))
                 Next
             End Using
             Assert.Equal(1, Dialogs.Count)
@@ -403,7 +403,8 @@ Public Class FavoritesCloseReportTests
 
     ''' <summary>
     ''' The grid menu's Cut and Paste leave a record's fields in the file's forms: a service type by
-    ''' its code, a delay or hold time by its number, a quick key or number tag out of range as Off.
+    ''' its code, a delay, hold time or digital waiting time by its number, a quick key or number tag
+    ''' out of range as Off, a modulation, color code or talk group's audio type as the file spells it.
     ''' </summary>
     <Fact>
     Public Sub GridMenuCutAndPasteKeepTheFilesForms()
@@ -413,6 +414,9 @@ Public Class FavoritesCloseReportTests
             Dim Channel As TreeNode = Tree.Nodes(0).Nodes(0).Nodes(0).Nodes(0)
             Dim TalkGroup As TreeNode = Tree.Nodes(0).Nodes(1).Nodes(1).Nodes(0)
             Dim CountyFire As TreeNode = Tree.Nodes(0).Nodes(0)
+            Dim Site As TreeNode = Tree.Nodes(0).Nodes(1).Nodes(0)
+            Tree.SelectedNode = Site
+            Dim SiteFrequency As TreeNode = Editor.AddNodeAtLevel("Freq")
             ' Node, grid, column, clipboard text (Nothing to Cut), field and the form it must hold.
             For Each Edit As Object() In {
                 New Object() {Channel, "MyDataGridView_C_TP15_1", "ServiceType", "Fire Dispatch", 8, "3"},
@@ -421,7 +425,11 @@ Public Class FavoritesCloseReportTests
                 New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "Delay", Nothing, 8, "2"},
                 New Object() {CountyFire, "MyDataGridView_C_TP1_1", "HoldTime", "12 Sec.", 9, "12"},
                 New Object() {CountyFire, "MyDataGridView_C_TP1_1", "QuickKey", "100", 7, "Off"},
-                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "NumberTag", Nothing, 8, "Off"}}
+                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "NumberTag", Nothing, 8, "Off"},
+                New Object() {Site, "MyDataGridView_C_TP5_1", "DigitalWaitingTime", "500", 13, "500"},
+                New Object() {Site, "MyDataGridView_C_TP5_1", "Modulation", Nothing, 8, "AUTO"},
+                New Object() {SiteFrequency, "MyDataGridView_C_TP9_1", "ColorCode", "x", 7, "Srch"},
+                New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "AudioType", "digital", 6, "DIGITAL"}}
                 Tree.SelectedNode = CType(Edit(0), TreeNode)
                 Dim Grid As DataGridView = Find(Of DataGridView)(Editor, CStr(Edit(1)))
                 Grid.CurrentCell = Grid.Rows(0).Cells(CStr(Edit(2)))
@@ -430,6 +438,38 @@ Public Class FavoritesCloseReportTests
                 ExitAndEditorsTests.MenuItem(Editor, If(Edit(3) Is Nothing, "CutToolStripMenuItem", "PasteToolStripMenuItem")).PerformClick()
                 CType(Grid.DataSource, BindingSource).EndEdit()
                 Assert.Equal(Edit(5), CType(Edit(0), TreeNode).Tag.ToString.Split(vbTab(0))(CInt(Edit(4))))
+            Next
+        Finally
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Sort Ascending on a column of the Systems or Unit IDs grid orders the nodes and the rows by
+    ''' that column's field, a number by its value.
+    ''' </summary>
+    <Fact>
+    Public Sub SortOrdersSystemsAndUnitIDsByTheClickedColumn()
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(MetroFile(
+            String.Join(vbTab, {"UnitIds", "", "", "Adam", "30", "Off", "Auto", "Off", "On"}),
+            String.Join(vbTab, {"UnitIds", "", "", "Chief", "7", "Off", "Auto", "Off", "On"}),
+            String.Join(vbTab, {"Conventional", "", "", "Alpha", "Off", "", "Conventional", "10", "Off", "0", "Off", "Off", "400", "Manual", "8"}),
+            String.Join(vbTab, {"Conventional", "", "", "Beta", "Off", "", "Conventional", "9", "Off", "0", "Off", "Off", "400", "Manual", "8"})))
+        Try
+            Dim Tree As MyTreeView_C = Find(Of MyTreeView_C)(Editor, "TreeView101")
+            ' Selected node, grid, column, and two names in the order ascending gives them.
+            For Each Sort As Object() In {
+                New Object() {Tree.Nodes(0), "MyDataGridView_C_TP1_1", "QuickKey", New String() {"Beta", "Alpha"}},
+                New Object() {Tree.Nodes(0).Nodes(1).Nodes(1), "MyDataGridView_C_TP6_1", "UnitID", New String() {"Chief", "Adam"}}}
+                Dim Node As TreeNode = CType(Sort(0), TreeNode)
+                Dim Names As String() = CType(Sort(3), String())
+                Tree.SelectedNode = Node
+                Dim Grid As DataGridView = Find(Of DataGridView)(Editor, CStr(Sort(1)))
+                Grid.CurrentCell = Grid.Rows(0).Cells(CStr(Sort(2)))
+                ClickCell(Grid, CStr(Sort(2)), MouseButtons.Right)
+                ExitAndEditorsTests.MenuItem(Editor, "SortAscendingToolStripMenuItem").PerformClick()
+                Assert.Equal(Names, Node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).Where(Function(n) Names.Contains(n)))
+                Assert.Equal(Names, TableNames(Editor, CStr(Sort(1))).Where(Function(n) Names.Contains(n)))
             Next
         Finally
             DatabaseCTests.Close(Editor)
