@@ -103,6 +103,10 @@ Partial Public Class DynamicDatabase_C
 
     Private Sub SetupSystemsTable()
         DtSystems = SetupTable("Trunk")
+        ' A conventional system's own fields (Digital Waiting Time and the threshold) have columns too.
+        For Each Field As Object() In LookupTable("Conventional", String.Empty)
+            If Not DtSystems.Columns.Contains(CStr(Field(5))) Then DtSystems.Columns.Add(CStr(Field(5)), GetType(String))
+        Next
         BsSystems = New BindingSource With {.DataSource = DtSystems}
     End Sub
 

@@ -426,7 +426,7 @@ Public Class FavoritesCloseReportTests
                 New Object() {CountyFire, "MyDataGridView_C_TP1_1", "HoldTime", "12 Sec.", 9, "12"},
                 New Object() {CountyFire, "MyDataGridView_C_TP1_1", "QuickKey", "100", 7, "Off"},
                 New Object() {CountyFire, "MyDataGridView_C_TP1_1", "NumberTag", Nothing, 8, "Off"},
-                New Object() {Site, "MyDataGridView_C_TP5_1", "DigitalWaitingTime", "500", 13, "500"},
+                New Object() {CountyFire, "MyDataGridView_C_TP1_1", "DigitalWaitingTime", "500", 12, "500"},
                 New Object() {Site, "MyDataGridView_C_TP5_1", "Modulation", Nothing, 8, "AUTO"},
                 New Object() {SiteFrequency, "MyDataGridView_C_TP9_1", "ColorCode", "x", 7, "Srch"},
                 New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "AudioType", "digital", 6, "DIGITAL"}}
