@@ -97,8 +97,8 @@ Public Class ConvertPCMToMP3
         Try
             ' Closing the input lets the encoder flush its last frames before it exits.
             _Encoder.StandardInput.Close()
-            If Not _Encoder.WaitForExit(2000) Then _Encoder.Kill()
-            _Reader.Join(2000)
+            If Not _Encoder.WaitForExit(10000) Then _Encoder.Kill()
+            _Reader.Join(10000)
         Catch ex As Exception
         End Try
         _Encoder.Dispose()
