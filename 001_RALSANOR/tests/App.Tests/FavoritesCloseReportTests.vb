@@ -401,6 +401,16 @@ Public Class FavoritesCloseReportTests
         End Try
     End Sub
 
+    ''' <summary>With the node selected, right-clicks the column's first cell in the grid and clicks the grid menu's item.</summary>
+    Private Shared Function UseGridMenu(Editor As DynamicDatabase_C, Node As TreeNode, GridName As String, Column As String, Item As String) As DataGridView
+        Find(Of MyTreeView_C)(Editor, "TreeView101").SelectedNode = Node
+        Dim Grid As DataGridView = Find(Of DataGridView)(Editor, GridName)
+        Grid.CurrentCell = Grid.Rows(0).Cells(Column)
+        ClickCell(Grid, Column, MouseButtons.Right)
+        ExitAndEditorsTests.MenuItem(Editor, Item).PerformClick()
+        Return Grid
+    End Function
+
     ''' <summary>
     ''' The grid menu's Cut and Paste leave a record's fields in the file's forms: a service type by
     ''' its code, a delay, hold time or digital waiting time by its number, a quick key or number tag
@@ -430,12 +440,8 @@ Public Class FavoritesCloseReportTests
                 New Object() {Site, "MyDataGridView_C_TP5_1", "Modulation", Nothing, 8, "AUTO"},
                 New Object() {SiteFrequency, "MyDataGridView_C_TP9_1", "ColorCode", "x", 7, "Srch"},
                 New Object() {TalkGroup, "MyDataGridView_C_TP14_1", "AudioType", "digital", 6, "DIGITAL"}}
-                Tree.SelectedNode = CType(Edit(0), TreeNode)
-                Dim Grid As DataGridView = Find(Of DataGridView)(Editor, CStr(Edit(1)))
-                Grid.CurrentCell = Grid.Rows(0).Cells(CStr(Edit(2)))
                 If Edit(3) IsNot Nothing Then Clipboard.SetDataObject(Edit(3), False)
-                ClickCell(Grid, CStr(Edit(2)), MouseButtons.Right)
-                ExitAndEditorsTests.MenuItem(Editor, If(Edit(3) Is Nothing, "CutToolStripMenuItem", "PasteToolStripMenuItem")).PerformClick()
+                Dim Grid As DataGridView = UseGridMenu(Editor, CType(Edit(0), TreeNode), CStr(Edit(1)), CStr(Edit(2)), If(Edit(3) Is Nothing, "CutToolStripMenuItem", "PasteToolStripMenuItem"))
                 CType(Grid.DataSource, BindingSource).EndEdit()
                 Assert.Equal(Edit(5), CType(Edit(0), TreeNode).Tag.ToString.Split(vbTab(0))(CInt(Edit(4))))
             Next
@@ -463,11 +469,7 @@ Public Class FavoritesCloseReportTests
                 New Object() {Tree.Nodes(0).Nodes(1).Nodes(1), "MyDataGridView_C_TP6_1", "UnitID", New String() {"Chief", "Adam"}}}
                 Dim Node As TreeNode = CType(Sort(0), TreeNode)
                 Dim Names As String() = CType(Sort(3), String())
-                Tree.SelectedNode = Node
-                Dim Grid As DataGridView = Find(Of DataGridView)(Editor, CStr(Sort(1)))
-                Grid.CurrentCell = Grid.Rows(0).Cells(CStr(Sort(2)))
-                ClickCell(Grid, CStr(Sort(2)), MouseButtons.Right)
-                ExitAndEditorsTests.MenuItem(Editor, "SortAscendingToolStripMenuItem").PerformClick()
+                UseGridMenu(Editor, Node, CStr(Sort(1)), CStr(Sort(2)), "SortAscendingToolStripMenuItem")
                 Assert.Equal(Names, Node.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).Where(Function(n) Names.Contains(n)))
                 Assert.Equal(Names, TableNames(Editor, CStr(Sort(1))).Where(Function(n) Names.Contains(n)))
             Next
