@@ -111,7 +111,7 @@ Public Class ImportTests
                     Exit Do
                 End Using
             Catch ex As SocketException
-                If Waited.ElapsedMilliseconds > 10000 Then Throw
+                If Waited.ElapsedMilliseconds > 30000 Then Throw
                 Threading.Thread.Sleep(100)
             End Try
         Loop
