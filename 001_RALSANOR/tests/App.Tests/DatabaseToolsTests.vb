@@ -7,35 +7,11 @@
 Public Class DatabaseToolsTests
 
     ''' <summary>
-    ''' Starts the program for Model behind its trial splash, as the user does by pressing OK.
-    ''' </summary>
-    Private Shared Sub StartProgram(Model As Main.RadioType)
-        Main.ProgramDataFilesPath = Path.Combine(Path.GetTempPath(), "AppTests", Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
-        ' Each test is a fresh start: nothing is left of an earlier main window.
-        Main.fMain = Nothing
-        Main.VirtualScanner1 = Nothing
-        Main._RadioType = Model
-        Main.CommPort = "NONE"
-        ' The trial's splash waits for its OK, which the user gives.
-        Dim Closer As New Timer With {.Interval = 300}
-        AddHandler Closer.Tick, Sub()
-                                    For Each Splash As FrmSplash In Application.OpenForms.OfType(Of FrmSplash).ToList
-                                        Closer.Stop()
-                                        CType(Splash.Controls.Find("Button2", True)(0), Button).PerformClick()
-                                    Next
-                                End Sub
-        Closer.Start()
-        Assert.True(Main.Start())
-        Main.fMain.Show()
-        Application.DoEvents()
-    End Sub
-
-    ''' <summary>
     ''' Starts a DMA scanner's program and opens a new database in its editor with one channel
     ''' group holding the channels given as name and frequency.
     ''' </summary>
     Private Shared Function OpenDMAEditor(ParamArray Channels() As String) As DynamicDatabase_B
-        StartProgram(Main.RadioType.BCD996XT)
+        ImportTests.StartProgram(Main.RadioType.BCD996XT)
         ' The class-2 editor is on the database page of the main window.
         Dim Tabs As TabControl = CType(Main.fMain.Controls.Find("TabControl1", True)(0), TabControl)
         Dim Page As TabPage = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11")
@@ -87,7 +63,7 @@ Public Class DatabaseToolsTests
     ''' </summary>
     <Fact>
     Public Sub FavoritesFindNextSelectsAndReplaceAllRenamesOnlyTheMatches()
-        StartProgram(Main.RadioType.BCD536HP)
+        ImportTests.StartProgram(Main.RadioType.BCD536HP)
         Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
         Dim Channel = Function(Name As String) String.Join(vbTab, {"C-Freq", "", "", Name, "Off", "154430000", "AUTO", "", "21", "Off", "2", "0", "Off", "Auto", "Off", "On", "Off", "Off"})
         File.WriteAllLines(Main.DBFile_C, {String.Join(vbTab, {"F-List", "County", "", "Off", "On", "Off", "Off"}),
@@ -143,7 +119,7 @@ Public Class DatabaseToolsTests
     ''' </summary>
     <Fact>
     Public Sub FavoritesUpperCaseTextTagsChangeNamesThatDifferOnlyInCase()
-        StartProgram(Main.RadioType.BCD536HP)
+        ImportTests.StartProgram(Main.RadioType.BCD536HP)
         Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
         File.WriteAllLines(Main.DBFile_C, {String.Join(vbTab, {"F-List", "county", "", "Off", "On", "Off", "Off"}),
             String.Join(vbTab, {"Conventional", "", "", "fire net", "Off", "", "Conventional", "Off", "Off", "0", "Off", "Off", "400", "Manual", "8"})})
@@ -172,7 +148,7 @@ Public Class DatabaseToolsTests
     ''' </summary>
     <Fact>
     Public Sub FavoritesEditorOpenedAgainDrawsAndUsesItsTree()
-        StartProgram(Main.RadioType.BCD536HP)
+        ImportTests.StartProgram(Main.RadioType.BCD536HP)
         Dim Item = Function(Form As Form, Name As String) CType(Form.GetType.GetProperty(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), ToolStripMenuItem)
         Item(Main.fMain, "FavoritesEditorToolStripMenuItem").PerformClick()
         Item(Main.DynDB_C, "ExitMenuItem").PerformClick()
@@ -221,7 +197,7 @@ Public Class DatabaseToolsTests
     ''' </summary>
     <Fact>
     Public Sub FavoritesFindDuplicatesCountsAndFindsTheSharedFrequency()
-        StartProgram(Main.RadioType.BCD536HP)
+        ImportTests.StartProgram(Main.RadioType.BCD536HP)
         Main.DBFile_C = Path.Combine(Main.ProgramDataFilesPath, "f_000001.hpd")
         Dim Channel = Function(Name As String, Frequency As String) String.Join(vbTab, {"C-Freq", "", "", Name, "Off", Frequency, "AUTO", "", "21"})
         File.WriteAllLines(Main.DBFile_C, {"F-List" & vbTab & "County",
@@ -247,7 +223,7 @@ Public Class DatabaseToolsTests
 
     <Fact>
     Public Sub SortOrdersAChannelRangeAndTextTagsTakeTheCaseAsked()
-        StartProgram(Main.RadioType.BC785D)
+        ImportTests.StartProgram(Main.RadioType.BC785D)
         Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "Database.xml")
         Main.DynDB_A.CreateDBFile()
         Dim Rows As Data.DataRowCollection = Main.GDVChannels_A.Table.Rows
