@@ -6,7 +6,20 @@ using System.Windows.Forms;
 public class CustomTextBox : TextBox
 {
     private const int EM_SETRECT = 0xB3;
+    private const int EM_SETRECTNP = 0xB4;
     private const int WM_PAINT = 0xF;
+
+    [StructLayout(LayoutKind.Sequential)]
+    private struct RECT
+    {
+        public int Left;
+        public int Top;
+        public int Right;
+        public int Bottom;
+    }
+
+    [DllImport("user32.dll", CharSet = CharSet.Auto)]
+    private static extern IntPtr SendMessage(IntPtr hWnd, int msg, int wParam, ref RECT lParam);
 
     [DllImport("user32.dll", CharSet = CharSet.Auto)]
     private static extern IntPtr SendMessage(IntPtr hWnd, int msg, int wParam, int lParam);
@@ -23,8 +36,8 @@ public class CustomTextBox : TextBox
     }
 
     /// <summary>
-    /// After each WM_PAINT, the client rectangle is shrunk by 2 pixels per side. Left goes in the
-    /// low 16 bits of lParam and Top in the high 16 bits, so Left 2 and Top 2 give 0x00020002.
+    /// After each WM_PAINT, the client rectangle is shrunk by 2 pixels per side. It is passed as a
+    /// pointer to a RECT in lParam, without asking the control to redraw.
     /// </summary>
     protected override void WndProc(ref Message m)
     {
@@ -36,7 +49,8 @@ public class CustomTextBox : TextBox
             {
                 Rectangle rect = this.ClientRectangle;
                 rect.Inflate(-2, -2);
-                SendMessage(this.Handle, EM_SETRECT, 0, rect.Left | (rect.Top << 16));
+                RECT r = new RECT { Left = rect.Left, Top = rect.Top, Right = rect.Right, Bottom = rect.Bottom };
+                SendMessage(this.Handle, EM_SETRECTNP, 0, ref r);
             }
         }
     }
