@@ -30,7 +30,7 @@ namespace RALSANOR
         {
             try
             {
-                var menuStrip = new MenuStrip();
+                var menuStrip = this.menuStrip1;
                 this.MainMenuStrip = menuStrip;
                 this.Controls.Add(menuStrip);
             }
