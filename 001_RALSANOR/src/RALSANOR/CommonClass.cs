@@ -50,10 +50,16 @@ namespace RALSANOR
                 emlBody += "<br />";
                 mailmsg.Body = emlBody;
                 mailmsg.IsBodyHtml = true;
-                // Sending is synchronous. An SMTP failure propagates to the caller before Dispose
+                // Sending is synchronous. An SMTP failure propagates to the caller after Dispose
                 // runs.
-                emailgmail_info(mailmsg);
-                mailmsg.Dispose();
+                try
+                {
+                    emailgmail_info(mailmsg);
+                }
+                finally
+                {
+                    mailmsg.Dispose();
+                }
             }
         }
 
@@ -68,7 +74,14 @@ namespace RALSANOR
             smtp.Port = Convert.ToInt32("587");
             smtp.Credentials = new System.Net.NetworkCredential("SMTP_USERNAME", "SMTP_PASSWORD");
             smtp.EnableSsl = Convert.ToBoolean("True");
-            smtp.Send(msg);
+            try
+            {
+                smtp.Send(msg);
+            }
+            finally
+            {
+                smtp.Dispose();
+            }
         }
         /// <summary>
         /// A single shared settings instance, read by MailErrorAPI and by every form that reports
