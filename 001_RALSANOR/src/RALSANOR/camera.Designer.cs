@@ -83,7 +83,7 @@ namespace RALSANOR
             // 
             this.AutoScaleDimensions = new System.Drawing.SizeF(6F, 13F);
             this.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font;
-            this.ClientSize = new System.Drawing.Size(844, 581);
+            this.ClientSize = new System.Drawing.Size(1240, 581);
             this.Controls.Add(this.txtrmrk);
             this.Controls.Add(this.drpsbsts);
             this.Controls.Add(this.drpstats);
