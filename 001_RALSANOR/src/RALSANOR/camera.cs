@@ -16,6 +16,7 @@ namespace RALSANOR
         private FilterInfoCollection videoDevices;
         private VideoCaptureDevice videoSource;
         private popup _popup;
+        private System.Threading.SynchronizationContext uiContext;
         /// <summary>
         /// Branch and company ids are read once from the session when the form is created, and
         /// later session changes are not seen.
@@ -28,6 +29,7 @@ namespace RALSANOR
             try
             {
                 InitializeComponent();
+                uiContext = System.Threading.SynchronizationContext.Current;
                 _mdiParent = mdiParent;
                 _popup = parentPopup;
                 // InitializeAsync is not awaited, so the constructor returns before the status
@@ -192,8 +194,15 @@ namespace RALSANOR
             {
                 // Frames arrive on the capture thread, and AForge reuses the frame bitmap after
                 // the handler returns, so it is cloned before being kept. The PictureBox is set
-                // from that thread without Invoke.
-                camerabx.Image = (Bitmap)eventArgs.Frame.Clone();
+                // on the UI thread through that thread's synchronization context, which works
+                // before the form has a window handle, and the image it replaces is disposed.
+                Bitmap frame = (Bitmap)eventArgs.Frame.Clone();
+                uiContext.Post(state =>
+                {
+                    Image oldFrame = camerabx.Image;
+                    camerabx.Image = frame;
+                    oldFrame?.Dispose();
+                }, null);
             }
             catch (Exception ex)
             {
@@ -236,8 +245,13 @@ namespace RALSANOR
                     // Two separate clones are taken: one for the preview box and one for the file.
                     // This keeps each owner's bitmap independent of the live frame, which keeps
                     // being replaced.
+                    Image oldCapture = cpturimgbx.Image;
                     cpturimgbx.Image = (Bitmap)camerabx.Image.Clone();
-                    SaveImage((Bitmap)camerabx.Image.Clone());
+                    oldCapture?.Dispose();
+                    using (Bitmap shot = (Bitmap)camerabx.Image.Clone())
+                    {
+                        SaveImage(shot);
+                    }
                 }
             }
             catch (Exception ex)
