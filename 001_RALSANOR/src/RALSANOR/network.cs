@@ -194,7 +194,10 @@ namespace RALSANOR
                 // them.
                 dataGridView.Rows.Clear(); // Ensure clearing before adding
 
-                foreach (System.Management.ManagementObject device in searcher.Get())
+                using (searcher)
+                using (var devices = searcher.Get())
+                foreach (System.Management.ManagementObject device in devices)
+                using (device)
                 {
                     if (device["Name"] != null && device["DeviceID"] != null)
                     {
@@ -212,11 +215,10 @@ namespace RALSANOR
                             }
                         }
                     }
-                    else
+                    else if ((device["Name"]?.ToString() ?? device["DeviceID"]?.ToString() ?? "").Contains("Bluetooth"))
                     {
-                        // Any PnP entity missing Name or DeviceID adds this row and sets the found
-                        // flag, whether or not it is Bluetooth. After that, the "none found" row
-                        // is not added.
+                        // A Bluetooth entity missing Name or DeviceID adds this row and sets the
+                        // found flag. After that, the "none found" row is not added.
                         dataGridView.Rows.Add("Bluetooth device found, but missing 'Name' or 'DeviceID'");
                         bluetoothFound = true;
                     }
@@ -252,7 +254,10 @@ namespace RALSANOR
                 // 1️⃣ Get All Network Adapters
                 var adapterSearcher = new System.Management.ManagementObjectSearcher("SELECT * FROM Win32_NetworkAdapter WHERE NetConnectionID IS NOT NULL");
 
-                foreach (System.Management.ManagementObject adapter in adapterSearcher.Get())
+                using (adapterSearcher)
+                using (var adapters = adapterSearcher.Get())
+                foreach (System.Management.ManagementObject adapter in adapters)
+                using (adapter)
                 {
                     string adapterName = adapter["Name"]?.ToString() ?? "Unknown";
                     string connectionName = adapter["NetConnectionID"]?.ToString() ?? "N/A";
@@ -260,7 +265,7 @@ namespace RALSANOR
                     // A missing NetEnabled value is shown as Disconnected.
                     string status = (adapter["NetEnabled"] != null && (bool)adapter["NetEnabled"]) ? "Connected" : "Disconnected";
                     // The connection name (NetConnectionID) is passed, not the adapter name.
-                    // GetIPAddress matches it against the interface name or as a substring of the
+                    // GetIPAddress matches it against the interface name or the whole
                     // description.
                     string ipAddress = GetIPAddress(connectionName);
 
@@ -357,7 +362,7 @@ namespace RALSANOR
                 {
                     // The first interface that matches wins, and its first IPv4 unicast address is
                     // returned. IPv6-only interfaces fall through to "No IP Assigned".
-                    if (nic.Name == adapterName || nic.Description.Contains(adapterName))
+                    if (nic.Name == adapterName || nic.Description == adapterName)
                     {
                         foreach (var ip in nic.GetIPProperties().UnicastAddresses)
                         {
