@@ -214,12 +214,21 @@ Public Class MyFolderBrowserDialog
         End Function
 
 
-        <System.Runtime.InteropServices.DllImport("user32.dll", SetLastError:=True)> _
         Public Shared Function SetWindowLong(ByVal hWnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As IntPtr) As IntPtr
+            If IntPtr.Size = 8 Then Return SetWindowLongPtr64(hWnd, nIndex, dwNewLong)
+            Return SetWindowLong32(hWnd, nIndex, dwNewLong)
+        End Function
+
+        <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SetWindowLong", SetLastError:=True)> _
+        Private Shared Function SetWindowLong32(ByVal hWnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As IntPtr) As IntPtr
+        End Function
+
+        <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="SetWindowLongPtr", SetLastError:=True)> _
+        Private Shared Function SetWindowLongPtr64(ByVal hWnd As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As IntPtr) As IntPtr
         End Function
 
         <System.Runtime.InteropServices.DllImport("user32.dll", SetLastError:=True)> _
-        Public Shared Function CallWindowProc(ByVal lpPrevWndFunc As IntPtr, ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Public Shared Function CallWindowProc(ByVal lpPrevWndFunc As IntPtr, ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
         End Function
 
         <System.Runtime.InteropServices.DllImport("user32.dll", CharSet:=System.Runtime.InteropServices.CharSet.Auto, SetLastError:=True)> _
@@ -253,7 +262,7 @@ Public Class MyFolderBrowserDialog
 
 #Region "Private Delegates"
 
-        Private Delegate Function WindowProc(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Private Delegate Function WindowProc(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
 
 #End Region
 
@@ -523,12 +532,12 @@ Public Class MyFolderBrowserDialog
             m_newCallbackOK = Nothing
         End Sub
 
-        Private Function WndProcTV(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Private Function WndProcTV(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
             Select Case Msg
                 Case Win32API.WM_COMMAND
                     ' Edit mode is only flagged for this exact wParam; any other command
                     ' leaves m_Editmode unchanged.
-                    If wParam = &H3000001 Then
+                    If wParam = New IntPtr(&H3000001) Then
                         m_Editmode = True
                     End If
                     Exit Select
@@ -540,7 +549,7 @@ Public Class MyFolderBrowserDialog
             Return Win32API.CallWindowProc(m_oldCallbackTV, hWnd, Msg, wParam, lParam)
         End Function
 
-        Private Function WndProcMake(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Private Function WndProcMake(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
             Select Case Msg
                 Case Win32API.WM_LBUTTONDOWN
                     ' SendEndEdit runs before the original procedure sees the mouse-down, so a
@@ -554,7 +563,7 @@ Public Class MyFolderBrowserDialog
             ' call the original WindowProc
             Return Win32API.CallWindowProc(m_oldCallbackMake, hWnd, Msg, wParam, lParam)
         End Function
-        Private Function WndProcOK(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Private Function WndProcOK(ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
             Select Case Msg
                 Case Win32API.WM_LBUTTONDOWN
                     ' SendEndEdit runs before the original procedure sees the mouse-down, so a

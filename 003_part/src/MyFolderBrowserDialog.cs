@@ -159,10 +159,17 @@ public class MyFolderBrowserDialog
         public static extern IntPtr FindWindow(string lpClassName, string lpWindowName);
         [DllImport("user32.dll", SetLastError = true, CharSet = CharSet.Auto)]
         public static extern IntPtr FindWindowEx(IntPtr hwndParent, IntPtr hwndChildAfter, string lpszClass, string lpszWindow);
+        public static IntPtr SetWindowLong(IntPtr hWnd, int nIndex, IntPtr dwNewLong)
+        {
+            if (IntPtr.Size == 8) return SetWindowLongPtr64(hWnd, nIndex, dwNewLong);
+            return SetWindowLong32(hWnd, nIndex, dwNewLong);
+        }
+        [DllImport("user32.dll", EntryPoint = "SetWindowLong", SetLastError = true)]
+        private static extern IntPtr SetWindowLong32(IntPtr hWnd, int nIndex, IntPtr dwNewLong);
+        [DllImport("user32.dll", EntryPoint = "SetWindowLongPtr", SetLastError = true)]
+        private static extern IntPtr SetWindowLongPtr64(IntPtr hWnd, int nIndex, IntPtr dwNewLong);
         [DllImport("user32.dll", SetLastError = true)]
-        public static extern IntPtr SetWindowLong(IntPtr hWnd, int nIndex, IntPtr dwNewLong);
-        [DllImport("user32.dll", SetLastError = true)]
-        public static extern int CallWindowProc(IntPtr lpPrevWndFunc, IntPtr hWnd, int Msg, int wParam, int lParam);
+        public static extern IntPtr CallWindowProc(IntPtr lpPrevWndFunc, IntPtr hWnd, int Msg, IntPtr wParam, IntPtr lParam);
         [DllImport("user32.dll", SetLastError = true, CharSet = CharSet.Auto)]
         public static extern int GetWindowText(IntPtr hWnd, StringBuilder lpWindowText, int nMaxCount);
         [DllImport("user32.dll", SetLastError = true, CharSet = CharSet.Auto)]
@@ -192,7 +199,7 @@ public class MyFolderBrowserDialog
 
         private IntPtr m_oldCallbackTV; //WndProcを存在させておくための宣言
 
-        private delegate int WindowProc(IntPtr hWnd, int Msg, int wParam, int lParam); //TreeView用
+        private delegate IntPtr WindowProc(IntPtr hWnd, int Msg, IntPtr wParam, IntPtr lParam); //TreeView用
         private WindowProc m_newCallbackTV; //WndProcTVを登録するのに使用
 
         private IntPtr m_TreeView = IntPtr.Zero; //Attach用
@@ -429,7 +436,7 @@ public class MyFolderBrowserDialog
             }
         }
 
-        private int WndProcTV(IntPtr hWnd, int Msg, int wParam, int lParam)
+        private IntPtr WndProcTV(IntPtr hWnd, int Msg, IntPtr wParam, IntPtr lParam)
         {
             switch (Msg)
             {
@@ -438,7 +445,7 @@ public class MyFolderBrowserDialog
                     break;
                 case Win32API.WM_COMMAND:
                     //フォルダ名編集状態（ShowNewFoldButton == trueでのみ感知可能 何度も感知するので１回に絞る）
-                    if (wParam == 0x03000001)
+                    if (wParam == (IntPtr)0x03000001)
                     {
                         m_Editmode = true;
                     }
@@ -448,7 +455,7 @@ public class MyFolderBrowserDialog
             //処理の継続移管命令
             return Win32API.CallWindowProc(m_oldCallbackTV, hWnd, Msg, wParam, lParam);
         }
-        private int WndProcMake(IntPtr hWnd, int Msg, int wParam, int lParam)
+        private IntPtr WndProcMake(IntPtr hWnd, int Msg, IntPtr wParam, IntPtr lParam)
         {
             switch (Msg)
             {
@@ -464,7 +471,7 @@ public class MyFolderBrowserDialog
             //処理の継続移管命令
             return Win32API.CallWindowProc(m_oldCallbackMake, hWnd, Msg, wParam, lParam);
         }
-        private int WndProcOK(IntPtr hWnd, int Msg, int wParam, int lParam)
+        private IntPtr WndProcOK(IntPtr hWnd, int Msg, IntPtr wParam, IntPtr lParam)
         {
             switch (Msg)
             {
