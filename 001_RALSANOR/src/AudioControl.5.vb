@@ -479,7 +479,7 @@ Partial Public Class AudioControl
         If CheckBox201.Checked Then
             RightSpeakerOut = LeftSpeakerOut
             TrackBar204.Value = LeftSpeakerOut
-            SetRightSideLable(LeftSpeakerOut, Label213)
+            SetRightSideLable(LeftSpeakerOut, Label214)
             TrackBar504.Value = LeftSpeakerOut
             SetRightSideLable(LeftSpeakerOut, Label514)
         End If
