@@ -294,7 +294,6 @@ Partial Public Class AudioControl
         Else
             ComboBox104.Enabled = True
         End If
-        ComboBox104.Enabled = True
 
         ' This call comes last, so the recorder starts with the format and bitrate already settled
         ' above.
