@@ -24,13 +24,21 @@ Public Class AudioMeterHort
     End Sub
 
     Private Sub AudioMeterHort_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        e.Graphics.DrawRectangle(New Pen(If(Not Main.IsDarkMode, Color.DarkGray, DMColors.BorderColor)), 0, 0, Width - 1, Height - 1)
+        Using borderPen As New Pen(If(Not Main.IsDarkMode, Color.DarkGray, DMColors.BorderColor))
+            e.Graphics.DrawRectangle(borderPen, 0, 0, Width - 1, Height - 1)
+        End Using
         ' Value 0 to 80 scales the inner width: on a 106-pixel control, Value 40 fills 100 * 0.5 =
         ' 50 pixels.
         e.Graphics.FillRectangle(_MeterBrush, 3.0F, 2.0F, (Width - 6) * CSng(_Value / 80), Height - 4)
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As EventArgs)
+        MyBase.OnResize(e)
+        If _MeterBrush IsNot Nothing AndAlso Width > 0 Then
+            _MeterBrush.Dispose()
+            _MeterBrush = New LinearGradientBrush(New Point(0, 0), New Point(Width, 0), Color.Lime, Color.Red)
+            _MeterBrush.InterpolationColors = _ColorBlend
+        End If
         Invalidate()
     End Sub
 
