@@ -186,6 +186,7 @@ Public Class AudioScope
         End If
 
         If wf Is Nothing Then
+            tsp.Dispose()
             Exit Sub
         End If
 
@@ -227,6 +228,8 @@ Public Class AudioScope
                 Else
                     ' Points past the channel's own half are held one pixel inside it and flagged
                     ' so a limit line is drawn along the edge.
+                    lb = False
+                    ub = False
                     If _Yaxis < cc - _Center / 2 Then
                         _Yaxis = cc - CInt(_Center / 2) + 1
                         lb = True
@@ -284,6 +287,7 @@ Public Class AudioScope
         End If
 
         If wf Is Nothing Then
+            sbf.Dispose()
             Exit Sub
         End If
 
@@ -337,6 +341,7 @@ Public Class AudioScope
                     it1 = 0
                     it2 = _Yaxis
                 Else
+                    ocrpt = False
                     If _Yaxis < y - _Yheight Then
                         _Yaxis = y - _Yheight
                         ocrpt = True
@@ -437,6 +442,7 @@ Public Class AudioScope
         End If
 
         If wf Is Nothing Then
+            sbf.Dispose()
             Exit Sub
         End If
 
