@@ -179,6 +179,8 @@ Public Class BareFrontPanel_DMA
         ' 314 and from y 7 to 470, with 30 px corners.
         Dim h As Integer = Me.Height - 40
 
+        If _pgb IsNot Nothing Then _pgb.Dispose()
+        If _gpOutline IsNot Nothing Then _gpOutline.Dispose()
         _gpOutline = New Drawing2D.GraphicsPath(Drawing2D.FillMode.Winding)
         _gpOutline.AddArc(7, 7, 30, 30, 180, 90)
         _gpOutline.AddLine(22, 7, w + 19, 7)
