@@ -184,7 +184,7 @@ Public Class Button_Type_1
                 e.Graphics.DrawLine(Pen1, CInt(Width / 2), CInt(Height / 2) + 2, CInt(Width / 2), CInt(Height / 2) + 9 - y0)
 
                 Center.X = CInt(Width / 2)
-                Center.Y = CInt(Width / 2)
+                Center.Y = CInt(Height / 2)
                 Pen1.Width = 1
 
                 ' Seven angles from 45 to 315 in steps of 45. Angle 0 is not drawn.
