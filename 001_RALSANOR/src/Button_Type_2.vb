@@ -143,7 +143,7 @@ Public Class Button_Type_2
                             ' The black inset is drawn after the face and before the legend, so a
                             ' legend stays visible on it. At 42 x 31 the inset runs from (5,5) and
                             ' is 30 x 21. Only Style1 draws it.
-                            If _drawrectangle Then .FillRectangle(New SolidBrush(Color.Black), New Rectangle(5, 5, _Rect.Width - 12, _Rect.Height - 10))
+                            If _drawrectangle Then .FillRectangle(Brushes.Black, New Rectangle(5, 5, _Rect.Width - 12, _Rect.Height - 10))
 
                         Case Style.Style2
                             ' The dark outline is drawn first. The face drawn over it is smaller,
@@ -225,7 +225,9 @@ Public Class Button_Type_2
                             ' a fixed width of 30, so it does not follow the control width. It
                             ' runs from 80 to 274 degrees, which covers the left side because GDI+
                             ' angles increase clockwise from the right.
-                            e.Graphics.DrawArc(New Pen(Color.Black, 2), -2, -1, 30, Me.Height + 2, 80, 194)
+                            Using _pen = New Pen(Color.Black, 2)
+                                e.Graphics.DrawArc(_pen, -2, -1, 30, Me.Height + 2, 80, 194)
+                            End Using
 
                     End Select
                     ' The legend is drawn last, over whatever body the style painted. Most
@@ -238,13 +240,13 @@ Public Class Button_Type_2
                             ' height.
                             e.Graphics.DrawString("DEPT", _Font, _textbrush, New Rectangle(_Rect.X, _Rect.Y + 1, _Rect.Width, 15), sf)
                             Using _fontsmall = New Font("Arial", 8, FontStyle.Bold)
-                                e.Graphics.DrawString("SITE", _fontsmall, New SolidBrush(Color.Red), New Rectangle(_Rect.X, _Rect.Y + 12, _Rect.Width, 12), sf)
+                                e.Graphics.DrawString("SITE", _fontsmall, Brushes.Red, New Rectangle(_Rect.X, _Rect.Y + 12, _Rect.Width, 12), sf)
                             End Using
                         Case 2
                             ' Same layout as legend 1, but the top line is ButtonText.
                             e.Graphics.DrawString(_buttontext, _Font, _textbrush, New Rectangle(_Rect.X, _Rect.Y + 1, _Rect.Width, 15), sf)
                             Using _fontsmall = New Font("Arial", 8, FontStyle.Bold)
-                                e.Graphics.DrawString("MOD", _fontsmall, New SolidBrush(Color.Red), New Rectangle(_Rect.X, _Rect.Y + 12, _Rect.Width, 12), sf)
+                                e.Graphics.DrawString("MOD", _fontsmall, Brushes.Red, New Rectangle(_Rect.X, _Rect.Y + 12, _Rect.Width, 12), sf)
                             End Using
                         Case 3
                             Using _font = New Font("Arial", 20, FontStyle.Bold)
@@ -338,12 +340,12 @@ Public Class Button_Type_2
                                 e.Graphics.DrawString("REPLAY", _font, _textbrush, New Rectangle(_Rect.X, _Rect.Y + 1, _Rect.Width, 15), sf)
                             End Using
                             Using _fontsmall = New Font("Arial", 6, FontStyle.Bold)
-                                e.Graphics.DrawString("RECORD", _fontsmall, New SolidBrush(Color.Red), New Rectangle(_Rect.X, _Rect.Y + 13, _Rect.Width, 13), sf)
+                                e.Graphics.DrawString("RECORD", _fontsmall, Brushes.Red, New Rectangle(_Rect.X, _Rect.Y + 13, _Rect.Width, 13), sf)
                             End Using
                         Case 21
                             ' Bar at the top, 16 x 4, starting 10 pixels left of centre. At width
                             ' 42 it covers x 12 to 27.
-                            e.Graphics.FillRectangle(New SolidBrush(_buttontextcolor), _HalfWidth - 10, 3, 16, 4)
+                            e.Graphics.FillRectangle(_textbrush, _HalfWidth - 10, 3, 16, 4)
 
                             ' The offsets move the arrow columns from 50..61 to 22..33 and lift
                             ' the rows by 4. The arrow is placed in fixed pixels and does not
@@ -439,7 +441,7 @@ Public Class Button_Type_2
                         Case 31
                             ' A 6 x 6 square on the left with two stacked labels centred at y 8
                             ' and y 18.
-                            e.Graphics.FillRectangle(New SolidBrush(_buttontextcolor), 8, _HalfHeight - 4, 6, 6)
+                            e.Graphics.FillRectangle(_textbrush, 8, _HalfHeight - 4, 6, 6)
                             Using _font = New Font("Arial", 8, FontStyle.Bold)
                                 ' The two lines use fixed y centres, not _HalfHeight, so they do
                                 ' not move with the height.
@@ -468,7 +470,7 @@ Public Class Button_Type_2
                                 e.Graphics.DrawString("REPLAY", _font, _textbrush, New Point(_HalfWidth - 1, 8), sf)
                             End Using
                             Using _font = New Font("Arial", 7, FontStyle.Bold)
-                                e.Graphics.DrawString("RECORD", _font, New SolidBrush(Color.Red), New Point(_HalfWidth - 1, 20), sf)
+                                e.Graphics.DrawString("RECORD", _font, Brushes.Red, New Point(_HalfWidth - 1, 20), sf)
                             End Using
                         Case 36
                             Using _font = New Font("Arial", 8, FontStyle.Bold)
@@ -519,7 +521,9 @@ Public Class Button_Type_2
                             ' fill.
                             e.Graphics.FillRectangle(Brushes.Orange, New Rectangle(x + 0, y + 9, 10, 7))
                             e.Graphics.FillEllipse(Brushes.Black, New Rectangle(x + 3, y + 9, 4, 4))
-                            e.Graphics.DrawLine(New Pen(Color.Black, 2), x + 5, y + 12, x + 5, y + 15)
+                            Using _pen = New Pen(Color.Black, 2)
+                                e.Graphics.DrawLine(_pen, x + 5, y + 12, x + 5, y + 15)
+                            End Using
                         Case 43
                             ' The same two glyphs as legend 5 with their positions swapped: the
                             ' silver glyph at 7 and the orange glyph at 27.
