@@ -32,8 +32,8 @@ Public Class TreeViewSortCustom2
     Public Function Compare(ByVal x As TreeNode, ByVal y As TreeNode) As Integer _
         Implements IComparer(Of TreeNode).Compare
         ' With On Error Resume Next, a failing step is skipped rather than thrown. A failed
-        ' assignment leaves _x or _y holding its value from the previous comparison, so shared
-        ' fields carry over between calls.
+        ' assignment leaves _x or _y empty, because the shared fields are cleared before each
+        ' comparison.
         On Error Resume Next
 
         _tnodex = x
@@ -53,12 +53,16 @@ Public Class TreeViewSortCustom2
 
         ' Tag must be comma-separated text whose field 0 is the record type (CIN, TFQ or TIN). For
         ' any other type, Compare1 returns empty text for every column.
+        _datax = Nothing
+        _datay = Nothing
         _datax = _tnodex.Tag.ToString.Split(","c)
         _datay = _tnodey.Tag.ToString.Split(","c)
 
         ' Compare1 only ever sets this flag to True, so it must be cleared first. If either node's
         ' field is numeric, both values are compared with Val.
         _SortNumber = False
+        _x = String.Empty
+        _y = String.Empty
         _x = Compare1(_datax)
         _y = Compare1(_datay)
 
