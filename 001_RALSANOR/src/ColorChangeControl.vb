@@ -10,7 +10,9 @@ Public Class MyComboBox
     Private Sub MyComboBox_DrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles Me.DrawItem
         ' Index is -1 when there is no item to draw, and Items(-1) would throw.
         If e.Index < 0 Then Exit Sub
-        e.Graphics.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        Using bg As New SolidBrush(Me.BackColor)
+            e.Graphics.FillRectangle(bg, New Rectangle(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        End Using
         Using b As New SolidBrush(Me.ForeColor)
             If Me.Enabled = False Then
                 b.Color = SystemColors.GrayText
@@ -43,7 +45,7 @@ Public Class MyLabelDisabledColor
         drawformat.Alignment = StringAlignment.Center
         drawformat.LineAlignment = StringAlignment.Center
 
-        e.Graphics.DrawString(_Text, Me.Font, b, e.ClipRectangle, drawformat)
+        e.Graphics.DrawString(_Text, Me.Font, b, Me.ClientRectangle, drawformat)
 
         b.Dispose()
         drawformat.Dispose()
