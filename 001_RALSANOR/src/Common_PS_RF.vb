@@ -410,6 +410,9 @@ Module Common_PS_RF
                 c.Items.Add("URL")
         End Select
 
+        If c.Items.IndexOf(CurrentComPort) > -1 Then
+            c.SelectedIndex = c.Items.IndexOf(CurrentComPort)
+        End If
         If c.SelectedIndex = -1 Then
             c.SelectedIndex = 0
         End If
