@@ -75,6 +75,14 @@ Module ConvertDEG_DMS
         ' seconds are 0.25002 * 60 = 15.0012, which rounds to 15.00. The result is "45301500N".
         Dim tempMinutes = (DD - Math.Truncate(DD)) * 60
         Dim tempSeconds = tempMinutes - Math.Truncate(tempMinutes)
+        If Math.Round(tempSeconds * 60, 2) >= 60 Then
+            tempSeconds = 0
+            tempMinutes = Math.Truncate(tempMinutes) + 1
+            If tempMinutes >= 60 Then
+                tempMinutes = 0
+                Degrees = CStr(Math.Truncate(DD) + 1)
+            End If
+        End If
         Dim Minutes = CStr(Math.Truncate(tempMinutes))
         Dim Seconds As String = CDbl(Math.Round(tempSeconds * 60, 2))
         If Latitude = True Then
@@ -133,6 +141,14 @@ Module ConvertDEG_DMS
         End If
         Dim tempMinutes = (DD - Math.Truncate(DD)) * 60
         Dim tempSeconds = tempMinutes - Math.Truncate(tempMinutes)
+        If Math.Round(tempSeconds * 60, 2) >= 60 Then
+            tempSeconds = 0
+            tempMinutes = Math.Truncate(tempMinutes) + 1
+            If tempMinutes >= 60 Then
+                tempMinutes = 0
+                Degrees = CStr(Math.Truncate(DD) + 1).PadLeft(Degrees.Length, "0"c)
+            End If
+        End If
         Dim Minutes = CStr(Math.Truncate(tempMinutes)).PadLeft(2, "0")
         Dim Seconds As String = CDbl(Math.Round(tempSeconds * 60, 2))
         If IsNumericStr(Seconds) Then
@@ -182,6 +198,14 @@ Module ConvertDEG_DMS
         Dim Degrees = CStr(Math.Truncate(DD))
         Dim tempMinutes = (DD - Math.Truncate(DD)) * 60
         Dim tempSeconds = tempMinutes - Math.Truncate(tempMinutes)
+        If Math.Round(tempSeconds * 60, 2) >= 60 Then
+            tempSeconds = 0
+            tempMinutes = Math.Truncate(tempMinutes) + 1
+            If tempMinutes >= 60 Then
+                tempMinutes = 0
+                Degrees = CStr(Math.Truncate(DD) + 1)
+            End If
+        End If
         Dim Minutes = CStr(Math.Truncate(tempMinutes))
         Dim Seconds As String = CDbl(Math.Round(tempSeconds * 60, 2))
         Minutes = Minutes.PadLeft(2, "0")
