@@ -45,7 +45,7 @@ Partial Public Class Display
             ScannerKnob3.Size = New Size(CInt(DisplaySize.Width * DisplayScaleW * 0.1), CInt(DisplaySize.Width * DisplayScaleW * 0.1))
             If ScannerKnob3.Width < 46 Then ScannerKnob3.Size = New Size(46, 46)
             ScannerKnob3.Left = Me.Width - ScannerKnob3.Width - 6
-            ScannerKnob3.Top = Me.Top + 6
+            ScannerKnob3.Top = 6
         End If
     End Sub
 
@@ -221,6 +221,7 @@ Partial Public Class Display
                 ' Odd indices hold the row text and even indices hold that row's highlight marker.
                 ' A blank text at index 7 gives LastRow 3, and a marker at index 4 gives
                 ' HighlightedRow 2. Both divisions are exact, so CInt does no rounding.
+                LastRow = aText.Length \ 2
                 For iTemp = 1 To aText.Length - 1
                     If Not iTemp Mod 2 = 0 Then
                         If aText(iTemp).Trim = String.Empty Then
@@ -239,6 +240,7 @@ Partial Public Class Display
                 End Select
                 SendKeyType = 2
             Case RadioType.BCD536HP, RadioType.UBCD536PT
+                LastRow = aText.Length \ 2
                 For iTemp = 1 To aText.Length - 1
                     If Not iTemp Mod 2 = 0 Then
                         If aText(iTemp).Trim = String.Empty Then
@@ -259,6 +261,7 @@ Partial Public Class Display
                 End Select
                 SendKeyType = 2
             Case RadioType.BCD436HP, RadioType.SDS100, RadioType.SDS150, RadioType.SDS200, RadioType.SDS100E, RadioType.SDS200E, RadioType.UBCD3600XLT, RadioType.USDS100, RadioType.UBCD436PT
+                LastRow = aText.Length \ 2
                 For iTemp = 1 To aText.Length - 1
                     If Not iTemp Mod 2 = 0 Then
                         If aText(iTemp).Trim = String.Empty Then
