@@ -848,7 +848,7 @@ Partial Public Class Display
             g.DrawLine(FontDrawS, 263, 48, 263, 52)
             g.DrawLine(FontDrawS, 267, 48, 267, 52)
             FontDrawS.Width = 3
-            g.DrawLine(New Pen(_DisplayForeColor, 3), 263, 49, 267, 49)
+            g.DrawLine(FontDrawS, 263, 49, 267, 49)
 
             g.DrawLine(_ForePen, 278, 51, 281, 51)
             g.FillEllipse(_ForeBrush, 274, 44, 10, 7)
