@@ -253,7 +253,7 @@ Partial Public Class Display
                                     retuj = True
                             End Select
 
-                        ElseIf (d.Length > (Count + 1)) AndAlso (d(Count + 0) = &H87) AndAlso (d(Count + 1) = &H88) AndAlso (d(Count + 16) = &H89) AndAlso (d(Count + 17) = &H8A) Then
+                        ElseIf (d.Length > (Count + 17)) AndAlso (d(Count + 0) = &H87) AndAlso (d(Count + 1) = &H88) AndAlso (d(Count + 16) = &H89) AndAlso (d(Count + 17) = &H8A) Then
                             ' This icon covers two columns and two rows: 87 88 on this row and 89
                             ' 8A directly below, 16 cells later. It is drawn from 3 px above the
                             ' cell top. Count += 1 skips only the second column of this row.
@@ -412,7 +412,7 @@ Partial Public Class Display
                             g.DrawString("L", _smallfont, _ForeBrush, PosX2 + 16 + 2, PosY1 + OffsetSmY)
                             g.DrawString("/", _smallfont, _ForeBrush, PosX2 + 32 + 1, PosY1 + OffsetSmY)
                             g.DrawString("O", _smallfont, _ForeBrush, PosX2 + 48 - 0, PosY1 + OffsetSmY)
-                            Count += 4
+                            Count += 3
                             retuj = True
 
                         ElseIf (d(Count + 0) = &HA1) AndAlso (d(Count + 1) = &HA2) AndAlso (d(Count + 2) = &H91) Then
@@ -516,7 +516,7 @@ Partial Public Class Display
                             retuj = True
 
 
-                        ElseIf (d(Count + 0) = &HB5) AndAlso (d(Count + 1) = &HB6) AndAlso (d(Count + 16) = &HB7) AndAlso (d(Count + 17) = &HB8) Then
+                        ElseIf (d.Length > (Count + 17)) AndAlso (d(Count + 0) = &HB5) AndAlso (d(Count + 1) = &HB6) AndAlso (d(Count + 16) = &HB7) AndAlso (d(Count + 17) = &HB8) Then
                             ' A second two-row icon: B5 B6 here and B7 B8 in the next row. It is
                             ' drawn from 5 px above the cell top.
                             g.DrawLine(_ForePen, PosX2 + 13, PosY1 + 1 - 5, PosX2 + 22, PosY1 + 1 - 5)
