@@ -314,10 +314,10 @@ Partial Public Class Display
                 ' ty is a field, so it outlives the call. It is set on every dot of an "L" in cell
                 ' 14 and cleared at the next dot in columns 85 to 89.
                 If ar = &H4C AndAlso pos = 14 Then ty = True
-                ' Code &H17 lights dot column 6 * pos on in-cell rows 1 to 7; pos 3 gives x = 61.
+                ' Code &H17 lights dot column xStart on in-cell rows 1 to 7; pos 3 gives x = 61.
                 If (ar = &H17 AndAlso Width1 <> 0 AndAlso Width1 <> 8) Then
                     With _extraPixel796
-                        .Location = New Point(6 * pos * 3 + 7, Width1 * 3 + 7)
+                        .Location = New Point(xStart * 3 + 7, y * 3 + 7)
                     End With
                     g.FillRectangle(_ForeBrush, _extraPixel796)
                 End If
