@@ -787,6 +787,8 @@ Partial Public Class Display
             Main.EmulateFonts_A = True
         End If
 
+        _FTest.Dispose()
+
         Try
             Test = New Drawing.Font("Arial", 7, Drawing.FontStyle.Regular)
             _FontStr780_1 = "Arial"
@@ -794,12 +796,14 @@ Partial Public Class Display
             _FontStr780_1 = "Microsoft Sans Serif"
         End Try
         Try
+            If Test IsNot Nothing Then Test.Dispose()
             Test = New Drawing.Font("Arial", 14, Drawing.FontStyle.Italic)
             _FontStr780_2 = "Arial"
         Catch ex As Exception
             _FontStr780_2 = "Microsoft Sans Serif"
         End Try
         Try
+            If Test IsNot Nothing Then Test.Dispose()
             Test = New Drawing.Font("Arial", 13, FontStyle.Italic Or FontStyle.Bold)
             _FontStr780_3 = "Arial"
         Catch ex As Exception
@@ -839,6 +843,7 @@ Partial Public Class Display
         ' size number is the same as the point size used for drawing.
         Dim Font4CharHeight As New Drawing.Font(_Font1, _SmallFontSize, Drawing.FontStyle.Bold, GraphicsUnit.Pixel) 'Get 4 char height
         _SmallFontHeight = Font4CharHeight.Height
+        Font4CharHeight.Dispose()
 
         'If we made it here we have an ok large and small font so make them!
         Font4CharHeight = New Drawing.Font(_Font1, _LargeFontSize, Drawing.FontStyle.Regular, GraphicsUnit.Pixel) 'Get 6 char height
