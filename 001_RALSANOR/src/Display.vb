@@ -283,7 +283,9 @@ Partial Public Class Display
                 End If
                 ' draw activity border
                 If _OverrideActivity OrElse (Not DisplayTestMode AndAlso _Activity AndAlso Not _DisplayActivtyBorderColor.ToString = "Color [None]") Then
-                    e.Graphics.DrawRectangle(New Pen(_DisplayActivtyBorderColor), 1, 1, Width - 3, Height - 3)
+                    Using activityPen As New Pen(_DisplayActivtyBorderColor)
+                        e.Graphics.DrawRectangle(activityPen, 1, 1, Width - 3, Height - 3)
+                    End Using
                 Else
                     ' Redrawing in gray covers any activity border left by an earlier paint.
                     e.Graphics.DrawRectangle(Pens.Gray, 1, 1, Width - 3, Height - 3)   ' reset
