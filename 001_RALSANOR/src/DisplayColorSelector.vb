@@ -83,20 +83,24 @@ Public Class DisplayColorSelector
         If _Data1 IsNot Nothing AndAlso _Data1.Length > 10 Then
             DisplaySDSCommon.DrawSDS100(e.Graphics, _specialfont, _smallfont, _largefont, False, False, False, _SDSDisplayColorLayoutId, _ForePen, _ForeBrush, _Data1, _BackPen, _BackBrush, 0, False, False, False)
             ' Draw rectangles so we can see the hotspots if we need to later
-            For i = 0 To _softkeypressed.Length - 1
-                e.Graphics.DrawRectangle(New Pen(Color.Gray, 1), _softkeyrect(i))
-                ' The inner light grey frame is inset one pixel on every side (Width - 2), so it
-                ' sits just inside the grey outline.
-                e.Graphics.DrawRectangle(New Pen(Color.LightGray, 1), New Rectangle(_softkeyrect(i).X + 1, _softkeyrect(i).Y + 1, _softkeyrect(i).Width - 2, _softkeyrect(i).Height - 2))
-            Next
+            Using grayPen As New Pen(Color.Gray, 1), lightGrayPen As New Pen(Color.LightGray, 1)
+                For i = 0 To _softkeypressed.Length - 1
+                    e.Graphics.DrawRectangle(grayPen, _softkeyrect(i))
+                    ' The inner light grey frame is inset one pixel on every side (Width - 2), so it
+                    ' sits just inside the grey outline.
+                    e.Graphics.DrawRectangle(lightGrayPen, New Rectangle(_softkeyrect(i).X + 1, _softkeyrect(i).Y + 1, _softkeyrect(i).Width - 2, _softkeyrect(i).Height - 2))
+                Next
+            End Using
 
-            For i = 0 To _softkeypressed.Length - 1
-                If _softkeypressed(i) = True Then
-                    ' The frame is enlarged so the 4-pixel pen, centred on the outline, surrounds
-                    ' the region. For example, (2,2,23,12) becomes (1,1,26,15).
-                    e.Graphics.DrawRectangle(New Pen(Color.Red, 4), New Rectangle(_softkeyrect(i).X - 1, _softkeyrect(i).Y - 1, _softkeyrect(i).Width + 3, _softkeyrect(i).Height + 3))
-                End If
-            Next
+            Using redPen As New Pen(Color.Red, 4)
+                For i = 0 To _softkeypressed.Length - 1
+                    If _softkeypressed(i) = True Then
+                        ' The frame is enlarged so the 4-pixel pen, centred on the outline, surrounds
+                        ' the region. For example, (2,2,23,12) becomes (1,1,26,15).
+                        e.Graphics.DrawRectangle(redPen, New Rectangle(_softkeyrect(i).X - 1, _softkeyrect(i).Y - 1, _softkeyrect(i).Width + 3, _softkeyrect(i).Height + 3))
+                    End If
+                Next
+            End Using
         End If
     End Sub
 
@@ -192,7 +196,7 @@ Public Class DisplayColorSelector
     Public Property DisplayBackColor1() As Color
 
         Get
-            Main.DisplayBackColor = _DisplayBackColor
+            Return _DisplayBackColor
         End Get
 
         Set(ByVal value As Color)
