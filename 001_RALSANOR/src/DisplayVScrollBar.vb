@@ -37,12 +37,11 @@ Public Class DisplayVScrollbar
 
 
     ''' <summary>
-    ''' Showing the control puts the thumb back at the top of the track, whatever Value currently
-    ''' is.
+    ''' Showing the control places the thumb to match the current Value.
     ''' </summary>
     Private Sub MyVScrollbar_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Visible Then
-            _ThumbTop = _UpperTrackBoundry
+            MoveThumb()
         End If
     End Sub
 
@@ -62,10 +61,12 @@ Public Class DisplayVScrollbar
         ' These bands are the hit-test areas for clicks on the arrows.
         Using gpath As New GraphicsPath
             gpath.AddRectangle(New Rectangle(0, 0, Width, _Height10Percent))
+            If _UpArrowRegion IsNot Nothing Then _UpArrowRegion.Dispose()
             _UpArrowRegion = New Region(gpath)
 
             gpath.Reset()
             gpath.AddRectangle(New Rectangle(0, Height - _Height10Percent, Width, _Height10Percent))
+            If _DownArrowRegion IsNot Nothing Then _DownArrowRegion.Dispose()
             _DownArrowRegion = New Region(gpath)
         End Using
 
@@ -112,6 +113,7 @@ Public Class DisplayVScrollbar
         End Using
 
         'draw thumb
+        If _ThumbRegion IsNot Nothing Then _ThumbRegion.Dispose()
         _ThumbRegion = New Region(New RectangleF(2 + paddingSize, _ThumbTop, Width - 4 - (paddingSize * 2), _ThumbHeight))
         ' The thumb region is rebuilt on every paint, so clicks are tested against the last
         ' painted thumb. Before the first paint it is Nothing.
@@ -277,7 +279,9 @@ Public Class DisplayVScrollbar
             ' Negative maxima are stored as zero.
             If _Maximum < 0 Then _Maximum = 0
             If _Value > _Maximum Then
-
+                _Value = _Maximum
+                MoveThumb()
+                RaiseEvent ValueChanged(Me, New EventArgs())
             End If
         End Set
     End Property
