@@ -38,6 +38,7 @@ Public Class DropDownTreeView
     ''' </summary>
     Private _ViewButtonRect As Rectangle
     Private _RRButtonRect As Rectangle
+    Private _RRButtonRects As Dictionary(Of DropDownTreeNode.NodeType, Rectangle) = New Dictionary(Of DropDownTreeNode.NodeType, Rectangle)()
 
     ''' <summary>
     ''' This is the node whose combo is currently hosted in the tree, or Nothing when no combo is
@@ -293,6 +294,7 @@ Public Class DropDownTreeView
                     e.Graphics.DrawString("RR Web Page", Me.Font, br, Me.Width - offset180 + 2, e.Bounds.Y + 1)
 
                     _RRButtonRect = New Rectangle(Me.Width - offset180, 0, width1 + 1, e.Bounds.Height)
+                    _RRButtonRects(node.Type) = _RRButtonRect
 
                     ttoffset2 = offset180 + 4
                 End If
@@ -418,6 +420,9 @@ Public Class DropDownTreeView
 
             ' The shared rects are shifted down to this row's Y before hit-testing.
             Dim viewR = New Rectangle(New Point(0, _ButtonNode.Bounds.Y) + New Size(_ViewButtonRect.Location), _ViewButtonRect.Size)
+            If _RRButtonRects.ContainsKey(_ButtonNode.Type) Then
+                _RRButtonRect = _RRButtonRects(_ButtonNode.Type)
+            End If
             Dim RRR = New Rectangle(New Point(0, _ButtonNode.Bounds.Y) + New Size(_RRButtonRect.Location), _RRButtonRect.Size)
 
             If _ButtonNode.Type = DropDownTreeNode.NodeType.Different AndAlso viewR.Contains(e.Location) Then
