@@ -101,7 +101,7 @@ Public Class DynamicCCHOutput
 
     Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView13.SelectionChanged
         ' Clears the highlight so no row shows as selected.
-        DataGridView13.CurrentRow.Selected = False
+        If DataGridView13.CurrentRow IsNot Nothing Then DataGridView13.CurrentRow.Selected = False
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
