@@ -87,9 +87,10 @@ Partial Public Class DynamicDatabase_A
             Main.DBOpen = True
             Main.fMain.StatusBarDatabase()
         Catch ex As Exception
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
 
-        ' Runs whether or not the write succeeded, since the Catch above swallows the error.
+        ' Runs whether or not the write succeeded, since the Catch above handles the error.
         Main.fMain.Cursor = Cursors.Arrow
         Me.Cursor = Cursors.Arrow
     End Sub
@@ -299,7 +300,7 @@ Partial Public Class DynamicDatabase_A
                                 Continue Do
                             Else
                                 csvarray = Nothing
-                                csvarray = Line.Split(","c)
+                                csvarray = Line.Split(ControlChars.NullChar)
                                 If csvarray IsNot Nothing AndAlso csvarray(0) <> String.Empty Then
                                     If Int(csvarray(0)) >= Int(strarray(0)) AndAlso Int(csvarray(0)) <= strarray(1) Then
                                         ' Numbers outside the table's rows are ignored, so an
@@ -321,7 +322,7 @@ Partial Public Class DynamicDatabase_A
                                 Continue Do
                             Else
                                 csvarray = Nothing
-                                csvarray = Line.Split(","c)
+                                csvarray = Line.Split(ControlChars.NullChar)
                                 If csvarray IsNot Nothing AndAlso csvarray(0) <> String.Empty Then
                                     If Int(csvarray(0)) > 0 AndAlso Int(csvarray(0)) <= Main.GDVScan_A.Table.Rows.Count Then
                                         ImportPrompt(csvarray, type, 2, Main.GDVScan_A)
@@ -337,7 +338,7 @@ Partial Public Class DynamicDatabase_A
                                 Continue Do
                             Else
                                 csvarray = Nothing
-                                csvarray = Line.Split(","c)
+                                csvarray = Line.Split(ControlChars.NullChar)
                                 If csvarray IsNot Nothing AndAlso csvarray(0) <> String.Empty Then
                                     If Int(csvarray(0)) > 0 AndAlso Int(csvarray(0)) <= Main.GDVSearch_A.Table.Rows.Count Then
                                         ImportPrompt(csvarray, type, 3, Main.GDVSearch_A)
@@ -353,7 +354,7 @@ Partial Public Class DynamicDatabase_A
                                 Continue Do
                             Else
                                 csvarray = Nothing
-                                csvarray = Line.Split(","c)
+                                csvarray = Line.Split(ControlChars.NullChar)
                                 If csvarray IsNot Nothing AndAlso csvarray(0) <> String.Empty Then
                                     If Int(csvarray(0)) >= Int(strarray(4)) AndAlso Int(csvarray(0)) <= strarray(5) Then
                                         If Int(csvarray(0)) > 0 AndAlso Int(csvarray(0)) <= Main.GDVTrunkListBank_A.Table.Rows.Count Then
@@ -378,10 +379,10 @@ Partial Public Class DynamicDatabase_A
     End Sub
 
     ''' <summary>
-    ''' Turns one record's inner XML into a comma-joined line with one field per tag, in the fixed
-    ''' order below. A missing tag yields an empty field, so the field count never changes: the
-    ''' import routines index Data(0) to Data(12) for channels. Values must hold no commas, because
-    ''' the caller splits on them.
+    ''' Turns one record's inner XML into a line joined by null characters with one field per tag,
+    ''' in the fixed order below. A missing tag yields an empty field, so the field count never
+    ''' changes: the import routines index Data(0) to Data(12) for channels. Values cannot hold
+    ''' null characters, which XML does not allow, so the caller's split on them is safe.
     ''' </summary>
     Private Function ImportXMLConvert(instr1 As String, type As Integer) As String
 
@@ -417,13 +418,20 @@ Partial Public Class DynamicDatabase_A
             If itempos2 > 0 Then
                 ' For "<Bank>3</Bank>", the start is 1, the tag length 6 and the end tag at 8, so
                 ' 8 - 1 - 6 = 1 character: "3".
-                strout &= Mid(instr1, itempos1 + item.Length, itempos2 - itempos1 - item.Length) & ","
+                strout &= XmlUnescape(Mid(instr1, itempos1 + item.Length, itempos2 - itempos1 - item.Length)) & ControlChars.NullChar
             Else
-                strout &= ","
+                strout &= ControlChars.NullChar
             End If
         Next
-        ' Drops the trailing comma added after the last field.
+        ' Drops the trailing separator added after the last field.
         Return strout.Remove(strout.Length - 1, 1)
+    End Function
+
+    Private Function XmlUnescape(ByVal s As String) As String
+        Dim xr As New XmlTextReader(New StringReader("<x>" & s & "</x>"))
+        xr.Read()
+        XmlUnescape = xr.ReadString()
+        xr.Close()
     End Function
 
 #End Region
@@ -434,71 +442,71 @@ Partial Public Class DynamicDatabase_A
     Private Sub ImportChannel(ByVal data() As String)
 
         If data(1).Trim <> String.Empty Then
-            Main.GDVChannels_A(data(0) - 1).Item("Frequency") = FormatFreq_A(data(1))
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Frequency") = FormatFreq_A(data(1))
         Else
             ' A blank frequency resets the channel to 0, so an imported channel overwrites every
             ' field, including ones left blank.
-            Main.GDVChannels_A(data(0) - 1).Item("Frequency") = 0
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Frequency") = 0
         End If
         If data(2).Trim <> String.Empty Then
-            Main.GDVChannels_A(data(0) - 1).Item("Tone") = ImportValidationTone_A(data(2))
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Tone") = ImportValidationTone_A(data(2))
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Tone") = "OFF"
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Tone") = "OFF"
         End If
         If data(3).Trim <> String.Empty Then
             ' Text tags are cut to 16 characters, matching the length shown in the overwrite
             ' prompt.
-            Main.GDVChannels_A(data(0) - 1).Item("Text Tag") = Mid(data(3), 1, 16).Trim
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Text Tag") = Mid(data(3), 1, 16).Trim
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Text Tag") = String.Empty
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Text Tag") = String.Empty
         End If
         ' Only "true" sets a flag, with case ignored under Option Compare Text. Any other text,
         ' such as "1", sets False.
         If data(4).Trim <> String.Empty AndAlso data(4).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("Att") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Att") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Att") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Att") = False
         End If
         ' A blank LO imports as False, although a new database defaults LO to True.
         If data(5).Trim <> String.Empty AndAlso data(5).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("LO") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("LO") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("LO") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("LO") = False
         End If
         If data(6).Trim <> String.Empty AndAlso data(6).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("Beep") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Beep") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Beep") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Beep") = False
         End If
         If data(7).Trim <> String.Empty AndAlso data(7).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("Record") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Record") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Record") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Record") = False
         End If
         If data(8).Trim <> String.Empty AndAlso data(8).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("Trunk") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Trunk") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Trunk") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Trunk") = False
         End If
         If data(9).Trim <> String.Empty AndAlso data(9).Trim() = "true" Then
-            Main.GDVChannels_A(data(0) - 1).Item("Pri") = True
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Pri") = True
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Pri") = False
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Pri") = False
         End If
         If data(10).Trim <> String.Empty Then
-            Main.GDVChannels_A(data(0) - 1).Item("Delay") = ImportValidationDelay(data(10))
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Delay") = ImportValidationDelay(data(10))
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Delay") = "NONE"
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Delay") = "NONE"
         End If
         If data(11).Trim <> String.Empty Then
-            Main.GDVChannels_A(data(0) - 1).Item("Mode") = ImportValidationMode(data(11))
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Mode") = ImportValidationMode(data(11))
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Mode") = "AUTO"
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Mode") = "AUTO"
         End If
         If data(12).Trim <> String.Empty Then
-            Main.GDVChannels_A(data(0) - 1).Item("Steps") = ImportValidationSteps(data(12))
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Steps") = ImportValidationSteps(data(12))
         Else
-            Main.GDVChannels_A(data(0) - 1).Item("Steps") = "AUTO"
+            Main.GDVChannels_A.Table.Rows(data(0) - 1).Item("Steps") = "AUTO"
         End If
 
     End Sub
