@@ -301,7 +301,7 @@ Partial Public Class DynamicDatabase_A
                                     If parts(4).Trim = String.Empty Then
                                         pl = "OFF"
                                     Else
-                                        pl = parts(4).Replace("PL", String.Empty).Replace("DPL", String.Empty).Trim
+                                        pl = parts(4).Replace("DPL", String.Empty).Replace("PL", String.Empty).Trim
                                     End If
 
                                     ' Mode codes 1, 3 and 4 map to FM, AM and NFM. Any other code
