@@ -146,7 +146,11 @@ Partial Public Class DynamicDatabase_A
         Application.DoEvents()
 
         ' Bank numbers start at 1. Below that, nothing is imported.
-        If Bank < 1 Then Exit Sub
+        If Bank < 1 Then
+            Main.fMain.Cursor = Cursors.Arrow
+            Me.Cursor = Cursors.Arrow
+            Exit Sub
+        End If
 
         ' Only ImportClipboard fills this, through ByRef. For that reason the summary message
         ' below is shown only for type 1.
