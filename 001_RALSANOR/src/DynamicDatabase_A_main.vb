@@ -405,6 +405,7 @@ Partial Class DynamicDatabase_A
             ' added after it, never before.
             WriteXMLTBS(Main.gsDBFile, 0, 9)
         Catch ex As Exception
+            Message(Me, "Error Saving Data To" + vbCr + vbCr + Main.gsDBFile + vbCr + vbCr + ex.Message, False)
         End Try
 
         Main.fMain.Cursor = Cursors.Arrow
