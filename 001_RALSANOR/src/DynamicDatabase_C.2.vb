@@ -19,11 +19,11 @@ Partial Public Class DynamicDatabase_C
                 Exit Sub
             End If
             ' The selection is known to be non-empty here, so this starting value is always
-            ' replaced by the smallest selected row index. That top row is the source for Fill
-            ' Down and Fill Series, even when it is read-only.
+            ' replaced by the smallest selected row index in ColumnIndex. That top row is the
+            ' source for Fill Down and Fill Series, even when it is read-only.
             Dim RowIndex As Integer = 999999999 'find out the top most row that will get pasted, so we can expand that with the datagrids expand feature
             For Each Selectedrow As DataGridViewCell In Dgv.SelectedCells 'if something pasted beyound the datagrids edges with the expand feature
-                If Selectedrow.RowIndex < RowIndex Then RowIndex = Selectedrow.RowIndex 'it will fail, so we need this code to catch and correct the problem
+                If Selectedrow.ColumnIndex = ColumnIndex AndAlso Selectedrow.RowIndex < RowIndex Then RowIndex = Selectedrow.RowIndex 'it will fail, so we need this code to catch and correct the problem
             Next
             ' This stays Nothing unless Cut or Copy appended something. Other actions, or a cut
             ' over only read-only cells, leave the clipboard untouched.
@@ -78,7 +78,7 @@ Partial Public Class DynamicDatabase_C
                                 ElseIf Dgv.Columns(ColumnIndex).Name.Equals("IDSearch") Then 'if empties the value it goes to False
                                     Dgv.Item(ColumnIndex, RowLoop).Value = False
                                 ElseIf Dgv.Columns(ColumnIndex).Name.Equals("HoldTime") Then
-                                    Dgv.Item(ColumnIndex, RowLoop).Value = "0"
+                                    Dgv.Item(ColumnIndex, RowLoop).Value = "0 Sec."
                                 ElseIf Dgv.Columns(ColumnIndex).Name.Equals("EmergencyAlert") OrElse Dgv.Columns(ColumnIndex).Name.Equals("AlertTone") Then
                                     Dgv.Item(ColumnIndex, RowLoop).Value = "Off,Auto"
                                 ElseIf Dgv.Columns(ColumnIndex).Name.Equals("EmergencyAlertLight") OrElse Dgv.Columns(ColumnIndex).Name.Equals("AlertLight") Then
@@ -271,7 +271,7 @@ Partial Public Class DynamicDatabase_C
                                             End If
                                         ElseIf Dgv.Columns(ColumnIndex).Name.Equals("ControlChannelType") Then
                                             MyNewText = ClipBoardRows(ClipBoardRowIdx).Replace(Chr(34), [String].Empty)
-                                            MyNewText = StrConv(MyNewText.Trim, VbStrConv.ProperCase)
+                                            MyNewText = MyNewText.Trim.ToUpper
                                             If MyNewText = "FDMA" Then
                                                 Dgv.Item(ColumnIndex, RowLoop).Value = MyNewText
                                             Else
@@ -301,8 +301,8 @@ Partial Public Class DynamicDatabase_C
                                             End If
                                         ElseIf Dgv.Columns(ColumnIndex).Name.Equals("UnitID") Then
                                             MyNewText = System.Text.RegularExpressions.Regex.Replace(ClipBoardRows(ClipBoardRowIdx), "[^0-9]", [String].Empty)
-                                            If Common_PS_RF.IsNumericStr(MyNewText) AndAlso CInt(MyNewText) > -1 AndAlso CInt(MyNewText) < 10000000000 Then 'this handles dupes in the list that are zero length, need to test the string not the zero
-                                                Dgv.Item(ColumnIndex, RowLoop).Value = CInt(MyNewText).ToString
+                                            If Common_PS_RF.IsNumericStr(MyNewText) AndAlso CLng(MyNewText) > -1 AndAlso CLng(MyNewText) < 10000000000 Then 'this handles dupes in the list that are zero length, need to test the string not the zero
+                                                Dgv.Item(ColumnIndex, RowLoop).Value = CLng(MyNewText).ToString
                                             Else 'something wrong with string
                                                 Dgv.Item(ColumnIndex, RowLoop).Value = "1"
                                             End If
@@ -313,7 +313,7 @@ Partial Public Class DynamicDatabase_C
                                             ' writes the current culture's separator. Example:
                                             ' "154.43 MHz" becomes 154.43 and is formatted with
                                             ' six decimals.
-                                            MyNewText = Format(Val(MyNewText), "0.000000")
+                                            MyNewText = Format(Val(MyNewText.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")), "0.000000")
                                             If General.ValidateFrequency(MyNewText) Then
                                                 Dgv.Item(ColumnIndex, RowLoop).Value = MyNewText
                                             Else
@@ -511,6 +511,7 @@ Partial Public Class DynamicDatabase_C
                 Clipboard.SetDataObject(sb.ToString)
             End If
         Catch ex As Exception
+            Common_PS_RF.Message(Me, Action & ControlChars.Cr & ControlChars.Cr & ex.Message, False)
         End Try
         ' This runs outside the Try, so it also runs after an exception has cut the operation
         ' short.
