@@ -164,6 +164,7 @@ Partial Public Class DynamicDatabase_C
     Private Sub DynamicDatabase_C_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         ' Clearing the shared reference lets the status bar refresh show that no database window
         ' is open.
+        RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent1
         Main.DynDB_C = Nothing
         Main.fMain.StatusBarDatabase()
     End Sub
