@@ -52,7 +52,7 @@ Partial Public Class DynamicDatabase_C
             For Each mySubNode As TreeNode In myNode.Nodes
 
                 TBGroupTag = String.Empty
-                FreeMode = False
+                NoFreqRecordAdded = False
 
                 'Splits the tag into an array
                 ATList = mySubNode.Tag.ToString.Split(New String() {vbCrLf, vbTab}, StringSplitOptions.None)
@@ -86,8 +86,6 @@ Partial Public Class DynamicDatabase_C
                     ' level's own tags are never read.
                     For Each myFrequencyNode As TreeNode In myFrequencyNodes.Nodes
 
-                        NoFreqRecordAdded = False
-
                         'Splits the tag into an array
                         ATList = myFrequencyNode.Tag.ToString.Split(New String() {vbCrLf, vbTab}, StringSplitOptions.None)
 
@@ -117,6 +115,8 @@ Partial Public Class DynamicDatabase_C
                         ListOfTags.Add(TBGroupTag)
                         FreeMode = True
                     End If
+                Else
+                    FreeMode = True
                 End If
 
             Next
