@@ -82,7 +82,7 @@ Partial Public Class DynamicDatabase_C
         ' renaming them here breaks the column styling.
         htmlstring.Append(".th1 {" & vbCrLf)
         htmlstring.Append("    text-align: left;" & vbCrLf)
-        htmlstring.Append("    width=150px;" & vbCrLf)
+        htmlstring.Append("    width: 150px;" & vbCrLf)
         htmlstring.Append("    border-bottom-style: solid;" & vbCrLf)
         htmlstring.Append("    border-bottom-color: #000000;" & vbCrLf)
         htmlstring.Append("    border-bottom-width: 1px;" & vbCrLf)
