@@ -330,6 +330,7 @@ Partial Public Class DynamicDatabase_C
             Dim mNode As TreeNode = Nothing
             SplitCDetail = StrData.Split(New String() {vbCrLf, vbTab}, StringSplitOptions.None)
 
+            Try
             Select Case GroupID
 
                 Case "C-Group"
@@ -338,8 +339,8 @@ Partial Public Class DynamicDatabase_C
                     ' a plain tone.
                     If SplitCDetail(3).Contains("NAC") = True Then
                         Tone = "NAC=" & SplitCDetail(3).Replace("NAC", String.Empty).Trim
-                    ElseIf SplitCDetail(3).Contains("P") = True AndAlso SplitCDetail(3).Contains("25") = True Then
-                        Tone = "NAC=" & SplitCDetail(3).Replace("P", String.Empty).Replace("25", String.Empty).Trim
+                    ElseIf SplitCDetail(3).Contains("P25") = True Then
+                        Tone = "NAC=" & SplitCDetail(3).Replace("P25", String.Empty).Trim
                     ElseIf SplitCDetail(3).Contains("RAN") = True Then
                         Tone = "RAN=" & SplitCDetail(3).Replace("RAN", String.Empty).Trim
                     ElseIf SplitCDetail(3).Contains("AREA") = True Then
@@ -383,6 +384,10 @@ Partial Public Class DynamicDatabase_C
                     mNode = AddNodeUID(SplitCDetail(0), SplitCDetail(6))
 
             End Select
+            Catch ex As IndexOutOfRangeException
+                ' A row with too few columns for its group is not added.
+                mNode = Nothing
+            End Try
 
             ' Count is ByRef, so the caller sees how many nodes were added.
             If mNode Is Nothing = False Then ParentNode.Nodes.Add(mNode) : Count += 1
