@@ -15,7 +15,7 @@ Partial Public Class DynamicDatabase_C
     ''' <summary>
     ''' Applies one context-menu action to the selected cells of a single grid column. Action is the
     ''' menu text; an unrecognised action changes no cells. Cells selected in other columns are
-    ''' ignored except when finding the top selected row.
+    ''' ignored.
     ''' </summary>
     Private Sub CommonContextMenuItem(ByVal Action As String)
         Try
@@ -33,7 +33,7 @@ Partial Public Class DynamicDatabase_C
                 Common_PS_RF.Message(Me, "Move cursor over selected cells column" & ControlChars.Cr & ControlChars.Cr & "Try Again", False)
                 Exit Sub
             End If
-            ' Min ends as the lowest row index among all selected cells. Fill Down and Fill Series
+            ' Min ends as the lowest selected row index in column X. Fill Down and Fill Series
             ' use it as their source row, even if that cell is read-only.
             Dim Min As Int32 = 999999999
             Dim SB As System.Text.StringBuilder = Nothing
@@ -46,7 +46,7 @@ Partial Public Class DynamicDatabase_C
             Dim Text As String = String.Empty
             Dim D As String = String.Empty
             For Each CurrentDataGridViewCell As DataGridViewCell In CurrentMyDataGridView_C.SelectedCells
-                If CurrentDataGridViewCell.RowIndex < Min Then
+                If CurrentDataGridViewCell.ColumnIndex = X AndAlso CurrentDataGridViewCell.RowIndex < Min Then
                     Min = CurrentDataGridViewCell.RowIndex
                 End If
             Next
@@ -335,7 +335,7 @@ Partial Public Class DynamicDatabase_C
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("ControlChannelType") Then
                                             S = Data(I).Replace("""", String.Empty)
-                                            S = StrConv(S.Trim, VbStrConv.ProperCase)
+                                            S = S.Trim.ToUpper
                                             If S = "FDMA" Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
@@ -372,8 +372,8 @@ Partial Public Class DynamicDatabase_C
                                             End If
                                         ElseIf CurrentMyDataGridView_C.Columns(X).Name.Equals("UnitID") Then
                                             S = Regex.Replace(Data(I), "[^0-9]", String.Empty)
-                                            If Common_PS_RF.IsNumericStr(S) AndAlso CInt(S) > -1 AndAlso CInt(S) < 10000000000 Then
-                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CInt(S))
+                                            If Common_PS_RF.IsNumericStr(S) AndAlso CLng(S) > -1 AndAlso CLng(S) < 10000000000 Then
+                                                CurrentMyDataGridView_C.Item(X, R).Value = CStr(CLng(S))
                                             Else
                                                 CurrentMyDataGridView_C.Item(X, R).Value = "1"
                                             End If
@@ -382,7 +382,7 @@ Partial Public Class DynamicDatabase_C
                                             ' Val reads the leading number and ignores the rest,
                                             ' so "851.0125 MHz" becomes "851.012500". Text with no
                                             ' leading number becomes 0.
-                                            S = Format(Val(S), "0.000000")
+                                            S = Format(Val(S.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")), "0.000000")
                                             If General.ValidateFrequency(S) Then
                                                 CurrentMyDataGridView_C.Item(X, R).Value = S
                                             Else
@@ -591,6 +591,7 @@ Partial Public Class DynamicDatabase_C
                 Clipboard.SetDataObject(SB.ToString)
             End If
         Catch ex As Exception
+            Common_PS_RF.Message(Me, Action & ControlChars.Cr & ControlChars.Cr & ex.Message, False)
         End Try
         ' Runs whether the action finished or stopped on an exception. Cells changed before an
         ' exception keep their new values.
