@@ -65,7 +65,8 @@ Partial Public Class DynamicDatabase_C
             TreeView101.SelectedNode = OldSelectedParentNode
             TabControl1.SelectedTab = CurrTab
         Catch ex As Exception
-
+            TreeView101.EndUpdate()
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
         ' The cursors are reset after the Try block, so they return to normal even when the sort
         ' throws.
@@ -522,9 +523,9 @@ Partial Public Class DynamicDatabase_C
             Else
                 TempResult1 = TempCalc2 + (Val(OffsetStr2) - 1 - Val(OffsetStr1)) * TempCal3
             End If
-            UpperStr1 = TempResult1 / 1000000
+            UpperStr1 = FormatFreq1(TempResult1 / 1000000)
         Else
-            UpperStr1 = 0
+            UpperStr1 = FormatFreq1(0)
         End If
     End Sub
     ''' <summary>
