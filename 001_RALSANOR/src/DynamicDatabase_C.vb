@@ -83,7 +83,7 @@ Partial Public Class DynamicDatabase_C
         sb.Append("" & vbCrLf)
         sb.Append(".th1 {" & vbCrLf)
         sb.Append("    text-align: left;" & vbCrLf)
-        sb.Append("    width=150px;" & vbCrLf)
+        sb.Append("    width: 150px;" & vbCrLf)
         sb.Append("    border-bottom-style: solid;" & vbCrLf)
         sb.Append("    border-bottom-color: #000000;" & vbCrLf)
         sb.Append("    border-bottom-width: 1px;" & vbCrLf)
