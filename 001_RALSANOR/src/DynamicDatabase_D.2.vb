@@ -42,7 +42,7 @@ Partial Public Class DynamicDatabase_D
                                 ' On".
                                 If Values.Length > 1 Then ComboBox107.Text = Values(1).Replace("0", "Off").Replace("1", "On").Replace("2", "Plus On").Replace("3", "DND")
                             Case "KBP"
-                                If Values.Length > 1 Then ComboBox110.Text = Values(1).Replace("0", "Auto").Replace("99", "Off")
+                                If Values.Length > 1 Then ComboBox110.Text = If(Values(1) = "0", "Auto", If(Values(1) = "99", "Off", Values(1)))
                                 If Values.Length > 2 Then CheckBox111.Checked = ToBool(Values(2))
                             Case "BSV"
                                 If Values.Length > 1 Then ComboBox113.Text = Values(1)
@@ -344,7 +344,7 @@ Partial Public Class DynamicDatabase_D
                                             DGVRow.Cells("Delay").Value = Values(2) & " Sec."
                                             DGVRow.Cells("Att").Value = ToBool(Values(3))
                                             DGVRow.Cells("Record").Value = ToBool(Values(4))
-                                            DGVRow.Cells("D_WAITING").Value = Values(5) & " ms"
+                                            If Values.Length > 5 Then DGVRow.Cells("D_WAITING").Value = Values(5) & " ms"
                                         End If
                                     End If
                                 End If
@@ -413,7 +413,7 @@ Partial Public Class DynamicDatabase_D
                                             ' The two fields are stored in one cell as
                                             ' "alert|level". For example, fields "0" and "0" give
                                             ' "Off|Auto".
-                                            DGVRow.Cells("ALT").Value = Values(7).Replace("0", "Off") & "|" & Values(8).Replace("0", "Auto")
+                                            DGVRow.Cells("ALT").Value = If(Values(7) = "0", "Off", Values(7)) & "|" & If(Values(8) = "0", "Auto", Values(8))
                                             ' Only fields 9 and 11 fill the tone columns. Fields
                                             ' 10, 12 and 13 are passed over.
                                             DGVRow.Cells("ToneAFrequency").Value = FormatToneOutFreq1(Values(9))
