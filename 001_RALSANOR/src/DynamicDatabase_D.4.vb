@@ -32,8 +32,8 @@ Partial Public Class DynamicDatabase_D
                 Exit Sub
             End If
 
-            ' The sentinel ends up as the smallest selected row index. Fill Down and Fill Series
-            ' read their source value from that row.
+            ' The sentinel ends up as the smallest selected row index in ColumnIndex. Fill Down and
+            ' Fill Series read their source value from that row.
             Dim TopMostRowIndex As Integer = 999999999
             Dim ClipboardString As System.Text.StringBuilder = Nothing
             Dim TempSplit() As String = Nothing
@@ -50,7 +50,7 @@ Partial Public Class DynamicDatabase_D
 
             ' Find TopMostRowIndex
             For Each DataGridViewCell As DataGridViewCell In SelectedCells
-                If DataGridViewCell.RowIndex < TopMostRowIndex Then TopMostRowIndex = DataGridViewCell.RowIndex
+                If DataGridViewCell.ColumnIndex = ColumnIndex AndAlso DataGridViewCell.RowIndex < TopMostRowIndex Then TopMostRowIndex = DataGridViewCell.RowIndex
             Next
 
             If Action = "Paste" Then
@@ -178,7 +178,7 @@ Partial Public Class DynamicDatabase_D
                                         ' number only, so "162.55 MHz" becomes "162.5500", and
                                         ' text with no number becomes "0.0000" before
                                         ' ValidateFrequency sees it.
-                                        TempString = Format(Val(TempString), "0.0000")
+                                        TempString = Format(Val(TempString.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")), "0.0000")
                                         If General.ValidateFrequency(TempString) Then
                                             DGV.Item(ColumnIndex, RowIndex).Value = TempString
                                         End If
@@ -322,9 +322,10 @@ Partial Public Class DynamicDatabase_D
             End If
 
         Catch ex As Exception
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
 
-        ' Errors inside the Try are swallowed, so edits are still committed and the flag still
+        ' Errors inside the Try are reported, and edits are still committed and the flag still
         ' cleared after a failure part way through.
         FinishEdits()
 
@@ -378,6 +379,7 @@ Partial Public Class DynamicDatabase_D
 
 
         Catch ex As Exception
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
 
         Disable_RowChangedFlag = False
@@ -419,6 +421,7 @@ Partial Public Class DynamicDatabase_D
                             ' during the transfer.
                             Application.DoEvents()
                             ULChannlesHelper(RowIndex, TempX)
+                            Exit For
                         End If
                     Next
                 Next
@@ -435,6 +438,7 @@ Partial Public Class DynamicDatabase_D
                             If Main.DLULCancelFlag = True Then Exit For
                             Application.DoEvents()
                             DLChannlesHelper(RowIndex, TempList)
+                            Exit For
                         End If
                     Next
                 Next
