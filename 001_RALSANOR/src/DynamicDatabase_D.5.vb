@@ -209,7 +209,7 @@ Partial Public Class DynamicDatabase_D
                             ' The first SSP row is numbered 2, not 1, so the row index is the
                             ' number minus 2. "SSP,2,..." fills row 0, and numbers below 2 or
                             ' beyond the grid are ignored.
-                            Case "SSP" : If Element.Length > 4 AndAlso IsNumericStr(Element(1)) AndAlso (CInt(Element(1)) - 2) < DataGridViewServiceSearch.Rows.Count AndAlso (CInt(Element(1)) - 2) > -1 Then Dim R As DataGridViewRow = DataGridViewServiceSearch.Rows(CInt(Element(1)) - 2) : If R IsNot Nothing Then R.Cells("Delay").Value = Element(2) & " Sec." : R.Cells("Att").Value = ToBool(Element(3)) : R.Cells("Record").Value = ToBool(Element(4)) : R.Cells("D_WAITING").Value = Element(5) & " ms"
+                            Case "SSP" : If Element.Length > 4 AndAlso IsNumericStr(Element(1)) AndAlso (CInt(Element(1)) - 2) < DataGridViewServiceSearch.Rows.Count AndAlso (CInt(Element(1)) - 2) > -1 Then Dim R As DataGridViewRow = DataGridViewServiceSearch.Rows(CInt(Element(1)) - 2) : If R IsNot Nothing Then R.Cells("Delay").Value = Element(2) & " Sec." : R.Cells("Att").Value = ToBool(Element(3)) : R.Cells("Record").Value = ToBool(Element(4)) : If Element.Length > 5 Then R.Cells("D_WAITING").Value = Element(5) & " ms"
                             Case "PBS" : If Element.Length > 1 Then CheckBox601.Checked = ToBool(Element(1))
                                 If Element.Length > 2 Then CheckBox602.Checked = ToBool(Element(2))
                                 If Element.Length > 3 Then CheckBox603.Checked = ToBool(Element(3))
@@ -237,7 +237,7 @@ Partial Public Class DynamicDatabase_D
                                         ' This cell packs two values as "first|second". A bare "0"
                                         ' in the first field reads "Off", and a bare "0" in the
                                         ' second reads "Auto".
-                                        R.Cells("ALT").Value = Element(7).Replace("0", "Off") & "|" & Element(8).Replace("0", "Auto")
+                                        R.Cells("ALT").Value = If(Element(7) = "0", "Off", Element(7)) & "|" & If(Element(8) = "0", "Auto", Element(8))
                                         ' Tone A comes from field 9 and tone B from field 11. The
                                         ' check for more than 16 fields guarantees every index up
                                         ' to 16 exists.
