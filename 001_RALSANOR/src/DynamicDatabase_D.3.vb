@@ -186,8 +186,8 @@ Partial Public Class DynamicDatabase_D
 
                 tmpString = String.Empty
                 For Each row As DataGridViewRow In DataGridViewScanBanks.Rows
-                    Dim sysid As Integer
-                    Dim wacn As Integer
+                    Dim sysid As Integer = 0
+                    Dim wacn As Integer = 0
                     ' Sysid and WACN are read as hexadecimal and written in decimal, e.g. "1A3"
                     ' becomes 419. A cell that fails to parse is caught, so the BIN line for that
                     ' row is still written.

@@ -119,8 +119,8 @@ Partial Public Class DynamicDatabase_D
 
                 s = String.Empty
                 For Each Row As DataGridViewRow In DataGridViewScanBanks.Rows
-                    Dim SiteSysid As Integer '(2 - 4 digits)
-                    Dim SiteWACN As Integer ' (5 digits)
+                    Dim SiteSysid As Integer = 0 '(2 - 4 digits)
+                    Dim SiteWACN As Integer = 0 ' (5 digits)
 
                     Try
                         ' Sysid and WACN are read as hex and written as decimal, for example "1A3"
@@ -153,6 +153,7 @@ Partial Public Class DynamicDatabase_D
                     DB.Append("SLS," & Row.Cells("Index").Value.ToString & "," & Row.Cells("Name").Value.ToString & "," & SLSHelper(Row.Cells("Bank1").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank2").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank3").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank4").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank5").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank6").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank7").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank8").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank9").Value.ToString, False) & "," & SLSHelper(Row.Cells("Bank10").Value.ToString, False) & vbCrLf)
                     s &= ToBoolString(Not ToBool(Row.Cells("Status").Value))
                 Next
+                DB.Append("SSG," & s & vbCrLf)
 
                 s = String.Empty
                 ' SHK always gets exactly three fields. Each loop adds the leading comma, so two
