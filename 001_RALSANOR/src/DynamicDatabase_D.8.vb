@@ -437,9 +437,9 @@ Partial Public Class DynamicDatabase_D
                                     strMisc = "NAC " & fparts(3).Replace("NAC", String.Empty).Trim
                                 Else
                                     ' For example, "P25 293" becomes "NAC 293".
-                                    If fparts(3).Contains("P") AndAlso fparts(3).Contains("25") Then 'P25
+                                    If fparts(3).Contains("P25") Then 'P25
                                         strAudio = "2"
-                                        strMisc = "NAC " & fparts(3).Replace("P", String.Empty).Replace("25", String.Empty).Trim
+                                        strMisc = "NAC " & fparts(3).Replace("P25", String.Empty).Trim
                                     Else
                                         If fparts(3).Contains("RAN") Then 'NXDN
                                             strAudio = "2"
