@@ -27,8 +27,8 @@ Partial Public Class DynamicDatabase_D
                 Return
             End If
 
-            ' This starts above any row index. After the loop it holds the topmost selected row,
-            ' which is the source for Fill Down and Fill Series.
+            ' This starts above any row index. After the loop it holds the topmost selected row of
+            ' CurrentColumn, which is the source for Fill Down and Fill Series.
             Dim MinRowIndex As Integer = 999999999
             Dim Sb As StringBuilder = Nothing 'Holds the values to be put on the clipboard
             Dim SplitTemp_et() As String = Nothing 'Holds  the splited string
@@ -44,7 +44,7 @@ Partial Public Class DynamicDatabase_D
 
             Dim Qry As DataGridViewSelectedCellCollection = MyDataGridView.SelectedCells
             For Each DataGridViewCell As DataGridViewCell In Qry
-                If DataGridViewCell.RowIndex < MinRowIndex Then MinRowIndex = DataGridViewCell.RowIndex
+                If DataGridViewCell.ColumnIndex = CurrentColumn AndAlso DataGridViewCell.RowIndex < MinRowIndex Then MinRowIndex = DataGridViewCell.RowIndex
             Next
 
             If Action = "Paste" Then
@@ -138,7 +138,7 @@ Partial Public Class DynamicDatabase_D
                                         ' "146.52 MHz" gives "146.5200", and text with no number
                                         ' gives "0.0000". The value is written only if
                                         ' ValidateFrequency accepts it.
-                                        TextBoxValueTemp_et = Format(Val(TextBoxValueTemp_et), "0.0000")
+                                        TextBoxValueTemp_et = Format(Val(TextBoxValueTemp_et.Replace(System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, ".")), "0.0000")
                                         If General.ValidateFrequency(TextBoxValueTemp_et) Then MyDataGridView.Item(CurrentColumn, RowNumber).Value = TextBoxValueTemp_et
                                     ElseIf MyDataGridView.Columns(CurrentColumn).Name.Equals("CTCSS_DCS") Then
                                         MyDataGridView.Item(CurrentColumn, RowNumber).Value = TextBoxValueTemp_et
@@ -251,9 +251,10 @@ Partial Public Class DynamicDatabase_D
                 Clipboard.SetDataObject(Sb.ToString)
             End If
         Catch ex As Exception
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
 
-        ' This is reached after any exception too, since the Catch is empty. An error stops the
+        ' This is reached after any exception too, since the Catch reports it. An error stops the
         ' remaining rows but leaves earlier changes in place.
         FinishEdits()
         Disable_RowChangedFlag = False
@@ -299,6 +300,7 @@ Partial Public Class DynamicDatabase_D
             ReIndexDataView(dv)
 
         Catch ex As Exception
+            Common_PS_RF.Message(Me, ex.Message, False)
         End Try
         Disable_RowChangedFlag = False
         UpdateCaption(False)
@@ -342,6 +344,7 @@ Partial Public Class DynamicDatabase_D
                             If Main.DLULCancelFlag Then Exit For
                             Application.DoEvents()
                             ULChannlesHelper(MyChannelNumber, A)
+                            Exit For
                         End If
                     Next
                 Next
@@ -357,6 +360,7 @@ Partial Public Class DynamicDatabase_D
                             If Main.DLULCancelFlag Then Exit For
                             Application.DoEvents()
                             DLChannlesHelper(MyChannelNumber, Cess)
+                            Exit For
                         End If
                     Next
                 Next
