@@ -67,9 +67,13 @@ Partial Class DynamicRadiowide_A
                 Dim Scratchpad_Data2 As String = String.Empty
                 Dim Scratchpad_Data3 As String = String.Empty
                 cmd_start = InStr(BC_Data, "SB", CompareMethod.Text)
-                cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
+                If cmd_start > 0 Then
+                    cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
 
-                Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                    Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                Else
+                    Scratchpad_Data1 = String.Empty
+                End If
                 If (Mid(Scratchpad_Data1, 1, 3) = "SB ") Then
                     For i = 65 To 74
                         Scratchpad_Data3 = fMain.TxrxSerialPortDLULModes("SB " & Chr(i) & vbCr)
@@ -167,9 +171,13 @@ Partial Class DynamicRadiowide_A
                 Dim Scratchpad_Data2 As String = String.Empty
                 Dim Scratchpad_Data3 As String = String.Empty
                 cmd_start = InStr(BC_Data, "SB", CompareMethod.Text)
-                cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
+                If cmd_start > 0 Then
+                    cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
 
-                Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                    Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                Else
+                    Scratchpad_Data1 = String.Empty
+                End If
                 If (Mid(Scratchpad_Data1, 1, 3) = "SB ") Then
                     For i = 65 To 74
                         Scratchpad_Data3 = fMain.TxrxSerialPortDLULModes("SB " & Chr(i) & vbCr)
@@ -311,9 +319,13 @@ Partial Class DynamicRadiowide_A
                 Dim Scratchpad_Data2 As String = String.Empty
                 Dim Scratchpad_Data3 As String = String.Empty
                 cmd_start = InStr(BC_Data, "SB", CompareMethod.Text)
-                cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
+                If cmd_start > 0 Then
+                    cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
 
-                Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                    Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                Else
+                    Scratchpad_Data1 = String.Empty
+                End If
                 If (Mid(Scratchpad_Data1, 1, 3) = "SB ") Then
                     For i = 65 To 74
                         Scratchpad_Data3 = fMain.TxrxSerialPortDLULModes("SB " & Chr(i) & vbCr)
@@ -426,9 +438,13 @@ Partial Class DynamicRadiowide_A
                 Dim Scratchpad_Data2 As String = String.Empty
                 Dim Scratchpad_Data3 As String = String.Empty
                 cmd_start = InStr(BC_Data, "SB", CompareMethod.Text)
-                cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
+                If cmd_start > 0 Then
+                    cmd_end = InStr(cmd_start, BC_Data, vbCr, CompareMethod.Text)
 
-                Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                    Scratchpad_Data1 = Mid(BC_Data, cmd_start, cmd_end - cmd_start)
+                Else
+                    Scratchpad_Data1 = String.Empty
+                End If
                 If (Mid(Scratchpad_Data1, 1, 3) = "SB ") Then
                     For i = 65 To 74
                         Scratchpad_Data3 = fMain.TxrxSerialPortDLULModes("SB " & Chr(i) & vbCr)
