@@ -17,7 +17,12 @@ Public Class DynamicTBS_A
         'remove existing bank controls
         For Each ctl As Control In TabControl4.Controls
             ' Empties every tab page, so only the selected bank ever holds an editor.
+            Dim oldControls(ctl.Controls.Count - 1) As Control
+            ctl.Controls.CopyTo(oldControls, 0)
             ctl.Controls.Clear()
+            For Each oldCtl As Control In oldControls
+                oldCtl.Dispose()
+            Next
         Next
 
         'populate over the top
