@@ -44,12 +44,12 @@ Public Class FileRecording : Implements IDisposable
     Public Function StartRecord(Filename As String) As Boolean
         If fMain.WaveInRec Is Nothing AndAlso fMain.SOIP_C1 Is Nothing Then Return False
 
+        CloseFile(String.Empty, String.Empty, String.Empty)
+
         _Filename = Filename
         ' CloseFile reopens the file by _Filename1, because StopRecording clears _Filename before
         ' closing.
         _Filename1 = _Filename
-
-        CloseFile(String.Empty, String.Empty, String.Empty)
 
         If _AudioFormatREC = 1 Then OpenFilePCM()
         If _AudioFormatREC = 2 Then OpenFileMP3()
