@@ -28,7 +28,7 @@ Public Class FrequencyDisplay
         End Set
     End Property
 
-    Private _DisplayForeColor As Color
+    Private _DisplayForeColor As Color = Color.DeepSkyBlue
     <Browsable(True), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), DefaultValue(GetType(Color), "DeepSkyBlue")>
     Public Property DisplayForeColor As Color
         Get
@@ -52,7 +52,7 @@ Public Class FrequencyDisplay
         End Set
     End Property
 
-    Private _DisplayBackColor As Color
+    Private _DisplayBackColor As Color = Color.Black
     <Browsable(True), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), DefaultValue(GetType(Color), "Black")>
     Public Property DisplayBackColor As Color
         Get
@@ -92,8 +92,8 @@ Public Class FrequencyDisplay
         SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
         UpdateStyles()
 
-        _ForeBrush = New SolidBrush(_DisplayForeColor)
-        _BackBrush = New SolidBrush(_DisplayBackColor)
+        If _ForeBrush Is Nothing Then _ForeBrush = New SolidBrush(_DisplayForeColor)
+        If _BackBrush Is Nothing Then _BackBrush = New SolidBrush(_DisplayBackColor)
 
         BackColor = Color.Black
         BackColor = _DisplayBackColor
