@@ -3,7 +3,7 @@ Option Compare Text
 Partial Class FrmColorSelector_C
     Inherits BaseForm
 
-    Private Sub DisplayColorSelector_Click(ByVal sender As Object, ByVal e As EventArgs) Handles A1_DisplayColorSelector.Click, A6_DisplayColorSelector.Click, A7_DisplayColorSelector.Click, A2_DisplayColorSelector.Click   '06/20/21
+    Private Sub DisplayColorSelector_Click(ByVal sender As Object, ByVal e As EventArgs) Handles A1_DisplayColorSelector.Click, A6_DisplayColorSelector.Click, A7_DisplayColorSelector.Click, A2_DisplayColorSelector.Click, A3_DisplayColorSelector.Click, A4_DisplayColorSelector.Click, A5_DisplayColorSelector.Click   '06/20/21
         ' This relies on DisplaySelected already naming the clicked selector. The other six are
         ' cleared so at most one section stays selected. If DisplaySelected is Nothing or matches
         ' no case, nothing is cleared.
@@ -323,11 +323,11 @@ Partial Class FrmColorSelector_C
                     If lineArray(i).StartsWith("DispColors" + vbTab) Then
                         ' Replace removes every occurrence of the prefix in the line, not just the
                         ' leading one. The stripped text is what SearchColorList matches against.
-                        lineArray(i) = lineArray(i).Replace("DispColors" + vbTab, String.Empty)
+                        ColorPtr = lineArray(i).Replace("DispColors" + vbTab, String.Empty)
 
-                        ColorPtr = SearchColorList(lineArray(i))
+                        ColorPtr = SearchColorList(ColorPtr)
                         ' Only a matched line gets its prefix rebuilt around the stored entry. An
-                        ' unmatched line keeps the stripped text from the step above.
+                        ' unmatched line is left as it was read.
                         If ColorPtr IsNot Nothing Then
                             lineArray(i) = "DispColors" + vbTab + ColorPtr
                         End If
