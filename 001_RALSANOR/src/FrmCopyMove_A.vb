@@ -170,6 +170,7 @@ Public Class FrmCopyMove_A
                                     prompt.Dispose()
                                     prompt = Nothing
                                 End If
+                                If Delete = 3 OrElse Delete = 4 Then index += 1
                             Else
                                 If Delete = 3 OrElse Delete = 4 Then 'Yes To All or No To All
                                     CopyRows(GDVSearch_A.Table.Rows(index), savedTable.Rows(X), 1)
@@ -247,6 +248,7 @@ Public Class FrmCopyMove_A
                                     prompt.Dispose()
                                     prompt = Nothing
                                 End If
+                                If Delete = 3 OrElse Delete = 4 Then index += 1
                             Else
                                 If Delete = 3 OrElse Delete = 4 Then 'Yes To All or No To All
                                     CopyRows(GDVTrunkListBank_A.Table.Rows(index), savedTable.Rows(X), 2)
