@@ -25,13 +25,11 @@ Partial Public Class FrmDLUL_A
             Do
                 s = fMain.TxrxSerialPortDLULModes(BankSelectCmdStr)
                 [Try] += 1
-                ' Gives up after the third send without checking that reply, so GotAns stays False
-                ' and this bank is not stored.
-                If [Try] = 3 Then Exit Do
+                ' Gives up after the third send once that reply has been checked.
                 Application.DoEvents()
                 If Mid(s, 1, 2) = "LL" AndAlso (s.Length < 50) AndAlso
                     CountChar(s, vbCr) = 2 Then GotAns = True
-            Loop Until GotAns
+            Loop Until GotAns OrElse [Try] = 3
 
             If GotAns Then
                 ProcessRXDL(3, s)
