@@ -478,7 +478,7 @@ Partial Public Class FrmDLUL_A
                                         Case "EDCS WIDE", "EDCS NARROW", "EDCS SCT."
                                             fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY11" & vbCr)
                                             scantemp = scantemp & vbCr & "DELAY" & vbCr & fMain.TxrxSerialPortDLULModes("KEY02 4" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
-                                            scantemp = scantemp & vbCr & "RECORD" & vbCr & vbCr & fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY02 5" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
+                                            scantemp = scantemp & vbCr & "RECORD" & vbCr & fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY02 5" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
                                             scantemp = scantemp & vbCr & "ACTIVITY" & vbCr & fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY02 8" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
                                             scantemp = scantemp & vbCr & "ICALL" & vbCr & fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY02 9" & vbCr & "LCD2" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
                                             scantemp = scantemp & vbCr & "EMERGENCY" & vbCr & fMain.TxrxSerialPortDLULModes("KEY11" & vbCr & "KEY02 0" & vbCr & "LCD3" & vbCr & "LCD4" & vbCr)
