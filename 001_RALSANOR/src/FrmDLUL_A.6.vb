@@ -123,7 +123,7 @@ Partial Public Class FrmDLUL_A
                             sItemData = "2"
                         End If
                     Else
-                        sItemData = "2" & vbCr
+                        sItemData = "2"
                     End If
 
                     Main.fMain.TxrxSerialPortDLULModes("KEY04" & vbCr & "KEY02 3" & vbCr & "KEY02 " & sItemData & vbCr & "KEY11" & vbCr & "KEY07" & vbCr)
@@ -155,7 +155,7 @@ Partial Public Class FrmDLUL_A
                             sItemData = "2"
                         End If
                     Else
-                        sItemData = "2" & vbCr
+                        sItemData = "2"
                     End If
 
                     Main.fMain.TxrxSerialPortDLULModes("KEY04" & vbCr & "KEY02 3" & vbCr & "KEY02 " & sItemData & vbCr & "KEY11" & vbCr & "KEY07" & vbCr)
