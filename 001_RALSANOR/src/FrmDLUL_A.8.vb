@@ -140,7 +140,7 @@ Partial Public Class FrmDLUL_A
                    str1 = "EDCS NARROW" OrElse
                    str1 = "EDCS SCT." OrElse
                    str1 = "LT" Then
-                    Return str1.Replace("TYPE", "MOTOROLA TYPE ").Replace("EDCS", "EDACS").Replace("SCT.","SCAT")
+                    Return str1.ToUpper.Replace("TYPE", "MOTOROLA TYPE ").Replace("EDCS", "EDACS").Replace("SCT.","SCAT")
                 Else
                     Return String.Empty
                 End If
@@ -159,7 +159,7 @@ Partial Public Class FrmDLUL_A
                    str1 = "TYPE2 CUSTOM" Then
                     ' Example: "TYPE2/P25 800" becomes "MOTOROLA TYPE 2/P25 800", then "MOTOROLA
                     ' TYPE 2 / P25 800".
-                    Return str1.Replace("TYPE", "MOTOROLA TYPE ").Replace("/", " / ").Replace("EDCS", "EDACS").Replace("SCT.", "SCAT")
+                    Return str1.ToUpper.Replace("TYPE", "MOTOROLA TYPE ").Replace("/", " / ").Replace("EDCS", "EDACS").Replace("SCT.", "SCAT")
                 Else
                     Return String.Empty
                 End If
@@ -174,7 +174,7 @@ Partial Public Class FrmDLUL_A
                    str1 = "EDCS WIDE" OrElse
                    str1 = "EDCS NARROW" OrElse
                    str1 = "LT" Then
-                    Return str1.Replace("TYPE", "MOTOROLA TYPE ").Replace("EDCS", "EDACS")
+                    Return str1.ToUpper.Replace("TYPE", "MOTOROLA TYPE ").Replace("EDCS", "EDACS")
                 Else
                     Return String.Empty
                 End If
