@@ -829,13 +829,13 @@ Partial Public Class FrmDuplicates_A_B
 								Label7.Text = "Item: " & _Key & "   " & Same_Item_Count & " Times"
 							Case "Frequencies And Tones"
 								FrTn = _Key.Split(",")
-								Temp = "Frequency = '" & FrTn(0).Replace("'", "''") & "'"
+								Temp = "Frequency = '" & FrTn(0).Replace("'", "''") & "' AND Tone = '" & FrTn(1).Replace("'", "''") & "'"
 								Label7.Text = "Item: " & FrTn(0) & "  " & FrTn(1) & "   " & Same_Item_Count & " Times"
 							Case "Text Tags"
 								Temp = "[Text Tag] = '" & _Key.Replace("'", "''") & "'"
 								Label7.Text = "Item: " & _Key & "   " & Same_Item_Count & " Times"
 						End Select
-						DataRow = GDVChannels_A.Table.Select(Temp)
+						DataRow = Array.FindAll(GDVChannels_A.Table.Select(Temp), Function(R) ComboBox1.SelectedIndex <= 0 OrElse GDVChannels_A.Table.Rows.IndexOf(R) \ (MaxChannels \ 11) = ComboBox1.SelectedIndex - 1)
 						If Same_Item_Listing >= DataRow.Length Then Exit Sub
 						Index1 = GDVChannels_A.Table.Rows.IndexOf(DataRow(Same_Item_Listing))
 						.TabControl2.SelectedTab = .TabPage22
@@ -920,7 +920,7 @@ Partial Public Class FrmDuplicates_A_B
 							Case "Talk Group Text Tags"
 								Temp1 = "[Text Tag] = '" & _Key.Replace("'", "''") & "'"
 						End Select
-						DataRow = GDVTrunkListBank_A.Table.Select(Temp1)
+						DataRow = Array.FindAll(GDVTrunkListBank_A.Table.Select(Temp1), Function(R) ComboBox1.SelectedIndex <= 0 OrElse GDVTrunkListBank_A.Table.Rows.IndexOf(R) \ 100 = ComboBox1.SelectedIndex - 1)
 						If Same_Item_Listing >= DataRow.Length Then Exit Sub
 						Index1 = GDVTrunkListBank_A.Table.Rows.IndexOf(DataRow(Same_Item_Listing))
 						.TabControl2.SelectedTab = .TabPage24
