@@ -9,9 +9,9 @@ Imports System.Windows.Forms
 Public Class FrmDuplicates_C
 
 	''' <summary>
-	''' Each map goes from a value's text to the number of nodes holding it. Keys use the default
-	''' comparer, so names that differ only in case count apart, while = tests here ignore case
-	''' under Option Compare Text.
+	''' Each map goes from a value's text to the number of nodes holding it. The channel name maps
+	''' ignore case, as the tree search and the = tests here under Option Compare Text do; the other
+	''' maps use the default comparer.
 	''' </summary>
 	Private _Dictionary1 As Dictionary(Of String, Integer)
 	Private _Dictionary2 As Dictionary(Of String, Integer)
@@ -290,13 +290,15 @@ Public Class FrmDuplicates_C
 
 				' Kept before deletion, because the selection moves once the nodes are gone.
 				Dim n As TreeNode = Main.DynDB_C.TreeView101.SelectedNode
+				Dim Before As Integer = 0
+				If _Key <> String.Empty Then Before = Main.DynDB_C.TreeView101.Nodes.Find(_Key, True).Length
 				Main.DynDB_C.DeleteNodes(False)
 
 				If _Key = n.Name AndAlso _Dictionary.ContainsKey(_Key) Then
 
-					' The count of the shown value drops by one node per delete, whatever the
-					' number of nodes selected.
-					_Dictionary(_Key) -= 1
+					' The count of the shown value drops by the number of its nodes that were
+					' removed.
+					_Dictionary(_Key) -= Before - Main.DynDB_C.TreeView101.Nodes.Find(_Key, True).Length
 
 					Dim List1 As New List(Of String)(_Dictionary.Keys)
 					Dim List2 As New List(Of Integer)(_Dictionary.Values)
@@ -369,10 +371,10 @@ Public Class FrmDuplicates_C
 
 		_Dictionary1 = New Dictionary(Of String, Integer)
 		_Dictionary2 = New Dictionary(Of String, Integer)
-		_Dictionary3 = New Dictionary(Of String, Integer)
+		_Dictionary3 = New Dictionary(Of String, Integer)(StringComparer.InvariantCultureIgnoreCase)
 		_Dictionary4 = New Dictionary(Of String, Integer)
 		_Dictionary5 = New Dictionary(Of String, Integer)
-		_Dictionary6 = New Dictionary(Of String, Integer)
+		_Dictionary6 = New Dictionary(Of String, Integer)(StringComparer.InvariantCultureIgnoreCase)
 		_Dictionary7 = New Dictionary(Of String, Integer)
 
 		' The walk below sets Name on the nodes of the chosen type, so Find can locate matches by
@@ -654,7 +656,7 @@ Public Class FrmDuplicates_C
 	End Function
 
 	''' <summary>
-	''' Clears Name on every node one level below the ServiceTypeNode level.
+	''' Clears Name on every ServiceTypeNode and on every node one level below it.
 	''' </summary>
 	Private Sub TreeViewEmptyKey()
 
@@ -665,6 +667,8 @@ Public Class FrmDuplicates_C
 				For Each DataNode As TreeNode In SystemNode.Nodes
 
 					For Each ServiceTypeNode As TreeNode In DataNode.Nodes
+
+						ServiceTypeNode.Name = String.Empty
 
 						For Each n As TreeNode In ServiceTypeNode.Nodes
 
