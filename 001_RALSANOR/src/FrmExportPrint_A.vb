@@ -229,6 +229,7 @@ Public Class FrmExportPrint_A
             WebBrowser1.DocumentText = ExportHTML()
         Catch ex As Exception
             EnableControls()
+            Message(Me, "Error Creating Report" & vbCr & vbCr & ex.Message, False)
         End Try
     End Sub
 
@@ -240,6 +241,7 @@ Public Class FrmExportPrint_A
             WebBrowser1.DocumentText = ExportHTML()
         Catch ex As Exception
             EnableControls()
+            Message(Me, "Error Creating Report" & vbCr & vbCr & ex.Message, False)
         End Try
     End Sub
 
@@ -251,6 +253,7 @@ Public Class FrmExportPrint_A
             WebBrowser1.DocumentText = ExportHTML()
         Catch ex As Exception
             EnableControls()
+            Message(Me, "Error Creating Report" & vbCr & vbCr & ex.Message, False)
         End Try
     End Sub
 
@@ -303,7 +306,7 @@ Public Class FrmExportPrint_A
     ''' Trims each box it checks and writes the trimmed text back. It then stores the parsed ranges
     ''' in the fields that the export routines read, so every export button must call it first. It
     ''' shows a message and returns False at the first rule that fails. Trunk boxes are checked only
-    ''' when CheckBox6 is on.
+    ''' when CheckBox6 is on, and the two bank boxes also when CheckBox5 is on.
     ''' </summary>
     Private Function ValidataTextBoxes() As Boolean
         If CheckBox2.Checked = True Then
@@ -369,6 +372,18 @@ Public Class FrmExportPrint_A
             End If
             If StartingTrunk > EndingTrunk Then
                 Message(Me, "Ending Trunk  Bank, List, And Item Must Be Greater Then Starting Trunk Bank, List, And Item", False)
+                Return False
+            End If
+        End If
+        If CheckBox5.Checked = True Then
+            TextBox3.Text = TextBox3.Text.Trim
+            TextBox6.Text = TextBox6.Text.Trim
+            If IsNumericStr(TextBox3.Text) = False OrElse IsNumericStr(TextBox6.Text) = False Then
+                Message(Me, "Must Contain A Number", False)
+                Return False
+            End If
+            If CInt(TextBox3.Text) < 1 OrElse CInt(TextBox3.Text) > 10 OrElse CInt(TextBox6.Text) < 1 OrElse CInt(TextBox6.Text) > 10 Then
+                Message(Me, "Starting And Ending Trunk Bank Must Be Numbers Between 1 And 10", False)
                 Return False
             End If
         End If
@@ -511,7 +526,7 @@ Public Class FrmExportPrint_A
                             TextString = CStr(Temp)
                     End Select
                     ' Each value is wrapped in double quotes; the header names are not.
-                    buf.Append("""" & TextString & """,")
+                    buf.Append("""" & TextString.Replace("""", """""") & """,")
                 Next j
                 If buf.ToString IsNot Nothing AndAlso buf.ToString.EndsWith(",") Then buf.Remove(buf.Length - 1, 1)
                 buf.Append(vbCrLf)
@@ -529,7 +544,7 @@ Public Class FrmExportPrint_A
             For i = 0 To 9
                 For j = 0 To 1
                     TextString = CStr(GDVScan_A.Table.Rows.Item(i).ItemArray(j))
-                    buf.Append("""" & TextString & """,")
+                    buf.Append("""" & TextString.Replace("""", """""") & """,")
                 Next j
                 If buf.ToString IsNot Nothing AndAlso buf.ToString.EndsWith(",") Then buf.Remove(buf.Length - 1, 1)
                 buf.Append(vbCrLf)
@@ -554,7 +569,7 @@ Public Class FrmExportPrint_A
                         Case Else
                             TextString = CStr(Temp)
                     End Select
-                    buf.Append("""" & TextString & """,")
+                    buf.Append("""" & TextString.Replace("""", """""") & """,")
                 Next j
                 If buf.ToString IsNot Nothing AndAlso buf.ToString.EndsWith(",") Then buf.Remove(buf.Length - 1, 1)
                 buf.Append(vbCrLf)
@@ -688,7 +703,7 @@ Public Class FrmExportPrint_A
                         Case Else
                             TextString = CStr(Temp)
                     End Select
-                    buf.Append("""" & TextString & """,")
+                    buf.Append("""" & TextString.Replace("""", """""") & """,")
                 Next j
                 If buf.ToString IsNot Nothing AndAlso buf.ToString.EndsWith(",") Then buf.Remove(buf.Length - 1, 1)
                 buf.Append(vbCrLf)
@@ -847,7 +862,7 @@ Public Class FrmExportPrint_A
                             TextString = FormatFreq1(CStr(Temp))
                             align = 3
                         Case 3
-                            TextString = CStr(Temp)
+                            TextString = HtmlText(CStr(Temp))
                             align = 1
                         Case 4, 5, 6, 7, 8, 9
                             TextString = ToBoolString(Temp)
@@ -881,7 +896,7 @@ Public Class FrmExportPrint_A
                             TextString = CStr(Temp) & "<td></td>"
                             align = 3
                         Case 1
-                            TextString = CStr(Temp)
+                            TextString = HtmlText(CStr(Temp))
                             align = 1
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
@@ -918,7 +933,7 @@ Public Class FrmExportPrint_A
                             TextString = FormatFreq1(CStr(Temp))
                             align = 3
                         Case Else
-                            TextString = CStr(Temp)
+                            TextString = HtmlText(CStr(Temp))
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
                 Next j
@@ -1181,12 +1196,12 @@ Public Class FrmExportPrint_A
                         Case 1
                             TextString = CStr(Temp)
                         Case 2
-                            TextString = CStr(Temp)
+                            TextString = HtmlText(CStr(Temp))
                             align = 1
                         Case 3, 4
                             TextString = ToBoolString(Temp)
                         Case 5
-                            TextString = CStr(Temp)
+                            TextString = HtmlText(CStr(Temp))
                             align = 1
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
@@ -1201,6 +1216,10 @@ Public Class FrmExportPrint_A
         buf.Append("</html>" & vbCr)
 
         Return buf.ToString
+    End Function
+
+    Private Function HtmlText(ByVal s As String) As String
+        Return s.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
     End Function
 
     ''' <summary>
