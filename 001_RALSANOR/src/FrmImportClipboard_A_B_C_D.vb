@@ -538,23 +538,33 @@ Public Class FrmImportClipboard_A_B_C_D
     ''' This draws 1 on each Get button, 2 on Import and 3 on Close, over the button face.
     ''' </summary>
     Private Sub Button4_Paint(sender As Object, e As PaintEventArgs) Handles Button4.Paint
-        e.Graphics.DrawString("1", Button4.Font, If(Not Main.IsDarkMode, Brushes.Blue, New SolidBrush(DMColors.Button_Lable_Highlight)), New Point(3, CInt(Button4.Height / 2) - CInt(Button4.Font.Height / 2)))
+        Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.Blue, DMColors.Button_Lable_Highlight))
+            e.Graphics.DrawString("1", Button4.Font, br, New Point(3, CInt(Button4.Height / 2) - CInt(Button4.Font.Height / 2)))
+        End Using
     End Sub
 
     Private Sub Button5_Paint(sender As Object, e As PaintEventArgs) Handles Button5.Paint
-        e.Graphics.DrawString("1", Button5.Font, If(Not Main.IsDarkMode, Brushes.Blue, New SolidBrush(DMColors.Button_Lable_Highlight)), New Point(3, 3))
+        Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.Blue, DMColors.Button_Lable_Highlight))
+            e.Graphics.DrawString("1", Button5.Font, br, New Point(3, 3))
+        End Using
     End Sub
 
     Private Sub Button6_Paint(sender As Object, e As PaintEventArgs) Handles Button6.Paint
-        e.Graphics.DrawString("1", Button6.Font, If(Not Main.IsDarkMode, Brushes.Blue, New SolidBrush(DMColors.Button_Lable_Highlight)), New Point(3, 3))
+        Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.Blue, DMColors.Button_Lable_Highlight))
+            e.Graphics.DrawString("1", Button6.Font, br, New Point(3, 3))
+        End Using
     End Sub
 
     Private Sub Button7_Paint(sender As Object, e As PaintEventArgs) Handles Button7.Paint
-        e.Graphics.DrawString("2", Button7.Font, If(Not Main.IsDarkMode, Brushes.Blue, New SolidBrush(DMColors.Button_Lable_Highlight)), New Point(3, CInt(Button7.Height / 2) - CInt(Button7.Font.Height / 2)))
+        Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.Blue, DMColors.Button_Lable_Highlight))
+            e.Graphics.DrawString("2", Button7.Font, br, New Point(3, CInt(Button7.Height / 2) - CInt(Button7.Font.Height / 2)))
+        End Using
     End Sub
 
     Private Sub Button8_Paint(sender As Object, e As PaintEventArgs) Handles Button8.Paint
-        e.Graphics.DrawString("3", Button8.Font, If(Not Main.IsDarkMode, Brushes.Blue, New SolidBrush(DMColors.Button_Lable_Highlight)), New Point(3, CInt(Button8.Height / 2) - CInt(Button8.Font.Height / 2)))
+        Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.Blue, DMColors.Button_Lable_Highlight))
+            e.Graphics.DrawString("3", Button8.Font, br, New Point(3, CInt(Button8.Height / 2) - CInt(Button8.Font.Height / 2)))
+        End Using
     End Sub
 
 #End Region
@@ -840,7 +850,7 @@ Public Class FrmImportClipboard_A_B_C_D
                             ' A number with no dot below 4097 counts as an LCN. AndAlso keeps CInt
                             ' from running on non-numeric text.
                             If CountChar(value, ".") = 0 AndAlso IsNumericStr(value) AndAlso CInt(value) < 4097 Then
-                                strLCN = strArray(0)
+                                strLCN = value
                             Else
                                 If value.StartsWith("(CC") Then
                                     value = value.Replace("(CC", String.Empty).Replace(")", String.Empty)
@@ -1707,6 +1717,7 @@ Public Class FrmImportClipboard_A_B_C_D
                 Call UncheckAll()
 
         Catch ex As Exception
+            Call Common_PS_RF.Message(Me, ex.Message, False)
         Finally
             ' Finally also runs on each Exit Sub above, so the cursor is always restored.
             Main.fMain.Cursor = Cursors.Arrow
