@@ -182,7 +182,7 @@ Partial Public Class FrmImportRR
                 ' through CInt, the argument to getStateInfo.
                 Button121.Tag = hold.HiddenData
 
-                Dim gg As StateInfo = rr.getStateInfo(CInt(hold.HiddenData), AuthInfo1)
+                Dim gg As StateInfo = GetStateInfo(hold.HiddenData)
                 If Not gg Is Nothing Then
 
                     Dim hh As Agency() = gg.agencyList
@@ -430,7 +430,7 @@ Partial Public Class FrmImportRR
                 Button151.Enabled = True
                 Button151.Tag = hold.HiddenData
 
-                Dim ccc As CountyInfo = rr.getCountyInfo(CInt(hold.HiddenData), AuthInfo1)
+                Dim ccc As CountyInfo = GetCountyInfo(hold.HiddenData)
                 If Not ccc Is Nothing Then
 
                     Dim xa As cat() = ccc.cats
@@ -872,6 +872,24 @@ Partial Public Class FrmImportRR
             Message(Me, ex.Message.Replace("Agency ID", "aid"))
         Catch ex As Exception
             Message(Me, ex.Message.Replace("Agency ID", "aid"))
+        End Try
+        Return Nothing
+    End Function
+
+    Private Function GetStateInfo(ByVal stid As String) As StateInfo
+        Try
+            Return rr.getStateInfo(CInt(stid), AuthInfo1)
+        Catch ex As Exception
+            Message(Me, ex.Message)
+        End Try
+        Return Nothing
+    End Function
+
+    Private Function GetCountyInfo(ByVal ctid As String) As CountyInfo
+        Try
+            Return rr.getCountyInfo(CInt(ctid), AuthInfo1)
+        Catch ex As Exception
+            Message(Me, ex.Message)
         End Try
         Return Nothing
     End Function
