@@ -202,6 +202,7 @@ Nextsystem:
 
                 tnx = New TreeNode
                 trsInfo = trsSites(ix).bandplan
+                If trsInfo Is Nothing Then trsInfo = If(trs.bandplan, New com.radioreference.api.trsBandplanDef() {})
                 If trsInfo Is Nothing = False Then
                     f1 = String.Empty
                     f2 = String.Empty
@@ -294,7 +295,9 @@ Nextsystem:
                             ' A decimal ID of 0 falls back to the subfleet text when there is one.
                             If CD = "0" AndAlso tg(ix2).tgSubfleet <> "" Then CD = tg(ix2).tgSubfleet
                             Dim tn3 = New TreeNode
-                            tn3.Tag = "TIN," & tg(ix2).tgId & "," & CA & "," & CD & "," & tg(ix2).tgSlot & "," & tg(ix2).tgMode & "," & SS & "," & tg(ix2).tags(0).tagId
+                            Dim TagIdText As String = String.Empty
+                            If Not tg(ix2).tags Is Nothing AndAlso tg(ix2).tags.Length > 0 Then TagIdText = tg(ix2).tags(0).tagId.ToString
+                            tn3.Tag = "TIN," & tg(ix2).tgId & "," & CA & "," & CD & "," & tg(ix2).tgSlot & "," & tg(ix2).tgMode & "," & SS & "," & TagIdText
                             TreeNodeText(CA, tn3)
                             If Not tn2 Is Nothing Then tn2.Nodes.Add(tn3)
                         End If
@@ -435,6 +438,7 @@ Nextsystem:
                             If s.EndsWith(CStr(",")) = True Then s = s.Remove(s.Length - 1, 1)
                             'GET DB FREQS FROM RR DB
 
+                            SysHex_BC780 = "MOTOROLA TYPE 2 800"
                             Select Case AnalyseFreqs(s)
                                 Case "1"
                                     SysHex_BC780 = "MOTOROLA TYPE 2 VHF"
