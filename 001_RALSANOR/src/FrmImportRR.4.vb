@@ -74,11 +74,13 @@ Partial Public Class FrmImportRR
                     End Select
             End Select
 
+            Dim TempSysFreqBand As String = TempMotoFreqBand
             For Each TempChild As TreeNode In TempNode.Nodes
                 ' Only "SIF" children are handled; any other child record is left as imported.
                 TempArray = TempChild.Tag.ToString.Split(New String() {",", vbNewLine}, StringSplitOptions.None)
                 Select Case TempArray(0)
                     Case "SIF"
+                        TempMotoFreqBand = TempSysFreqBand
                         ' This literal must match the label set above exactly, apart from case
                         ' under Option Compare Text. Renaming one without the other stops band
                         ' analysis for every site. EDACS and LTR leave TempMotoFreqBand empty, so
@@ -175,10 +177,12 @@ Partial Public Class FrmImportRR
                     End Select
             End Select
 
+            Dim TempSysFreqBand As String = TempMotoFreqBand
             For Each TempChild As TreeNode In TempNode.Nodes
                 TempArray = TempChild.Tag.ToString.Split(New String() {",", vbNewLine}, StringSplitOptions.None)
                 Select Case TempArray(0)
                     Case "SIF"
+                        TempMotoFreqBand = TempSysFreqBand
                         If TempSysType = "MOT 800 MHz Standard" Then
                             ' A site with "1" in field 7 is labelled Splinter and skips the
                             ' talkgroup analysis. Field 7 is read only for systems labelled "MOT
@@ -268,10 +272,12 @@ Partial Public Class FrmImportRR
                     End Select
             End Select
 
+            Dim TempSysFreqBand As String = TempMotoFreqBand
             For Each TempChild As TreeNode In TempNode.Nodes
                 TempArray = TempChild.Tag.ToString.Split(New String() {",", vbNewLine}, StringSplitOptions.None)
                 Select Case TempArray(0)
                     Case "SIF"
+                        TempMotoFreqBand = TempSysFreqBand
                         If TempSysType = "MOT 800 MHz Standard" Then
                             If TempArray(7) = "1" Then  'Does It Duplicate In Site Quick
                                 TempMotoFreqBand = "MOT 800 MHz Splinter"
@@ -365,10 +371,12 @@ Partial Public Class FrmImportRR
                     End Select
             End Select
 
+            Dim TempSysFreqBand As String = TempMotoFreqBand
             For Each TempChild As TreeNode In TempNode.Nodes
                 TempArray = TempChild.Tag.ToString.Split(New String() {",", vbNewLine}, StringSplitOptions.None)
                 Select Case TempArray(0)
                     Case "SIF"
+                        TempMotoFreqBand = TempSysFreqBand
                         ' AndAlso keeps field 7 unread for non-Motorola sites, which may have
                         ' fewer fields. Type 1 sites can become Splinter, but only Type 2 sites
                         ' get band analysis.
@@ -464,10 +472,12 @@ Partial Public Class FrmImportRR
                     End Select
             End Select
 
+            Dim TempSysFreqBand As String = TempMotoFreqBand
             For Each TempChild As TreeNode In TempNode.Nodes
                 TempArray = TempChild.Tag.ToString.Split(New String() {",", vbNewLine}, StringSplitOptions.None)
                 Select Case TempArray(0)
                     Case "SIF"
+                        TempMotoFreqBand = TempSysFreqBand
                         If (TempSysType = "MOT Type 1" OrElse TempSysType = "MOT Type 2/P25") AndAlso TempArray(7) = "1" Then  'Does It Duplicate In Site Quick
                             TempMotoFreqBand = "800 MHz Splinter"
                         Else
