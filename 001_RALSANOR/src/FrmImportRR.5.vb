@@ -57,7 +57,7 @@ Partial Public Class FrmImportRR
             If SiteRecordCount_2 > 1 Then Message(Me, "Multiple Sites Selected Per System" & vbCr & vbCr & "Select Only One Site And Try Again") : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
             ' The start must be numeric before CInt is called. Otherwise the conversion would
             ' fail.
-            If Not (IsNumericStr(TextBox511.Text.Trim) AndAlso (CInt(TextBox511.Text.Trim) > 0 And CInt(TextBox511.Text.Trim) < MaxChannels)) Then Message(Me, "Starting Channel Must Be A Number Between 1 And " & MaxChannels) : TextBox511.Focus() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
+            If Not (IsNumericStr(TextBox511.Text.Trim) AndAlso (CInt(TextBox511.Text.Trim) > 0 And CInt(TextBox511.Text.Trim) <= MaxChannels)) Then Message(Me, "Starting Channel Must Be A Number Between 1 And " & MaxChannels) : TextBox511.Focus() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
 
             Dim StartChanx As Integer = CInt(TextBox511.Text.Trim)
 
@@ -129,7 +129,7 @@ Partial Public Class FrmImportRR
             ' Cancel aborts without importing. With CheckBox1 ticked, or no list chosen, the
             ' favorite list names stay empty.
             result = fav.ShowDialog(Me)
-            If result = DialogResult.Cancel Then fav.Close() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
+            If result = DialogResult.Cancel Then fav.Close() : fav.Dispose() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
             If fav.CheckBox1.Checked = False AndAlso fav.ListBox1.SelectedItem IsNot Nothing Then
                 FavoriteList = fav.ListBox1.SelectedItem.ToString
 
@@ -138,10 +138,11 @@ Partial Public Class FrmImportRR
                 FavoriteList = list1.Data
                 FavoriteList2 = list1.HiddenData
 
-                If FavoriteList.Trim = "" Then Message(Me, "Select Favorite List") : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
+                If FavoriteList.Trim = "" Then Message(Me, "Select Favorite List") : fav.Close() : fav.Dispose() : Button512.Enabled = True : fMain.Cursor = Cursors.Arrow : Cursor = Cursors.Arrow : Exit Sub
             End If
 
             fav.Close()
+            fav.Dispose()
             ' Clears the tree selection before the import.
             TreeView1.ClearSelectedNodes()
 
@@ -251,9 +252,9 @@ Partial Public Class FrmImportRR
 
             Bank = GetBank_A_D(MyValue)
 
-            ' Integer division has lower precedence than *, so this is MaxChannels \ (11 * (Bank -
-            ' 1)).
-            Dim FirstChanInBank As Integer = MaxChannels \ 11 * (Bank - 1)
+            ' Integer division has lower precedence than *, so the parentheses keep this as
+            ' (MaxChannels \ 11) * (Bank - 1).
+            Dim FirstChanInBank As Integer = (MaxChannels \ 11) * (Bank - 1)
             Dim ChannelInBank As Integer = (CInt(TextBox511.Text.Trim) - FirstChanInBank)
 
             ' Start position counted as 100 entries per bank. For example, Bank 2 with
@@ -431,7 +432,7 @@ Partial Public Class FrmImportRR
     End Sub
 
     Private Sub Button2002_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        If ComboBox111.SelectedIndex > -1 AndAlso CStr(Button111.Tag) <> "" Then
+        If CStr(Button2002.Tag) <> "" Then
             ' Adds the county id saved by the last successful zip lookup.
             WebPage(PSS.a17("?b/pamcenrfria.w/:th/dsp/o.ceeeodrww/pt") & "ctid=" & CStr(Button2002.Tag))
         End If
