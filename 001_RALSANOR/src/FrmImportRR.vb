@@ -107,11 +107,13 @@ Partial Public Class FrmImportRR
     Private Sub Label2_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Label2.Paint
         ' Headings are drawn at the same x positions TreeView1 uses for its columns, so they line
         ' up with the tree rows.
-        e.Graphics.DrawString("Name", Label2.Font, New SolidBrush(Label2.ForeColor), 40, 1)
-        e.Graphics.DrawString("System", Label2.Font, New SolidBrush(Label2.ForeColor), TreeView1.PositionSystem, 1)
-        e.Graphics.DrawString("Group", Label2.Font, New SolidBrush(Label2.ForeColor), TreeView1.PositionGroup, 1)
-        e.Graphics.DrawString("Freqs", Label2.Font, New SolidBrush(Label2.ForeColor), TreeView1.PositionFreq, 1)
-        e.Graphics.DrawString("TGIDs", Label2.Font, New SolidBrush(Label2.ForeColor), TreeView1.PositionTGID, 1)
+        Using HeadingBrush As New SolidBrush(Label2.ForeColor)
+            e.Graphics.DrawString("Name", Label2.Font, HeadingBrush, 40, 1)
+            e.Graphics.DrawString("System", Label2.Font, HeadingBrush, TreeView1.PositionSystem, 1)
+            e.Graphics.DrawString("Group", Label2.Font, HeadingBrush, TreeView1.PositionGroup, 1)
+            e.Graphics.DrawString("Freqs", Label2.Font, HeadingBrush, TreeView1.PositionFreq, 1)
+            e.Graphics.DrawString("TGIDs", Label2.Font, HeadingBrush, TreeView1.PositionTGID, 1)
+        End Using
     End Sub
 
     '*** button to start the login
@@ -347,7 +349,9 @@ Partial Public Class FrmImportRR
                 Button111.Tag = MyItem.HiddenData   '*** save the co id
                 CoID = CInt(MyItem.HiddenData)
 
+                Err.Clear()
                 Dim CountryData As CountryInfo = RR.getCountryInfo(CoID, AuthInfo1)   '*** connect to net and get the states and agencies
+                If Err.Number <> 0 Then Message(Me, Err.Description) : Err.Clear()
                 Dim Ag() As Agency = CountryData.agencyList
                 Dim St() As State = CountryData.stateList
 
@@ -383,6 +387,7 @@ Partial Public Class FrmImportRR
 
                     '*** used only by the clear all selections button
                     If ComboBox151.Items.Count > 0 Then
+                        ComboBox151.Items.Remove("Select County")
                         ComboBox151.Text = RRCounty
                         If ComboBox151.SelectedIndex = -1 OrElse ComboBox151.Text.Trim = String.Empty Then
                             ComboBox151.Items.Add("Select County")
