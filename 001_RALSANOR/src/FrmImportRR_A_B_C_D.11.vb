@@ -88,9 +88,9 @@ Partial Public Class FrmImportRR_A_B_C_D
                         If sites(j).bandplan IsNot Nothing Then
                             Test.d("A=" & i)
                             Test.d("B=" & j)
-                            ' An empty bandplan array throws here, and the Catch then skips the
-                            ' remaining sites of that id.
-                            Test.d("C=" & sites(j).bandplan(0).base)
+                            ' An empty bandplan array has no first entry, so only the id and
+                            ' site are logged for it.
+                            If sites(j).bandplan.Length > 0 Then Test.d("C=" & sites(j).bandplan(0).base)
                         End If
                         If sites(j).rebanded = 1 Then
                             flag = True
