@@ -126,12 +126,14 @@ Partial Public Class FrmImportRR_A_B_C_D
   End Sub
 
   Private Sub Label2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label2.Paint
-    e.Graphics.DrawString("Name", Me.Label2.Font, New SolidBrush(Me.Label2.ForeColor), 40, 1)
-    ' Column headers are drawn at the tree view's column positions so they line up with its rows.
-    e.Graphics.DrawString("System", Me.Label2.Font, New SolidBrush(Me.Label2.ForeColor), Me.TreeView1.PositionSystem, 1)
-    e.Graphics.DrawString("Group", Me.Label2.Font, New SolidBrush(Me.Label2.ForeColor), Me.TreeView1.PositionGroup, 1)
-    e.Graphics.DrawString("Freqs", Me.Label2.Font, New SolidBrush(Me.Label2.ForeColor), Me.TreeView1.PositionFreq, 1)
-    e.Graphics.DrawString("TGIDs", Me.Label2.Font, New SolidBrush(Me.Label2.ForeColor), Me.TreeView1.PositionTGID, 1)
+    Using b As New SolidBrush(Me.Label2.ForeColor)
+      e.Graphics.DrawString("Name", Me.Label2.Font, b, 40, 1)
+      ' Column headers are drawn at the tree view's column positions so they line up with its rows.
+      e.Graphics.DrawString("System", Me.Label2.Font, b, Me.TreeView1.PositionSystem, 1)
+      e.Graphics.DrawString("Group", Me.Label2.Font, b, Me.TreeView1.PositionGroup, 1)
+      e.Graphics.DrawString("Freqs", Me.Label2.Font, b, Me.TreeView1.PositionFreq, 1)
+      e.Graphics.DrawString("TGIDs", Me.Label2.Font, b, Me.TreeView1.PositionTGID, 1)
+    End Using
   End Sub
 
   Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
