@@ -104,7 +104,9 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Button111.Enabled = True
                 Button111.Tag = _MyList.HiddenData
 
+                Err.Clear()
                 Dim _CountryInfo As com.radioreference.api.CountryInfo = rr.getCountryInfo(CInt(_MyList.HiddenData), AuthInfo1)
+                If Err.Number <> 0 Then Message(Me, Err.Description, False) : Err.Clear()
 
                 Dim agencyList() As com.radioreference.api.Agency = _CountryInfo.agencyList
                 If agencyList IsNot Nothing Then
@@ -147,6 +149,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                     End If
 
                     If ComboBox151.Items.Count > 0 Then
+                        ComboBox151.Items.Remove("Select County")
                         ComboBox151.Text = RRCounty
 
                         If ComboBox151.SelectedIndex = -1 OrElse ComboBox151.Text.Trim = String.Empty Then
@@ -296,7 +299,9 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Button121.Enabled = True
                 Button121.Tag = _MyList.HiddenData
 
+                Err.Clear()
                 Dim _StateInfo As com.radioreference.api.StateInfo = rr.getStateInfo(CInt(_MyList.HiddenData), AuthInfo1)
+                If Err.Number <> 0 Then Message(Me, Err.Description, False) : Err.Clear()
                 If _StateInfo IsNot Nothing Then
                     Dim agencyList() As com.radioreference.api.Agency = _StateInfo.agencyList
                     If agencyList IsNot Nothing Then
@@ -498,7 +503,9 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Button151.Enabled = True
                 Button151.Tag = _MyList.HiddenData
 
+                Err.Clear()
                 Dim _CountyInfo As com.radioreference.api.CountyInfo = rr.getCountyInfo(CInt(_MyList.HiddenData), AuthInfo1)
+                If Err.Number <> 0 Then Message(Me, Err.Description, False) : Err.Clear()
 
                 If _CountyInfo IsNot Nothing Then
                     ' ctid is taken from the returned county info, not from the list entry.
