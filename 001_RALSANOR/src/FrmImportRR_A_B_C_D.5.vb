@@ -106,7 +106,7 @@ Partial Public Class FrmImportRR_A_B_C_D
             Dim ctid1 As String = String.Empty
             ' An unset ctid is written as an empty value, so the tag layout stays the same.
             If Not String.IsNullOrEmpty(ctid) Then ctid1 = ctid
-            FirstLevelTreeNode.Tag = "SIN," & cat(0).cid & ",CNV," & name & "," & name1 & ",RR=" & RRType & ",aid=" & agencyinfo.aid.ToString & ",ctid=" & ctid1 & ",cid=" & "cid=" & cat(0).cid.ToString
+            FirstLevelTreeNode.Tag = "SIN," & cat(0).cid & ",CNV," & name & "," & name1 & ",RR=" & RRType & ",aid=" & agencyinfo.aid.ToString & ",ctid=" & ctid1 & ",cid=" & cat(0).cid.ToString
             TreeNodeText(name, FirstLevelTreeNode)
             TreeView1.Nodes.Add(FirstLevelTreeNode)
 
@@ -187,10 +187,15 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Lon = FormatLocation(agencyinfo.lon.ToString)
                 FLRange = agencyinfo.range.ToString
             End If
-            If Lat = "0" AndAlso Lon = "0" Then
-                ' This is one web call per group that still has no location. CInt throws if ctid
-                ' is empty or not numeric.
-                Dim aa As com.radioreference.api.CountyInfo = rr.getCountyInfo(CInt(ctid), AuthInfo1)
+            If Lat = "0" AndAlso Lon = "0" AndAlso Not String.IsNullOrEmpty(ctid) Then
+                ' This is one web call per group that still has no location. Without a county the
+                ' group keeps no location.
+                Dim aa As com.radioreference.api.CountyInfo = Nothing
+                Try
+                    aa = rr.getCountyInfo(CInt(ctid), AuthInfo1)
+                Catch ex As Exception
+                    Message(Me, ex.Message, False)
+                End Try
                 If aa IsNot Nothing Then
                     Lat = FormatLocation(aa.lat.ToString)
                     Lon = FormatLocation(aa.lon.ToString)
