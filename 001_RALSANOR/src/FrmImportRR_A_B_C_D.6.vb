@@ -202,7 +202,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                     Dim TreeNode2 As New System.Windows.Forms.TreeNode()
 
                     trsfr = TrsSite1(intCurrentRow3).bandplan
-                    ' Frequency slots are cleared only when the site has its own bandplan.
+                    ' A site without its own bandplan uses the system bandplan, or empty slots.
+                    If trsfr Is Nothing Then trsfr = If(trs.bandplan, New com.radioreference.api.trsBandplanDef() {})
                     If trsfr Is Nothing = False Then
                         Freq1 = String.Empty
                         Freq2 = String.Empty
@@ -414,7 +415,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                                         TrsTalkgroup1(intCurrentRow5).tgSlot & "," & _
                                         TrsTalkgroup1(intCurrentRow5).tgMode & "," & _
                                         HoldName & "," & _
-                                        TrsTalkgroup1(intCurrentRow5).tags(0).tagId & "," & _
+                                        If(TrsTalkgroup1(intCurrentRow5).tags IsNot Nothing AndAlso TrsTalkgroup1(intCurrentRow5).tags.Length > 0, TrsTalkgroup1(intCurrentRow5).tags(0).tagId.ToString, String.Empty) & "," & _
                                         TrsTalkgroup1(intCurrentRow5).enc
 
                                     General.TreeNodeText(Alpha, TreeNode5)
@@ -559,6 +560,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                             If freq1.EndsWith(",") = True Then freq1 = freq1.Remove(freq1.Length - 1, 1)
                             ' "1", "2" and "5" switch the favorites type to VHF, UHF or 900. "3",
                             ' "4" and any other result keep the 800 value.
+                            SysFavStr = "MOTOROLA TYPE 2 800"
                             Select Case AnalyseFreqs(freq1)
                                 Case "1"
                                     SysFavStr = "MOTOROLA TYPE 2 VHF"
