@@ -117,6 +117,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         ' without the other, band analysis stops without any error.
                         If SystemType = "MOTOROLA TYPE 2 / P25 800" Then
 
+                            SystemTypeII = SystemType
+
                             Dim Freq As String = String.Empty
                             Dim FreqII As String
 
@@ -136,8 +138,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                             If Freq.EndsWith(",") Then Freq = Freq.Remove(Freq.Length - 1, 1)
 
                             ' AnalyseFreqs codes 1, 2 and 5 pick the VHF, UHF and 900 names. Codes
-                            ' 3 and 4 leave SystemTypeII as it already is, which for a system's
-                            ' first site is the 800 name.
+                            ' 3 and 4 leave SystemTypeII as it already is, which for every site
+                            ' is the 800 name.
                             Select Case AnalyseFreqs(Freq)
 
                                 Case "1"
@@ -251,6 +253,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         ' Band analysis runs only for standard 800 Motorola. EDACS and LTR sites
                         ' take the system's name unchanged.
                         If SystemType = "MOT 800 MHz Standard" Then
+
+                            SystemTypeII = SystemType
 
                             ' A site whose field 7 is "1" is typed as a splinter site and skips
                             ' band analysis. Every site record must therefore have at least eight
@@ -390,6 +394,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         ' P25 and EDACS systems fail this test, so their sites receive the
                         ' system's own name.
                         If SystemType = "MOT 800 MHz Standard" Then
+
+                            SystemTypeII = SystemType
 
                             Select Case FoundValue(7)
 
@@ -533,6 +539,8 @@ Partial Public Class FrmImportRR_A_B_C_D
 
             End Select
 
+            Dim SiteTypeDefault As String = SystemTypeII
+
             For Each TNII As TreeNode In TN.Nodes
 
                 FoundValue = TNII.Tag.ToString.Split(New String() {",", vbCrLf}, StringSplitOptions.None)
@@ -540,6 +548,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Select Case FoundValue(0)
 
                     Case "SIF"
+
+                        SystemTypeII = SiteTypeDefault
 
                         ' Splinter applies to Type 1 and Type 2 alike, but band analysis runs only
                         ' for Type 2. Type 1 sites that are not splinter therefore stay "800 MHz
@@ -680,6 +690,8 @@ Partial Public Class FrmImportRR_A_B_C_D
 
             End Select
 
+            Dim SiteTypeDefault As String = SystemTypeII
+
             For Each TNII As TreeNode In TN.Nodes
 
                 FoundValue = TNII.Tag.ToString.Split(New String() {",", vbCrLf}, StringSplitOptions.None)
@@ -687,6 +699,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                 Select Case FoundValue(0)
 
                     Case "SIF"
+
+                        SystemTypeII = SiteTypeDefault
 
                         ' Splinter is checked first, so a splinter site is never passed to band
                         ' analysis.
