@@ -74,6 +74,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                             ' systems those get SPL instead of MOT.
                             If S(7) = "1" Then  'Trunk Tracking
                                 Flavor = "SPL"
+                            Else
+                                Flavor = "MOT"
                             End If
                         End If
                         ' An empty Flavor, as for EDACS SCAT, leaves the child tag unchanged.
@@ -142,6 +144,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         If SystemType = "MOT" Then
                             If S(7) = "1" Then  'Trunk Tracking
                                 Flavor = "SPL"
+                            Else
+                                Flavor = "MOT"
                             End If
                         End If
                         If Flavor <> String.Empty Then
@@ -233,6 +237,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         If SystemType = "MOT" Then
                             If S(7) = "1" Then  'Trunk Tracking
                                 Flavor = "SPL"
+                            Else
+                                Flavor = "MOT"
                             End If
                         End If
                         If Flavor <> String.Empty Then
@@ -321,6 +327,8 @@ Partial Public Class FrmImportRR_A_B_C_D
                         If SystemType = "Motorola" Then
                             If S(7) = "1" Then  'Trunk Tracking
                                 Flavor = "Sprinter"
+                            Else
+                                Flavor = "Standard"
                             End If
                         End If
                         If Flavor <> String.Empty Then
@@ -386,6 +394,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                 If TagParts2 IsNot Nothing Then
                     If TagParts2.Length > 3 Then
 
+                        Freqs = Nothing
                         Freqs = rr.getSubcatFreqs(CInt(TagParts2(1)), AuthInfo1)
 
                         If Freqs IsNot Nothing Then
@@ -427,7 +436,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                                 ' truncation, and it may be empty. TreeView1_AfterSelect shows it
                                 ' as the detail text for CIN nodes.
                                 ChannelNode.Tag &= RRName & "," '6
-                                ChannelNode.Tag &= Freqs(i).tags(0).tagId & "," '7
+                                ChannelNode.Tag &= If(Freqs(i).tags IsNot Nothing AndAlso Freqs(i).tags.Length > 0, CStr(Freqs(i).tags(0).tagId), String.Empty) & "," '7
                                 ChannelNode.Tag &= Freqs(i).colorCode & "," '8
                                 ChannelNode.Tag &= Freqs(i).slot & "," '9
                                 ChannelNode.Tag &= Freqs(i).tg & "," '10
