@@ -162,6 +162,7 @@ Partial Public Class FrmImportRR_A_B_C_D
 
             If result = DialogResult.Cancel Then
                 fCount.Close()
+                fCount.Dispose()
                 Button512.Enabled = True
                 fMain.Cursor = Cursors.Arrow
                 Cursor = Cursors.Arrow
@@ -180,6 +181,8 @@ Partial Public Class FrmImportRR_A_B_C_D
 
                 If slist.Trim = String.Empty Then
                     Message(Me, "Select Favorite List", False)
+                    fCount.Close()
+                    fCount.Dispose()
                     Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Cursor = Cursors.Arrow
@@ -188,6 +191,7 @@ Partial Public Class FrmImportRR_A_B_C_D
             End If
 
             fCount.Close()
+            fCount.Dispose()
             ' The selection is cleared before the import, after the dialog has closed.
             TreeView1.ClearSelectedNodes()
 
@@ -660,7 +664,7 @@ Partial Public Class FrmImportRR_A_B_C_D
                     Next i
 
                     Button2002.Enabled = True
-                    Button2002.Tag = "/fcc/callsign/" & fccinfo.callsign
+                    Button2002.Tag = "fcc/callsign/" & fccinfo.callsign
 
                 End If
             End If
