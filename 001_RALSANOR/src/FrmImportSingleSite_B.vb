@@ -12,6 +12,7 @@ Public Class FrmImportSingleSite_B
 
         For Each Line As String In ListOfSites
             Tmp = Line.Split(",")
+            ModType = String.Empty
 
             ' Lines of 28 fields carry the type in field 24 or 25, and other lines carry a code in
             ' field 2. Field 3 is the site name.
