@@ -344,7 +344,9 @@ Partial Public Class FrmImportTree_B
             ds.AcceptChanges()
 
         Catch xmlex As System.Xml.XmlException
+            General.Message(Me, "Error Retriving Data From:" & vbCr & vbCr & FileName & vbCr & vbCr & xmlex.Message)
         Catch ex As Exception
+            General.Message(Me, "Error Retriving Data From:" & vbCr & vbCr & FileName & vbCr & vbCr & ex.Message)
         End Try
     End Sub
 
@@ -513,7 +515,7 @@ Partial Public Class FrmImportTree_B
                 End If
             End If
         Catch ex As Exception
-
+            General.Message(Me, "Import Failed" & vbCr & vbCr & ex.Message)
         Finally
             Button509.Enabled = True
             fMain.Cursor = Cursors.Arrow
