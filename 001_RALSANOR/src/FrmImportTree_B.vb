@@ -725,9 +725,8 @@ Partial Public Class FrmImportTree_B
                     End If
                     'field 4
                     If strReadLineSplit.Length > 2 AndAlso strReadLineSplit(2).Trim <> String.Empty Then
-                        ' Unlike CGROUP, the value is copied as given, without the NONE mapping or
-                        ' uppercasing.
-                        strTempArray(4) = strReadLineSplit(2)
+                        ' As for CGROUP, NONE becomes "."; other values are kept, uppercased.
+                        strTempArray(4) = strReadLineSplit(2).ToUpper.Replace("NONE", ".")
                     Else
                         strTempArray(4) = "."
                     End If
