@@ -304,8 +304,10 @@ Partial Public Class FrmModifyHPDB
                             If TagSplit(0) = Data(0) AndAlso TagSplit(1) = Data(1) AndAlso TagSplit(2) = Data(2) AndAlso TagSplit(3) = Data(3) Then 'Found a match
                                 TestTagHelper(Data, ReadHPDB(i), Changed) 'Change the text as needed
                                 ' TestTagHelper edits Data in place, so Data(3) already holds the
-                                ' new name. Only the node Text is updated, not its Tag.
+                                ' new name. The Tag also takes the rewritten line, so later runs
+                                ' still match.
                                 TreeNodeTag.Text = Data(3) 'Restore the treeview description needed
+                                TreeNodeTag.Tag = ReadHPDB(i) 'Save the changed line back in the Tag
                                 Exit For 'No need to look any further
                             End If
                         Next
@@ -536,7 +538,7 @@ Partial Public Class FrmModifyHPDB
         TreeView1.EndUpdate()
 
         'Find previously selected node and select again. Make sure the control has focus
-        Dim SelectedNode() As Windows.Forms.TreeNode = TreeView1.Nodes.Find(SelectedNodeName, True)
+        Dim SelectedNode() As Windows.Forms.TreeNode = If(String.IsNullOrEmpty(SelectedNodeName), New Windows.Forms.TreeNode() {}, TreeView1.Nodes.Find(SelectedNodeName, True))
         ' Nodes are matched by Name across every level. If none has it, nothing is selected and
         ' focus is not moved.
         If SelectedNode.Length > 0 Then
