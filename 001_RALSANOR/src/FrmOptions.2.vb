@@ -55,7 +55,7 @@ Partial Public Class FrmOptions
                 Me.ComboBox13.Visible = False
                 Me.Label48.Visible = False
                 Me.ComboBox26.Visible = False
-                Me.Label26.Text = "Example:  Scanner#1 - %ST - %L1 - %L1"
+                Me.Label26.Text = "Example:  Scanner#1 - %ST - %L1 - %L2"
                 Me.GroupBox6.Enabled = False
                 Me.GroupBox3.Visible = False
                 ' ComboBox14 is the font list filled below, so only the BC780XLT loses the font

@@ -62,7 +62,7 @@ Partial Public Class FrmOptions
                 ComboBox26.Visible = False
 
                 ' Each branch's example caption uses only tokens that the same branch appends.
-                Label26.Text = "Example:  Scanner#1 - %ST - %L1 - %L1"
+                Label26.Text = "Example:  Scanner#1 - %ST - %L1 - %L2"
 
                 GroupBox6.Enabled = False
                 GroupBox3.Visible = False
