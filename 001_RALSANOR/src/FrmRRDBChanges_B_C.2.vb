@@ -209,7 +209,7 @@ Partial Public Class FrmRRDBChanges_B_C
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim c As Char = ","
-        ' The separator only widens the prefix match below; the rewritten line always uses tabs.
+        ' The separator follows "RDB" in the stamp line; the fields after it are tab-separated.
         If Main.DynDB_C IsNot Nothing Then c = vbTab
 
         For Each TopNode As DropDownTreeNode In TreeViewCombined.Nodes()
@@ -251,14 +251,13 @@ Partial Public Class FrmRRDBChanges_B_C
                                     Dim arr As String() = CombinedNode1.Tag.ToString().Split(New String() {vbCrLf}, StringSplitOptions.None)
                                     For i As Integer = 0 To arr.Length - 1
                                         If arr(i).StartsWith("RDB" & c & "TimeImported=") Then
-                                            Dim arr1() As String = arr(i).Split(vbTab)
-                                            ' Rebuilds the line with a tab after "RDB" even if it
-                                            ' matched with a comma, keeping fields from index 2
-                                            ' on. The stamp is the first 10 digits of an 18-digit
+                                            Dim arr1() As String = arr(i).Split(c, ControlChars.Tab)
+                                            ' Rebuilds the line with the same separator, keeping fields
+                                            ' from index 2 on. The stamp is the first 10 digits of an 18-digit
                                             ' tick count, so it changes only every 10^8 ticks (10
                                             ' seconds): ticks 638412345678901234 give
                                             ' "6384123456".
-                                            arr(i) = "RDB" & vbTab & "TimeImported=" & Now.Ticks.ToString().Substring(0, 10) & vbTab & String.Join(vbTab, arr1, 2, arr1.Length - 2)
+                                            arr(i) = "RDB" & c & "TimeImported=" & Now.Ticks.ToString().Substring(0, 10) & vbTab & String.Join(vbTab, arr1, 2, arr1.Length - 2)
                                             ' Adds the group field only once, so adding the same
                                             ' entry again does not repeat it.
                                             If Not arr(i).Contains("GS" & arr3(1)) Then arr(i) &= vbTab & "GS" & arr3(1)
@@ -481,6 +480,7 @@ Partial Public Class FrmRRDBChanges_B_C
         End If
 
         For Each item As String In arr
+            If x = -1 Then Exit For
             ' Leading tabs are skipped so only the text is highlighted. For a key "\tA\r\t\tBC"
             ' found at 10 with y=1 and n=1, it selects (11,1). x then moves to 13, skipping the CR
             ' removed by Split, and the second line gives (15,2).
