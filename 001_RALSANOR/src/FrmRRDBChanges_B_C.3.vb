@@ -68,6 +68,7 @@ Partial Public Class FrmRRDBChanges_B_C
         _cid = String.Empty
         _scid = String.Empty
         _fid = String.Empty
+        _RRtype = String.Empty
 
         Dim OriginalNode As TreeNode = Nothing
 
@@ -111,8 +112,8 @@ Partial Public Class FrmRRDBChanges_B_C
             End If
         Next
 
-        ' The first 28 characters are skipped. A shorter line returns with every index empty, but
-        ' _RRtype keeps its value from the previous call because it is not cleared above.
+        ' The first 28 characters are skipped. A shorter line returns with every index and
+        ' _RRtype empty, because they are all cleared above.
         If RRDBLine.Length < 28 Then
             Return
         End If
