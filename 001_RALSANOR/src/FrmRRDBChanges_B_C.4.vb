@@ -33,7 +33,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 Type0 = Data0(6)
             End If
             Dim Name0 As String = Data0(3)
-            Dim System0GroupIndexes0 As String = RRDBChangesCommonRoutines.GetRRDBInfo(Node0.Tag.ToString)
+            Dim System0GroupIndexes0 As String = FilterGroupSiteIndexesFromSystems(RRDBChangesCommonRoutines.GetRRDBInfo(Node0.Tag.ToString))
 
             ' Every RRDB system is compared with tvPS.Nodes(0) only, so tvPS must hold at least
             ' one system. This runs before the channel loop, so a "System:" header it appends is
@@ -383,10 +383,11 @@ Partial Public Class FrmRRDBChanges_B_C
                             ChannelNodeB.ImageKey = "CHANGE-" & ComparedChannelDifferences
                             If ChannelNode0 IsNot Nothing Then ChannelNodeB.SelectedImageKey = ChannelNode0.SelectedImageKey & "-" & ChannelNode0.GetHashCode & "-" & LineIndexes
 
-                            ' Each "System:" and "Group:" header is written once per name for the
-                            ' whole report, found by searching all text appended so far.
-                            If _Differences.ToString.IndexOf("System: " & SystemNameRR) = -1 Then _Differences.Append("System: " & SystemNameRR & vbCrLf)
-                            If _Differences.ToString.IndexOf(vbTab & "Group: " & GroupNameRR) = -1 Then _Differences.Append(vbTab & "Group: " & GroupNameRR & vbCrLf)
+                            ' Each "System:" header is written once per name for the whole report,
+                            ' and each "Group:" header once per name after its system's header.
+                            If _Differences.ToString.IndexOf("System: " & SystemNameRR & vbCrLf) = -1 Then _Differences.Append("System: " & SystemNameRR & vbCrLf)
+                            Dim Report As String = _Differences.ToString
+                            If Report.IndexOf(vbTab & "Group: " & GroupNameRR & vbCrLf, Math.Max(Report.LastIndexOf("System: " & SystemNameRR & vbCrLf), 0)) = -1 Then _Differences.Append(vbTab & "Group: " & GroupNameRR & vbCrLf)
                             _Differences.Append(vbTab & vbTab & ComparedChannelDifferences)
 
                         End If
