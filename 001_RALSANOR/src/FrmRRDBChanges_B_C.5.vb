@@ -55,7 +55,7 @@ Partial Public Class FrmRRDBChanges_B_C
             ' example "SIF", 1234 and "2-C=3-" give "SIF-1234-2-C=3-".
             node1PSRR.SelectedImageKey = node1.SelectedImageKey & "-" & node1.GetHashCode & "-" & ReplaceIndex
             ' The system header is written once per system, before its first change.
-            If _Differences.ToString.IndexOf("System: " & systemNameRR) = -1 Then _Differences.Append("System: " & systemNameRR & vbCrLf)
+            If _Differences.ToString.IndexOf("System: " & systemNameRR & vbCrLf) = -1 Then _Differences.Append("System: " & systemNameRR & vbCrLf)
             _Differences.Append(Differences)
         End If
 
@@ -688,7 +688,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 NewString = String.Empty
 
             Case InStr.StartsWith("TONE=C") AndAlso InStr.Contains(",L=On")
-                NewString = InStr.Replace("TONE=C", "CTCSS ").Replace(",L=On", String.Empty) & "L/O"
+                NewString = InStr.Replace("TONE=C", "CTCSS ").Replace(",L=On", String.Empty) & " L/O"
 
             Case InStr.StartsWith("TONE=C")
                 NewString = InStr.Replace("TONE=C", "CTCSS ")
