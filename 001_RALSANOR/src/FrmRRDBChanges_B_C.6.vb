@@ -372,9 +372,7 @@ Partial Public Class FrmRRDBChanges_B_C
                         If SysTN IsNot Nothing AndAlso SiteTN IsNot Nothing Then
                             SiteTN.Tag = SiteTN.Tag.ToString & vbCrLf & "RR=7" & vbTab & "Gscid=" & _scid & vbTab & "fid=" & _fid
                             SysTN.Nodes.Add(SiteTN)
-                            ' Reads tags(0) without a check, so each frequency is assumed to carry
-                            ' at least one tag.
-                            ChanTN = Main.DynDB_C.AddNodeTGID(ChName, f(i).tg, String.Empty, f(i).slot, f(i).tags(0).tagId.ToString, String.Empty)
+                            ChanTN = Main.DynDB_C.AddNodeTGID(ChName, f(i).tg, String.Empty, f(i).slot, If(f(i).tags IsNot Nothing AndAlso f(i).tags.Length > 0, f(i).tags(0).tagId.ToString, String.Empty), String.Empty)
                             If SiteTN IsNot Nothing AndAlso ChanTN IsNot Nothing Then SiteTN.Nodes.Add(ChanTN)
                         End If
                     End If
@@ -424,7 +422,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 If Not String.IsNullOrEmpty(_ctid) Then ct = _ctid
                 ' Field 4 keeps the full filtered name and field 3 the copy truncated to
                 ' MaxTextLength.
-                TN1.Tag = "SIN," & cat(0).cid & ",CNV," & ch1 & "," & TextToFilter & ",RR=" & RRType & ",aid=" & agencyinfo.aid.ToString & ",ctid=" & ct & ",cid=" & "cid=" & cat(0).cid.ToString
+                TN1.Tag = "SIN," & cat(0).cid & ",CNV," & ch1 & "," & TextToFilter & ",RR=" & RRType & ",aid=" & agencyinfo.aid.ToString & ",ctid=" & ct & ",cid=" & cat(0).cid.ToString
                 TreeNodeText(ch1, TN1)
                 TV.Nodes.Add(TN1)
                 For G = 0 To cat.Length - 1
