@@ -72,7 +72,7 @@ Partial Public Class FrmRRDBChanges_B_C
                                         ' tg, 11 RR=7, 12 scid=, 13 fid=, 14 enc.
                                         ' EnumerateTreeImport reads enc at index 14, and a comma
                                         ' inside any field would shift every later index.
-                                        NewTreeView.Tag = "CIN," & fq(n).fid & "," & TempIn & "," & Temp & "," & fq(n).tone & "," & fq(n).mode & "," & TempAlpha & "," & CStr(fq(n).tags(0).tagId) & "," & fq(n).colorCode & "," & fq(n).slot & "," & fq(n).tg & ",RR=7,scid=" & CStr(fq(n).scid) & ",fid=" & CStr(fq(n).fid) & "," & CStr(fq(n).enc)
+                                        NewTreeView.Tag = "CIN," & fq(n).fid & "," & TempIn & "," & Temp & "," & fq(n).tone & "," & fq(n).mode & "," & TempAlpha & "," & If(fq(n).tags IsNot Nothing AndAlso fq(n).tags.Length > 0, CStr(fq(n).tags(0).tagId), String.Empty) & "," & fq(n).colorCode & "," & fq(n).slot & "," & fq(n).tg & ",RR=7,scid=" & CStr(fq(n).scid) & ",fid=" & CStr(fq(n).fid) & "," & CStr(fq(n).enc)
                                         TreeNodeText(TempIn, NewTreeView)
                                         DropDown.Nodes.Add(NewTreeView)
                                     End If
@@ -200,7 +200,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 ' "0". For example, "4", "4" and six missing blocks give "44000000" before
                 ' ConvertFleetmap.
                 If tfm IsNot Nothing Then
-                    If tfm.b0 IsNot Nothing AndAlso tfm.b0 <> String.Empty Then fleetmap1 &= tfm.b0 Else fleetmap1 &= "0"
+                    If tfm.b0 IsNot Nothing AndAlso tfm.b0.Trim <> String.Empty Then fleetmap1 &= tfm.b0 Else fleetmap1 &= "0"
                     If tfm.b1 IsNot Nothing AndAlso tfm.b1.Trim <> String.Empty Then fleetmap1 &= tfm.b1 Else fleetmap1 &= "0"
                     If tfm.b2 IsNot Nothing AndAlso tfm.b2.Trim <> String.Empty Then fleetmap1 &= tfm.b2 Else fleetmap1 &= "0"
                     If tfm.b3 IsNot Nothing AndAlso tfm.b3.Trim <> String.Empty Then fleetmap1 &= tfm.b3 Else fleetmap1 &= "0"
@@ -260,6 +260,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 TreeNodeText(TempIn, NewTreeView)
                 TV.Nodes.Add(NewTreeView)
                 Dim Site As com.radioreference.api.TrsSite() = _rr.getTrsSites(CInt(sid), _AuthInfo1)
+                Dim SystemRanges As String() = {FrqRange1, FrqRange2, FrqRange3, FrqRange4, FrqRange5, FrqRange6}
                 If Site IsNot Nothing Then
                     Dim NewName As String = String.Empty
                     For n = 0 To Site.Length - 1
@@ -296,8 +297,8 @@ jmp2:
 
                         Dim NewTreeView1 As New DropDownTreeNode
                         bp = CType(Site(n).bandplan, com.radioreference.api.trsBandplanDef())
-                        ' When a site has no band plan, the ranges from the system, or from the
-                        ' previous site, stay in these variables and go into this site's tag.
+                        ' When a site has no band plan, the ranges from the system go into this
+                        ' site's tag.
                         If bp IsNot Nothing Then
                             FrqRange1 = String.Empty
                             FrqRange2 = String.Empty
@@ -329,6 +330,13 @@ jmp2:
                                 FrqRange6 = FormatFreq1(bp(5).base) & "-" & bp(5).offset & "-" & bp(5).spacing
                                 FrqRange6 = FrqRange6.Replace("k", String.Empty).Replace("K", String.Empty).Replace("h", String.Empty).Replace("H", String.Empty).Replace("z", String.Empty).Replace("Z", String.Empty)
                             End If
+                        Else
+                            FrqRange1 = SystemRanges(0)
+                            FrqRange2 = SystemRanges(1)
+                            FrqRange3 = SystemRanges(2)
+                            FrqRange4 = SystemRanges(3)
+                            FrqRange5 = SystemRanges(4)
+                            FrqRange6 = SystemRanges(5)
                         End If
                         Dim sitelat As String = FormatLocation(Site(n).lat.ToString)
                         Dim sitlon As String = FormatLocation(Site(n).lon.ToString)
@@ -448,7 +456,7 @@ jmp1:
                                         ' TIN fields: 0 TIN, 1 tgId, 2 name, 3 decimal ID, 4 slot,
                                         ' 5 mode, 6 preferred text, 7 first tag id, 8 enc.
                                         ' EnumerateTreeImport reads enc at index 8.
-                                        NT.Tag = "TIN," & Talkgroup(i).tgId & "," & Temp & "," & FrqDec & "," & Talkgroup(i).tgSlot & "," & Talkgroup(i).tgMode & "," & TNE & "," & Talkgroup(i).tags(0).tagId & "," & Talkgroup(i).enc
+                                        NT.Tag = "TIN," & Talkgroup(i).tgId & "," & Temp & "," & FrqDec & "," & Talkgroup(i).tgSlot & "," & Talkgroup(i).tgMode & "," & TNE & "," & If(Talkgroup(i).tags IsNot Nothing AndAlso Talkgroup(i).tags.Length > 0, Talkgroup(i).tags(0).tagId.ToString, String.Empty) & "," & Talkgroup(i).enc
                                         TreeNodeText(Temp, NT)
                                         If NT1 IsNot Nothing Then
                                             NT1.Nodes.Add(NT)
