@@ -99,6 +99,7 @@ Partial Public Class FrmRRDBChanges_B_C
                         ' This text must match the label assigned above (case aside). Renaming one
                         ' without the other stops the band check.
                         If SI_NodeText = "MOTOROLA TYPE 2 800" Then
+                            FI_NodeText = SI_NodeText
                             Dim MyFreqList As String = String.Empty
                             Dim MyFreqStr As String
                             For Each ChanNode As DropDownTreeNode In FINode.Nodes
@@ -219,6 +220,7 @@ Partial Public Class FrmRRDBChanges_B_C
 
                         ' Must match the label text assigned above, or the band check never runs.
                         If SI_NodeText = "MOTOROLA TYPE 2 / P25 800" Then
+                            FI_NodeText = SI_NodeText
                             Dim MyFreqList As String = String.Empty
                             Dim MyFreqStr As String
                             For Each ChanNode As DropDownTreeNode In FINode.Nodes
@@ -334,6 +336,7 @@ Partial Public Class FrmRRDBChanges_B_C
                             If MyCat(7) = "1" Then
                                 FI_NodeText = "MOT 800 MHz Splinter"
                             Else
+                                FI_NodeText = "MOT 800 MHz Standard"
                                 Dim MyFreqList As String = String.Empty
                                 Dim MyFreqStr As String
                                 For Each ChanNode As DropDownTreeNode In FINode.Nodes
@@ -452,6 +455,7 @@ Partial Public Class FrmRRDBChanges_B_C
                             If MyCat(7) = "1" Then
                                 FI_NodeText = "MOT 800 MHz Splinter"
                             Else
+                                FI_NodeText = "MOT 800 MHz Standard"
                                 Dim MyFreqList As String = String.Empty
                                 Dim MyFreqStr As String
                                 For Each ChanNode As DropDownTreeNode In FINode.Nodes
@@ -578,6 +582,7 @@ Partial Public Class FrmRRDBChanges_B_C
                         ' MOT Type 2 reaches the frequency analysis. Type 1 sites otherwise stay
                         ' "800 MHz Standard".
                         If SI_NodeText = "MOT Type 1" OrElse SI_NodeText = "MOT Type 2" Then
+                            FI_NodeText = "800 MHz Standard"
                             If MyCat(7) = "1" Then
                                 FI_NodeText = "800 MHz Splinter"
                             ElseIf SI_NodeText = "MOT Type 2" Then
