@@ -73,12 +73,14 @@ Partial Public Class FrmRRDBChanges_B_C
                     End Select
             End Select
 
+            Dim SystemFleetMap As String = MyFleetMap
             For Each DeptNode As DropDownTreeNode In Node.Nodes
 
                 Data = DeptNode.Tag.ToString.Split(New String() {",", vbCrLf}, StringSplitOptions.None)
 
                 Select Case Data(0)
                     Case "SIF" ' Site Trunk Properties
+                        MyFleetMap = SystemFleetMap
                         ' 800MHz Splinter - Type 1 or Type 2
                         If (MySystemType = "MOT Type 1" OrElse MySystemType = "MOT Type 2/P25") AndAlso Data(7) = "1" Then
                             ' The splinter test comes first, so a Type 2/P25 splinter site never
@@ -102,8 +104,7 @@ Partial Public Class FrmRRDBChanges_B_C
                             ' it.
                             If strFrequencies.EndsWith(",") Then strFrequencies = strFrequencies.Remove(strFrequencies.Length - 1, 1)
 
-                            ' MyFleetMap is not reset per site, so results "3", "4" and "0" keep
-                            ' whatever the system or an earlier site set. That is "800 MHz
+                            ' Results "3", "4" and "0" keep the system's fleet map: "800 MHz
                             ' Standard" for type 1 and the fallback, and "P25" for type 8.
                             Select Case AnalyseFreqs(strFrequencies)
                                 Case "1"
@@ -183,7 +184,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 Select Case Data(0)
                     Case "SIF" ' Site Trunk Properties
                         ' 800MHz Splinter - Type 1 or Type 2
-                        If MySystemType = "MOT" AndAlso Data(7) = "1" Then MyFleetMap = "SPL"
+                        If MySystemType = "MOT" Then MyFleetMap = If(Data(7) = "1", "SPL", "MOT")
                         If MyFleetMap <> String.Empty Then
                             DeptNode.Tag = ReplaceArray(DeptNode.Tag.ToString, 2, MyFleetMap)
                         End If
@@ -251,7 +252,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 Select Case Data(0)
                     Case "SIF" ' Site Trunk Properties
                         ' 800MHz Splinter - Type 1 or Type 2
-                        If MySystemType = "MOT" AndAlso Data(7) = "1" Then MyFleetMap = "SPL"
+                        If MySystemType = "MOT" Then MyFleetMap = If(Data(7) = "1", "SPL", "MOT")
                         If MyFleetMap <> String.Empty Then
                             DeptNode.Tag = ReplaceArray(DeptNode.Tag.ToString, 2, MyFleetMap)
                         End If
@@ -348,7 +349,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 Select Case Data(0)
                     Case "SIF" ' Site Trunk Properties
                         ' 800MHz Splinter - Type 1 or Type 2
-                        If MySystemType = "MOT" AndAlso Data(7) = "1" Then MyFleetMap = "SPL"
+                        If MySystemType = "MOT" Then MyFleetMap = If(Data(7) = "1", "SPL", "MOT")
                         If MyFleetMap <> String.Empty Then
                             DeptNode.Tag = ReplaceArray(DeptNode.Tag.ToString, 2, MyFleetMap)
                         End If
@@ -436,9 +437,8 @@ Partial Public Class FrmRRDBChanges_B_C
 
                 Select Case Data(0)
                     Case "SIF" ' Site Trunk Properties
-                        ' Only Motorola sites are remapped. The splinter value is kept for later
-                        ' sites of the same system, because MyFleetMap is not reset per site.
-                        If MySystemType = "Motorola" AndAlso Data(7) = "1" Then MyFleetMap = "Sprinter" ' Motorola Sprinter
+                        ' Only Motorola sites are remapped, each to its own splinter or standard value.
+                        If MySystemType = "Motorola" Then MyFleetMap = If(Data(7) = "1", "Sprinter", "Standard") ' Motorola Sprinter
                         If MyFleetMap <> String.Empty Then
                             DeptNode.Tag = ReplaceArray(DeptNode.Tag.ToString, 2, MyFleetMap)
                         End If
