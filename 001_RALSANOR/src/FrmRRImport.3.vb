@@ -73,9 +73,11 @@ Partial Public Class FrmRRImport
     ''' misaligns the columns.
     ''' </summary>
     Private Sub Label2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Label2.Paint
-        e.Graphics.DrawString("Name", Label2.Font, New Drawing.SolidBrush(Label2.ForeColor), TreeviewNamePos, 1)
-        e.Graphics.DrawString("System", Label2.Font, New Drawing.SolidBrush(Label2.ForeColor), TreeviewSystemPos, 1)
-        e.Graphics.DrawString("Group", Label2.Font, New Drawing.SolidBrush(Label2.ForeColor), TreeviewGroupPos, 1)
+        Using br As New Drawing.SolidBrush(Label2.ForeColor)
+            e.Graphics.DrawString("Name", Label2.Font, br, TreeviewNamePos, 1)
+            e.Graphics.DrawString("System", Label2.Font, br, TreeviewSystemPos, 1)
+            e.Graphics.DrawString("Group", Label2.Font, br, TreeviewGroupPos, 1)
+        End Using
     End Sub
 
     Private Sub Button1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button1.Click
@@ -268,7 +270,9 @@ Partial Public Class FrmRRImport
                 Button111.Tag = [myClass].HiddenData
 
                 ' The country id kept in HiddenData selects which agencies and states are fetched.
+                Err.Clear()
                 Dim CountryInfo1 As com.radioreference.api.CountryInfo = rr.getCountryInfo(CInt([myClass].HiddenData), AuthInfo1)
+                If Err.Number <> 0 Then General.Message(Me, Err.Description) : Err.Clear()
                 Dim cars() As com.radioreference.api.Agency = CountryInfo1.agencyList
                 If cars Is Nothing = False Then
                     For i As Integer = 0 To cars.Length - 1
@@ -304,6 +308,7 @@ Partial Public Class FrmRRImport
                     ' ComboBox151 was emptied above, so it has items here only if the state step
                     ' just refilled it.
                     If ComboBox151.Items.Count > 0 Then
+                        ComboBox151.Items.Remove("Select County")
                         ComboBox151.Text = Main.RRCounty
                         If ComboBox151.SelectedIndex = -1 OrElse ComboBox151.Text.Trim = vbNullString Then
                             ComboBox151.Items.Add("Select County")

@@ -96,7 +96,9 @@ Partial Public Class FrmRRImport
                 Button121.Tag = Mylst.HiddenData
 
                 Dim stateinfo1 As com.radioreference.api.StateInfo
+                Err.Clear()
                 stateinfo1 = rr.getStateInfo(Mylst.HiddenData, AuthInfo1)
+                If Err.Number <> 0 Then General.Message(Me, Err.Description) : Err.Clear()
                 If stateinfo1 IsNot Nothing Then
 
                     Dim Agcs As com.radioreference.api.Agency() = stateinfo1.agencyList
@@ -302,7 +304,9 @@ Partial Public Class FrmRRImport
                 Button151.Enabled = True
                 Button151.Tag = Mylst.HiddenData
 
+                Err.Clear()
                 Dim countyinfo = rr.getCountyInfo(Mylst.HiddenData, AuthInfo1)
+                If Err.Number <> 0 Then General.Message(Me, Err.Description) : Err.Clear()
 
                 If countyinfo IsNot Nothing Then
 
