@@ -42,6 +42,7 @@ Public Class FrmSelectScanner_C
         ' open when Button3_Click found no selected row.
         If CancelFlag Then
             e.Cancel = True
+            CancelFlag = False
         End If
 
     End Sub
