@@ -1323,6 +1323,8 @@ Partial Class FrmVirtualScannerSizable
     ''' down to the bottom.
     ''' </summary>
     Private Sub CreatePanelHotSpotsButtons()
+        If gpButton1 IsNot Nothing Then gpButton1.Dispose()
+        If gpButton2 IsNot Nothing Then gpButton2.Dispose()
         gpButton1 = New System.Drawing.Drawing2D.GraphicsPath
         gpButton2 = New System.Drawing.Drawing2D.GraphicsPath
         gpButton1.AddLine(637, 34, 637, 0)
@@ -1641,12 +1643,16 @@ Partial Class FrmVirtualScannerSizable
 
                                     End Using
 
+                                    bmp4.Dispose()
+                                    bmp2.Dispose()
                                     bmp2 = DirectCast(bmp5.Clone, Bitmap)
                                 End Using
                                 ' bmp3 becomes the strip from the frequency display's bottom
                                 ' downward. It starts 5 pixels in and is 10 pixels wider than the
                                 ' keypad.
-                                bmp3 = CropBitmap(DirectCast(bmp3.Clone, Bitmap), 5, VirtualScanner1.FrequencyDisplay1.Bottom, VirtualScanner1.Keypad_A1.Width + 10, bmp3.Height)
+                                Dim bmp3Source As Bitmap = bmp3
+                                bmp3 = CropBitmap(bmp3Source, 5, VirtualScanner1.FrequencyDisplay1.Bottom, VirtualScanner1.Keypad_A1.Width + 10, bmp3Source.Height)
+                                bmp3Source.Dispose()
                                 Dim sr2 As New Rectangle(0, 10, bmp2.Width, bmp2.Height)
                                 ' Centres bmp3 within bmp2. Example: with bmp2 240 wide and bmp3
                                 ' 180 wide the offset is 30, so the strip is drawn at x = 40 once
@@ -1655,6 +1661,7 @@ Partial Class FrmVirtualScannerSizable
 
                                 Dim destRegion As New Rectangle(offset + 10, VirtualScanner1.FrequencyDisplay1.Bottom + 10, bmp2.Width, bmp2.Height)
                                 bmp1 = CopyRegion(bmp3, sr2, DirectCast(bmp2.Clone, Bitmap), destRegion)
+                                bmp3.Dispose()
 
                                 bmp2.Dispose()
 
