@@ -169,7 +169,7 @@ Public Class FrontPanel_DMA
                 ScannerButton7.ButtonSpecialText = 45
                 ScannerButton8.ButtonSpecialText = 46
                 ScannerButton9.ButtonSpecialText = 47
-                ScannerButton14.ButtonSpecialText = 50
+                ScannerButton14.ButtonSpecialText = 48
                 ScannerButton15.ButtonSpecialText = 49
                 ScannerButton16.ButtonSpecialText = 50
                 ScannerButton17.ButtonSpecialText = 51
