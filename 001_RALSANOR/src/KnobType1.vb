@@ -70,6 +70,7 @@ Public Class KnobType1
             If _MouseAngle > 360 Then
                 _MouseAngle -= 360
             End If
+            vm = _MouseAngle
             _KnobisMoving = True
         End If
         Invalidate()
@@ -111,13 +112,9 @@ Public Class KnobType1
         ' That way small rounding losses do not add up.
         changeInAngle = newMouseAngle - _MouseAngle
         totalChangeInAngle = _KnobStartAngle + changeInAngle
-        ' This rounds down to a multiple of INCREMENT. For example, 40 becomes 40 - 4 = 36. Mod
-        ' keeps the sign, so -40 becomes -36, which rounds toward zero.
-        _Value = (totalChangeInAngle + (_Revolutions * 360)) - ((totalChangeInAngle + _Revolutions * 360) Mod INCREMENT)
-
         ' vm holds the angle from the previous move. Jumping from above 340 to below 20 counts as
         ' one full turn forward, and the reverse counts as one turn back. The changed count is
-        ' only used by the next call, because _Value is already set above.
+        ' used when _Value is set below.
         If vm > 360 - 20 And newMouseAngle < 20 Then
             _Revolutions += 1
             vm = newMouseAngle
@@ -127,6 +124,10 @@ Public Class KnobType1
             vm = newMouseAngle
         End If
         vm = newMouseAngle 'KnobType1 - Added 01-12-2005
+
+        ' This rounds down to a multiple of INCREMENT. For example, 40 becomes 40 - 4 = 36. Mod
+        ' keeps the sign, so -40 becomes -36, which rounds toward zero.
+        _Value = (totalChangeInAngle + (_Revolutions * 360)) - ((totalChangeInAngle + _Revolutions * 360) Mod INCREMENT)
 
         Raiseevent_Invalidate_Common()
     End Sub
