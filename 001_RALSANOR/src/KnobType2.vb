@@ -39,6 +39,7 @@ Public Class KnobType2
 #Region "Panel - Events"
     Private Sub KnobType2_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' The handler is attached only on Load, so an Elapsed before Load does nothing.
+        _TimerKeyDownButton.SynchronizingObject = Me
         AddHandler _TimerKeyDownButton.Elapsed, AddressOf TimerKeyDownEventButton
     End Sub
 
@@ -95,8 +96,8 @@ Public Class KnobType2
         _KnobisMoving = True
         Me.Invalidate()
 
-        ' Elapsed fires after 1500 ms if the button is still down. No SynchronizingObject is set,
-        ' so the handler and KnobHold run on a thread-pool thread.
+        ' Elapsed fires after 1500 ms if the button is still down. SynchronizingObject is set on
+        ' Load, so the handler and KnobHold run on the UI thread.
         _TimerKeyDownButton.Start()
         _KnobLongPress = True
     End Sub
@@ -129,8 +130,9 @@ Public Class KnobType2
         Dim a As Integer = CInt(Int(Math.Atan2(CDbl(Y), CDbl(X)) * (180 / Math.PI)) + 270)
         If a > 360 Then a -= 360
 
-        ' An angle equal to or above the previous one counts as a step up. uv starts at 0, so the
-        ' first processed move always adds one Increment. Limits are applied afterwards in
+        ' An angle equal to or above the previous one counts as a step up. A step is taken only
+        ' when the previous angle lies inside MinValue to MaxValue, so the jump across straight
+        ' down (360 to 1 or back) does not step the wrong way. Limits are applied afterwards in
         ' Raiseevent_Invalidate_Common.
         If a >= uv Then
             If uv >= MinValue Then _Value += Increment
@@ -313,7 +315,7 @@ Public Class KnobType2
         Me.Invalidate()
 
         ' The 250 ms wait runs on its own thread so the UI can paint the pressed face meanwhile.
-        ' The later Invalidate is called from that thread.
+        ' The later reset goes through KnobPressed, which posts the repaint to the UI thread.
         Dim Thread1 As New System.Threading.Thread(AddressOf KnobPressedIn1)
         Thread1.Start()
     End Sub
@@ -326,8 +328,7 @@ Public Class KnobType2
 
         End While
 
-        _KnobPressed = False
-        Me.Invalidate()
+        KnobPressed = False
     End Sub
 #End Region
 
@@ -440,7 +441,8 @@ Public Class KnobType2
         End Get
         Set(ByVal Value As Boolean)
             _KnobPressed = Value
-            Me.Invalidate()
+            ' Also set from worker threads, so the repaint is posted to the UI thread.
+            If Me.InvokeRequired Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Invalidate)) Else Me.Invalidate()
         End Set
     End Property
 #End Region
