@@ -15,6 +15,7 @@ Public Class KnobType3
     Dim _MouseAngle As Integer
     Dim _KnobStartAngle As Integer
     Dim _Revolutions As Integer
+    Dim LastAngle As Integer
     Dim _KnobisMoving As Boolean
     Dim _KnobPressed As Boolean
     Dim _KnobLongPress As Boolean
@@ -48,6 +49,7 @@ Public Class KnobType3
 
     Private Sub KnobType3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The handler is attached at Load, so before that the timer fires into nothing.
+        _TimerKeyDownButton.SynchronizingObject = Me
         AddHandler _TimerKeyDownButton.Elapsed, AddressOf TimerKeyDownEventButton
     End Sub
 
@@ -109,6 +111,7 @@ Public Class KnobType3
             ' top 180 and right 270.
             _MouseAngle = CInt(Int(Math.Atan2(e.Y - _KnobCenter.Y, e.X - _KnobCenter.X) * (180 / Math.PI)) + 270)
             If _MouseAngle > 360 Then _MouseAngle -= 360
+            LastAngle = _MouseAngle
             _KnobisMoving = True
         End If
         Invalidate()
@@ -130,17 +133,12 @@ Public Class KnobType3
     ''' X and Y are offsets from the knob centre, not control coordinates.
     ''' </summary>
     Public Sub MouseMove1(X As Integer, Y As Integer)
-        Static LastAngle As Integer
         RaiseEvent KnobMoving(Name)
         Dim MouseAngle As Integer = CInt(Math.Atan2(Y, X) * (180 / Math.PI)) + 270
         If MouseAngle > 360 Then MouseAngle -= 360
         Dim DeltaAngle As Integer = MouseAngle - _MouseAngle
         Dim TotalAngle As Integer = _KnobStartAngle + DeltaAngle
-        ' VB Mod keeps the dividend's sign, so this snaps toward zero. For example, 397 gives 390
-        ' and -37 gives -30.
-        _Value = TotalAngle + _Revolutions * 360 - (TotalAngle + _Revolutions * 360) Mod INCREMENT
-        ' Crossing the bottom (360 to 1) adds or removes a whole turn. _Value above still uses the
-        ' old count, so the new turn shows on the next move.
+        ' Crossing the bottom (360 to 1) adds or removes a whole turn before _Value is set below.
         If (LastAngle > 340) And (MouseAngle < 20) Then
             _Revolutions += 1
             LastAngle = MouseAngle
@@ -150,6 +148,9 @@ Public Class KnobType3
             LastAngle = MouseAngle
         End If
         LastAngle = MouseAngle
+        ' VB Mod keeps the dividend's sign, so this snaps toward zero. For example, 397 gives 390
+        ' and -37 gives -30.
+        _Value = TotalAngle + _Revolutions * 360 - (TotalAngle + _Revolutions * 360) Mod INCREMENT
 
         Raiseevent_Invalidate_Common()
         ' Any drag cancels a pending long press.
@@ -314,7 +315,7 @@ Public Class KnobType3
     End Sub
 
     ''' <summary>
-    ''' Shows the pressed look, which a new thread clears 250 ms later.
+    ''' Shows the pressed look, which a new thread clears 250 ms later through KnobPressed.
     ''' </summary>
     Private Sub KnobPressedIn()
         _KnobPressed = True
@@ -328,8 +329,7 @@ Public Class KnobType3
         Stopw.Start()
         While Stopw.ElapsedMilliseconds < 250
         End While
-        _KnobPressed = False
-        Invalidate()
+        KnobPressed = False
     End Sub
 
     Public Property Value As Integer
@@ -398,7 +398,8 @@ Public Class KnobType3
         End Get
         Set(value As Boolean)
             _KnobPressed = value
-            Invalidate()
+            ' Also set from worker threads, so the repaint is posted to the UI thread.
+            If InvokeRequired Then BeginInvoke(New MethodInvoker(AddressOf Invalidate)) Else Invalidate()
         End Set
     End Property
 
