@@ -32,6 +32,7 @@ Public Class MyBufferedGraphicsControl
 
         ' Free the existing back buffer resource, if any, to avoid unnecessary GDI object creation. 
         If ManagedBackBuffer IsNot Nothing Then ManagedBackBuffer.Dispose()
+        ManagedBackBuffer = Nothing
         ' Set the maximum size for the primary graphics buffer
         ' of the buffered graphics context for the applications
         ' display surface. This will allocate a buffer if one 
@@ -41,7 +42,9 @@ Public Class MyBufferedGraphicsControl
         ' Alocate a graphics buffer the size of this form
         ' using the form's Graphics object as the template.
         Try
-            ManagedBackBuffer = GraphicManager.Allocate(Me.CreateGraphics, Me.DisplayRectangle)
+            Using g As Graphics = Me.CreateGraphics
+                ManagedBackBuffer = GraphicManager.Allocate(g, Me.DisplayRectangle)
+            End Using
             ' Draw to the back buffer.
             DrawToBuffer()
         Catch ex As Exception
@@ -67,9 +70,11 @@ Public Class MyBufferedGraphicsControl
 
     ''' <summary>
     ''' The Opaque style disables background erasing, so the fill clears any earlier image first.
-    ''' Invalidate runs only when an image is set.
+    ''' Invalidate runs whether or not an image is set.
     ''' </summary>
     Private Sub DrawToBuffer()
+
+        If ManagedBackBuffer Is Nothing Then Return
 
         Using br As New SolidBrush(Me.BackColor)
             ManagedBackBuffer.Graphics.FillRectangle(br, Me.DisplayRectangle)
@@ -77,8 +82,8 @@ Public Class MyBufferedGraphicsControl
 
         If _Image IsNot Nothing Then
             ManagedBackBuffer.Graphics.DrawImage(_Image, Me.DisplayRectangle)
-            Invalidate()
         End If
+        Invalidate()
 
     End Sub
 
