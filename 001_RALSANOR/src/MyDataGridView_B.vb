@@ -13,6 +13,8 @@ Public Class MyDataGridView_B
     ''' </summary>
     Dim _reEntrent As Boolean = False
 
+    Dim _dmFont As Font
+
     Public Sub New()
 
         ' Header cells draw the same colour whether or not their column is selected.
@@ -36,6 +38,7 @@ Public Class MyDataGridView_B
                 _reEntrent = False
             End If
         Catch ex As Exception
+            _reEntrent = False
         End Try
         Return ret
     End Function
@@ -296,13 +299,16 @@ Public Class MyDataGridView_B
                     DefaultCellStyle.BackColor = DMColors.Background
                     DefaultCellStyle.ForeColor = DMColors.Text
 
-                    If Not String.IsNullOrEmpty(DarkMode.DMFont) Then
+                    If Not String.IsNullOrEmpty(DarkMode.DMFont) AndAlso DefaultCellStyle.Font IsNot _dmFont Then
                         ' The dark mode font is applied at the current font size.
-                        DefaultCellStyle.Font = New Font(DarkMode.DMFont, DefaultCellStyle.Font.Size)
+                        _dmFont = New Font(DarkMode.DMFont, DefaultCellStyle.Font.Size)
+                        DefaultCellStyle.Font = _dmFont
                     End If
                 End If
 
-                Me_DataBindingComplete1(e.RowIndex, String.Empty, String.Empty)
+                For i As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+                    Me_DataBindingComplete1(i, String.Empty, String.Empty)
+                Next
 
         End Select
     End Sub
@@ -530,7 +536,7 @@ Public Class MyDataGridView_B
         If Name <> "DataGridView1202" Then Exit Sub
         If e.ColumnIndex = 2 Then
 
-            Dim strSysName As String = Me(0, e.RowIndex).Value.ToString
+            Dim strSysName As String = Convert.ToString(Me(0, e.RowIndex).Value)
             Dim strOldTGID As String = String.Empty
             ' A new row may have no value yet. The old TGID is then empty and only the new one is
             ' locked.
