@@ -29,6 +29,7 @@ Public Class MyDataGridView_C
                 _reEntrent = False
             End If
         Catch ex As Exception
+            _reEntrent = False
 
         End Try
         Return Result
@@ -265,7 +266,7 @@ Public Class MyDataGridView_C
 #End Region
 
     ''' <summary>
-    ''' Runs on RowsAdded and styles the row at e.RowIndex. It greys out cells that do not apply to
+    ''' Runs on RowsAdded and styles each added row from e.RowIndex. It greys out cells that do not apply to
     ''' that row's system type and radio model.
     ''' </summary>
     Private Sub Me_DataBindingComplete(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles Me.RowsAdded
@@ -274,7 +275,8 @@ Public Class MyDataGridView_C
         BackColor = DMColors.GridBackColorGray
 
         Dim DGVR As DataGridViewRow
-        DGVR = DirectCast(Me.Rows(e.RowIndex), DataGridViewRow)
+        For RowIdx As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+        DGVR = DirectCast(Me.Rows(RowIdx), DataGridViewRow)
 
         ' In this block each flag set True means the cell does not apply to the row's system type
         ' and is greyed out. Flag works the other way: True keeps SystemType editable.
@@ -284,7 +286,7 @@ Public Class MyDataGridView_C
             If Main.IsDarkMode Then
                 Me.DefaultCellStyle.BackColor = DMColors.Background
                 Me.DefaultCellStyle.ForeColor = DMColors.Text
-                If Not String.IsNullOrEmpty(DarkMode.DMFont) Then
+                If Not String.IsNullOrEmpty(DarkMode.DMFont) AndAlso Me.DefaultCellStyle.Font.OriginalFontName <> DarkMode.DMFont Then
                     Me.DefaultCellStyle.Font = New Font(DarkMode.DMFont, Me.DefaultCellStyle.Font.Size)
                 End If
             End If
@@ -590,6 +592,7 @@ Public Class MyDataGridView_C
                 DGVR.Cells("Type").Style.SelectionForeColor = BackColor
             End If
         End If
+        Next
 
     End Sub
 
