@@ -29,7 +29,12 @@ Public Class MyGrayDataGridTextBoxColumn_A
             ForeColorBrush = New SolidBrush(If(Main.IsDarkMode, DMColors.Button_Lable_Highlight, System.Drawing.Color.Blue))
         End If
 
-        MyBase.Paint(Graph, RectBounds, CurMngrSrc, RowNumber, BackColorBrush, ForeColorBrush, AlignmentRight)
+        Try
+            MyBase.Paint(Graph, RectBounds, CurMngrSrc, RowNumber, BackColorBrush, ForeColorBrush, AlignmentRight)
+        Finally
+            BackColorBrush.Dispose()
+            ForeColorBrush.Dispose()
+        End Try
     End Sub
 
 #End Region
