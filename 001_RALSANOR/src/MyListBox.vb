@@ -142,7 +142,7 @@ Public Class MyListBox : Inherits ListBox
         ' These two messages never reach the base class. The default border is never drawn, and
         ' with NoPaint set, items are not drawn at all.
         Select Case m.Msg
-            Case 43 ' WM_DRAWITEM
+            Case &H202B ' WM_REFLECT + WM_DRAWITEM
                 If Not Me._NoPaint Then WmReflectDrawItem(m)
             Case 133 ' WM_NCPAINT
                 WmNcPaint(m)
@@ -187,7 +187,9 @@ Public Class MyListBox : Inherits ListBox
         Dim windowDC As IntPtr = Native.GetWindowDC(m.HWnd)
         Using graphics1 As Graphics = Graphics.FromHdc(windowDC)
             graphics1.DrawRectangle(SystemPens.MenuHighlight, New Rectangle(0, 0, Width - 1, Height - 1))
-            graphics1.DrawRectangle(New Pen(BackColor), New Rectangle(1, 1, Width - 3, Height - 3))
+            Using pen1 As New Pen(BackColor)
+                graphics1.DrawRectangle(pen1, New Rectangle(1, 1, Width - 3, Height - 3))
+            End Using
         End Using
         ' The Graphics object is disposed before its window DC is released.
         Native.ReleaseDC(m.HWnd, windowDC)
