@@ -21,7 +21,8 @@ Public Class MyRW_TextBox_A
         Me.Text = Me.Text.Trim
         ' Val reads only the leading number, and Format pads it to six digits, so "42" becomes
         ' "000042". Zero or non-numeric text becomes "000000", which is then cleared to empty.
-        Me.Text = Format(Val(Me.Text), "000000").Replace("000000", "")
+        Dim sFormatted As String = Format(Val(Me.Text), "000000")
+        Me.Text = If(sFormatted = "000000", "", sFormatted)
     End Sub
 
 End Class
