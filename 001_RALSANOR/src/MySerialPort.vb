@@ -39,6 +39,8 @@ Public Class MySerialPort
 
     Private _ReceiveBuffer As String
 
+    Private ReadOnly _ReceiveLock As New Object
+
 #End Region
 
     Public Sub Open()
@@ -209,9 +211,13 @@ Public Class MySerialPort
         ElseIf _Mode = 2 Then
 
             ' Before the first datagram arrives, this is Nothing rather than String.Empty.
-            ReturnString = _ReceiveBuffer
+            SyncLock _ReceiveLock
 
-            _ReceiveBuffer = String.Empty
+                ReturnString = _ReceiveBuffer
+
+                _ReceiveBuffer = String.Empty
+
+            End SyncLock
 
         End If
 
@@ -335,8 +341,8 @@ Public Class MySerialPort
 
         Try
 
-            ' Stays False if EndReceive throws. The catch then skips BeginReceive, so receiving
-            ' stops until the next Open.
+            ' Stays False if EndReceive throws. The catch then starts a new receive while the
+            ' port is still open.
             URLDataUDPConnected = False
 
             Dim BytesRead = _UDPSocket.EndReceive(ar)
@@ -349,13 +355,24 @@ Public Class MySerialPort
 
             ' Move Bytes Read to ReceiveBuffer
 
-            _ReceiveBuffer &= _Encoding.GetString(ReadBuffer, 0, BytesRead)
+            SyncLock _ReceiveLock
+                _ReceiveBuffer &= _Encoding.GetString(ReadBuffer, 0, BytesRead)
+            End SyncLock
 
             ' Reset Receive Data to Next Read
 
             _UDPSocket.BeginReceive(ReadBuffer, 0, ReadBuffer.Length, SocketFlags.None, New AsyncCallback(AddressOf OnDataReceived), ReadBuffer)
 
         Catch ex As Exception
+
+            If _IsOpen AndAlso TypeOf ex Is SocketException Then
+                Try
+                    Dim RetryBuffer = DirectCast(ar.AsyncState, Byte())
+                    _UDPSocket.BeginReceive(RetryBuffer, 0, RetryBuffer.Length, SocketFlags.None, New AsyncCallback(AddressOf OnDataReceived), RetryBuffer)
+                Catch
+                End Try
+            End If
+
         End Try
 
     End Sub
