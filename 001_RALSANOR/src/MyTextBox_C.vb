@@ -259,7 +259,7 @@ Public Class MyTextBox_C
                                 If Not Text = String.Empty Then
                                     If Not MyIsDate(Text) Then
                                         Message(Me, "Invalid Time Format", False)
-                                        Text = "0.000000"
+                                        Text = String.Empty
                                         Focus()
                                     End If
                                 End If
