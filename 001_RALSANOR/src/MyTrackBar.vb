@@ -55,7 +55,7 @@ Public Class MyTrackBar
         ' The base handler is not called, so a click jumps to the slot under the pointer. Width
         ' 186 over values 0 to 9 gives 20 px slots; X = 65 gives 3.
         Dim One As Integer = (Me.Width + 14) / (Maximum - Minimum + 1)
-        Dim Two As Integer = e.X / One
+        Dim Two As Integer = e.X \ One
         If Two > 9 Then Two = 9
         Value = Two
     End Sub
