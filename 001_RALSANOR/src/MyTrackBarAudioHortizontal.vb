@@ -30,11 +30,15 @@ Public Class MyTrackBarAudioHortizontal : Inherits UserControl
 
     Private Sub MyTrackBarAudio_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         ' The track line sits 2 pixels above the middle and spans the full width.
-        e.Graphics.DrawLine(New Pen(If(Not Main.IsDarkMode, Color.Black, DMColors.Text)), 0, CInt(Me.Height / 2) - 2, Me.Width - 1, CInt(Me.Height / 2) - 2)
+        Using linePen As New Pen(If(Not Main.IsDarkMode, Color.Black, DMColors.Text))
+            e.Graphics.DrawLine(linePen, 0, CInt(Me.Height / 2) - 2, Me.Width - 1, CInt(Me.Height / 2) - 2)
+        End Using
     End Sub
 
     Protected Overrides Sub OnPaintBackground(e As PaintEventArgs)
-        e.Graphics.FillRectangle(New SolidBrush(If(Main.IsDarkMode = False, SystemColors.Control, DMColors.Background)), Me.ClientRectangle)
+        Using backBrush As New SolidBrush(If(Main.IsDarkMode = False, SystemColors.Control, DMColors.Background))
+            e.Graphics.FillRectangle(backBrush, Me.ClientRectangle)
+        End Using
 
     End Sub
 
@@ -187,7 +191,7 @@ Public Class MyTrackBarAudioHortizontal : Inherits UserControl
 
         Return False
     End Function
-    Private Sub Button1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Button1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Button1.Paint
         Dim pen As Pen = Nothing
 
         If _Center Then
