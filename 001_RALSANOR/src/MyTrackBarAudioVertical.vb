@@ -50,7 +50,9 @@ Public Class MyTrackBarAudioVertical : Inherits UserControl
     End Sub
 
     Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
-        e.Graphics.FillRectangle(New SolidBrush(If(Main.IsDarkMode = False, SystemColors.Control, DMColors.Background)), Me.ClientRectangle)
+        Using backBrush As New SolidBrush(If(Main.IsDarkMode = False, SystemColors.Control, DMColors.Background))
+            e.Graphics.FillRectangle(backBrush, Me.ClientRectangle)
+        End Using
 
     End Sub
 
