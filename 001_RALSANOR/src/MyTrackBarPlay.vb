@@ -84,9 +84,13 @@ Public Class MyTrackBarPlay
         '-------------------------------------------
         'I'll draw my background
         If Main.IsDarkMode = False Then
-            e.Graphics.FillRectangle(New SolidBrush(SystemColors.Control), Me.ClientRectangle)
+            Using brush1 As New SolidBrush(SystemColors.Control)
+                e.Graphics.FillRectangle(brush1, Me.ClientRectangle)
+            End Using
         Else
-            e.Graphics.FillRectangle(New SolidBrush(DMColors.Background), Me.ClientRectangle)
+            Using brush1 As New SolidBrush(DMColors.Background)
+                e.Graphics.FillRectangle(brush1, Me.ClientRectangle)
+            End Using
         End If
     End Sub
 
