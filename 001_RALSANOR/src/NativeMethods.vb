@@ -43,6 +43,7 @@ Friend NotInheritable Class NativeMethods
         Dim pIOProc As IntPtr
         Dim wErrorRet As Integer
         Dim hTask As IntPtr
+        Dim cchBuffer As Integer
         Dim pchBuffer As IntPtr
         Dim pchNext As IntPtr
         Dim pchEndRead As IntPtr
@@ -52,7 +53,6 @@ Friend NotInheritable Class NativeMethods
         Dim adwInfo0 As Integer
         Dim adwInfo1 As Integer
         Dim adwInfo2 As Integer
-        Dim adwInfo3 As Integer
         Dim dwReserved1 As Integer
         Dim dwReserved2 As Integer
         Dim hMMIO As IntPtr
