@@ -226,9 +226,9 @@ Public Class NoSelectTreeView
                 e.Graphics.FillRectangle(backBrush, New Rectangle(e.Bounds.X, e.Bounds.Y + 1, Me.Width - e.Bounds.X - 4 - vScrollBarAdjust, e.Bounds.Height - 1))
             End If
             backBrush.Color = ForeColor
-            ' Example: Width 300, X 40, DMInfoWidth 120, scroll bar 17 gives a 127 px name box
-            ' ending at x 167, 4 px past where the column starts.
-            e.Graphics.DrawString(e.Node.Text, Font, backBrush, New Drawing.Rectangle(e.Bounds.X, e.Bounds.Y + 1, Me.Width - e.Bounds.X - DMInfoWidth - vScrollBarAdjust + 4, e.Bounds.Height - 1))
+            ' Example: Width 300, X 40, DMInfoWidth 120, scroll bar 17 gives a 119 px name box
+            ' ending at x 159, 4 px before where the column starts.
+            e.Graphics.DrawString(e.Node.Text, Font, backBrush, New Drawing.Rectangle(e.Bounds.X, e.Bounds.Y + 1, Me.Width - e.Bounds.X - DMInfoWidth - vScrollBarAdjust - 4, e.Bounds.Height - 1))
             If DMInfo <> String.Empty Then
                 ' Right column x = Width - DMInfoWidth - scroll bar, e.g. 300 - 120 - 17 = 163.
                 e.Graphics.DrawString(DMInfo, Font, backBrush, Width - DMInfoWidth - vScrollBarAdjust, e.Bounds.Y + 1)
