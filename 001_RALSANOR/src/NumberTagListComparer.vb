@@ -284,10 +284,11 @@ Public Class HistorySorter
                     If _PreviousSortName <> String.Empty AndAlso _PreviousSortName <> SortName Then
                         ' The tie-break uses the previous column's own direction.
                         _Result = Compare1(x, y, _PreviousSortName, _PreviousSortOrder)
+                        Return _Result
                     End If
                 End If
             End If
-            ' SortOrder 1 means descending. This also negates a tie-break result, which already
+            ' SortOrder 1 means descending. A tie-break result is returned above, as it already
             ' carries the previous column's direction.
             If SortOrder = 1 Then
                 _Result *= -1
@@ -415,10 +416,11 @@ Public Class UIDSorter
                     ' A Nothing or identical previous column skips the tie-break.
                     If _PreviousSortName <> String.Empty AndAlso _PreviousSortName <> SortName Then
                         _Result = Compare1(x, y, _PreviousSortName, _PreviousSortOrder)
+                        Return _Result
                     End If
                 End If
             End If
-            ' This also negates the tie-break result, which already applied the previous
+            ' The tie-break result is returned above, as it already applied the previous
             ' direction.
             If SortOrder = 1 Then
                 _Result *= -1
