@@ -7,23 +7,26 @@ Public Class PlayMP3_A
         ' Play returns without waiting, so this guard does not cover playback.
         If InProcess = True Then Exit Sub
         InProcess = True
-        Dim tempfile = "D:\temp4\temp.mp3"
+        Try
+            Dim tempfile = "D:\temp4\temp.mp3"
 
-        File.Delete(tempfile)
-        File.WriteAllBytes(tempfile, MP3Bytes)
+            ' Closing any clip still open under this alias first lets the open below reuse the alias
+            ' instead of failing.
+            Native.mciSendString("close temp_alias", Nothing, 0, IntPtr.Zero)
 
-        Dim Success%
+            File.Delete(tempfile)
+            File.WriteAllBytes(tempfile, MP3Bytes)
 
-        ' Closing any clip still open under this alias first lets the open below reuse the alias
-        ' instead of failing.
-        Native.mciSendString("close temp_alias", Nothing, 0, IntPtr.Zero)
+            Dim Success%
 
-        Success = Native.mciSendString("open """ & tempfile & """ Type mpegvideo alias temp_alias", Nothing, 0, IntPtr.Zero)
-        If Success = 0 Then
-            Native.mciSendString("play temp_alias", Nothing, 0, IntPtr.Zero)
-        End If
+            Success = Native.mciSendString("open """ & tempfile & """ Type mpegvideo alias temp_alias", Nothing, 0, IntPtr.Zero)
+            If Success = 0 Then
+                Native.mciSendString("play temp_alias", Nothing, 0, IntPtr.Zero)
+            End If
 
-        InProcess = False
+        Finally
+            InProcess = False
+        End Try
     End Sub
 
 End Class
