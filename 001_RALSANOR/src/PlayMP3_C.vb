@@ -9,17 +9,21 @@ Public Class PlayMP3_C
         File.WriteAllBytes(tempfile, MP3Bytes)
 
         Dim waveOutDevice As IWavePlayer = New NAudio.Wave.WaveOut
-        Dim audioFileReader = New AudioFileReader(tempfile)
-        waveOutDevice.Init(audioFileReader)
-        waveOutDevice.Play()
-        ' The loop pumps window messages so the form stays responsive, and returns only once
-        ' playback leaves Playing.
-        While waveOutDevice.PlaybackState = PlaybackState.Playing
-            Application.DoEvents()
-        End While
-        waveOutDevice.[Stop]()
-        audioFileReader.Dispose()
-        waveOutDevice.Dispose()
+        Dim audioFileReader As AudioFileReader = Nothing
+        Try
+            audioFileReader = New AudioFileReader(tempfile)
+            waveOutDevice.Init(audioFileReader)
+            waveOutDevice.Play()
+            ' The loop pumps window messages so the form stays responsive, and returns only once
+            ' playback leaves Playing.
+            While waveOutDevice.PlaybackState = PlaybackState.Playing
+                Application.DoEvents()
+            End While
+            waveOutDevice.[Stop]()
+        Finally
+            If audioFileReader IsNot Nothing Then audioFileReader.Dispose()
+            waveOutDevice.Dispose()
+        End Try
     End Sub
 
 End Class
