@@ -371,11 +371,6 @@ Module RRDBChangesCommonRoutines
       End If
       ListULDLRRDB_List = File.ReadAllLines(ProgramDataFilesPath & "ULDLRRDB.txt")
     End If
-    ' Both modes also return when ULDLRRDB.txt is absent. In that case a TempRdb.txt from a
-    ' download is left on disk.
-    If Not File.Exists(ProgramDataFilesPath & "ULDLRRDB.txt") Then
-      Exit Sub
-    End If
     Dim ListULDLRRDB As New List(Of String)(ListULDLRRDB_List)
 
     Dim FirstLine() As String
@@ -452,18 +447,16 @@ Module RRDBChangesCommonRoutines
 
   Private Function Put_ULDLRRDB_AfterDL_Lookup(List As List(Of String), ID_DB As String) As String
     Dim Index As Integer
-    ' A line shorter than 16 characters throws here, and that is treated the same as having no
-    ' entry.
     Try
       For i = 0 To List.Count - 1
-        If List(i).Contains(ID_DB) Then
+        If List(i).Length > 16 AndAlso List(i).Substring(16).StartsWith(ID_DB & vbTab, StringComparison.Ordinal) Then
           ' The +5 skips tab+"RDB"+tab so only the imported data is returned. A line without that
           ' marker leaves Index at 0 and is returned whole.
           If List(i).Contains(vbTab & "RDB" & vbTab) Then Index = List(i).IndexOf(vbTab & "RDB" & vbTab) + 5
           Dim Line As String = List(i).Substring(Index, List(i).Length - Index)
           Dim Date_ As String = Now.Ticks.ToString.Substring(0, 10)
           ' Restoring also re-stamps the line, so data that keeps being restored is never aged
-          ' out. The first line containing the key wins.
+          ' out. The first line with the key wins.
           Dim NewLine As String = "Time=" & Date_ & vbTab & List(i).Substring(16)
           List(i) = NewLine
           Return Line
