@@ -532,7 +532,7 @@ Partial Module RadioSpecific
                         ' eleven passes at most, so any presses past the hundredth stay in the
                         ' last batch. A CTCSS result never exceeds 38 presses.
                         For x = 0 To 10
-                            If str2.Length >= x * 60 + 1 Then
+                            If str2.Length >= x * 60 + x + 1 Then
                                 str2 = str2.Insert(x * 60 + x, "-")
                             End If
                         Next
@@ -596,7 +596,7 @@ Partial Module RadioSpecific
                     If str2 IsNot Nothing Then
 
                         For x = 0 To 10
-                            If str2.Length >= x * 60 + 1 Then
+                            If str2.Length >= x * 60 + x + 1 Then
                                 str2 = str2.Insert(x * 60 + x, "-")
                             End If
                         Next
@@ -667,7 +667,7 @@ Partial Module RadioSpecific
                     If str2 IsNot Nothing Then
 
                         For x = 0 To 10
-                            If str2.Length >= x * 60 + 1 Then
+                            If str2.Length >= x * 60 + x + 1 Then
                                 str2 = str2.Insert(x * 60 + x, "-")
                             End If
                         Next
