@@ -20,8 +20,8 @@ Public Class Recorder : Implements IDisposable
     Private _FinishPlay As Boolean
     Private _CancelallPlays As Boolean
     ''' <summary>
-    ''' Elapsed is raised on a thread-pool thread, since no SynchronizingObject is set. The Forms
-    ''' timer below ticks on the UI thread.
+    ''' Elapsed is raised on the UI thread through SynchronizingObject, set when recording starts.
+    ''' The Forms timer below ticks on the UI thread.
     ''' </summary>
     Private _TimerRecord As New System.Timers.Timer
     Private _TimerPlay As New Windows.Forms.Timer
@@ -55,6 +55,7 @@ Public Class Recorder : Implements IDisposable
         ' Detaches the previous watcher so it no longer reports deletions into the list.
         If fwatcherRecordings IsNot Nothing Then
             RemoveHandler fwatcherRecordings.Deleted, AddressOf RecordingsFileChanged
+            fwatcherRecordings.Dispose()
         End If
 
         'Windows often barfs when you attempt to write to the WACK Catalist I:\
@@ -103,6 +104,7 @@ Public Class Recorder : Implements IDisposable
         Try
             fwatcherRecordings = New System.IO.FileSystemWatcher
             fwatcherRecordings.Path = RecordingFolder
+            fwatcherRecordings.SynchronizingObject = fMain
             AddHandler fwatcherRecordings.Deleted, AddressOf RecordingsFileChanged
             fwatcherRecordings.EnableRaisingEvents = True
             fwatcherRecordings.IncludeSubdirectories = True
@@ -254,6 +256,7 @@ Public Class Recorder : Implements IDisposable
         ' An immediate tick on the calling thread shows the Record style and duration without
         ' waiting a second.
         TimerRecordEvent(Nothing, Nothing)
+        _TimerRecord.SynchronizingObject = fMain
         _TimerRecord.Start()
 
     End Sub
@@ -1302,7 +1305,7 @@ Public Class Recorder : Implements IDisposable
                     For i2 As Integer = 0 To RecordList.Count - 1
 
                         ' The For bound is read once, so this check covers the list shrinking
-                        ' while the watcher's thread scans it.
+                        ' during the scan.
                         If i2 < RecordList.Count Then
 
                             ' Doubled backslashes are collapsed on both sides before the full

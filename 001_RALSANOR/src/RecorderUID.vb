@@ -40,7 +40,8 @@ Public Class RecorderUID
     ''' Initilizes new object
     ''' </summary>
     Public Sub New()
-        ' The record timer is a System.Timers.Timer, so Elapsed is raised on a thread-pool thread.
+        ' The record timer is a System.Timers.Timer whose Elapsed is raised on the UI thread through
+        ' SynchronizingObject, set when recording starts.
         ' The play timer is a Forms timer, so Tick runs on the UI thread.
         AddHandler _TimerRecord.Elapsed, AddressOf TimerRecordEvent
         AddHandler _TimerPlay.Tick, AddressOf TimerPlayEvent
@@ -56,7 +57,10 @@ Public Class RecorderUID
     Public Sub CheckOrChangeFolderLocation()
         ' The old watcher's Deleted handler is detached so only the new folder's deletions update
         ' the list.
-        If fwatcherRecordings IsNot Nothing Then RemoveHandler fwatcherRecordings.Deleted, AddressOf RecordingsFileChanged
+        If fwatcherRecordings IsNot Nothing Then
+            RemoveHandler fwatcherRecordings.Deleted, AddressOf RecordingsFileChanged
+            fwatcherRecordings.Dispose()
+        End If
 
         RecordingUIDFolder = RecordingUIDFolder.Trim
         ' VB does not escape backslashes, so "\\" is two characters. A doubled trailing backslash
@@ -83,6 +87,7 @@ Public Class RecorderUID
 
         Try
             fwatcherRecordings = New FileSystemWatcher With {.Path = RecordingUIDFolder}
+            fwatcherRecordings.SynchronizingObject = fMain
             AddHandler fwatcherRecordings.Deleted, AddressOf RecordingsFileChanged
             fwatcherRecordings.EnableRaisingEvents = True
             ' Subdirectories are watched because the organize formatters place recordings in
@@ -230,6 +235,7 @@ Public Class RecorderUID
         ' One tick runs at once so the row shows its state without waiting a second. _tempTime is
         ' cleared first so no pause from an earlier session is carried over.
         TimerRecordEvent(Nothing, Nothing)
+        _TimerRecord.SynchronizingObject = fMain
         _TimerRecord.Start()
     End Sub
 
