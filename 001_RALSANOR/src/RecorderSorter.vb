@@ -145,7 +145,7 @@ Public Class RecorderSorter
                   ' The tie-break is skipped when it names the same column, so the same key is
                   ' never compared twice.
                   If _PreviousSortName <> SortName Then
-                     _Result = Compare1(x, y, _PreviousSortName, _PreviousSortOrder)
+                     Return Compare1(x, y, _PreviousSortName, _PreviousSortOrder)
                   End If
                End If
             End If

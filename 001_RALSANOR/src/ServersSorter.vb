@@ -95,7 +95,7 @@ Public Class ServersSorter
                     If PreviousServersSortName <> String.Empty AndAlso PreviousServersSortName <> SortName Then
                         ' The previous column is compared with its own order; _Flag is already
                         ' set, so that call cannot fall back again.
-                        _Result = Compare1(x, y, PreviousServersSortName, PreviousServersSortOrder)
+                        Return Compare1(x, y, PreviousServersSortName, PreviousServersSortOrder)
                     End If
                 End If
             End If
