@@ -91,6 +91,10 @@ Public Class OptionsLocationTests
             Assert.Equal("45° 30' 15.00", Clipboard.GetText)
             Find(Of Button)(Converter, "Button1").PerformClick()
             Assert.Equal("-122.814444", Clipboard.GetText)
+
+            ' Seconds that round to 60 carry into the minutes.
+            Find(Of TextBox)(Converter, "TextBox_LC_1").Text = "45.016666"
+            Assert.Equal({"45", "01", "00.00"}, {Find(Of TextBox)(Converter, "TextBox_LC_2").Text, Find(Of TextBox)(Converter, "TextBox_LC_3").Text, Find(Of TextBox)(Converter, "TextBox_LC_4").Text})
         End Using
     End Sub
 
