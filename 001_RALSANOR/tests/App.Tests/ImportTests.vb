@@ -305,6 +305,49 @@ Public Class ImportTests
     End Sub
 
     ''' <summary>
+    ''' An agency's conventional system imported into the DMA editor is found again in the
+    ''' service: its group is not offered for adding, and a changed channel is marked.
+    ''' </summary>
+    <Fact>
+    Public Sub RRDBChangesFindsTheGroupsOfAnImportedAgency()
+        Dim Server As Process = StartRadioReference()
+        Try
+            StartProgram(Main.RadioType.BCD996XT)
+            Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
+            Dim Editor As DynamicDatabase_B = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11").Controls.OfType(Of DynamicDatabase_B).First
+            Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
+            Editor.CreateDBFile()
+            Main.RRUsername = "demo"
+            Main.RRPassword = "demo123"
+            Main.RRCountry = String.Empty
+            CType(GetType(FrmMain).GetProperty("ImportRRToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+            Dim Import As FrmImportRR_A_B_C_D = Main.FrmImportRR1
+            Import.Button1.PerformClick()
+            Pick(Import.ComboBox111, "United States")
+            Pick(Import.ComboBox121, "Ohio")
+            Pick(Import.ComboBox131, "Ohio State Highway Patrol")
+            Import.Button132.PerformClick()
+            Import.Button3.PerformClick()
+            Import.Button512.PerformClick()
+            Import.Close()
+
+            Dim Group As TreeNode = Editor.TreeView101.Nodes(0).Nodes(0)
+            Group.Nodes(0).Tag = DynamicDatabase_B.SetField(Group.Nodes(0).Tag.ToString, 4, "AM")
+            Editor.TreeView101.SelectedNode = Group
+            Find(Of Button)(Editor, "Button117").PerformClick()
+            Dim Frm As FrmRRDBChanges_B_C = Main.FrmRRDBChanges1
+            Find(Of Button)(Frm, "Button3").PerformClick()
+            Dim Groups As List(Of TreeNode) = Frm.TreeViewCombined.Nodes(0).Nodes.Cast(Of TreeNode).ToList
+            Assert.DoesNotContain(Groups, Function(g) g.ImageKey.StartsWith("ADD"))
+            Assert.Contains(Groups.SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)), Function(n) n.ImageKey.StartsWith("CHANGE-Channel: OSP Disp - 154.9050"))
+            Frm.Close()
+            DatabaseDTests.EndMain()
+        Finally
+            Server.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The favorites editor's RadioReference import into the list chosen in the favorites list
     ''' dialog: the system comes in as favorites records under that list.
     ''' </summary>
