@@ -111,6 +111,11 @@ Public Class DatabaseDTests
             Assert.Equal(50, Bank2.Rows.Count)
             Assert.Equal("Ops", Bank2.Rows(10).Cells("NAME").Value)
             Assert.Equal(FileName, Main.DBFile_D)
+            ' A key beep level of two digits comes back as it was saved.
+            Editor.ComboBox110.Text = "10"
+            Editor.SaveDBFile(FileName)
+            Recent.PerformClick()
+            Assert.Equal("10", Editor.ComboBox110.Text)
         Finally
             Editor.Dispose()
             EndMain()
