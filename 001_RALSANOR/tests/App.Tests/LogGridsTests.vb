@@ -333,6 +333,13 @@ Public Class LogGridsTests
             ClickHeader(Recordings, "Frequency")
             Assert.Equal({"a", "b", "c"}, General.RecordList.Select(Function(r) r.Filename).ToArray)
             Assert.Equal(SortOrder.None, Recordings.Columns("Filename").HeaderCell.SortGlyphDirection)
+            ' Turned round, the History grid's Frequency sort keeps its ties in the Channel order sorted before.
+            Dim History As DataGridView = Grid("DataGridView6")
+            General.HistoryList.AddRange({New HistoryData With {.Frequency = "154.43", .Channel = "2"}, New HistoryData With {.Frequency = "154.43", .Channel = "1"}})
+            ClickHeader(History, "Channel")
+            ClickHeader(History, "Frequency")
+            ClickHeader(History, "Frequency")
+            Assert.Equal({"460.1:", "154.43:", "154.43:1", "154.43:2"}, General.HistoryList.Select(Function(r) r.Frequency & ":" & r.Channel).ToArray)
         Finally
             EndLogging()
         End Try
