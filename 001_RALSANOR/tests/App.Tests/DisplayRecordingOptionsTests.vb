@@ -59,6 +59,33 @@ Public Class DisplayRecordingOptionsTests
     End Sub
 
     <Fact>
+    Public Sub LinkedSpeakerSlidersShowTheLeftLevelOnBothSides()
+        DatabaseDTests.StartMain("NONE")
+        Dim Audio As Control = Find(Of Control)(Main.fMain, "AudioControl1")
+        Dim LeftSlider As MyTrackBarAudioHortizontal = Find(Of MyTrackBarAudioHortizontal)(Audio, "TrackBar203")
+        ' The Remote Scanner Over IP page of the Audio tab is shown, as the user opens it.
+        Dim Page As Control = LeftSlider
+        Do While Page IsNot Nothing
+            If TypeOf Page Is TabPage Then CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
+            Page = Page.Parent
+        Loop
+        Application.DoEvents()
+        Try
+            ' Both speakers reset to the centre and linked, then the right arrow on the left slider.
+            Find(Of Button)(Audio, "Button203").PerformClick()
+            Find(Of CheckBox)(Audio, "CheckBox201").Checked = True
+            LeftSlider.Focus()
+            Dim Key As Message = Message.Create(LeftSlider.Handle, &H100, New IntPtr(Keys.Right), IntPtr.Zero)
+            LeftSlider.PreProcessMessage(Key)
+            Application.DoEvents()
+            Assert.Equal("1 dB", Find(Of Label)(Audio, "Label213").Text)
+            Assert.Equal("1 dB", Find(Of Label)(Audio, "Label214").Text)
+        Finally
+            DatabaseDTests.EndMain()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BandScopeDrawsFrequenciesHeardWithTheSquelchOpenInTheSquelchColour()
         DatabaseDTests.StartMain("NONE", Main.RadioType.BCD996XT)
         Main.BandScopeForeColor = Color.Lime
