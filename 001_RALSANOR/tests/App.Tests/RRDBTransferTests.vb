@@ -160,6 +160,43 @@ Public Class RRDBTransferTests
     End Sub
 
     ''' <summary>
+    ''' Scanner Read from the menu before anything was ever written to the scanner: the card holds
+    ''' the open list without its stamps, and the stamped system keeps its stamp.
+    ''' </summary>
+    <Fact>
+    Public Sub ScannerReadBeforeAnyWriteKeepsTheOpenListsStamps()
+        Dim Card As String = ScannerFolder()
+        Dim Folder As String = Path.Combine(Card, "BCDx36HP", "favorites_lists")
+        File.WriteAllLines(Path.Combine(Folder, "f_list.cfg"), {"F-List" & vbTab & "County" & vbTab & "f_000001.hpd"})
+        File.WriteAllLines(Path.Combine(Folder, "f_000001.hpd"), DatabaseCTests.FavoritesLines)
+        Dim FileName As String = DatabaseDTests.TempFile("f_000001.hpd")
+        File.WriteAllLines(FileName, DatabaseCTests.FavoritesLines)
+        Dim Editor As DynamicDatabase_C = DatabaseCTests.OpenEditor(FileName)
+        Dim Answerer As New Timer With {.Interval = 200}
+        AddHandler Answerer.Tick, Sub()
+                                      For Each Dialog As FrmSelectScanner_C In Application.OpenForms.OfType(Of FrmSelectScanner_C).Where(Function(f) f.Visible AndAlso f.Cursor IsNot Cursors.WaitCursor).ToList
+                                          Dialog.DataGridView14.Rows(Dialog.DataGridView14.Rows.Add("BCD536HP", "", "", "", "", "", Card, "", "")).Selected = True
+                                          Dialog.Button3.PerformClick()
+                                      Next
+                                  End Sub
+        Try
+            Dim Lists As TreeNodeCollection = Find(Of TreeView)(Editor, "TreeView101").Nodes
+            Dim Stamped As String = Stamp(Lists(0).Nodes(0))
+            Editor.SaveFavorites(FileName)
+            Assert.False(File.Exists(Main.ProgramDataFilesPath & "ULDLRRDB.txt"))
+            Answerer.Start()
+            AudioServerTests.AnsweringMessages(Sub() CType(GetType(DynamicDatabase_C).GetProperty("ScannerReadMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Editor), ToolStripMenuItem).PerformClick())
+
+            Assert.Equal("County Fire", Lists(0).Nodes(0).Text)
+            Assert.Equal(Stamped, Lines(Lists(0).Nodes(0)).Last)
+            Assert.False(File.Exists(Main.ProgramDataFilesPath & "TempRdb.txt"))
+        Finally
+            Answerer.Dispose()
+            DatabaseCTests.Close(Editor)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' FTP Scanner Write opens Select Favorites; with County chosen and every option on, the
     ''' scanner's lists are erased, County's system quick keys are all on, and the scanner's
     ''' profile turns on County's service type and favourites list quick key.
