@@ -305,6 +305,36 @@ Public Class ScannerLinkTests
     End Sub
 
     <Fact>
+    Public Sub TheThreeKeyOfTheUbc126AtPanelIsNotDrawnAsTheNineKey()
+        Dim Port As Integer
+        Dim StandIn As Process = DatabaseATests.StartStandIn("UBC126AT", Port)
+        Try
+            StartProgram(Port)
+            Try
+                Assert.Equal(Main.RadioType.UBC126AT, Main._RadioType)
+                Dim Panel As FrontPanel_DMA = Main.VirtualScanner1.FrontPanel_DMA1
+                Application.DoEvents()
+                ' Keys 14, 15 and 16 are the 3, 6 and 9 column; the 3 also carries "Wx".
+                Assert.Equal(48, Panel.ScannerButton14.ButtonSpecialText)
+                Dim Picture = Function(Key As Control) As Bitmap
+                                  Dim Shot As New Bitmap(Key.Width, Key.Height)
+                                  Key.DrawToBitmap(Shot, New Rectangle(Point.Empty, Shot.Size))
+                                  Return Shot
+                              End Function
+                Using Three As Bitmap = Picture(Panel.ScannerButton14), Nine As Bitmap = Picture(Panel.ScannerButton16)
+                    Assert.True(Enumerable.Range(0, Three.Width).Any(Function(x) Enumerable.Range(0, Three.Height).Any(
+                        Function(y) Three.GetPixel(x, y) <> Nine.GetPixel(x, y))), "keys 14 and 16 are drawn alike")
+                End Using
+            Finally
+                StopProgram()
+            End Try
+        Finally
+            StandIn.Kill()
+            StandIn.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AScannerOverIPControlClientsCommandReachesTheScannerAndItGetsTheStatus()
         Dim Port As Integer
         Dim StandIn As Process = DatabaseATests.StartStandIn("BCD536HP", Port)
