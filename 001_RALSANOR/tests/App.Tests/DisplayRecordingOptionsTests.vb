@@ -11,6 +11,15 @@ Public Class DisplayRecordingOptionsTests
         Return CType(Parent.Controls.Find(Name, True)(0), T)
     End Function
 
+    ''' <summary>Selects every tab page that holds the control, as the user opens them.</summary>
+    Private Shared Sub ShowPagesOf(Control As Control)
+        Dim Page As Control = Control
+        Do While Page IsNot Nothing
+            If TypeOf Page Is TabPage Then CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
+            Page = Page.Parent
+        Loop
+    End Sub
+
     ''' <summary>How many pixels of the control, as it paints itself, are of the given colour.</summary>
     Private Shared Function Pixels(Control As Control, Colour As Color) As Integer
         Using Picture As New Bitmap(Control.Width, Control.Height)
@@ -37,11 +46,7 @@ Public Class DisplayRecordingOptionsTests
         DSP.ToneGenerator("Sine", Block, 1000, -6, 22050, False, 0, True)
         Dim Scope As AudioScope = Find(Of AudioScope)(Main.fMain, "AudioScope501")
         ' The Monitor & Test page of the Audio tab is shown, as the user opens it.
-        Dim Page As Control = Scope
-        Do While Page IsNot Nothing
-            If TypeOf Page Is TabPage Then CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
-            Page = Page.Parent
-        Loop
+        ShowPagesOf(Scope)
         Application.DoEvents()
         Try
             ' The first block only starts the processor's clock; the next is handed to the scope.
@@ -64,11 +69,7 @@ Public Class DisplayRecordingOptionsTests
         Dim Audio As Control = Find(Of Control)(Main.fMain, "AudioControl1")
         Dim LeftSlider As MyTrackBarAudioHortizontal = Find(Of MyTrackBarAudioHortizontal)(Audio, "TrackBar203")
         ' The Remote Scanner Over IP page of the Audio tab is shown, as the user opens it.
-        Dim Page As Control = LeftSlider
-        Do While Page IsNot Nothing
-            If TypeOf Page Is TabPage Then CType(Page.Parent, TabControl).SelectedTab = CType(Page, TabPage)
-            Page = Page.Parent
-        Loop
+        ShowPagesOf(LeftSlider)
         Application.DoEvents()
         Try
             ' Both speakers reset to the centre and linked, then the right arrow on the left slider.

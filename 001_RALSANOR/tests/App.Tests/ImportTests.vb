@@ -229,10 +229,10 @@ Public Class ImportTests
     End Sub
 
     ''' <summary>
-    ''' Starts the DMA scanner's program with a new database and imports the county system into
-    ''' its editor from Database > Import > RadioReference Web.
+    ''' Starts the DMA scanner's program with a new database and opens Database > Import >
+    ''' RadioReference Web for its editor.
     ''' </summary>
-    Private Shared Function ImportCountySystemIntoDMAEditor() As DynamicDatabase_B
+    Private Shared Function OpenRadioReferenceImportForDMAEditor() As DynamicDatabase_B
         StartProgram(Main.RadioType.BCD996XT)
         Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
         Dim Editor As DynamicDatabase_B = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11").Controls.OfType(Of DynamicDatabase_B).First
@@ -242,6 +242,15 @@ Public Class ImportTests
         Main.RRPassword = "demo123"
         Main.RRCountry = String.Empty
         CType(GetType(FrmMain).GetProperty("ImportRRToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+        Return Editor
+    End Function
+
+    ''' <summary>
+    ''' Starts the DMA scanner's program with a new database and imports the county system into
+    ''' its editor from Database > Import > RadioReference Web.
+    ''' </summary>
+    Private Shared Function ImportCountySystemIntoDMAEditor() As DynamicDatabase_B
+        Dim Editor As DynamicDatabase_B = OpenRadioReferenceImportForDMAEditor()
         ImportCountySystem(Main.FrmImportRR1)
         Main.FrmImportRR1.Close()
         Return Editor
@@ -312,15 +321,7 @@ Public Class ImportTests
     Public Sub RRDBChangesFindsTheGroupsOfAnImportedAgency()
         Dim Server As Process = StartRadioReference()
         Try
-            StartProgram(Main.RadioType.BCD996XT)
-            Dim Tabs As TabControl = Find(Of TabControl)(Main.fMain, "TabControl1")
-            Dim Editor As DynamicDatabase_B = Tabs.TabPages.Cast(Of TabPage).First(Function(p) p.Name = "TabPage11").Controls.OfType(Of DynamicDatabase_B).First
-            Main.gsDBFile = Path.Combine(Main.ProgramDataFilesPath, "DMA.xml")
-            Editor.CreateDBFile()
-            Main.RRUsername = "demo"
-            Main.RRPassword = "demo123"
-            Main.RRCountry = String.Empty
-            CType(GetType(FrmMain).GetProperty("ImportRRToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main.fMain), ToolStripMenuItem).PerformClick()
+            Dim Editor As DynamicDatabase_B = OpenRadioReferenceImportForDMAEditor()
             Dim Import As FrmImportRR_A_B_C_D = Main.FrmImportRR1
             Import.Button1.PerformClick()
             Pick(Import.ComboBox111, "United States")
