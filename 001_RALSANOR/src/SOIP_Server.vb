@@ -18,6 +18,7 @@ Public Class SOIP_Server
     Private _ServerListener As TcpListener
     Private _LastAbnormalInstance As Integer
     Public Shared _RandomNumber As New Random
+    Private ReadOnly _ClientLock As New Object
     ''' <summary>
     ''' Specifies What Control Has Changed
     ''' </summary>
@@ -40,6 +41,7 @@ Public Class SOIP_Server
     End Sub
 
     Private Sub ListenForConnections(ByVal State As Object)
+        Dim listening As Boolean = False
         Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture
         Try
             Thread.Sleep(10)
@@ -48,16 +50,18 @@ Public Class SOIP_Server
             _ServerListener.Server.DualMode = True            'accept both ipv4 and ipv6 connections
             _ServerListener.Start()
             _ServerRunning = True
+            listening = True
 
             RaiseEvent UpdateGUI(11, String.Empty)
 
             Do
-                If (_ServerRunning = False) Then Exit Do
+                If (_ServerRunning = False) Then Exit Sub
                 ThreadPool.QueueUserWorkItem(AddressOf HandleClientConnections, _ServerListener.AcceptTcpClient())
 
             Loop
 
         Catch socketException As SocketException
+            If listening AndAlso _ServerRunning = False Then Exit Sub
             If _ServerRunning = False Then
                 If socketException.ErrorCode = 10048 Then
                     RaiseEvent UpdateGUI(12, "Port " & _ServerPort & " In Use")
@@ -68,6 +72,7 @@ Public Class SOIP_Server
                 RaiseEvent UpdateGUI(12, "Error Code 1 - " & socketException.ToString)
             End If
         Catch ex As Exception
+            If listening AndAlso _ServerRunning = False Then Exit Sub
             If _ServerRunning = False Then RaiseEvent UpdateGUI(12, "Error Code 2 - " & ex.ToString)
         End Try
         RaiseEvent UpdateGUI(12, "Error Code 3")
@@ -124,7 +129,7 @@ Public Class SOIP_Server
                 End If
 
                 If cPassword = String.Empty Then                                                    ' user no password
-                    _ClientConnections.Add(cUserConnection.Instance, cUserConnection)
+                    AddClient(cUserConnection)
                     RaiseEvent UpdateGUI(51, {"SOIP_S", "Client On-Line - IP: " & cUserConnection.RemoteEndPointIP})
                     RaiseEvent UpdateGUI(5, Common_PS_RF.GetCurrentDateTime(CommonDTFormat.DateAndTime) & "," &
                                 cUserConnection.RemoteEndPointIP & ",    M," & cUserConnection.Instance)
@@ -144,7 +149,7 @@ Public Class SOIP_Server
                     'user give password - control client
                     If String.Compare(_Password, PSS.a9(cPassword, PSS.a17("32EI70789D819CFi53454Ou9"), PSS.a17("37G26D45")), False) = 0 Then
                         cUserConnection.ControlClient = True
-                        _ClientConnections.Add(cUserConnection.Instance, cUserConnection)
+                        AddClient(cUserConnection)
                         RaiseEvent UpdateGUI(51, {"SOIP_S", "Client On-Line - IP: " & cUserConnection.RemoteEndPointIP})
                         RaiseEvent UpdateGUI(5, Common_PS_RF.GetCurrentDateTime(CommonDTFormat.DateAndTime) & "," &
                                      cUserConnection.RemoteEndPointIP & ",    C," & cUserConnection.Instance)
@@ -218,15 +223,28 @@ Public Class SOIP_Server
         SendToClients(Combined)
     End Sub
 
+    Private Sub AddClient(ByVal cUserConnection As SOIP_Server_UserConnection)
+        SyncLock _ClientLock
+            _ClientConnections.Add(cUserConnection.Instance, cUserConnection)
+        End SyncLock
+    End Sub
+
+    Private Function ClientSnapshot() As ArrayList
+        SyncLock _ClientLock
+            If _ClientConnections Is Nothing Then Return New ArrayList
+            Return New ArrayList(_ClientConnections.Values)
+        End SyncLock
+    End Function
+
     Private Sub ReplyToSender(ByVal strMessage As String, ByVal cUserConnection As SOIP_Server_UserConnection)
         cUserConnection.SendData(System.Text.Encoding.GetEncoding(28591).GetBytes(strMessage))
     End Sub
 
     Private Sub SendToClients(ByVal Data() As Byte, Optional ByVal ClientAddress As String = "")
         On Error Resume Next
-        For Each m_KeyValuePair As DictionaryEntry In _ClientConnections
+        For Each m_clientObject As Object In ClientSnapshot()
             If _ServerRunning = False Then Exit Sub
-            Dim m_clientConnection As SOIP_Server_UserConnection = CType(m_KeyValuePair.Value, SOIP_Server_UserConnection)
+            Dim m_clientConnection As SOIP_Server_UserConnection = CType(m_clientObject, SOIP_Server_UserConnection)
             If m_clientConnection IsNot Nothing Then
                 If ClientAddress = m_clientConnection.RemoteEndPointIP OrElse ClientAddress = String.Empty Then
                     m_clientConnection.SendData(Data)
@@ -241,9 +259,11 @@ Public Class SOIP_Server
             If _LastAbnormalInstance <> cUserConnection.Instance Then RaiseEvent UpdateGUI(51, {"SOIP_S", "Client Off-Line Abnormal - IP: " & cUserConnection.RemoteEndPointIP & " Duration: " & Common_PS_RF.FormatDuration(cUserConnection.StartTime) & " (" & Message & ")"})
             _LastAbnormalInstance = cUserConnection.Instance
         End If
-        If _ClientConnections IsNot Nothing AndAlso _ClientConnections.Contains(cUserConnection.Instance) = True Then
-            _ClientConnections.Remove(cUserConnection.Instance)
-        End If
+        SyncLock _ClientLock
+            If _ClientConnections IsNot Nothing AndAlso _ClientConnections.Contains(cUserConnection.Instance) = True Then
+                _ClientConnections.Remove(cUserConnection.Instance)
+            End If
+        End SyncLock
         RemoveHandler cUserConnection.ConnectionDataReceived, AddressOf OnConnectionDataReceived
         RemoveHandler cUserConnection.ConnectionClose, AddressOf OnConnectionClose
         cUserConnection.Dispose()
@@ -270,8 +290,8 @@ Public Class SOIP_Server
             On Error Resume Next
             Main.SOIPServerSomething = False
             Dim cUserConnection As SOIP_Server_UserConnection
-            For Each m_KeyValuePair As DictionaryEntry In _ClientConnections
-                cUserConnection = CType(m_KeyValuePair.Value, SOIP_Server_UserConnection)
+            For Each m_clientObject As Object In ClientSnapshot()
+                cUserConnection = CType(m_clientObject, SOIP_Server_UserConnection)
                 If cUserConnection IsNot Nothing Then
                     cUserConnection.Dispose()
                     cUserConnection = Nothing
