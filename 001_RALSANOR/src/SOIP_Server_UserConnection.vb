@@ -48,6 +48,10 @@ Public Class SOIP_Server_UserConnection
         Dim S As String = String.Empty
 
         Dim NumberOfByteRead As Integer = _TcpClient.GetStream.EndRead(ar)
+        If Err.Number <> 0 OrElse NumberOfByteRead = 0 Then
+            RaiseEvent ConnectionClose(Me, "Error Code 6")
+            Exit Sub
+        End If
 
         If NumberOfByteRead > 0 AndAlso _TcpClient.Connected Then
             vt = vt & System.Text.Encoding.GetEncoding(28591).GetString(_ReadBuffer, 0, NumberOfByteRead)
@@ -77,7 +81,8 @@ Public Class SOIP_Server_UserConnection
                 End If
 
                 If Pos1 > Pos2 Then
-                    Exit Do
+                    vt = Mid(vt, Pos1)
+                    Continue Do
                 End If
 
                 If sw.ElapsedMilliseconds > 5000 Then
@@ -90,12 +95,16 @@ Public Class SOIP_Server_UserConnection
                 ''Process data
                 RaiseEvent ConnectionDataReceived(Me, Mid(S, 16, S.Length - 22))
 
-                vt = vt.Replace(S, "")
+                vt = vt.Remove(Pos1 - 1, S.Length)
 
             Loop
 
             'Queue the next read
+            Err.Clear()
             _TcpClient.GetStream.BeginRead(_ReadBuffer, 0, READ_BUFFER_SIZE, New AsyncCallback(AddressOf ReadCallback), Nothing)
+            If Err.Number <> 0 Then
+                RaiseEvent ConnectionClose(Me, "Error Code 6")
+            End If
         End If
     End Sub
 

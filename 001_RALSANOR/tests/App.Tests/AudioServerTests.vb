@@ -554,6 +554,15 @@ Public Class AudioServerTests
         Dim Key As String = "32EI70789D819CFi53454Ou9", IV As String = "37G26D45"
         Dim Frame = Function(Data As String) "STARTDAT " & (Data.Length + 22).ToString.PadLeft(5, "0"c) & " " & Data & " ENDDAT"
         Using Server As New SOIP_Server(Port, "secret", 5)
+            ' The control client's instance, from its line in the client list, and whether it left the list.
+            Dim Instance As String = Nothing
+            Dim Gone As New Threading.ManualResetEventSlim
+            AddHandler Server.UpdateGUI, Sub(Code As Integer, Data As Object)
+                                             If Code = 5 AndAlso CStr(Data).Contains(",    C,") Then Instance = CStr(Data).Split(","c).Last
+                                             If Code = 6 AndAlso CStr(Data) = Instance Then Gone.Set()
+                                         End Sub
+            Dim Commands As New Concurrent.ConcurrentQueue(Of String)
+            AddHandler Server.ConnectionDataReceived, Sub(Data As String) Commands.Enqueue(Data)
             WaitForPort(Port)
             Dim Refused As String = Exchange(Port, Frame("PS17,VERSION=1,PASSWORD=" & PSS.a8("guess", Key, IV)))
             Assert.Contains("PS20", Refused)
@@ -576,7 +585,13 @@ Public Class AudioServerTests
                     Reply &= Encoding.ASCII.GetString(Buffer, 0, Client.GetStream.Read(Buffer, 0, Buffer.Length))
                 Loop
                 Assert.Contains("SCN Fire Dispatch", Reply)
+                ' The same key pressed twice, both frames in one packet, is carried out twice.
+                Out = Encoding.ASCII.GetBytes(Frame("PS31,KEY,S,P") & Frame("PS31,KEY,S,P"))
+                Client.GetStream.Write(Out, 0, Out.Length)
+                Assert.True(Threading.SpinWait.SpinUntil(Function() Commands.Count = 2, 3000), Commands.Count.ToString)
             End Using
+            ' A client that closes without saying so leaves the list.
+            Assert.True(Gone.Wait(3000))
             Server.StopServer(String.Empty)
         End Using
     End Sub
