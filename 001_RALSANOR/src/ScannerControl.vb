@@ -370,7 +370,7 @@ Public Class ScannerControl
     End Sub
 
     Private Sub ScannerControl_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
-        If _Region.IsVisible(e.X, e.Y) Then _MouseOverRegion = True
+        _MouseOverRegion = _Region.IsVisible(e.X, e.Y)
         Me.Invalidate(_Region)
     End Sub
 
@@ -387,27 +387,39 @@ Public Class ScannerControl
         Select Case _FullStyle
             Case False
                 ' The collapsed strip shows only "SC" and the close box.
-                e.Graphics.FillRectangle(New SolidBrush(If(IsDarkMode = False, Color.White, DMColors.Background)), 1, 1, Me.Width - 2, 20)
+                Using b As New SolidBrush(If(IsDarkMode = False, Color.White, DMColors.Background))
+                    e.Graphics.FillRectangle(b, 1, 1, Me.Width - 2, 20)
+                End Using
                 'border
                 If Not _MouseOverRegion Then
                     e.Graphics.DrawRectangle(Pens.Gray, RectInner)
                 Else
-                    e.Graphics.FillRegion(New SolidBrush(If(IsDarkMode = False, Color.FromArgb(185, 209, 234), DMColors.ControlLight)), _Region)
-                    e.Graphics.DrawRectangle(New Pen(TextColor), RectInner)
+                    Using b As New SolidBrush(If(IsDarkMode = False, Color.FromArgb(185, 209, 234), DMColors.ControlLight)), p As New Pen(TextColor)
+                        e.Graphics.FillRegion(b, _Region)
+                        e.Graphics.DrawRectangle(p, RectInner)
+                    End Using
                 End If
-                e.Graphics.DrawString("SC", Label1.Font, New SolidBrush(If(IsDarkMode = False, Color.Black, Color.White)), 2, 2)
+                Using b As New SolidBrush(If(IsDarkMode = False, Color.Black, Color.White))
+                    e.Graphics.DrawString("SC", Label1.Font, b, 2, 2)
+                End Using
 
             Case True
                 If Not _MouseOverRegion Then
-                    e.Graphics.FillRegion(New SolidBrush(If(IsDarkMode = False, Color.White, DMColors.Background)), _Region)
-                    e.Graphics.DrawRectangle(New Pen(Color.FromArgb(70, 70, 70)), RectInner)
+                    Using b As New SolidBrush(If(IsDarkMode = False, Color.White, DMColors.Background)), p As New Pen(Color.FromArgb(70, 70, 70))
+                        e.Graphics.FillRegion(b, _Region)
+                        e.Graphics.DrawRectangle(p, RectInner)
+                    End Using
                 Else
-                    e.Graphics.FillRegion(New SolidBrush(If(IsDarkMode = False, Color.FromArgb(185, 209, 234), DMColors.ControlLight)), _Region)
-                    e.Graphics.DrawRectangle(New Pen(TextColor), RectInner)
+                    Using b As New SolidBrush(If(IsDarkMode = False, Color.FromArgb(185, 209, 234), DMColors.ControlLight)), p As New Pen(TextColor)
+                        e.Graphics.FillRegion(b, _Region)
+                        e.Graphics.DrawRectangle(p, RectInner)
+                    End Using
                 End If
 
                 ' The title area is filled up to the close box, which is excluded.
-                e.Graphics.FillRectangle(New SolidBrush(TextColor), 1, 1, Me.Width - CONTROLBOXSIZE - 5, 20) 'Fill behind the label
+                Using b As New SolidBrush(TextColor)
+                    e.Graphics.FillRectangle(b, 1, 1, Me.Width - CONTROLBOXSIZE - 5, 20) 'Fill behind the label
+                End Using
 
                 e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                 'offset from edge of CloseBox
@@ -418,8 +430,10 @@ Public Class ScannerControl
                 Dim Y1 As Integer = _Rectangle.Top + 2 + CrossDrawOffset
                 Dim X2 As Integer = _Rectangle.Left + 3 + _Rectangle.Width - 7 - CrossDrawOffset
                 Dim Y2 As Integer = _Rectangle.Top + 2 + _Rectangle.Height - 7 - CrossDrawOffset
-                e.Graphics.DrawLine(New Pen(If(IsDarkMode = False, Color.Black, Color.White)), New Point(X1, Y1), New Point(X2, Y2))
-                e.Graphics.DrawLine(New Pen(If(IsDarkMode = False, Color.Black, Color.White)), New Point(X1, Y2), New Point(X2, Y1))
+                Using p As New Pen(If(IsDarkMode = False, Color.Black, Color.White))
+                    e.Graphics.DrawLine(p, New Point(X1, Y1), New Point(X2, Y2))
+                    e.Graphics.DrawLine(p, New Point(X1, Y2), New Point(X2, Y1))
+                End Using
         End Select
 
     End Sub
@@ -558,6 +572,7 @@ Public Class ScannerControl
         End Select
 
         _Rectangle = New Rectangle(Me.Width - tWidth - 3, 1, tWidth + 2, 20)
+        If _Region IsNot Nothing Then _Region.Dispose()
         _Region = New Region(_Rectangle)
 
         ' The owner repositions the control after every size change. The user-moved flag is
@@ -1410,6 +1425,9 @@ Public Class ScannerControl
                 Rect.X += g_width
                 Rect.Width -= g_width
             End If
+            For Each r As Region In Ranges
+                r.Dispose()
+            Next
         End Using
     End Sub
 
