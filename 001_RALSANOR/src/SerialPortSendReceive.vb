@@ -88,11 +88,11 @@ Module SerialPortSendReceive
                                 OrginizeBandScopeData(buffer) 'This shuold be alle bandscope data
                                 Return buffer
                             End If
-                            ' Control channel lines are regrouped, but the loop keeps waiting
-                            ' until STS, GLG and a trailing CR are also present.
-                            If buffer.Contains(vbCr & "MOT,") OrElse buffer.Contains(vbCr & "EDW,") _
+                            ' Control channel lines are regrouped once the buffer ends in CR, but the
+                            ' loop keeps waiting until STS, GLG and a trailing CR are also present.
+                            If buffer.EndsWith(Chr(13)) AndAlso (buffer.Contains(vbCr & "MOT,") OrElse buffer.Contains(vbCr & "EDW,") _
                                 OrElse buffer.Contains(vbCr & "EDN,") OrElse buffer.Contains(vbCr & "LTR,") _
-                                OrElse buffer.Contains(vbCr & "P25,") OrElse buffer.Contains(vbCr & "DMR,") Then
+                                OrElse buffer.Contains(vbCr & "P25,") OrElse buffer.Contains(vbCr & "DMR,")) Then
 
                                 'An anonalie in the Digital scan code
                                 'Seize vir 130/120 third set will be put at the end and recived xt not at the begining. This will gere the odser in wich data eas recived
@@ -288,17 +288,20 @@ Module SerialPortSendReceive
 
         ' This makes six passes of 25 ms each, about 150 ms, so late-arriving bytes are also
         ' drained.
-        For ii As Integer = 0 To 5
-            If ProgramClosing Then Exit For
-            If SerialPort1 Is Nothing Then Exit For
-            If Not SerialPort1.IsOpen Then Exit For
+        Try
+            For ii As Integer = 0 To 5
+                If ProgramClosing Then Exit For
+                If SerialPort1 Is Nothing Then Exit For
+                If Not SerialPort1.IsOpen Then Exit For
 
-            Thread.Sleep(25)
-            SerialPort1.DiscardOutBuffer()
-            SerialPort1.DiscardInBuffer()
-            Dim buffer As String = SerialPort1.ReadExisting()
-        Next
-        alreadyRunning = False
+                Thread.Sleep(25)
+                SerialPort1.DiscardOutBuffer()
+                SerialPort1.DiscardInBuffer()
+                Dim buffer As String = SerialPort1.ReadExisting()
+            Next
+        Finally
+            alreadyRunning = False
+        End Try
     End Sub
 
     Public Sub KEYtxPoll(ByVal Key As String)
