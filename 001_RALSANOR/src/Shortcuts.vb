@@ -166,6 +166,12 @@ Friend Module Shortcuts
 
 									Else
 
+										For Each v As ShortcutsA In ShortcutsList
+											If v.Hotkey = s Then
+												v.Hotkey = "duplicate " & v.Hotkey
+											End If
+										Next
+
 										s = "duplicate " & s
 
 									End If
@@ -399,7 +405,7 @@ Friend Module Shortcuts
 						Exit For
 					End If
 				Case RadioType.BC780XLT
-					If displayData.Contains("1:System DATA") Then
+					If displayData.Contains("1:SYSTEM DATA") Then
 						Exit For
 					End If
 				Case RadioType.BC785D, RadioType.BC796D
@@ -681,6 +687,7 @@ Friend Module Shortcuts
 
 										SendToScannerMultipleTimes("KEY,E,P" & vbCr)
 										GetSTS()
+										tries = 0
 										Exit For
 
 									End If
@@ -995,6 +1002,8 @@ Friend Module Shortcuts
 					For Each v As ShortcutsA In ShortcutsList
 
 						If Not v.GlobalHotkey Then
+
+							If v.Hotkey.StartsWith("duplicate ") Then Continue For
 
 							Dim a() As String = v.Hotkey.Split("+")
 							Dim hotkeyModifer As Integer = 0
