@@ -143,6 +143,17 @@ Public Class TreeViewSortCustom
                 If _system = _systemname = False Then
                     Return 0
                 End If
+                Select Case _tnodey.Level
+                    Case 0
+                        _systemname = CStr(_tnodey.Tag).Split(",")(3)
+                    Case 1
+                        _systemname = CStr(_tnodey.Parent.Tag).Split(",")(3)
+                    Case 2
+                        _systemname = CStr(_tnodey.Parent.Parent.Tag).Split(",")(3)
+                End Select
+                If _system = _systemname = False Then
+                    Return 0
+                End If
             End If
 
             'sort

@@ -163,11 +163,13 @@ Public Class TreeViewSortCustom_C
         Else
             'separate the favorite name from the sysname, but only compare favorite names.
             If _favorite_system_name.Contains(" " & Chr(149) & " ALL SYSTEMS") Then
-                If _favorite_system_name.Split(Chr(149))(0).Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodex).Split(Chr(149))(0).Trim Then
+                If _favorite_system_name.Split(Chr(149))(0).Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodex).Split(Chr(149))(0).Trim _
+                    AndAlso _favorite_system_name.Split(Chr(149))(0).Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodey).Split(Chr(149))(0).Trim Then
                     pass = True
                 End If
             Else
-                If _favorite_system_name.Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodex).Trim Then
+                If _favorite_system_name.Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodex).Trim _
+                    AndAlso _favorite_system_name.Trim = Main.DynDB_C.GetFavoriteSystemName(_tnodey).Trim Then
                     pass = True
                 End If
             End If
