@@ -344,7 +344,7 @@ Public Class VirtualScanner
                                     If ScannerControl_A1.Steps = "AUTO" Then FrequencyToSend = FrequencyToSend - 125 * StepsSize Else FrequencyToSend = FrequencyToSend - CurrentStepSize * StepsSize
                                 Case 8240001 To 8490125
                                     FrequencyToSend = 8239850
-                                Case 8490126 To 8689877
+                                Case 8490126 To 8689875
                                     If ScannerControl_A1.Steps = "AUTO" Then FrequencyToSend = FrequencyToSend - 125 * StepsSize Else FrequencyToSend = FrequencyToSend - CurrentStepSize * StepsSize
                                 Case 8689876 To 8940125
                                     FrequencyToSend = 8689875
@@ -635,7 +635,9 @@ Public Class VirtualScanner
                 e.Graphics.FillRectangle(Backbrush, New Rectangle(0, 0, Hold_Button.Width, Hold_Button.Height))
             End Using
         End If
-        e.Graphics.DrawString("Hold", New Font("Arial", 8.5F, FontStyle.Bold), Type_1_SB, New Point(0, 0))
+        Using HoldFont As New Font("Arial", 8.5F, FontStyle.Bold)
+            e.Graphics.DrawString("Hold", HoldFont, Type_1_SB, New Point(0, 0))
+        End Using
         Hold_Button.Tag = "0"
     End Sub
 
@@ -661,12 +663,16 @@ Public Class VirtualScanner
             Using Backbrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Mute_Button.Width, Mute_Button.Height), Color.WhiteSmoke, Color.Silver, LinearGradientMode.Vertical)
                 e.Graphics.FillRectangle(Backbrush, New Rectangle(0, 0, Mute_Button.Width, Mute_Button.Height))
             End Using
-            e.Graphics.DrawString("Mute", New Font("Arial", 8.5F, FontStyle.Bold), Type_1_SB, New Point(0, 0))
+            Using MuteFont As New Font("Arial", 8.5F, FontStyle.Bold)
+                e.Graphics.DrawString("Mute", MuteFont, Type_1_SB, New Point(0, 0))
+            End Using
         Else
             Using Backbrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Mute_Button.Width, Mute_Button.Height), Color.Silver, Color.WhiteSmoke, LinearGradientMode.Vertical)
                 e.Graphics.FillRectangle(Backbrush, New Rectangle(0, 0, Mute_Button.Width, Mute_Button.Height))
             End Using
-            e.Graphics.DrawString("Mute", New Font("Arial", 8.5F, FontStyle.Bold), Type_2_SB, New Point(0, 0))
+            Using MuteFont As New Font("Arial", 8.5F, FontStyle.Bold)
+                e.Graphics.DrawString("Mute", MuteFont, Type_2_SB, New Point(0, 0))
+            End Using
         End If
     End Sub
 
