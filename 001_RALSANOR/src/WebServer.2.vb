@@ -96,7 +96,8 @@ Partial Public Class WebServer
             cUserConnection.RedirectHTTPS = False
             cUserConnection.SendData(Return302("https://" & cHTTPRequestHeaders1.Host & ":" & _ServerPort))
 
-        ElseIf cHTTPRequestHeaders1.FileNameModified.Contains("..") OrElse cHTTPRequestHeaders1.FileNameModified.Contains("\.") Then
+        ElseIf cHTTPRequestHeaders1.FileNameModified.Contains("..") OrElse (cHTTPRequestHeaders1.FileNameModified.Contains("\.") AndAlso
+               Not (cHTTPRequestHeaders1.FileNameModified.StartsWith("\.well-known\acme-challenge\") AndAlso cHTTPRequestHeaders1.FileNameModified.IndexOf("\.", 1) < 0)) Then
             'block any attempt at cross directory sharing bypassing password protection
             sDataOut = ServeWebPage(cHTTPRequestHeaders1, GetLevelsFromCookiesandValidatePasswords(cHTTPRequestHeaders1.Cookie))
             cUserConnection.SendData(Return200(sDataOut.Length.ToString, "text/html"))

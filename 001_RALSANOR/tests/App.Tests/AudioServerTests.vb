@@ -481,6 +481,11 @@ Public Class AudioServerTests
             Dim FilesCookie As String = Files.Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Set-Cookie: ws4=")).Substring(12).Split(";"c)(0)
             Assert.EndsWith(vbCrLf & vbCrLf & "recorded", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Cookie: " & FilesCookie & vbCrLf & vbCrLf))
 
+            ' A certificate authority's challenge is answered from the program's data folder.
+            Directory.CreateDirectory(Main.ProgramDataFilesPath & ".well-known/acme-challenge")
+            File.WriteAllText(Main.ProgramDataFilesPath & ".well-known/acme-challenge/tok1", "tok1.key")
+            Assert.EndsWith(vbCrLf & vbCrLf & "tok1.key", Exchange(Port, "GET /.well-known/acme-challenge/tok1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
+
             Server.StopServer(String.Empty)
         End Using
     End Sub
