@@ -258,9 +258,11 @@ Partial Public Class WebServer
                 While (totalSent < fs.Length)
                     ' Stops mid-file as soon as the server is stopped.
                     If _ServerRunning = False Then
+                        fs.Close()
                         Return
                     End If
                     received = fs.Read(buf, 0, buf.Length)
+                    Dim SendLength As Integer = received
                     ' Only the first buffer of an MP3 is scanned. Bytes before the first frame
                     ' sync (0xFF followed by a byte whose top four bits are set) are dropped. For
                     ' example, a sync at byte 10 drops bytes 0 to 9. A sync at byte 0 leaves the
@@ -279,16 +281,23 @@ Partial Public Class WebServer
                                 End If
                             Next
                             If MP3Index > 0 Then
-                                Dim ModBytes(buf.Length - MP3Index) As Byte
+                                Dim ModBytes(buf.Length - MP3Index - 1) As Byte
                                 Buffer.BlockCopy(buf, MP3Index, ModBytes, 0, buf.Length - MP3Index)
                                 buf = ModBytes
+                                SendLength = received - MP3Index
                             End If
 
                             SkipMP3FrameHeader = True
                         End If
                     End If
 
-                    cUserConnection.SendData(buf)
+                    If SendLength < buf.Length Then
+                        Dim LastBytes(SendLength - 1) As Byte
+                        Buffer.BlockCopy(buf, 0, LastBytes, 0, SendLength)
+                        cUserConnection.SendData(LastBytes)
+                    Else
+                        cUserConnection.SendData(buf)
+                    End If
                     totalSent += received
                 End While
             Catch ex As Exception

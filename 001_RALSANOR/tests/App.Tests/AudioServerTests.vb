@@ -479,7 +479,7 @@ Public Class AudioServerTests
             Assert.Contains("Unable To Access Folders & Files", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
             Dim Files As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=files1&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
             Dim FilesCookie As String = Files.Split({vbCrLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("Set-Cookie: ws4=")).Substring(12).Split(";"c)(0)
-            Assert.EndsWith(vbCrLf & vbCrLf & "recorded", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Cookie: " & FilesCookie & vbCrLf & vbCrLf))
+            Assert.EndsWith(vbCrLf & vbCrLf & "recorded", Exchange(Port, "GET /rec.txt HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Cookie: " & FilesCookie & vbCrLf & vbCrLf), StringComparison.Ordinal)
 
             ' A certificate authority's challenge is answered from the program's data folder.
             Directory.CreateDirectory(Main.ProgramDataFilesPath & ".well-known/acme-challenge")
