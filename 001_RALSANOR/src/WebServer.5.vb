@@ -411,7 +411,7 @@ Partial Public Class WebServer
             ' The in-page player address is "HTMLAudioPlayer" followed by the encoded stream name.
             ' With preload='none' the browser should not begin fetching audio until play is
             ' pressed.
-            sb.Append("                    <audio id='audio_player' src=""HTMLAudioPlayer" & HttpUtility.UrlEncode(_StreamName) & """ type='audio/mp3' controls preload='none' </audio>" & vbCrLf)
+            sb.Append("                    <audio id='audio_player' src=""HTMLAudioPlayer" & HttpUtility.UrlEncode(_StreamName) & """ type='audio/mp3' controls preload='none'></audio>" & vbCrLf)
             sb.Append("                </div>" & vbCrLf)
         Else
             ' This script runs where it stands, inside div_listen_Live, so the element already
