@@ -413,8 +413,8 @@ Partial Public Class WebServer
                 ' is also accepted.
                 If SWord = String.Empty Then SWord = param
                 ' Any of the four passwords grants the stream.
-                If SWord.Trim = String.Empty OrElse (SWord <> _AudioStreamPassword AndAlso SWord <> _ScannerMonitorPassword AndAlso
-                   SWord <> _ScannerControlPassword AndAlso SWord <> _MasterPassword) Then
+                If SWord.Trim = String.Empty OrElse (StrComp(SWord, _AudioStreamPassword, CompareMethod.Binary) <> 0 AndAlso StrComp(SWord, _ScannerMonitorPassword, CompareMethod.Binary) <> 0 AndAlso
+                   StrComp(SWord, _ScannerControlPassword, CompareMethod.Binary) <> 0 AndAlso StrComp(SWord, _MasterPassword, CompareMethod.Binary) <> 0) Then
                     cUserConnection.SendData(ReturnIncorrectPassword())
                     Exit Sub
                 End If

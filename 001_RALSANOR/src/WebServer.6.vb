@@ -67,11 +67,11 @@ Partial Public Class WebServer : Implements IDisposable
 
                 Thread.Sleep(METADATAINTERVAL)
 
+                _finishedresponse = False
                 _sbDirArrays = New Text.StringBuilder()
                 _totFiles = 0
                 _totDirs = 0
                 _totSize = 0
-                _finishedresponse = False
 
                 If Not _ServFolder.Trim = String.Empty Then
                     ServeFiles_Get_Files_Helper(False, _sbDirArrays, _totFiles, _totDirs, _totSize)
@@ -289,10 +289,8 @@ Partial Public Class WebServer : Implements IDisposable
                     End If
 
                 Catch ex As Exception
-                    SbDirArrays1.Clear()
-                    TotFiles = 0
-                    TotDirs = 0
-                    TotSize = 0
+                    SbDirArrays1.Append("D.p([""").Append(MakeCleanJsString(curDir.Replace("\", "/"))).Append("*0*-"",0,""""])" & vbLf)
+                    TotDirs += 1
                 End Try
             Else
 
@@ -314,6 +312,9 @@ Partial Public Class WebServer : Implements IDisposable
             If System.IO.Directory.Exists(sDir) Then
 
                 For Each d As String In System.IO.Directory.GetDirectories(sDir)
+                    Dim attr As FileAttributes = File.GetAttributes(d)
+                    If skipHidden AndAlso (attr And FileAttributes.Hidden) = FileAttributes.Hidden Then Continue For
+                    If skipSystem AndAlso (attr And FileAttributes.System) = FileAttributes.System Then Continue For
                     lstDirs.Add(d)
                     DirSearch(d, lstDirs, skipHidden, skipSystem)
                 Next
@@ -341,7 +342,7 @@ Partial Public Class WebServer : Implements IDisposable
     End Function
 
     Private Function MakeCleanJsString(s As String) As String
-        Return s.Replace("\", "\\").Replace("&", "&amp;").Replace("\u2028", String.Empty).Replace(ChrW(&H2029), String.Empty)
+        Return s.Replace("\", "\\").Replace("&", "&amp;").Replace(ChrW(&H2028), String.Empty).Replace(ChrW(&H2029), String.Empty)
     End Function
 
     Private Function GetCoordsRect(Button As Control) As String
@@ -407,15 +408,15 @@ Partial Public Class WebServer : Implements IDisposable
 
     Private Function Authenticate(Password As String) As Integer
         Select Case True
-            Case _AudioStreamPassword = Password
+            Case StrComp(_AudioStreamPassword, Password, CompareMethod.Binary) = 0
                 Return 1
-            Case _ScannerMonitorPassword = Password
+            Case StrComp(_ScannerMonitorPassword, Password, CompareMethod.Binary) = 0
                 Return 2
-            Case _ScannerControlPassword = Password
+            Case StrComp(_ScannerControlPassword, Password, CompareMethod.Binary) = 0
                 Return 3
-            Case _FileFolderPassword = Password
+            Case StrComp(_FileFolderPassword, Password, CompareMethod.Binary) = 0
                 Return 4
-            Case _MasterPassword = Password
+            Case StrComp(_MasterPassword, Password, CompareMethod.Binary) = 0
                 Return 5
             Case Else
                 Return 0

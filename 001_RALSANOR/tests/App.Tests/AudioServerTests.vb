@@ -459,6 +459,7 @@ Public Class AudioServerTests
             ' The page's log-in form posts its fields in X-Custom-Header.
             Dim Refused As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=wrong&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
             Assert.Contains("Incorrect Password", Refused)
+            Assert.Contains("Incorrect Password", Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=CONTROL1&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf))
 
             Dim Accepted As String = Exchange(Port, "POST / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "X-Custom-Header: password=control1&login=Log In" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf)
             Assert.StartsWith("HTTP/1.1 303", Accepted)
@@ -470,6 +471,7 @@ Public Class AudioServerTests
 
             ' The audio stream asks for a password of its own, given after the stream's name.
             Assert.StartsWith("HTTP/1.1 403", Exchange(Port, "GET /stream%20wrong HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
+            Assert.StartsWith("HTTP/1.1 403", Exchange(Port, "GET /stream%20AUDIO1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
             Dim Stream As String = Exchange(Port, "GET /stream%20audio1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Icy-MetaData: 1" & vbCrLf & vbCrLf)
             Assert.StartsWith("HTTP/1.1 200", Stream)
             Assert.Contains("Content-Type: audio/mpeg", Stream)
