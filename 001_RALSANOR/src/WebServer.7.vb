@@ -310,6 +310,7 @@ Partial Public Class WebServer
                     ' that closes several connections is logged off-line only once.
                     Static sConnects As New List(Of String)
 
+                    SyncLock sConnects
                     If sConnects.Contains(cUserConnection.RemoteEndPointIP & cUserConnection.WebPageInstance) = False Then
                         Try
                             sConnects.Add(cUserConnection.RemoteEndPointIP & cUserConnection.WebPageInstance)
@@ -323,6 +324,7 @@ Partial Public Class WebServer
                         RaiseEvent UpdateGUI(51, New String() {"WS", "Client Off-Line - IP: " & cUserConnection.RemoteEndPointIP & " - Client: " & cUserConnection.UserAgent & " - Duration: " & Common_PS_RF.FormatDuration(cUserConnection.StartTime)})
                         RaiseEvent UpdateGUI(8, cUserConnection.Instance)
                     End If
+                    End SyncLock
                 End If
             Else
                 ' Media players are logged on every close, with no de-duplication.
@@ -389,12 +391,10 @@ Partial Public Class WebServer
     Private Sub ServerTimerEvent1()
         ' Elapsed can fire again before the previous pass ends. An overlapping tick is skipped,
         ' not queued.
-        Static Running As Boolean = False
-        If Running = True Then
+        Static Running As Integer = 0
+        If Interlocked.CompareExchange(Running, 1, 0) <> 0 Then
             Return
         End If
-
-        Running = True
 
         Try
 
@@ -437,10 +437,8 @@ Partial Public Class WebServer
                 If dgvRows IsNot Nothing Then
                     For Each Row In dgvRows
                         ' One line per row, with cells 4, 0, 1 and 3 joined by commas. A cell with
-                        ' no value throws here. The outer Catch logs it, nothing is sent, and the
-                        ' stored sent values stay as they were, so the pass repeats on the next
-                        ' tick.
-                        sScanTable += Row.Cells(4).Value.ToString & "," & Row.Cells(0).Value.ToString & "," & Row.Cells(1).Value.ToString & "," & Row.Cells(3).Value.ToString & vbCrLf
+                        ' no value is written as an empty field.
+                        sScanTable += Convert.ToString(Row.Cells(4).Value) & "," & Convert.ToString(Row.Cells(0).Value) & "," & Convert.ToString(Row.Cells(1).Value) & "," & Convert.ToString(Row.Cells(3).Value) & vbCrLf
                     Next
                 End If
 
@@ -619,7 +617,7 @@ Partial Public Class WebServer
         End Try
 
         ' Also reached after a caught exception, so one failure does not block later passes.
-        Running = False
+        Interlocked.Exchange(Running, 0)
     End Sub
 
     Private Sub ServerTimerEvent2()
