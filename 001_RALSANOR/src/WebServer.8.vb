@@ -518,10 +518,10 @@ Public Class WebServer_UserConnection
                 Exit Sub
             End If
 
-            If _Audio IsNot Nothing Then
-                SendAudio1(_Audio)
+            Dim Pending() As Byte = Threading.Interlocked.Exchange(Of Byte())(_Audio, Nothing)
+            If Pending IsNot Nothing Then
+                SendAudio1(Pending)
             End If
-            _Audio = Nothing
             ' Sleeping 1 ms keeps the polling loop from using a whole CPU core.
             System.Threading.Thread.Sleep(1)
         Loop Until False
