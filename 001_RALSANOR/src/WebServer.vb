@@ -286,7 +286,7 @@ Partial Public Class WebServer
                 .SecWebSocketKey = String.Empty
             }
 
-            ParseHTTPHeader(HttpUtility.UrlDecode(Text.Encoding.UTF8.GetString(Bytes)), cUserConnection, cHTTPRequestHeaders, Text.Encoding.UTF8.GetString(Bytes), HTTPRequestHeadersDict)
+            ParseHTTPHeader(Text.Encoding.UTF8.GetString(Bytes), cUserConnection, cHTTPRequestHeaders, Text.Encoding.UTF8.GetString(Bytes), HTTPRequestHeadersDict)
 
             ProcessData(cUserConnection, cHTTPRequestHeaders, HTTPRequestHeadersDict, Bytes)
         Catch ex As IO.FileNotFoundException
@@ -337,7 +337,7 @@ Partial Public Class WebServer
                     cHTTPRequestHeaders1.Method = "GET"
 
                     KeyP = InStr(S.ToLower, "HTTP/")
-                    cHTTPRequestHeaders1.FileName = Mid(S, 5, KeyP - 5).Trim
+                    cHTTPRequestHeaders1.FileName = HttpUtility.UrlDecode(Mid(S, 5, KeyP - 5).Trim)
                     cHTTPRequestHeaders1.FileNameModified = cHTTPRequestHeaders1.FileName.Replace("/", "\")
 
                     HTTPRequestHeadersDict1.Add("Version", Mid(S, KeyP).Trim.Replace("HTTP/", String.Empty))
@@ -354,7 +354,7 @@ Partial Public Class WebServer
                     cHTTPRequestHeaders1.Method = "POST"
 
                     KeyP = InStr(S.ToLower, "HTTP/")
-                    cHTTPRequestHeaders1.FileName = Mid(S, 5, KeyP - 5).Trim
+                    cHTTPRequestHeaders1.FileName = HttpUtility.UrlDecode(Mid(S, 5, KeyP - 5).Trim)
                     cHTTPRequestHeaders1.FileNameModified = cHTTPRequestHeaders1.FileName.Replace("/", "\")
 
                     HTTPRequestHeadersDict1.Add("Version", Mid(S, KeyP).Trim.Replace("HTTP/", String.Empty))
@@ -428,9 +428,9 @@ Partial Public Class WebServer
             End If
 
             If S.Trim <> String.Empty Then
-                sS = S.Split({":"c})
+                sS = S.Split({":"c}, 2)
                 If sS.Length > 1 Then
-                    HTTPRequestHeadersDict1.Add(sS(0), sS(1))
+                    HTTPRequestHeadersDict1(sS(0)) = sS(1)
                 End If
             End If
         Next
@@ -447,9 +447,12 @@ Partial Public Class WebServer
 
         If cHTTPRequestHeaders1.Method = "POST" Then
             If Common_PS_RF.IsNumericStr(cHTTPRequestHeaders1.ContentLength) Then
-                ii0 = rData.Length - CInt(cHTTPRequestHeaders1.ContentLength) + 1
-                If ii0 > 0 Then
-                    cHTTPRequestHeaders1.PostData = Mid(rData, ii0, CInt(cHTTPRequestHeaders1.ContentLength))
+                ii0 = rData1.IndexOf(vbCrLf & vbCrLf, StringComparison.Ordinal)
+                If ii0 > -1 Then
+                    Dim BodyBytes As Byte() = Text.Encoding.UTF8.GetBytes(rData1.Substring(ii0 + 4))
+                    If BodyBytes.Length >= CInt(cHTTPRequestHeaders1.ContentLength) Then
+                        cHTTPRequestHeaders1.PostData = HttpUtility.UrlDecode(Text.Encoding.UTF8.GetString(BodyBytes, 0, CInt(cHTTPRequestHeaders1.ContentLength)))
+                    End If
                 End If
             End If
         End If

@@ -127,9 +127,9 @@ Public Class WebServerBasic
 
             Dim cHTTPRequest As String
 
-            ' The whole request is URL-decoded before parsing, so percent escapes in the path are
-            ' matched in decoded form, and "+" becomes a space.
-            cHTTPRequest = System.Web.HttpUtility.UrlDecode(System.Text.Encoding.UTF8.GetString(Bytes))
+            ' Only the path is URL-decoded, so percent escapes in it are matched in decoded form,
+            ' and "+" becomes a space.
+            cHTTPRequest = System.Text.Encoding.UTF8.GetString(Bytes)
 
             '------------------------------------------------------------------------------------------
             ParseHTTPHeader(cHTTPRequest, cUserConnection, cHTTPRequestHeaders1)
@@ -177,7 +177,7 @@ Public Class WebServerBasic
                     ' For "GET /x HTTP/1.1", "HTTP/" is at position 8, so Mid(line, 5, 3) gives
                     ' "/x " and Trim leaves "/x". A request line without "HTTP/" gives a negative
                     ' length, Mid throws, and the caller sends a 500 page.
-                    cHTTPRequestHeaders1.FileName = Mid(rData1, 5, FoundPos - 5).Trim
+                    cHTTPRequestHeaders1.FileName = System.Web.HttpUtility.UrlDecode(Mid(rData1, 5, FoundPos - 5).Trim)
                     cHTTPRequestHeaders1.FileNameModified = cHTTPRequestHeaders1.FileName.Replace("/", "\")
                 End If
             End If
@@ -195,7 +195,7 @@ Public Class WebServerBasic
 
                     ' Position 5 is the space after "POST", and Trim removes it, so the GET offset
                     ' also works here.
-                    cHTTPRequestHeaders1.FileName = Mid(rData1, 5, FoundPos - 5).Trim
+                    cHTTPRequestHeaders1.FileName = System.Web.HttpUtility.UrlDecode(Mid(rData1, 5, FoundPos - 5).Trim)
                     cHTTPRequestHeaders1.FileNameModified = cHTTPRequestHeaders1.FileName.Replace("/", "\")
                 End If
             End If
@@ -234,7 +234,7 @@ Public Class WebServerBasic
         'Retrieve POST Data
         If cHTTPRequestHeaders1.Method = "POST" Then
             If Common_PS_RF.IsNumericStr(cHTTPRequestHeaders1.ContentLength) Then
-                ' PostData is taken from the end of the decoded, normalized text. For example, a
+                ' PostData is taken from the end of the normalized text. For example, a
                 ' 100-character request with Content-Length 20 gives ii = 81, and Mid returns
                 ' characters 81 to 100. PostData stays empty when the header is missing,
                 ' non-numeric or longer than the text.

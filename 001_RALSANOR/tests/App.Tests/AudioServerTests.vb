@@ -488,6 +488,11 @@ Public Class AudioServerTests
             File.WriteAllText(Main.ProgramDataFilesPath & ".well-known/acme-challenge/tok1", "tok1.key")
             Assert.EndsWith(vbCrLf & vbCrLf & "tok1.key", Exchange(Port, "GET /.well-known/acme-challenge/tok1 HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & vbCrLf))
 
+            ' A WebSocket key holding "+" is answered with its own accept value.
+            Dim Key As String = "+3JJHMbDL1EzLkh9GBhXDw=="
+            Dim Accept As String = Convert.ToBase64String(System.Security.Cryptography.SHA1.Create.ComputeHash(Encoding.ASCII.GetBytes(Key & "258EAFA5-E914-47DA-95CA-C5AB0DC85B11")))
+            Assert.Contains("Sec-WebSocket-Accept: " & Accept & vbCrLf, Exchange(Port, "GET / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Upgrade: websocket" & vbCrLf & "Connection: Upgrade" & vbCrLf & "Sec-WebSocket-Key: " & Key & vbCrLf & vbCrLf))
+
             Server.StopServer(String.Empty)
         End Using
     End Sub
