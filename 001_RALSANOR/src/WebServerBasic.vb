@@ -101,6 +101,7 @@ Public Class WebServerBasic
 
         ' The request is read, parsed and answered synchronously on this pool thread.
         cUserConnection.StartReceive(Nothing)
+        cUserConnection.Dispose()
     End Sub
 
     Private Sub OnConnectionDataReceived(cUserConnection As WebServerBasic_UserConnection, Bytes() As Byte)
@@ -282,7 +283,7 @@ Public Class WebServerBasic
         '-----------------------------------------------------------
         ServeData = ServeWebPage(cHTTPRequestHeaders1)
 
-        cUserConnection.SendData(Return200(ServeData.Length, "text/html"))
+        cUserConnection.SendData(Return200(System.Text.Encoding.UTF8.GetByteCount(ServeData), "text/html"))
         cUserConnection.SendData(ServeData)
         '-----------------------------------------------------------
     End Sub
@@ -352,7 +353,7 @@ Public Class WebServerBasic
             _Sb.Append("Content-Length: " & length & vbCrLf)
         End If
 
-        _Sb.Append("Connection: Keep-Alive" & vbCrLf)
+        _Sb.Append("Connection: close" & vbCrLf)
         _Sb.Append(vbCrLf)
 
         Return _Sb.ToString
@@ -574,21 +575,46 @@ Public Class WebServerBasic_UserConnection
     'Enables for larger upload Buffer.
     Public Sub StartReceive(State As Object)
         Try
-            ' Only one Read is made per connection, so the handler sees at most ReceiveBufferSize
-            ' bytes. A read of 0 means the peer closed the connection, and no event is raised for
-            ' it.
+            ' Reads continue until the blank line after the headers and any Content-Length body
+            ' have arrived. A read of 0 means the peer closed the connection, and no event is
+            ' raised if nothing was received.
             Dim count = TCPClient.GetStream.Read(_ReadBuffer, 0, _ReadBuffer.Length)
             If count > 0 Then
-                ' The data is copied so that handlers get exactly count bytes. For example, a read
-                ' of 312 bytes gives Bytes(0 To 311).
-                Dim Bytes(count - 1) As Byte
-                Array.Copy(_ReadBuffer, Bytes, count)
-                RaiseEvent ConnectionDataReceived(Me, Bytes)
+                ' The received data is collected so that handlers get exactly the bytes read.
+                Using Received As New MemoryStream
+                    Received.Write(_ReadBuffer, 0, count)
+                    Do While count > 0 AndAlso Not IsRequestComplete(Received.ToArray)
+                        count = TCPClient.GetStream.Read(_ReadBuffer, 0, _ReadBuffer.Length)
+                        Received.Write(_ReadBuffer, 0, count)
+                    Loop
+                    RaiseEvent ConnectionDataReceived(Me, Received.ToArray)
+                End Using
             End If
         Catch ex As Exception
             RaiseEvent ConnectionClose(Me)
         End Try
     End Sub
+
+    Private Shared Function IsRequestComplete(Data() As Byte) As Boolean
+        Dim Text As String = System.Text.Encoding.ASCII.GetString(Data)
+        Dim Gap As Integer = 4
+        Dim HeaderEnd As Integer = Text.IndexOf(vbCrLf & vbCrLf, StringComparison.Ordinal)
+        If HeaderEnd < 0 Then
+            HeaderEnd = Text.IndexOf(vbLf & vbLf, StringComparison.Ordinal)
+            Gap = 2
+        End If
+        If HeaderEnd < 0 Then Return False
+        For Each Line As String In Text.Substring(0, HeaderEnd).Split(CChar(vbLf))
+            Dim HeaderLine As String = Line.Trim
+            If HeaderLine.StartsWith("Content-Length:", StringComparison.OrdinalIgnoreCase) Then
+                Dim Length As Integer
+                If Integer.TryParse(HeaderLine.Substring(15).Trim, Length) Then
+                    Return Data.Length - HeaderEnd - Gap >= Length
+                End If
+            End If
+        Next
+        Return True
+    End Function
 
     Public Sub SendData(Data As String)
         SendData(System.Text.Encoding.UTF8.GetBytes(Data))
