@@ -4,6 +4,8 @@ Imports Newtonsoft.Json
 
 Public Class Webhook
 
+    Private Shared ReadOnly SharedClient As New HttpClient()
+
     ''' <summary>
     ''' Json.NET serializes these public fields under their exact names, so renaming a field changes
     ''' the keys in the posted JSON.
@@ -76,7 +78,7 @@ Public Class Webhook
 
         Dim ChannelInfoJson = JsonConvert.SerializeObject(ChannelInfo, Formatting.Indented)
 
-        Dim Client = New HttpClient() 'create client
+        Dim Client = SharedClient 'reuse client
 
         ' Only the post is guarded here. Reading ScannerData1 or serializing can still throw to
         ' the awaiting caller, while network or URL errors are only logged.
@@ -85,11 +87,13 @@ Public Class Webhook
             Dim JsonContent As HttpContent = New StringContent(ChannelInfoJson, Encoding.UTF8, "application/json") 'create content
             ' PostAsync does not throw on error status codes, so a rejected webhook shows up only
             ' in the logged status.
-            Dim Response As HttpResponseMessage = Await Client.PostAsync(Main.WebhookURL, JsonContent) 'make the POST request
+            Using Response As HttpResponseMessage = Await Client.PostAsync(Main.WebhookURL, JsonContent) 'make the POST request
 
-            Test.d("A=" & Response.ToString)
-            Test.d("B=" & Response.StatusCode.ToString)
-            Test.d("C=" & Response.Headers.ToString)
+                Test.d("A=" & Response.ToString)
+                Test.d("B=" & Response.StatusCode.ToString)
+                Test.d("C=" & Response.Headers.ToString)
+
+            End Using
 
         Catch ex As Exception
 
