@@ -55,7 +55,7 @@ Public Class frmDLUL_B
             Label16.Visible = True
         End If
         If ScannerSingleSiteDMA Then
-            Label3.Text = "D/L Groups To Database"
+            If CInt(Me.Tag) = 2 Then Label3.Text = "U/L Groups To Scanner" Else Label3.Text = "D/L Groups To Database"
             Label7.Visible = False
             Label8.Visible = False
         End If
