@@ -267,7 +267,7 @@ Nextsystem:
                 tn.Nodes.Add(tn2)
 
                 ''################################################# CHANNEL ####################################
-                Dim tg As com.radioreference.api.Talkgroup()
+                Dim tg As com.radioreference.api.Talkgroup() = Nothing
                 tg = rr.getTrsTalkgroups(talkgroupCats(ix).sid, talkgroupCats(ix).tgCid, 0, 0, AuthInfo1)
                 If Not tg Is Nothing Then
                     Dim CA, CD As String

@@ -370,7 +370,8 @@ Partial Public Class FrmImportRR_A_B_C_D
 
                             ' Talkgroups are requested with the category's own sid and tgCid, one
                             ' web call per category.
-                            Dim TrsTalkgroup1() As com.radioreference.api.Talkgroup = rr.getTrsTalkgroups(TrsTalkgroupCat1(intCurrentRow4).sid, TrsTalkgroupCat1(intCurrentRow4).tgCid, 0, 0, AuthInfo1)
+                            Dim TrsTalkgroup1() As com.radioreference.api.Talkgroup = Nothing
+                            TrsTalkgroup1 = rr.getTrsTalkgroups(TrsTalkgroupCat1(intCurrentRow4).sid, TrsTalkgroupCat1(intCurrentRow4).tgCid, 0, 0, AuthInfo1)
                             If TrsTalkgroup1 Is Nothing = False Then
 
                                 'TIN=Talkgroup Information

@@ -35,7 +35,8 @@ Partial Public Class FrmRRDBChanges_B_C
                     Values = CType(DropDown.Tag, String).Split(","c)
                     If Values IsNot Nothing Then
                         If Values.Length > 3 Then
-                            Dim fq As com.radioreference.api.freq() = _rr.getSubcatFreqs(CInt(Values(1)), _AuthInfo1)
+                            Dim fq As com.radioreference.api.freq() = Nothing
+                            fq = _rr.getSubcatFreqs(CInt(Values(1)), _AuthInfo1)
                             If fq IsNot Nothing Then
                                 For n = 0 To fq.Length - 1
                                     ' enc = 2 marks an encrypted channel. It is dropped only when
@@ -425,7 +426,8 @@ jmp1:
                             TreeNodeText(TempIn, NT1)
                             NewTreeView.Nodes.Add(NT1)
                             ' Uses the category's own sid, not the sid argument.
-                            Dim Talkgroup As com.radioreference.api.Talkgroup() = _rr.getTrsTalkgroups(Tgc(g1).sid, Tgc(g1).tgCid, 0, 0, _AuthInfo1) 'Add all talk groups to the specified group in TIN.
+                            Dim Talkgroup As com.radioreference.api.Talkgroup() = Nothing
+                            Talkgroup = _rr.getTrsTalkgroups(Tgc(g1).sid, Tgc(g1).tgCid, 0, 0, _AuthInfo1) 'Add all talk groups to the specified group in TIN.
                             If Talkgroup IsNot Nothing Then
                                 For i = 0 To Talkgroup.Length - 1
                                     If (CheckBox512.Checked = True AndAlso Talkgroup(i).enc = 2) = False Then

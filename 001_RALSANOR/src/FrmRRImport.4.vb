@@ -818,7 +818,8 @@ Partial Public Class FrmRRImport
                 tvn2.Tag = "GIN," & group.tgCid & "," & GINText & "," & FormatLocation(group.lat.ToString) & "," & FormatLocation(group.lon.ToString) & "," & group.range
                 TreeNodeText(Mid(GINText, 1, 16), tvn2)
                 tvn1.Nodes.Add(tvn2)
-                Dim tgs() As com.radioreference.api.Talkgroup = rr.getTrsTalkgroups(group.sid, group.tgCid, 0, 0, AuthInfo1)
+                Dim tgs() As com.radioreference.api.Talkgroup = Nothing
+                tgs = rr.getTrsTalkgroups(group.sid, group.tgCid, 0, 0, AuthInfo1)
                 If tgs IsNot Nothing Then
                     For Each tg As com.radioreference.api.Talkgroup In tgs
                         Dim rName As String = FilterText(If(CheckBox1.Checked, tg.tgDescr, tg.tgAlpha))

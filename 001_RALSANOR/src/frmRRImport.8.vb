@@ -204,6 +204,7 @@ Partial Public Class FrmRRImport
                     If arrsub Is Nothing = False Then
                         If arrsub.Length > 3 Then
                             ' Field 3 of a level-1 tag is the subcategory id sent to the API.
+                            rFreqs = Nothing
                             rFreqs = rr.getSubcatFreqs(CInt(arrsub(3)), AuthInfo1)
                             If rFreqs Is Nothing = False Then
                                 For I As Integer = 0 To rFreqs.Length - 1
