@@ -44,6 +44,11 @@ Public Class BaseForm
                                      DMOriginalColors.Add(New DMForms(DMTag, Me.BackColor, Me.ForeColor))
                                      DmMain_DarkModeChangeEvent()
                                      AddHandler dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+                                     AddHandler Disposed,
+                                         Sub(s2 As Object, e2 As EventArgs)
+                                             RemoveHandler dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+                                             DMOriginalColors.RemoveAll(Function(s) s.DMTag = DMTag)
+                                         End Sub
                                  End If
                              End Sub
     End Sub

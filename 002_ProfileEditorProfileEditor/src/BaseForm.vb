@@ -26,6 +26,11 @@ Public Class BaseForm
                     Main.DMOriginalColors.Add(New DMForms(DMTag, BackColor, ForeColor))
                     DmMain_DarkModeChangeEvent()
                     AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+                    AddHandler Disposed,
+                        Sub(s2 As Object, e2 As EventArgs)
+                            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+                            Main.DMOriginalColors.RemoveAll(Function(s) s.DMTag = DMTag)
+                        End Sub
                 End If
             End Sub
     End Sub

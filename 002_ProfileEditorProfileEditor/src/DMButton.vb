@@ -27,6 +27,10 @@ Public Class DMButton : Inherits Button
     End If
   End Sub
 
+  Private Sub Me_Disposed() Handles Me.Disposed
+    If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+  End Sub
+
   Private Sub DmMain_DarkModeChangeEvent()
     ' Read before the colours change and written back at the end, so switching modes leaves this
     ' setting as it was.

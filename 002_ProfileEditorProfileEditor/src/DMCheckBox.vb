@@ -26,6 +26,10 @@ Public Class DMCheckBox : Inherits CheckBox
     End If
   End Sub
 
+  Private Sub Me_Disposed() Handles Me.Disposed
+    If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+  End Sub
+
   Private Sub DmMain_DarkModeChangeEvent()
     Dim tmp As Boolean = UseVisualStyleBackColor
     If Not Main.IsDarkMode Then

@@ -23,6 +23,10 @@ Public Class DMCheckedListBox : Inherits CheckedListBox
     End If
   End Sub
 
+  Private Sub Me_Disposed() Handles Me.Disposed
+    If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+  End Sub
+
   Private Sub DmMain_DarkModeChangeEvent()
     If Not Main.IsDarkMode Then
       BackColor = _OriginalBackColor

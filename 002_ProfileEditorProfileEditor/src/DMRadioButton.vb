@@ -23,6 +23,10 @@ Public Class DMRadioButton
         End If
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+    End Sub
+
     Private Sub DmMain_DarkModeChangeEvent()
         ' Assigning BackColor on a button-based control clears UseVisualStyleBackColor, so the
         ' value is saved here and written back afterwards.
