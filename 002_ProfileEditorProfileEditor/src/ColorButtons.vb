@@ -31,24 +31,34 @@ Public Class ColorButtons
 
         ' Clearing the whole control first lets the rounded border corners blend with the
         ' surrounding panel.
-        g.FillRectangle(New SolidBrush(_ParentBackColor), 0, 0, Me.Width, Me.Height)
+        Using br As New SolidBrush(_ParentBackColor)
+            g.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        End Using
 
         If IsDarkMode = False Then
 
-            g.DrawRectangle(New Pen(Color.White, 2), 4, 4, Me.Width - 8, Me.Height - 8)
+            Using pn As New Pen(Color.White, 2)
+                g.DrawRectangle(pn, 4, 4, Me.Width - 8, Me.Height - 8)
+            End Using
 
             g.SmoothingMode = SmoothingMode.AntiAlias
 
             If _MouseEnter = False Then
-                g.DrawPath(Pens.LightGray, DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4))
+                Using gp As GraphicsPath = DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4)
+                    g.DrawPath(Pens.LightGray, gp)
+                End Using
             Else
 
                 ' While pressed, a second path one pixel further out thickens the border.
                 If _MouseDown = True Then
-                    g.DrawPath(Pens.RoyalBlue, DrawRoundedRectangle(0, 0, Me.Width - 1, Me.Height - 1, 4))
+                    Using gp As GraphicsPath = DrawRoundedRectangle(0, 0, Me.Width - 1, Me.Height - 1, 4)
+                        g.DrawPath(Pens.RoyalBlue, gp)
+                    End Using
                 End If
 
-                g.DrawPath(Pens.RoyalBlue, DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4))
+                Using gp As GraphicsPath = DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4)
+                    g.DrawPath(Pens.RoyalBlue, gp)
+                End Using
             End If
 
             g.SmoothingMode = SmoothingMode.Default
@@ -56,33 +66,49 @@ Public Class ColorButtons
             ' A pressed swatch uses an inset of 2 instead of 4. On a 26x36 button the fill
             ' grows from 18x28 to 22x32 and covers the outline drawn above.
             If _MouseDown = False Then
-                g.FillRectangle(New SolidBrush(Me.Color), 4, 4, Me.Width - 8, Me.Height - 8)
+                Using br As New SolidBrush(Me.Color)
+                    g.FillRectangle(br, 4, 4, Me.Width - 8, Me.Height - 8)
+                End Using
             Else
-                g.FillRectangle(New SolidBrush(Me.Color), 2, 2, Me.Width - 4, Me.Height - 4)
+                Using br As New SolidBrush(Me.Color)
+                    g.FillRectangle(br, 2, 2, Me.Width - 4, Me.Height - 4)
+                End Using
             End If
         Else
 
-            g.DrawRectangle(New Pen(Color.Black, 2), 4, 4, Me.Width - 8, Me.Height - 8)
+            Using pn As New Pen(Color.Black, 2)
+                g.DrawRectangle(pn, 4, 4, Me.Width - 8, Me.Height - 8)
+            End Using
 
             g.SmoothingMode = SmoothingMode.AntiAlias
 
             If _MouseEnter = False Then
-                g.DrawPath(Pens.Gainsboro, DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4))
+                Using gp As GraphicsPath = DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4)
+                    g.DrawPath(Pens.Gainsboro, gp)
+                End Using
             Else
 
                 If _MouseDown = True Then
-                    g.DrawPath(Pens.Gainsboro, DrawRoundedRectangle(0, 0, Me.Width - 1, Me.Height - 1, 4))
+                    Using gp As GraphicsPath = DrawRoundedRectangle(0, 0, Me.Width - 1, Me.Height - 1, 4)
+                        g.DrawPath(Pens.Gainsboro, gp)
+                    End Using
                 End If
 
-                g.DrawPath(Pens.Gainsboro, DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4))
+                Using gp As GraphicsPath = DrawRoundedRectangle(1, 1, Me.Width - 3, Me.Height - 3, 4)
+                    g.DrawPath(Pens.Gainsboro, gp)
+                End Using
             End If
 
             g.SmoothingMode = SmoothingMode.Default
 
             If _MouseDown = False Then
-                g.FillRectangle(New SolidBrush(Me.Color), 4, 4, Me.Width - 8, Me.Height - 8)
+                Using br As New SolidBrush(Me.Color)
+                    g.FillRectangle(br, 4, 4, Me.Width - 8, Me.Height - 8)
+                End Using
             Else
-                g.FillRectangle(New SolidBrush(Me.Color), 2, 2, Me.Width - 4, Me.Height - 4)
+                Using br As New SolidBrush(Me.Color)
+                    g.FillRectangle(br, 2, 2, Me.Width - 4, Me.Height - 4)
+                End Using
             End If
 
         End If
@@ -90,7 +116,9 @@ Public Class ColorButtons
         ' The palette sets Image to the check mark on the selected swatch. It is drawn last so
         ' it sits on top of the fill.
         If Me.Image IsNot Nothing Then
-            g.DrawImage(New Bitmap(Image), New Point(4, 10))
+            Using bmp As New Bitmap(Image)
+                g.DrawImage(bmp, New Point(4, 10))
+            End Using
         End If
     End Sub
 
