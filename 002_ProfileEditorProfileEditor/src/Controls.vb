@@ -55,6 +55,7 @@ Public Class TextBox_PF
             General.Message(Me, Params.MsgHeader & " must be in the range of " & Params.MinValue & " to " & Params.MaxValue)
             Me.Text = Params.DefaultHpdb
             Me.Focus()
+            Exit Sub
         End If
         If String.IsNullOrEmpty(Params.CommandTag2nd) Then
             General.FindReplaceInProfileList(Params.CommandTag, Params.HpdbIndex, hpdbstr)

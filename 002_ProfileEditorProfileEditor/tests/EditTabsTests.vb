@@ -29,6 +29,16 @@ Public Class EditTabsTests
     End Sub
 
     <Fact>
+    Public Sub AnOutOfRangeEntryIsRefusedAndTheStoredValueKept()
+        Using e As New Editor()
+            e.Form.TextBox_BatteryAlertInterval.Text = "99"
+            Editor.Answer(Of MyMessageBoxForm)(Sub(m) m.AcceptButton.PerformClick())
+            e.Form.TextBox_BatteryAlertInterval.UpdateTextList()
+            Assert.Equal("15", Fields(e, "Battery")(4))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AvoidListAddsFrequenciesAsHertz()
         Using e As New Editor()
             Editor.Answer(Of FrmViewFrequenciesList)(Sub(d)
