@@ -47,6 +47,8 @@ Public Class DMComboBox
     Private _ButtonColor As Color
     Private _OverRegion As Boolean = False
     Private _DropDownButtonWidth As Integer
+    Private _ListBrush As IntPtr = IntPtr.Zero
+    Private _ListBrushColor As Integer
 
     ''' <summary>
     ''' Field order and size must match the Win32 PAINTSTRUCT that BeginPaint and EndPaint fill: DC,
@@ -170,13 +172,18 @@ Public Class DMComboBox
 
         Select Case m.Msg
             ' The base handler runs first. Then the list's background color and returned brush are
-            ' replaced with BackColor, so the drop-down list paints dark. A new brush is created
-            ' for each message.
+            ' replaced with BackColor, so the drop-down list paints dark. The brush is created
+            ' once per color and reused.
             Case &H138 'WM_CTLCOLORLISTBOX
                 MyBase.WndProc(m)
                 SetBkColor(m.WParam, ColorTranslator.ToWin32(Me.BackColor))
-                Dim br As IntPtr = CreateSolidBrush(ColorTranslator.ToWin32(Me.BackColor))
-                m.Result = br
+                Dim clr As Integer = ColorTranslator.ToWin32(Me.BackColor)
+                If _ListBrush = IntPtr.Zero OrElse _ListBrushColor <> clr Then
+                    If _ListBrush <> IntPtr.Zero Then DeleteObject(_ListBrush)
+                    _ListBrush = CreateSolidBrush(clr)
+                    _ListBrushColor = clr
+                End If
+                m.Result = _ListBrush
                 Exit Sub
         End Select
 
@@ -268,6 +275,8 @@ Public Class DMComboBox
                 End If
 
                 DeleteObject(hRgn)
+            Else
+                MyBase.WndProc(m)
             End If
         Else
             MyBase.WndProc(m)
@@ -301,6 +310,14 @@ Public Class DMComboBox
 
         _OverRegion = False
         Invalidate(_Region)
+    End Sub
+
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If _ListBrush <> IntPtr.Zero Then
+            DeleteObject(_ListBrush)
+            _ListBrush = IntPtr.Zero
+        End If
+        MyBase.Dispose(disposing)
     End Sub
 
 End Class
