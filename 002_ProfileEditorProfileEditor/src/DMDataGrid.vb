@@ -25,6 +25,13 @@ Public Class DMDataGrid
         MyBase.New()
     End Sub
 
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing AndAlso _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     Private Sub Me_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If General.IsDesignMode() Then
             Exit Sub
