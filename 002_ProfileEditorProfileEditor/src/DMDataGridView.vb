@@ -36,6 +36,12 @@ Public Class DMDataGridView
         MyBase.New()
     End Sub
 
+    Private Sub Me_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+        End If
+    End Sub
+
     ''' <summary>
     ''' A right click on a cell keeps the selection for the grid menu's items: Mono selects the
     ''' clicked cell, Windows keeps the selection. Selected rows are selected again as rows, so
@@ -111,7 +117,9 @@ Public Class DMDataGridView
                                                  ' Zeichne grauen Bereich
                                                  Dim vscrollTop As Integer = vs.Size.Width
                                                  Dim hscrollBottom As Integer = hs.Size.Height
-                                                 e1.Graphics.FillRectangle(New SolidBrush(DMColors.Background), Me.ClientRectangle.X + Me.ClientRectangle.Width - vscrollTop - 1, Me.ClientRectangle.Y + Me.ClientRectangle.Height - hscrollBottom - 1, vscrollTop, hscrollBottom)
+                                                 Using br As New SolidBrush(DMColors.Background)
+                                                     e1.Graphics.FillRectangle(br, Me.ClientRectangle.X + Me.ClientRectangle.Width - vscrollTop - 1, Me.ClientRectangle.Y + Me.ClientRectangle.Height - hscrollBottom - 1, vscrollTop, hscrollBottom)
+                                                 End Using
                                              End If
                                          End If
                                      End Sub
@@ -243,8 +251,13 @@ Public Class DMDataGridView
                 Dim path As GraphicsPath = General.DrawRoundedRectangle(rect.X, rect.Y, rect.Width, rect.Height, 3)
                 ' Text color comes from the grid's DefaultCellStyle, not from the cell's style.
                 Dim textColor As Color = DefaultCellStyle.ForeColor
-                e.Graphics.FillPath(New SolidBrush(If(Not Main.IsDarkMode, Color.WhiteSmoke, DMColors.Background)), path)
-                e.Graphics.DrawPath(New Pen(If(Not Main.IsDarkMode, Color.LightGray, Color.DarkGray)), path)
+                Using br As New SolidBrush(If(Not Main.IsDarkMode, Color.WhiteSmoke, DMColors.Background))
+                    e.Graphics.FillPath(br, path)
+                End Using
+                Using pn As New Pen(If(Not Main.IsDarkMode, Color.LightGray, Color.DarkGray))
+                    e.Graphics.DrawPath(pn, path)
+                End Using
+                path.Dispose()
 
                 ' Text zeichnen
                 Dim sz As SizeF = e.Graphics.MeasureString(e.FormattedValue.ToString(), e.CellStyle.Font)
