@@ -30,6 +30,12 @@ Public Class DMGroupBox
         End If
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+        End If
+    End Sub
+
     ' Sub for DarkModeChangeEvent
     Private Sub DmMain_DarkModeChangeEvent()
         If Main.IsDarkMode = False Then
@@ -92,6 +98,10 @@ Public Class DMGroupBox
         g.DrawLine(borderPen, New Point(rect.X, rect.Y), New Point(rect.X + box.Padding.Left, rect.Y))
         'Top2
         g.DrawLine(borderPen, New Point(rect.X + box.Padding.Left + CInt(strSize.Width), rect.Y), New Point(rect.X + rect.Width, rect.Y))
+
+        borderPen.Dispose()
+        borderBrush.Dispose()
+        textBrush.Dispose()
 
     End Sub
 End Class
