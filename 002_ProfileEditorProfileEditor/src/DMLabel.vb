@@ -31,6 +31,7 @@ Public Class DMLabel : Inherits Label
             ' Back to Normal
             BackColor = _OriginalBackColor
             ForeColor = _OriginalForeColor
+            BorderStyle = _OriginalBorderStyle
             FlatStyle = _OriginalFlatStyle
         Else
             ' DarkMode
