@@ -33,6 +33,7 @@ Public Class DMListView : Inherits ListView
             BackColor = _OriginalBackColor
             ForeColor = _OriginalForeColor
             BorderStyle = _OriginalBorderStyle
+            OwnerDraw = False
         Else
             ' DarkMode
             BackColor = DMColors.Background
@@ -51,14 +52,19 @@ Public Class DMListView : Inherits ListView
     ''' text off the left edge.
     ''' </summary>
     Private Sub Me_DrawColumnHeader(sender As Object, e As DrawListViewColumnHeaderEventArgs) Handles Me.DrawColumnHeader
-        e.Graphics.FillRectangle(New SolidBrush(DMColors.Background), e.Bounds)
-        Dim sf As New StringFormat With {
+        Using bgBrush As New SolidBrush(DMColors.Background)
+            e.Graphics.FillRectangle(bgBrush, e.Bounds)
+        End Using
+        Using sf As New StringFormat With {
             .Alignment = StringAlignment.Near,
             .LineAlignment = StringAlignment.Center
         }
-        Dim rect As Rectangle = e.Bounds
-        rect.X += 4
-        e.Graphics.DrawString(e.Header.Text, New Font("Arial", 10, FontStyle.Regular), New SolidBrush(DMColors.Text), rect, sf)
+            Dim rect As Rectangle = e.Bounds
+            rect.X += 4
+            Using headerFont As New Font("Arial", 10, FontStyle.Regular), textBrush As New SolidBrush(DMColors.Text)
+                e.Graphics.DrawString(e.Header.Text, headerFont, textBrush, rect, sf)
+            End Using
+        End Using
     End Sub
 
     Private Sub Me_DrawItem(sender As Object, e As DrawListViewItemEventArgs) Handles Me.DrawItem
