@@ -12,16 +12,20 @@ Public Class DMProgressBar
         End If
     End Sub
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        Dim modRect As Rectangle = e.ClipRectangle
+        Dim modRect As Rectangle = ClientRectangle
         modRect.Height -= 1
         modRect.Width -= 1
-        e.Graphics.FillRectangle(New SolidBrush(DMColors.Background), modRect)
-        e.Graphics.DrawRectangle(New Pen(DMColors.BorderColor), modRect)
+        Using bgBrush As New SolidBrush(DMColors.Background)
+            e.Graphics.FillRectangle(bgBrush, modRect)
+        End Using
+        Using borderPen As New Pen(DMColors.BorderColor)
+            e.Graphics.DrawRectangle(borderPen, modRect)
+        End Using
         ' Calculate area for drawing the progress.
         If Maximum < 1 Then Return
-        Dim modRect2 As Rectangle = e.ClipRectangle
+        Dim modRect2 As Rectangle = ClientRectangle
         modRect2.X += 1
-        ' Example: clip width 200, Value 50, Maximum 100 gives 200 × 0.5 − 2 = 98 px of fill
+        ' Example: control width 200, Value 50, Maximum 100 gives 200 × 0.5 − 2 = 98 px of fill
         ' inside the border.
         modRect2.Width = CInt(modRect2.Width * (CDbl(Value) / Maximum)) - 2
         If modRect2.Width < -1 Then modRect2.Width = 0
@@ -40,6 +44,7 @@ Public Class DMProgressBar
         ColorBlend.Positions = {0.0F, 0.2F, 0.3F, 1.0F}
         ProgressBrush.InterpolationColors = ColorBlend
         e.Graphics.FillRectangle(ProgressBrush, modRect2)
+        ProgressBrush.Dispose()
 
     End Sub
 
