@@ -18,8 +18,10 @@ Public Class DMRendererMenuStripContextMenuStrip
         g.SmoothingMode = SmoothingMode.AntiAlias
         ' The check mark is drawn as two 2 px strokes at fixed pixel positions, whatever the item
         ' size. No check image is drawn.
-        g.DrawLine(New Pen(col, 2.0F), 13, 11, 17, 14)
-        g.DrawLine(New Pen(col, 2.0F), 17, 14, 24, 6)
+        Using p As New Pen(col, 2.0F)
+            g.DrawLine(p, 13, 11, 17, 14)
+            g.DrawLine(p, 17, 14, 24, 6)
+        End Using
     End Sub
 
     Protected Overrides Sub OnRenderArrow(e As ToolStripArrowRenderEventArgs)
