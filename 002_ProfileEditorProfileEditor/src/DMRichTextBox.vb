@@ -94,6 +94,14 @@ Public Class DMRichTextBox
         Invalidate()
     End Sub
 
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing AndAlso _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+            _Flag = False
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     ' Needed to make modern scrollbars work on this control
     Protected Overrides Sub WndProc(ByRef m As Message)
         ' In normal mode every message goes to the base class, so the custom border exists only in
