@@ -7,6 +7,13 @@ Public Class DMStatusStrip : Inherits StatusStrip
     Private _OriginalBackColor As Color
     Private _OriginalForeColor As Color
 
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing AndAlso _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     Private Sub Me_VisibleChanged() Handles Me.VisibleChanged
         If General.IsDesignMode Then Return
         If Visible = True Then
