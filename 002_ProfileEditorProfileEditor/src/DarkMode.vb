@@ -103,7 +103,7 @@ Public Class DarkMode
     Public Shared Function IsSystemDarkMode() As Boolean
         Dim retDM As Integer = -1
         Try
-            retDM = CInt(Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Themes\Personalize", "AppsUseLightTheme", -1))
+            retDM = CInt(If(Registry.GetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Themes\Personalize", "AppsUseLightTheme", -1), -1))
         Catch ex As Exception
         End Try
         Return IIf(retDM = 0, True, False)
