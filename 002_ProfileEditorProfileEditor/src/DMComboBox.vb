@@ -313,6 +313,7 @@ Public Class DMComboBox
     End Sub
 
     Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing AndAlso _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
         If _ListBrush <> IntPtr.Zero Then
             DeleteObject(_ListBrush)
             _ListBrush = IntPtr.Zero

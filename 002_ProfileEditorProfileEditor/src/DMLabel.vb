@@ -26,6 +26,10 @@ Public Class DMLabel : Inherits Label
         End If
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+    End Sub
+
     Private Sub DmMain_DarkModeChangeEvent()
         If Main.IsDarkMode = False Then
             ' Back to Normal

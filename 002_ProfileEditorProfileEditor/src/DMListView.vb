@@ -27,6 +27,10 @@ Public Class DMListView : Inherits ListView
         Me_Resize(Nothing, Nothing)
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+    End Sub
+
     Private Sub DmMain_DarkModeChangeEvent()
         If Main.IsDarkMode = False Then
             ' Back to Normal

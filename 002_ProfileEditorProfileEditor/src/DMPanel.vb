@@ -25,6 +25,10 @@ Public Class DMPanel : Inherits Panel
         End If
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+    End Sub
+
     Private Sub DmMain_DarkModeChangeEvent()
         If Main.IsDarkMode = False Then
             ' Back to Normal

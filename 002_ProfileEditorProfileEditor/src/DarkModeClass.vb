@@ -13,6 +13,13 @@ Public Class DMTabControl
         SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor, True)
     End Sub
 
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing AndAlso _Flag Then
+            RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     Private Sub Me_VisibleChanged() Handles Me.VisibleChanged
         If General.IsDesignMode Then
             Exit Sub
@@ -47,7 +54,7 @@ Public Class DMTabControl
     ''' next mode change.
     ''' </summary>
     Private Sub DMTabControl_ControlAdded(sender As Object, e As ControlEventArgs) Handles Me.ControlAdded
-        DmMain_DarkModeChangeEvent()
+        If _Flag Then DmMain_DarkModeChangeEvent()
     End Sub
 
     Private Sub DmMain_DarkModeChangeEvent()
@@ -100,11 +107,15 @@ Public Class DMTabControl
         Dim RectTabs As Rectangle = DisplayRectangle
 
         ' Background
-        g.FillRectangle(New SolidBrush(TabBackColor), RectWork)
+        Using backBrush As New SolidBrush(TabBackColor)
+            g.FillRectangle(backBrush, RectWork)
+        End Using
 
         ' Body Border
         RectTabs.Inflate(nBorderWidth, nBorderWidth)
-        g.DrawRectangle(New Pen(BorderColor), RectTabs)
+        Using borderPen As New Pen(BorderColor)
+            g.DrawRectangle(borderPen, RectTabs)
+        End Using
 
         ' ClipRect
         Dim OldRegion = g.Clip
@@ -144,12 +155,18 @@ Public Class DMTabControl
         End If
 
         If SelectedIndex = nIndex Then
-            g.FillPolygon(New SolidBrush(TabSelectedColor), vPolygons)
+            Using tabBrush As New SolidBrush(TabSelectedColor)
+                g.FillPolygon(tabBrush, vPolygons)
+            End Using
         Else
-            g.FillPolygon(New SolidBrush(tabPage.BackColor), vPolygons)
+            Using tabBrush As New SolidBrush(tabPage.BackColor)
+                g.FillPolygon(tabBrush, vPolygons)
+            End Using
         End If
 
-        g.DrawPolygon(New Pen(BorderColor), vPolygons)
+        Using borderPen As New Pen(BorderColor)
+            g.DrawPolygon(borderPen, vPolygons)
+        End Using
 
         ' The four lines in the selected colour paint over the body border just under the selected
         ' tab, so that tab reads as joined to its page.
@@ -198,6 +215,10 @@ Public Class DMTextBox
                 AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
             End If
         End If
+    End Sub
+
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
     End Sub
 
     Private Sub DmMain_DarkModeChangeEvent()
@@ -277,6 +298,10 @@ Public Class DMToolStripComboBox
         End If
     End Sub
 
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
+    End Sub
+
     Private Sub DmMain_DarkModeChangeEvent()
         If Main.IsDarkMode = False Then
             BackColor = _OriginalBackColor
@@ -325,13 +350,20 @@ Public Class DMToolStripSeparator
             Dim leftX As Integer = CInt((Me.Width - size.Width) / 2)
 
             If _Text <> String.Empty Then
-                e.Graphics.FillRectangle(New SolidBrush(BackColor), New Rectangle(leftX - 3, 0, Me.Width - (leftX * 2) + 6, Me.Height))
+                Using backBrush As New SolidBrush(BackColor)
+                    e.Graphics.FillRectangle(backBrush, New Rectangle(leftX - 3, 0, Me.Width - (leftX * 2) + 6, Me.Height))
+                End Using
             End If
         Else
-            e.Graphics.FillRectangle(New SolidBrush(BackColor), New Rectangle(0, 0, Me.Width, Me.Height))
+            Using backBrush As New SolidBrush(BackColor)
+                e.Graphics.FillRectangle(backBrush, New Rectangle(0, 0, Me.Width, Me.Height))
+            End Using
         End If
 
-        e.Graphics.DrawString(_Text, Me.Font, New SolidBrush(ForeColor), New Rectangle(0, 0, Me.Width, Me.Height), stringFormat)
+        Using foreBrush As New SolidBrush(ForeColor)
+            e.Graphics.DrawString(_Text, Me.Font, foreBrush, New Rectangle(0, 0, Me.Width, Me.Height), stringFormat)
+        End Using
+        stringFormat.Dispose()
     End Sub
 
     Public Property Text1 As String
@@ -375,6 +407,10 @@ Public Class DMTrackBar
                 AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
             End If
         End If
+    End Sub
+
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
     End Sub
 
     Private Sub DmMain_DarkModeChangeEvent()
@@ -426,6 +462,10 @@ Public Class DMTreeView
                 AddHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
             End If
         End If
+    End Sub
+
+    Private Sub Me_Disposed() Handles Me.Disposed
+        If _Flag Then RemoveHandler Main.dmMain.DarkModeChangeEvent, AddressOf DmMain_DarkModeChangeEvent
     End Sub
 
     Private Sub DmMain_DarkModeChangeEvent()

@@ -26,4 +26,13 @@ Public Class DarkModeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StartedDarkTheTabPagesTurnLightWithTheWindow()
+        Main.DarkModeMode = 1
+        Using e As New Editor()
+            Assert.False(Main.IsDarkMode)
+            Assert.NotEqual(DMColors.Background, e.Form.tabControl1.TabPages(0).BackColor)
+        End Using
+    End Sub
+
 End Class
