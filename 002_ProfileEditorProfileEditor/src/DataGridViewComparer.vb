@@ -51,6 +51,7 @@ Public Class DataGridViewComparer
 
             ' A null cell returns before the direction is applied, so empty cells come first even
             ' in a descending sort.
+            If vx Is Nothing AndAlso vy Is Nothing Then Continue For
             If vx Is Nothing Then Return -1
             If vy Is Nothing Then Return 1
 
