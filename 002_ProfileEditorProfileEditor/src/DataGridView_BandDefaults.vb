@@ -224,7 +224,7 @@ Public Class DataGridView_BandDefaults
     ' Events
     Private Sub Me_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellEnter
         ' Save current cell value "onfocus".
-        If Me.CurrentCell.Value IsNot Nothing Then _BeforeLostFocusText = Me.CurrentCell.Value.ToString
+        If Me.CurrentCell.Value IsNot Nothing Then _BeforeLostFocusText = Me.CurrentCell.Value.ToString Else _BeforeLostFocusText = String.Empty
     End Sub
     ''' <summary>
     ''' Writes the edited cell back to the profile line of its band. It only writes when the text

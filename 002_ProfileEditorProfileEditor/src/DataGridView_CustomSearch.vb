@@ -117,7 +117,7 @@ Partial Public Class DataGridView_CustomSearch
 
         ' Snapshot that Me_CellLeave compares against, so that entering and leaving a cell without
         ' editing it writes nothing.
-        If CurrentCell.Value IsNot Nothing Then _BeforeLostFocusText = CurrentCell.Value.ToString
+        If CurrentCell.Value IsNot Nothing Then _BeforeLostFocusText = CurrentCell.Value.ToString Else _BeforeLostFocusText = String.Empty
 
     End Sub
 

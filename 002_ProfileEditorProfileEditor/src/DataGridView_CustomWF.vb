@@ -124,6 +124,8 @@ Public Class DataGridView_CustomWF
   Private Sub Me_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellEnter
     If CurrentCell.Value IsNot Nothing Then
       _BeforeLostFocusText = CurrentCell.Value.ToString
+    Else
+      _BeforeLostFocusText = String.Empty
     End If
   End Sub
 

@@ -446,7 +446,7 @@ Public Class DataGridView_Discovery
 	Private Sub Me_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellEnter
 		' Keeps the entry value so CellLeave can skip unchanged cells and restore the old name
 		' when a new one is refused.
-		If CurrentCell.Value IsNot Nothing Then BeforeLostFocusText = CurrentCell.Value.ToString
+		If CurrentCell.Value IsNot Nothing Then BeforeLostFocusText = CurrentCell.Value.ToString Else BeforeLostFocusText = String.Empty
 	End Sub
 
 	Public Sub Me_CellLeave(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellLeave

@@ -259,6 +259,8 @@ Public Class DataGridView_ToneOut
     Private Sub Me_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellEnter
         If CurrentCell.Value IsNot Nothing Then
             _BeforeLostFocusText = CurrentCell.Value.ToString
+        Else
+            _BeforeLostFocusText = String.Empty
         End If
     End Sub
     Private Sub Me_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellContentClick
