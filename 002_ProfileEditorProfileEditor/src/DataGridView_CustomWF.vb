@@ -295,7 +295,7 @@ Public Class DataGridView_CustomWF
 
     ' A frequency string CUInt cannot convert throws here and ends in the "---" result below.
     Try
-      If Decimal.TryParse(Span, SpanInt) Then
+      If Decimal.TryParse(Span, System.Globalization.NumberStyles.Number, System.Globalization.CultureInfo.InvariantCulture, SpanInt) Then
         ' The frequency is expected as whole hertz and the span as megahertz, matching the Hpdb
         ' strings at fields 3 and 7.
         Dim FrequencyUInt As UInt32 = CUInt(Frequency)
