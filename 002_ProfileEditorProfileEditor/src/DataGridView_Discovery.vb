@@ -225,9 +225,11 @@ Public Class DataGridView_Discovery
 				End If
 			Next
 
-			' The new order is ConvDiscovery lines in grid order, then the TrunkDiscovery lines
-			' already present, in their existing order.
+			' The new order is the two header lines, then ConvDiscovery lines in grid order, then
+			' the TrunkDiscovery lines already present, in their existing order.
 			Main.DisList.Clear()
+			Main.DisList.Add("TargetModel" & Chr(9) & "BCDx36HP")
+			Main.DisList.Add("FormatVersion" & Chr(9) & "1.00")
 			Main.DisList.AddRange(ConvList.ToArray)
 			Main.DisList.AddRange(TrunkList.ToArray)
 
@@ -291,6 +293,8 @@ Public Class DataGridView_Discovery
 					Rows.RemoveAt(n)
 				End If
 			Next
+
+			UpdateRowheaders(True)
 
 			UpdateList()
 
@@ -410,9 +414,13 @@ Public Class DataGridView_Discovery
 
 		Result = SortBox.ShowDialog()
 
-		If Result <> DialogResult.OK Then Exit Sub
+		If Result <> DialogResult.OK Then
+			SortBox.Dispose()
+			Exit Sub
+		End If
 
 		SortConditions = SortBox.SortConditions
+		SortBox.Dispose()
 
 		For Each NewSort As SortRequest In SortConditions
 			' Maps each condition, chosen by header text, to this grid's column index.

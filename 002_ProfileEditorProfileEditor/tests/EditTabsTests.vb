@@ -58,25 +58,26 @@ Public Class EditTabsTests
             Dim Grid = e.Form.DGV_Discovery
             e.Form.dcvryAppend_Button.PerformClick()
             e.Form.dcvryAppend_Button.PerformClick()
-            Assert.Equal({"Session_1", "Session_2"}, Main.DisList.Select(Function(l) l.Split(ControlChars.Tab)(2)))
+            Assert.Equal({"Session_1", "Session_2"}, Main.DisList.Skip(2).Select(Function(l) l.Split(ControlChars.Tab)(2)))
 
             Editor.Answer(Of FrmSortDialogBox)(Sub(d)
                                                     Editor.Find(Of RadioButton)(d, "radioButton2").Checked = True
                                                     Editor.Find(Of Button)(d, "button1").PerformClick()
                                                 End Sub)
             e.Form.ToolStripButton1.PerformClick()
-            Assert.Equal({"Session_2", "Session_1"}, Main.DisList.Select(Function(l) l.Split(ControlChars.Tab)(2)))
+            Assert.Equal({"Session_2", "Session_1"}, Main.DisList.Skip(2).Select(Function(l) l.Split(ControlChars.Tab)(2)))
 
             Grid.ClearSelection()
             Grid.Rows(1).Selected = True
             e.Form.dcvryUp_Button.PerformClick()
-            Assert.Equal({"Session_1", "Session_2"}, Main.DisList.Select(Function(l) l.Split(ControlChars.Tab)(2)))
+            Assert.Equal({"Session_1", "Session_2"}, Main.DisList.Skip(2).Select(Function(l) l.Split(ControlChars.Tab)(2)))
 
             Grid.ClearSelection()
             Grid.Rows(0).Selected = True
             Editor.Answer(Of MyMessageBoxForm)(Sub(m) m.AcceptButton.PerformClick())
             e.Form.dcvryRmove_Button.PerformClick()
-            Assert.Equal({"Session_2"}, Main.DisList.Select(Function(l) l.Split(ControlChars.Tab)(2)))
+            Assert.Equal({"Session_2"}, Main.DisList.Skip(2).Select(Function(l) l.Split(ControlChars.Tab)(2)))
+            Assert.Equal("0", Grid.Rows(0).HeaderCell.Value)
         End Using
     End Sub
 
