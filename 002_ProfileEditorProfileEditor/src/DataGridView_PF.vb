@@ -126,6 +126,7 @@ Public Class DataGridView_PF
       ' FormatFreq.
       If Not IsInRange(tb.Text, centerFreq) Then
          Message(Me, "Frequency out of range")
+         e.Cancel = True
          tb.Focus()
 
       End If
