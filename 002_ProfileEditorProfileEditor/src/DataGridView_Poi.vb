@@ -54,6 +54,8 @@ Public Class DataGridView_Poi
     Private Sub Me_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellEnter
         If CurrentCell.Value IsNot Nothing Then
             _BeforeLostFocusText = CurrentCell.Value.ToString
+        Else
+            _BeforeLostFocusText = String.Empty
         End If
     End Sub
 
