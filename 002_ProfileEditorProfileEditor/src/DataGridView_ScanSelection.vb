@@ -130,7 +130,7 @@ Partial Public Class DataGridView_ScanSelection
          Case 1
             ' Column 1 is stored in field 4. Every FlList entry that matches after
             ' ReplaceNoSpacesToLower and Trim is updated, not just the first.
-            value = If(CurrentCell.Value.ToString = "True", "On", "Off")
+            value = If(Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString = "True", "On", "Off")
             For index = 0 To Main.FlList.Count - 1
                split = SplitTab(Main.FlList(index))
                'Locate the whole item in the Favorites List for this name
@@ -146,7 +146,7 @@ Partial Public Class DataGridView_ScanSelection
             If value = "On" Then Rows(e.RowIndex).Cells(2).Value = True
 
          Case 2
-            value = If(CurrentCell.Value.ToString = "True", "On", "Off")
+            value = If(Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString = "True", "On", "Off")
             ' DlList is rebuilt from scratch from every row with column 2 checked, in grid order.
             ' Each row takes the first FlList entry whose name matches exactly; unlike the other
             ' cases, case and spaces count here.

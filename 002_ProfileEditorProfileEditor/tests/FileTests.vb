@@ -104,6 +104,9 @@ Public Class FileTests
             Assert.Contains("Session_Alpha", File.ReadAllText(e.Folder & "Alpha\discvery.cfg"))
             Assert.Equal(Lists, File.ReadAllLines(Main.DBFile_C))
             Assert.Empty(Shown)
+            e.Form.DGV_ScanSelection.ToolStripMenuItemMonitorAllOff.PerformClick()
+            e.Form.DGV_ScanSelection.ToolStripMenuItemMonitorAllOn.PerformClick()
+            Assert.All(Main.FlList.Skip(2), Sub(l) Assert.Equal("On", l.Split(ControlChars.Tab)(4)))
         End Using
     End Sub
 
