@@ -36,7 +36,9 @@ Public Class DispCustomizeItem
     Private Sub DisplayItem_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
         Dim g As Graphics = e.Graphics
         Dim r As GraphicsPath = General.DrawRoundedRectangle(2, 2, Me.Width - 5, Me.Height - 5, 2)
-        g.DrawPath(New Pen(Color.Black, 3), r)
+        Using blackPen As New Pen(Color.Black, 3)
+            g.DrawPath(blackPen, r)
+        End Using
         Dim Font As Font = Nothing
         Dim Rect As Rectangle
         ' Text is inset 4 pixels for small and 6 for large, and centred vertically.
@@ -52,18 +54,28 @@ Public Class DispCustomizeItem
         drawFormat.LineAlignment = StringAlignment.Center
         ' A non-empty short label replaces the full text for icons and for widths of exactly 39 or
         ' 20; an empty short label always falls back to Text1.
-        If (DisplayItemType = DispItemType.Icon OrElse Width = 39 OrElse Width = 20) AndAlso ShortenText <> String.Empty Then
-            g.DrawString(ShortenText, Font, New SolidBrush(ForeColor), Rect, drawFormat)
-        Else
-            g.DrawString(Text1, Font, New SolidBrush(ForeColor), Rect, drawFormat)
-        End If
+        Using textBrush As New SolidBrush(ForeColor)
+            If (DisplayItemType = DispItemType.Icon OrElse Width = 39 OrElse Width = 20) AndAlso ShortenText <> String.Empty Then
+                g.DrawString(ShortenText, Font, textBrush, Rect, drawFormat)
+            Else
+                g.DrawString(Text1, Font, textBrush, Rect, drawFormat)
+            End If
+        End Using
+        drawFormat.Dispose()
+        Font.Dispose()
         ' This path is one pixel wider and taller than the black one; the white selection outline
         ' is drawn after the gray on the same path so it covers it.
+        r.Dispose()
         r = General.DrawRoundedRectangle(2, 2, Me.Width - 4, Me.Height - 4, 2)
-        g.DrawPath(New Pen(Color.DarkGray, 3), r)
+        Using grayPen As New Pen(Color.DarkGray, 3)
+            g.DrawPath(grayPen, r)
+        End Using
         If _Selected Then
-            g.DrawPath(New Pen(Color.White, 3), r)
+            Using whitePen As New Pen(Color.White, 3)
+                g.DrawPath(whitePen, r)
+            End Using
         End If
+        r.Dispose()
     End Sub
 
 
