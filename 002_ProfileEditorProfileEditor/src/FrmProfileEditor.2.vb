@@ -419,6 +419,7 @@ Partial Public Class FrmProfileEditor
             End Try
 
         End If
+        FrmAddress.Dispose()
 
     End Sub
 
@@ -431,6 +432,7 @@ Partial Public Class FrmProfileEditor
             CurrentLatitude_TextBox.UpdateTextList(False)
             CurrentLongitude_TextBox.UpdateTextList(False)
         End If
+        FrmZipCode.Dispose()
     End Sub
 
     Private Sub GoogleMapCurrentLocationButton_Click(sender As Object, e As EventArgs) Handles GoogleMapCurrentLocationButton.Click
@@ -515,6 +517,7 @@ Partial Public Class FrmProfileEditor
         Dim Frm As New FrmViewFrequenciesList
         Frm.TypeForm = FrmViewFrequenciesList.TypeForms.Avoided
         Frm.ShowDialog()
+        Frm.Dispose()
 
     End Sub
 
@@ -523,6 +526,7 @@ Partial Public Class FrmProfileEditor
         Dim Frm As New FrmViewFrequenciesList
         Frm.TypeForm = FrmViewFrequenciesList.TypeForms.IFX
         Frm.ShowDialog()
+        Frm.Dispose()
 
     End Sub
 
@@ -648,6 +652,7 @@ Partial Public Class FrmProfileEditor
         Dim FrmSelectProfile As New FrmSelectProfile
         FrmSelectProfile.SaveAs = False
         Dim result As DialogResult = FrmSelectProfile.ShowDialog()
+        FrmSelectProfile.Dispose()
         If result = DialogResult.OK Then
             OpenProfile("")
         End If
@@ -676,6 +681,7 @@ Partial Public Class FrmProfileEditor
         Dim FrmSelectProfile As New FrmSelectProfile
         FrmSelectProfile.SaveAs = True
         Dim result As DialogResult = FrmSelectProfile.ShowDialog()
+        FrmSelectProfile.Dispose()
         If result = DialogResult.OK Then
             OpenProfile("")
         End If
