@@ -50,10 +50,10 @@ Partial Public Class FrmProfileEditor
             Dim IsFound As Boolean = False
             ' When the third field holds "Id=", the line is keyed by its first three fields, and
             ' all three must match as exact strings.
-            If Default2Id AndAlso DefaultLine(0) = ProfileFields(0) AndAlso DefaultLine(1) = ProfileFields(1) AndAlso DefaultLine(2) = ProfileFields(2) Then
+            If Default2Id AndAlso ProfileFields.Length > 2 AndAlso DefaultLine(0) = ProfileFields(0) AndAlso DefaultLine(1) = ProfileFields(1) AndAlso DefaultLine(2) = ProfileFields(2) Then
                 IsFound = True
             ElseIf Not Default2Id AndAlso Default1Id Then
-                If DefaultLine(0) = ProfileFields(0) Then
+                If ProfileFields.Length > 1 AndAlso DefaultLine(0) = ProfileFields(0) Then
                     ' With only the second field keyed, the IDs are compared by their digits
                     ' alone, so "Id=007" and "Id=7" both reduce to 7 and match. Every non-digit is
                     ' stripped, so "Id=1-2" also reads as 12.

@@ -57,7 +57,7 @@ Public Class FileTests
             File.WriteAllLines(Main.DBFile_C, Lists)
             For Each Name In {"Alpha", "Bravo"}
                 Directory.CreateDirectory(e.Folder & Name)
-                File.WriteAllText(e.Folder & Name & "\profile.cfg", "OwnerInfo" & vbTab & Name)
+                File.WriteAllText(e.Folder & Name & "\profile.cfg", "OwnerInfo" & vbTab & Name & vbCrLf & "BandDefault")
                 File.WriteAllText(e.Folder & Name & "\discvery.cfg", String.Join(vbTab, {"ConvDiscovery", "", "Session_" & Name, "151000000", "152000000", "NFM", "5k", "2", "All", "On", "30", "0", "Off"}))
             Next
             Dim Shown As New List(Of String)
@@ -74,6 +74,7 @@ Public Class FileTests
                                                         Editor.Find(Of Button)(d, "Ok_Button").PerformClick()
                                                     End Sub)
                 e.Form.OpenToolStripMenuItem.PerformClick()
+                Assert.StartsWith("OwnerInfo" & vbTab & Name, e.Line("OwnerInfo"))
                 Assert.Equal(Lists, Main.FlList)
                 Assert.Equal(3, e.Form.DGV_ScanSelection.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
                 Assert.False(Main.ProfileModified)
