@@ -39,15 +39,18 @@ Public Class FrmSelectProfile
             DialogResult = DialogResult.OK
         Else
             DialogResult = DialogResult.Cancel
+            Exit Sub
         End If
 
         DialogResult = DialogResult.OK
     End Sub
 
     Private Sub ListBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox.SelectedIndexChanged
-        ' Keeps the previous path when the selection becomes empty.
+        ' Clears the path when the selection becomes empty.
         If Not ListBox.SelectedItem Is Nothing Then
             tempProfilePathName = ListBox.SelectedItem.ToString
+        Else
+            tempProfilePathName = Nothing
         End If
     End Sub
 
@@ -64,11 +67,10 @@ Public Class FrmSelectProfile
         Try
             ' Removes the whole profile folder, subfolders included.
             IO.Directory.Delete(ListBox.SelectedItem.ToString, True)
+            ListBox.Items.Remove(ListBox.SelectedItem)
         Catch ex As Exception
             General.Message(Me, ex.ToString)
         End Try
-
-        ListBox.Items.Remove(ListBox.SelectedItem)
     End Sub
 
     Private Sub CreateButton_Click(sender As Object, e As EventArgs) Handles CreateButton.Click
@@ -92,8 +94,8 @@ Public Class FrmSelectProfile
             Next
             Dim initIndex As Integer = -1
             For i = 0 To ListBox.Items.Count - 1
-                ' First path ending with the current name wins, so "B" also matches "...\AB".
-                If ListBox.Items(i).ToString.EndsWith(Main.ProfileName) Then
+                ' First path whose last folder is the current name wins.
+                If IO.Path.GetFileName(ListBox.Items(i).ToString) = Main.ProfileName Then
                     initIndex = i
                     Exit For
                 End If

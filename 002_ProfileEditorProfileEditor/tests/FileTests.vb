@@ -124,6 +124,20 @@ Public Class FileTests
                                                 End Sub)
             e.Form.OpenToolStripMenuItem.PerformClick()
             Assert.False(Directory.Exists(e.Folder & "Old"))
+
+            Directory.CreateDirectory(e.Folder & "Older")
+            File.WriteAllText(e.Folder & "Older\profile.cfg", "TargetModel" & vbTab & "BCDx36HP")
+            e.Form.Owners1_TextBox.Text = "Kept"
+            Editor.Answer(Of FrmSelectProfile)(Sub(d)
+                                                    Dim List = Editor.Find(Of ListBox)(d, "ListBox")
+                                                    List.SelectedItem = List.Items.Cast(Of Object).First(Function(p) p.ToString.EndsWith("Older"))
+                                                    Editor.Answer(Of MyMessageBoxForm)(Sub(m) m.AcceptButton.PerformClick())
+                                                    Editor.Find(Of Button)(d, "Delete_Button").PerformClick()
+                                                    Editor.Find(Of Button)(d, "Ok_Button").PerformClick()
+                                                End Sub)
+            e.Form.OpenToolStripMenuItem.PerformClick()
+            Assert.Equal("Start", Main.ProfileName)
+            Assert.Equal("Kept", e.Form.Owners1_TextBox.Text)
         End Using
     End Sub
 
