@@ -40,7 +40,10 @@ Public Class FrmSelectScanner_C
     Private Sub _FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Keeps the dialog open when OK was pressed with no row selected, because OK closes the
         ' form on its own through its DialogResult.
-        If CancelFlag = True Then e.Cancel = True
+        If CancelFlag = True Then
+            e.Cancel = True
+            CancelFlag = False
+        End If
     End Sub
 
     Private Sub FrmSelectScanner_C_Closed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Closed
