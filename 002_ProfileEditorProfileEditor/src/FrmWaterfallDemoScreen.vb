@@ -203,7 +203,10 @@ Public Class FrmWaterfallDemoScreen
         Next
         bitmaps.Add(bitmap)
         ' Dropping the oldest row keeps exactly one stored row per pixel line of the view.
-        If (bitmaps.Count > height) Then bitmaps.RemoveAt(0)
+        If (bitmaps.Count > height) Then
+            bitmaps(0).Dispose()
+            bitmaps.RemoveAt(0)
+        End If
 
         ' The oldest row is drawn at the bottom and each later row one line higher.
         Dim x As Integer = bitmaps.Count - 1
