@@ -100,8 +100,9 @@ Public Class GpsDms
         ' fraction: -33.5 gives "-33 30' 00.0000".
         Dim Result As String
 
-        Dim wholeDegree As Double = Math.Truncate(degree)
-        Dim decimalMin As Double = degree - wholeDegree
+        Dim sign As String = If(degree < 0, "-", "")
+        Dim wholeDegree As Double = Math.Truncate(Math.Abs(degree))
+        Dim decimalMin As Double = Math.Abs(degree) - wholeDegree
         If (decimalMin < 0) Then
             decimalMin *= -1
         End If
@@ -109,7 +110,15 @@ Public Class GpsDms
         Dim wholeMin As Double = Math.Truncate(minutes)
         Dim decimalSec As Double = minutes - wholeMin
 
-        Dim seconds As Double = decimalSec * 60
+        Dim seconds As Double = Math.Round(decimalSec * 60, 4)
+        If seconds >= 60 Then
+            seconds -= 60
+            wholeMin += 1
+        End If
+        If wholeMin >= 60 Then
+            wholeMin -= 60
+            wholeDegree += 1
+        End If
         Dim wholeSec As Double = Math.Truncate(seconds)
         Dim decimalMs As Double = seconds - wholeSec
 
@@ -118,7 +127,7 @@ Public Class GpsDms
         ' The fraction of a second becomes ten-thousandths, so 0.25 s prints as "2500".
         Dim decimalSecStr2 As Integer = CInt(Math.Round(decimalMs, 4) * 10000)
 
-        Result = wholeDegree & " " & wholeMin & "' " & Min_str & "." & decimalSecStr2.ToString().PadLeft(4, "0"c)
+        Result = sign & wholeDegree & " " & wholeMin & "' " & Min_str & "." & decimalSecStr2.ToString().PadLeft(4, "0"c)
 
         Return Result
     End Function
@@ -140,7 +149,7 @@ Public Class GpsDms
 
             ' The sign is removed before summing so that minutes and seconds add to the magnitude:
             ' "-33 30' 0" gives "-33.500000".
-            If Deg < 0 Then
+            If Deg < 0 OrElse DmsAry(0).StartsWith("-") Then
                 Deg *= -1D
                 Neg = True
             End If

@@ -29,6 +29,11 @@ Public Class LocationTests
 
             Editor.Press(e.Form.RemovePoi_Button)
             Assert.DoesNotContain(Main.PfList, Function(l) l.StartsWith("InterestingLocation"))
+            e.Form.CurrentLatitude_TextBox.Text = "10.1"
+            e.Form.CurrentLongitude_TextBox.Text = "-0.5"
+            e.Form.CurrentLatitude_TextBox.UpdateTextList()
+            e.Form.CurrentLongitude_TextBox.UpdateTextList()
+            Assert.Equal({"CurrentLocation", "10.100000", "-0.500000"}, e.Line("CurrentLocation").Split(ControlChars.Tab).Take(3))
         End Using
     End Sub
 
