@@ -237,10 +237,6 @@ Public Class DataGridView_Poi
             End If
         Next
 
-        If PoiList.Count < 1 Then
-            Exit Sub
-        End If
-
         Dim StartIndex As Integer = -1
 
         For i As Integer = 0 To Main.PfList.Count - 1

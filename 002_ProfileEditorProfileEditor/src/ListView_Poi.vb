@@ -156,6 +156,10 @@ Public Class ListView_Poi
         Next
 
         If rawList.Count < 1 Then
+            If iHashCode <> General.GetHashCodeList(Main.PfList) Then
+                Main.ProfileModified = True
+                Main.fMain.UpdateCaption()
+            End If
             Exit Sub
         End If
 

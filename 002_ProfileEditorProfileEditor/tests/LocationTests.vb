@@ -27,8 +27,10 @@ Public Class LocationTests
             Editor.Press(e.Form.RecallPoi_Button)
             Assert.StartsWith("CurrentLocation" & vbTab & "34.090100", e.Line("CurrentLocation"))
 
+            Main.ProfileModified = False
             Editor.Press(e.Form.RemovePoi_Button)
             Assert.DoesNotContain(Main.PfList, Function(l) l.StartsWith("InterestingLocation"))
+            Assert.True(Main.ProfileModified)
             e.Form.CurrentLatitude_TextBox.Text = "10.1"
             e.Form.CurrentLongitude_TextBox.Text = "-0.5"
             e.Form.CurrentLatitude_TextBox.UpdateTextList()
