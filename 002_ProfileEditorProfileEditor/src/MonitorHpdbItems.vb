@@ -337,8 +337,8 @@ Public Class TimeZoneItems : Inherits Paramaters_ComboBox
 		Table.Add("-2.5", "GMT -2.5")
 		' Named zones change only the label; their keys follow the same numeric pattern as the
 		' rest.
-		Table.Add("-3.0", "Newfoundland (GMT -3)")
-		Table.Add("-3.5", "GMT -3.5")
+		Table.Add("-3.0", "GMT -3")
+		Table.Add("-3.5", "Newfoundland (GMT -3.5)")
 		Table.Add("-4.0", "Atlantic Time (GMT -4)")
 		Table.Add("-4.5", "GMT -4.5")
 		Table.Add("-5.0", "Eastern (GMT -5)")
