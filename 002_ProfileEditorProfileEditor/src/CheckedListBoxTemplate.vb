@@ -54,6 +54,7 @@ Public Class CheckedListBoxTemplate
             ' HpdbIndex is an index into value, so value must be long enough for every item's
             ' HpdbIndex.
             If value.Length > CheckedListBox.Items.Count Then
+                NotAutoCheckedFlag = False
                 For i As Integer = 0 To CheckedListBox.Items.Count - 1
                     Dim l As CheckListBoxItem = CType(CheckedListBox.Items(i), CheckListBoxItem)
                     If value(l.HpdbIndex) = "On" Then

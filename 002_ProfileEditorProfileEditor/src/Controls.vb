@@ -175,9 +175,10 @@ Public Class CheckBox_PF
     End Sub
     Public WriteOnly Property SetControl() As String
         Set(ByVal value As String)
+            NotAutoCheckedFlag = False
             Checked = General.ConvertHpdbOff_OnToFalseTrue(value, "")
-            ' The flag is set after Checked, so the first load from the profile is not written
-            ' back. Every later change, including later SetControl calls, is written.
+            ' The flag is set after Checked, so a load from the profile is not written back.
+            ' Every later change by the user is written.
             NotAutoCheckedFlag = True
         End Set
     End Property

@@ -717,6 +717,7 @@ Public Class QuickKeyStatus
             ' other than exactly 101 fields leaves the boxes and the write-back flag
             ' untouched.
             If Str.Length <> 101 Then Exit Property
+            NotAutoCheckedFlag = False
             For i = 0 To 99
                 Dim CheckBoxname = "CheckBox_TP3_" & i.ToString.PadLeft(2, "0")
                 Dim CheckBox As CheckBox = Me.ControlCollection1(CheckBoxname)
