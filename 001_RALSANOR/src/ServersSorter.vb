@@ -22,8 +22,8 @@ Public Class ServersSorter
     End Function
 
     Function Compare1(ByVal x As Object, ByVal y As Object, ByVal SortName As String, ByVal SortOrder As Integer) As Integer
-        _X = CType(x, DataGridViewRow).Cells(SortName).Value.ToString
-        _Y = CType(y, DataGridViewRow).Cells(SortName).Value.ToString
+        _X = CType(x, DataGridViewRow).Cells(SortName).Value?.ToString
+        _Y = CType(y, DataGridViewRow).Cells(SortName).Value?.ToString
 
         If _X Is Nothing OrElse _Y Is Nothing Then
             Return 0
