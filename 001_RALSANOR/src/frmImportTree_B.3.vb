@@ -577,7 +577,7 @@ Partial Public Class FrmImportTree_B
                                 fin(17) = "1"
                             End If
                         ElseIf temps(7).StartsWith("TONE=C") OrElse temps(7).StartsWith("TONE=D") Then
-                            fin(5) = ImportValidationToneConversion1_B(temps(7).Replace("TONE=C", String.Empty).Replace("TONE=D", String.Empty))
+                            fin(5) = ImportValidationToneConversion1_B(temps(7).Split(CChar(","))(0).Replace("TONE=C", String.Empty).Replace("TONE=D", String.Empty))
                             If fin.Length > 17 Then
                                 fin(17) = "1"
                             End If

@@ -522,7 +522,7 @@ Public Class ImportTests
             "Conventional" & vbTab & "AgencyId=1" & vbTab & "StateId=39" & vbTab & "Town Fire" & vbTab & "Off",
             "C-Group" & vbTab & "CGroupId=10" & vbTab & "AgencyId=1" & vbTab & "Dispatch" & vbTab & "Off",
             "C-Freq" & vbTab & "CFreqId=100" & vbTab & "CGroupId=10" & vbTab & "Fire Main" & vbTab & "Off" & vbTab & "154.4300" & vbTab & "FM",
-            "C-Freq" & vbTab & "CFreqId=101" & vbTab & "CGroupId=10" & vbTab & "Fire Tac" & vbTab & "Off" & vbTab & "154.2800" & vbTab & "FM" & vbTab & "TONE=C100.0"})
+            "C-Freq" & vbTab & "CFreqId=101" & vbTab & "CGroupId=10" & vbTab & "Fire Tac" & vbTab & "Off" & vbTab & "154.2800" & vbTab & "FM" & vbTab & "TONE=C100.0,L=On"})
         Using Import As New FrmImportTree_B(Export) With {.Tag = "4"}
             Import.Show(Main.fMain)
             ' The user ticks the second channel with its group and system.
@@ -538,6 +538,8 @@ Public Class ImportTests
         Dim Channel As TreeNode = Imported.Nodes(0).Nodes.Cast(Of TreeNode).Single
         Assert.Equal("Fire Tac", Channel.Text)
         Assert.Equal("01542800", Channel.Tag.ToString.Split(","c)(3))
+        ' A locked tone keeps its code (100.0 Hz is 76) and sets the lockout.
+        Assert.Equal({"76", "1"}, Channel.Tag.ToString.Split(","c).Skip(5).Take(2))
         DatabaseDTests.EndMain()
     End Sub
 
