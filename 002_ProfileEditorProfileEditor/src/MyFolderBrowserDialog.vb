@@ -363,10 +363,10 @@ Public Class MyFolderBrowserDialog
 
                     Me.m_SelectedPath = Marshal.PtrToStringAuto(pszPath)
 
-                    Marshal.FreeHGlobal(pszPath)
-                    Marshal.FreeHGlobal(pszDisplayName)
                     nativeResult = True
                 End If
+                Marshal.FreeHGlobal(pszPath)
+                Marshal.FreeHGlobal(pszDisplayName)
             Finally
                 Dim malloc As Win32API.IMalloc = Me.GetSHMalloc()
                 If pidlRetval <> IntPtr.Zero Then
