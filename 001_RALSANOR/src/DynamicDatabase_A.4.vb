@@ -418,20 +418,13 @@ Partial Public Class DynamicDatabase_A
             If itempos2 > 0 Then
                 ' For "<Bank>3</Bank>", the start is 1, the tag length 6 and the end tag at 8, so
                 ' 8 - 1 - 6 = 1 character: "3".
-                strout &= XmlUnescape(Mid(instr1, itempos1 + item.Length, itempos2 - itempos1 - item.Length)) & ControlChars.NullChar
+                strout &= System.Net.WebUtility.HtmlDecode(Mid(instr1, itempos1 + item.Length, itempos2 - itempos1 - item.Length)) & ControlChars.NullChar
             Else
                 strout &= ControlChars.NullChar
             End If
         Next
         ' Drops the trailing separator added after the last field.
         Return strout.Remove(strout.Length - 1, 1)
-    End Function
-
-    Private Function XmlUnescape(ByVal s As String) As String
-        Dim xr As New XmlTextReader(New StringReader("<x>" & s & "</x>"))
-        xr.Read()
-        XmlUnescape = xr.ReadString()
-        xr.Close()
     End Function
 
 #End Region

@@ -862,7 +862,7 @@ Public Class FrmExportPrint_A
                             TextString = FormatFreq1(CStr(Temp))
                             align = 3
                         Case 3
-                            TextString = HtmlText(CStr(Temp))
+                            TextString = System.Web.HttpUtility.HtmlEncode(CStr(Temp))
                             align = 1
                         Case 4, 5, 6, 7, 8, 9
                             TextString = ToBoolString(Temp)
@@ -896,7 +896,7 @@ Public Class FrmExportPrint_A
                             TextString = CStr(Temp) & "<td></td>"
                             align = 3
                         Case 1
-                            TextString = HtmlText(CStr(Temp))
+                            TextString = System.Web.HttpUtility.HtmlEncode(CStr(Temp))
                             align = 1
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
@@ -933,7 +933,7 @@ Public Class FrmExportPrint_A
                             TextString = FormatFreq1(CStr(Temp))
                             align = 3
                         Case Else
-                            TextString = HtmlText(CStr(Temp))
+                            TextString = System.Web.HttpUtility.HtmlEncode(CStr(Temp))
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
                 Next j
@@ -1196,12 +1196,12 @@ Public Class FrmExportPrint_A
                         Case 1
                             TextString = CStr(Temp)
                         Case 2
-                            TextString = HtmlText(CStr(Temp))
+                            TextString = System.Web.HttpUtility.HtmlEncode(CStr(Temp))
                             align = 1
                         Case 3, 4
                             TextString = ToBoolString(Temp)
                         Case 5
-                            TextString = HtmlText(CStr(Temp))
+                            TextString = System.Web.HttpUtility.HtmlEncode(CStr(Temp))
                             align = 1
                     End Select
                     buf.Append("<td class=""td" & CStr(align) & """>" & TextString & "</td>" & vbCr)
@@ -1216,10 +1216,6 @@ Public Class FrmExportPrint_A
         buf.Append("</html>" & vbCr)
 
         Return buf.ToString
-    End Function
-
-    Private Function HtmlText(ByVal s As String) As String
-        Return s.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;")
     End Function
 
     ''' <summary>

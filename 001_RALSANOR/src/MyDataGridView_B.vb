@@ -13,8 +13,6 @@ Public Class MyDataGridView_B
     ''' </summary>
     Dim _reEntrent As Boolean = False
 
-    Dim _dmFont As Font
-
     Public Sub New()
 
         ' Header cells draw the same colour whether or not their column is selected.
@@ -299,10 +297,9 @@ Public Class MyDataGridView_B
                     DefaultCellStyle.BackColor = DMColors.Background
                     DefaultCellStyle.ForeColor = DMColors.Text
 
-                    If Not String.IsNullOrEmpty(DarkMode.DMFont) AndAlso DefaultCellStyle.Font IsNot _dmFont Then
+                    If Not String.IsNullOrEmpty(DarkMode.DMFont) Then
                         ' The dark mode font is applied at the current font size.
-                        _dmFont = New Font(DarkMode.DMFont, DefaultCellStyle.Font.Size)
-                        DefaultCellStyle.Font = _dmFont
+                        DefaultCellStyle.Font = New Font(DarkMode.DMFont, DefaultCellStyle.Font.Size)
                     End If
                 End If
 

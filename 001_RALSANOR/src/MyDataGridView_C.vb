@@ -286,7 +286,7 @@ Public Class MyDataGridView_C
             If Main.IsDarkMode Then
                 Me.DefaultCellStyle.BackColor = DMColors.Background
                 Me.DefaultCellStyle.ForeColor = DMColors.Text
-                If Not String.IsNullOrEmpty(DarkMode.DMFont) AndAlso Me.DefaultCellStyle.Font.OriginalFontName <> DarkMode.DMFont Then
+                If Not String.IsNullOrEmpty(DarkMode.DMFont) Then
                     Me.DefaultCellStyle.Font = New Font(DarkMode.DMFont, Me.DefaultCellStyle.Font.Size)
                 End If
             End If
