@@ -10,11 +10,6 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Partial Public Class DynamicDatabase_C
 
-    ''' <summary>The record types each type of parent takes.</summary>
-    Private Shared ReadOnly ChildTypes As New Dictionary(Of String, String()) From {
-        {String.Empty, {"F-List"}}, {"F-List", SystemTypes}, {"Conventional", {"C-Group"}}, {"Trunk", {"T-Group", "Site"}},
-        {"C-Group", {"C-Freq"}}, {"T-Group", {"TGID", "UnitIds"}}, {"Site", {"T-Freq"}}}
-
     Private Shared Function RecordLevel(ByVal Type As String) As Integer
         If SystemTypes.Contains(Type) Then Return 1
         If GroupTypes.Contains(Type) Then Return 2

@@ -13,6 +13,10 @@ Partial Public Class DynamicDatabase_C
     Private Shared ReadOnly SystemTypes As String() = {"Conventional", "Trunk"}
     Private Shared ReadOnly GroupTypes As String() = {"C-Group", "T-Group", "Site"}
     Private Shared ReadOnly ChannelTypes As String() = {"C-Freq", "TGID", "T-Freq", "UnitIds"}
+    ''' <summary>The record types each type of parent takes.</summary>
+    Private Shared ReadOnly ChildTypes As New Dictionary(Of String, String()) From {
+        {String.Empty, {"F-List"}}, {"F-List", SystemTypes}, {"Conventional", {"C-Group"}}, {"Trunk", {"T-Group", "Site"}},
+        {"C-Group", {"C-Freq"}}, {"T-Group", {"TGID", "UnitIds"}}, {"Site", {"T-Freq"}}}
     ''' <summary>The grid columns that show two fields of a record, the one named and the next, as "first,second".</summary>
     Private Shared ReadOnly PairColumns As String() = {"EmergencyAlert", "EmergencyAlertLight", "AlertTone", "AlertLight"}
 
