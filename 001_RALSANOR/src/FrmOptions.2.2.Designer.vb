@@ -1,4 +1,0 @@
-Partial Class FrmOptions
-    Inherits BaseForm
-
-End Class

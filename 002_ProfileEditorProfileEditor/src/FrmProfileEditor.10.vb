@@ -1,4 +1,0 @@
-Partial Public Class FrmProfileEditor
-    Inherits BaseForm
-
-End Class
