@@ -210,12 +210,12 @@ Public Class FrmMain
     ''' shortcut, and the profile editor's FTP requests (WM_COPYDATA) are carried out.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
-        If m.Msg = &H312 Then
+        If m.Msg = NativeMethods.WM_HOTKEY Then
             For Each Registered As String() In RegisterHotKeysList.ToArray
                 If Registered(0) = m.WParam.ToString Then ExecuteShortcuts(Registered(1))
             Next
         End If
-        If m.Msg = &H4A Then FTPReadWriteProfile.ReceiveFromProfileEditor(m.LParam)
+        If m.Msg = NativeMethods.WM_COPYDATA Then FTPReadWriteProfile.ReceiveFromProfileEditor(m.LParam)
         MyBase.WndProc(m)
     End Sub
 
