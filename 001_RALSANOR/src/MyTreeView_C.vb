@@ -127,8 +127,8 @@ Public Class MyTreeView_C
                 Case "Conventional", "Trunk"
                     e.Graphics.DrawString(Data(0), Font, b, CSng(_PositionSystem), Y)
                 Case "C-Group", "T-Group", "Site"
-                    Dim Column As String = If(Data(0) = "C-Group", "Freqs", If(Data(0) = "T-Group", "TGIDs", "Site"))
-                    e.Graphics.DrawString(Column, Font, b, CSng(_PositionGroup), Y)
+                    Dim Kind As String = If(Data(0) = "C-Group", "Freqs", If(Data(0) = "T-Group", "TGIDs", "Site"))
+                    e.Graphics.DrawString(Kind, Font, b, CSng(_PositionGroup), Y)
                     e.Graphics.DrawString(CStr(e.Node.Nodes.Count), Font, b, CSng(If(Data(0) = "T-Group", _PositionTGID, _PositionFreq)), Y)
             End Select
 
