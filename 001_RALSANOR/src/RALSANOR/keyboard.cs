@@ -85,7 +85,7 @@ namespace RALSANOR
         private static string Caption(Keys key)
         {
             if (captions.ContainsKey(key)) return captions[key];
-            if (key >= Keys.D0 && key <= Keys.D9) return ((int)(key - Keys.D0)).ToString();
+            if (key >= Keys.D0 && key <= Keys.D9) return (key - Keys.D0).ToString();
             return key.ToString();
         }
 
