@@ -25,15 +25,6 @@ Public Enum LevelTime
     FiveMinutes = 4
 End Enum
 
-''' <summary>What a find/replace pass does with the rows it matches.</summary>
-Public Enum GridOperation
-    FindNext
-    FindPrevious
-    SelectAll
-    ReplaceAll
-    DeleteAll
-End Enum
-
 ''' <summary>Values of Main.ScannerClass: the five scanner families.</summary>
 Public Enum ScannerClassEnum
     ScannerClassA = 1
