@@ -84,9 +84,9 @@ Nextsystem:
         Next
         ' Frequencies are loaded only after all system and group nodes exist.
         If TreeView1.Nodes.Count > 0 Then
-            Using Fullest As New FrmImportRR_A_B_C_D
-                Fullest.rr = rr : Fullest.AuthInfo1 = AuthInfo1 : Fullest.CheckBox1.Checked = CheckBox1.Checked
-                Fullest.EnumerateTreeViewGetFrequencies(TreeView1.Nodes)
+            Using ImportForm As New FrmImportRR_A_B_C_D
+                ImportForm.rr = rr : ImportForm.AuthInfo1 = AuthInfo1 : ImportForm.CheckBox1.Checked = CheckBox1.Checked
+                ImportForm.EnumerateTreeViewGetFrequencies(TreeView1.Nodes)
             End Using
         End If
     End Sub
@@ -326,22 +326,22 @@ Nextsystem:
                 Case Main.RadioType.BCD996T
                     GetSystemType_BCD996T(TreeView1.Nodes)
                 Case Main.RadioType.BC346XT, Main.RadioType.BCT15X, Main.RadioType.BC346XTC
-                    Using Fullest As New FrmImportRR_A_B_C_D
-                        Fullest.GetSystemType_BC346XT_BCT15X(TreeView1.Nodes)
+                    Using ImportForm As New FrmImportRR_A_B_C_D
+                        ImportForm.GetSystemType_BC346XT_BCT15X(TreeView1.Nodes)
                     End Using
                 Case Main.RadioType.BCD396XT, Main.RadioType.BCD996XT
-                    Using Fullest As New FrmImportRR_A_B_C_D
-                        Fullest.GetSystemType_BCD396XT_BCD996XT(TreeView1.Nodes)
+                    Using ImportForm As New FrmImportRR_A_B_C_D
+                        ImportForm.GetSystemType_BCD396XT_BCD996XT(TreeView1.Nodes)
                     End Using
 
 
                 Case Main.RadioType.BCD325P2, Main.RadioType.BCD996P2
-                    Using Fullest As New FrmImportRR_A_B_C_D
-                        Fullest.GetSystemType_BCD325P2_BCD996P2(TreeView1.Nodes)
+                    Using ImportForm As New FrmImportRR_A_B_C_D
+                        ImportForm.GetSystemType_BCD325P2_BCD996P2(TreeView1.Nodes)
                     End Using
                 Case Main.RadioType.BCD436HP, Main.RadioType.BCD536HP, Main.RadioType.SDS100, Main.RadioType.SDS200, Main.RadioType.UBCD3600XLT
-                    Using Fullest As New FrmImportRR_A_B_C_D
-                        Fullest.GetSystemType_BCD436HP_BCD536HP(TreeView1.Nodes)
+                    Using ImportForm As New FrmImportRR_A_B_C_D
+                        ImportForm.GetSystemType_BCD436HP_BCD536HP(TreeView1.Nodes)
                     End Using
             End Select
         End If
