@@ -311,22 +311,20 @@ Partial Public Class DynamicDatabase_A
         GDVSearch_A.AllowNew = False
 
         Dim DtaT4 As New DataTable("TRUNK LIST")
-        ' The variable names here do not match their columns. The column name strings are what the
-        ' filters and grids use.
-        Dim Bank4 As New DataColumn("List Item", GetType(System.Int32))
-        Dim LoFreq4 As New DataColumn("Talk Group ID", GetType(System.String))
-        Dim UpFreq4 As New DataColumn("Text Tag", GetType(System.String))
-        Dim TxtTg4 As New DataColumn("Beep", GetType(System.Boolean))
-        Dim Mode4 As New DataColumn("Record", GetType(System.Boolean))
-        Dim Steps4 As New DataColumn("List Text Tag", GetType(System.String))
+        Dim ListItem4 As New DataColumn("List Item", GetType(System.Int32))
+        Dim TGID4 As New DataColumn("Talk Group ID", GetType(System.String))
+        Dim TxtTg4 As New DataColumn("Text Tag", GetType(System.String))
+        Dim Beep4 As New DataColumn("Beep", GetType(System.Boolean))
+        Dim Rec4 As New DataColumn("Record", GetType(System.Boolean))
+        Dim ListTxtTg4 As New DataColumn("List Text Tag", GetType(System.String))
         Dim DKeys4(0) As DataColumn
-        DtaT4.Columns.Add(Bank4)
-        DtaT4.Columns.Add(LoFreq4)
-        DtaT4.Columns.Add(UpFreq4)
+        DtaT4.Columns.Add(ListItem4)
+        DtaT4.Columns.Add(TGID4)
         DtaT4.Columns.Add(TxtTg4)
-        DtaT4.Columns.Add(Mode4)
-        DtaT4.Columns.Add(Steps4)
-        DKeys4(0) = Bank4
+        DtaT4.Columns.Add(Beep4)
+        DtaT4.Columns.Add(Rec4)
+        DtaT4.Columns.Add(ListTxtTg4)
+        DKeys4(0) = ListItem4
         DtaT4.PrimaryKey = DKeys4
         GDSMain.Tables.Add(DtaT4)
         GDVTrunkListBank_A.Table = DtaT4
