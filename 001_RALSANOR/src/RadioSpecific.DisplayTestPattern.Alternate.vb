@@ -3,9 +3,9 @@ Option Compare Text
 Partial Module RadioSpecific
 
     Public Sub DisplaysOn()
-        Static vq As Int32
-        vq += 1
-        If vq > 7 Then vq = 1
+        Static TestScreenNumber As Int32
+        TestScreenNumber += 1
+        If TestScreenNumber > 7 Then TestScreenNumber = 1
 
         Select Case _RadioType
             Case RadioType.BC250D
@@ -69,7 +69,7 @@ Partial Module RadioSpecific
 
             Case RadioType.SDS100, RadioType.SDS150, RadioType.SDS100E, RadioType.USDS100
                 Dim d() As String = Nothing
-                Select Case vq
+                Select Case TestScreenNumber
                     Case 1
                         DisplayData =
                     "00110110110000," & ChrW(&H2) & ChrW(&H3) & "ATT   ---   Date  Time  ¬" & ChrW(&HAD) & ChrW(&H83) & ChrW(&H84) & "," &
@@ -257,7 +257,7 @@ Partial Module RadioSpecific
 
             Case RadioType.SDS200, RadioType.SDS200E
                 Dim s() As String = Nothing
-                Select Case vq
+                Select Case TestScreenNumber
                     Case 1
                         DisplayData =
                     "00110110110000," & ChrW(&H2) & ChrW(&H3) & "ATT   ---   Date  Time  ¬" & ChrW(&HAD) & ChrW(&H83) & ChrW(&H84) & "," &

@@ -4,10 +4,10 @@ Imports System.ComponentModel, System.Text.RegularExpressions
 
 Partial Module RadioSpecific
 
-    Private vq As Integer
+    Private TestScreenNumber As Integer
     Public Sub DisplaysOn()
 
-        vq += 1 : If vq > 7 Then vq = 1
+        TestScreenNumber += 1 : If TestScreenNumber > 7 Then TestScreenNumber = 1
 
         Select Case _RadioType
             Case RadioType.BC250D
@@ -89,7 +89,7 @@ Partial Module RadioSpecific
 
                 Dim lines() As String = Nothing
 
-                Select Case vq
+                Select Case TestScreenNumber
                     Case 1
                         DisplayData =
                                 "00110110110000," &
@@ -353,7 +353,7 @@ Partial Module RadioSpecific
             Case RadioType.SDS200, RadioType.SDS200E
                 Dim lines() As String = Nothing
 
-                Select Case vq
+                Select Case TestScreenNumber
                     Case 1
                         DisplayData =
                                 "00110110110000," &
