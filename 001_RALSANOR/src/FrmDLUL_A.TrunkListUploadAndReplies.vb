@@ -6,7 +6,7 @@ Partial Public Class FrmDLUL_A
 #Region " Windows Form Designer generated code "
 #End Region
 
-    Private uj As Integer
+    Private PriorityChannel As Integer
 
     Private Sub ULTrunkList(ByVal starting As Integer, ByVal ending As Integer)
         Dim s(2) As String
@@ -205,10 +205,10 @@ Partial Public Class FrmDLUL_A
                 index = CInt(Mid(instr1, 2, 3).Replace("000", "1000")) - 1
                 If index > -1 AndAlso index < Main.GDVChannels_A.Table.Rows.Count Then
                     s = instr1.Split(vbCr.ToCharArray)
-                    ' uj keeps the priority channel number across calls. Responses without a
+                    ' PriorityChannel keeps the priority channel number across calls. Responses without a
                     ' seventh line compare against the last one seen. It starts at 0, which
                     ' matches no channel.
-                    If s.Length = 7 AndAlso s(6) <> String.Empty Then uj = CInt(Mid(s(6), 5, 3).Replace("000", "1000"))
+                    If s.Length = 7 AndAlso s(6) <> String.Empty Then PriorityChannel = CInt(Mid(s(6), 5, 3).Replace("000", "1000"))
                     Main.GDVChannels_A.Table.Rows(index).BeginEdit()
                     ' Eight digits get a point after the fourth, so "01234567" becomes
                     ' "0123.4567".
@@ -245,7 +245,7 @@ Partial Public Class FrmDLUL_A
                     Else
                         Main.GDVChannels_A.Table.Rows(index)("Trunk") = False
                     End If
-                    If uj = index + 1 Then
+                    If PriorityChannel = index + 1 Then
                         Main.GDVChannels_A.Table.Rows(index)("Pri") = True
                     Else
                         Main.GDVChannels_A.Table.Rows(index)("Pri") = False
