@@ -133,11 +133,11 @@ Partial Public Class DynamicDatabase_D
 
     Public Sub SaveDBFile(FileName As String)
         FinishEdits()
-        Dim Text As String = GetDB.ToString
-        File.WriteAllText(FileName, Text)
+        Dim Contents As String = GetDB.ToString
+        File.WriteAllText(FileName, Contents)
         NewDBFlag = False
         Main.DBFile_D = FileName
-        DBHashCode = Text.GetHashCode
+        DBHashCode = Contents.GetHashCode
         UpdateCaption(False)
         AddToMRU_D(FileName)
         If Main.fMain IsNot Nothing Then Main.fMain.StatusBarDatabase()
