@@ -74,7 +74,7 @@ Partial Public Class FrmModifyHPDB
 
     ''' <summary>Browse for the HPDB folder on the computer (ButtonSD1) or on the scanner's card (ButtonSD2).</summary>
     Private Sub ButtonSD_Click(sender As Object, e As EventArgs) Handles ButtonSD1.Click, ButtonSD2.Click
-        Dim Target As Label = If(sender Is ButtonSD1, CType(LabelSD1, Label), LabelSD2)
+        Dim Target As Label = If(sender Is ButtonSD1, LabelSD1, LabelSD2)
         Using Dialog As New FolderBrowserDialog With {.SelectedPath = Target.Text}
             If Dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             Target.Text = Dialog.SelectedPath & Path.DirectorySeparatorChar
