@@ -3,7 +3,7 @@ using System.IO;
 using System.Reflection;
 using Xunit;
 
-public class Part003Tests
+public class MyFolderBrowserDialogTests
 {
     [Fact]
     public void General1_c_WritesTheObjectsTextToTheConsole()
