@@ -169,56 +169,51 @@ Partial Public Class DynamicDatabase_A
         FormatDataTrunkListBank(DataGrid41)
 
 
-        Dim Arg1 As Integer
-        Dim Arg2, Arg3, Arg4, Arg5, Arg6 As Integer
+        Dim ChannelColumn As Integer
+        Dim LastChannelColumn, ChannelGridWidth, TrunkGridWidth, LastTrunkColumn, TrunkColumn As Integer
         ' Grid width is the sum of the mapped column widths plus 1 pixel per column, then the row
         ' header. Columns with an empty MappingName are skipped. For example, mapped columns of
         ' 40, 90 and 60 give 41 + 91 + 61 = 193, and a 25-pixel header makes 218.
-        Arg2 = DataGrid11.TableStyles(0).GridColumnStyles.Count - 1
-        For Arg1 = 0 To Arg2
-            If DataGrid11.TableStyles(0).GridColumnStyles.Item(Arg1).MappingName <> String.Empty Then Arg3 = Arg3 + DataGrid11.TableStyles(0).GridColumnStyles.Item(Arg1).Width + 1
+        LastChannelColumn = DataGrid11.TableStyles(0).GridColumnStyles.Count - 1
+        For ChannelColumn = 0 To LastChannelColumn
+            If DataGrid11.TableStyles(0).GridColumnStyles.Item(ChannelColumn).MappingName <> String.Empty Then ChannelGridWidth = ChannelGridWidth + DataGrid11.TableStyles(0).GridColumnStyles.Item(ChannelColumn).Width + 1
         Next
 
-        Arg4 = DataGrid11.RowHeaderWidth
-        Arg3 = Arg3 + Arg4
+        ChannelGridWidth = ChannelGridWidth + DataGrid11.RowHeaderWidth
         ' All 11 channel grids take DataGrid11's width, so they must keep the same column layout
         ' as DataGrid11.
-        DataGrid11.Width = Arg3
-        DataGrid12.Width = Arg3
-        DataGrid13.Width = Arg3
-        DataGrid14.Width = Arg3
-        DataGrid15.Width = Arg3
-        DataGrid16.Width = Arg3
-        DataGrid17.Width = Arg3
-        DataGrid18.Width = Arg3
-        DataGrid19.Width = Arg3
-        DataGrid20.Width = Arg3
-        DataGrid21.Width = Arg3
+        DataGrid11.Width = ChannelGridWidth
+        DataGrid12.Width = ChannelGridWidth
+        DataGrid13.Width = ChannelGridWidth
+        DataGrid14.Width = ChannelGridWidth
+        DataGrid15.Width = ChannelGridWidth
+        DataGrid16.Width = ChannelGridWidth
+        DataGrid17.Width = ChannelGridWidth
+        DataGrid18.Width = ChannelGridWidth
+        DataGrid19.Width = ChannelGridWidth
+        DataGrid20.Width = ChannelGridWidth
+        DataGrid21.Width = ChannelGridWidth
 
 
-        ' Arg4 held DataGrid11's row header width, so it is reset before being reused as the trunk
-        ' list total. Trunk list columns add 3 pixels each instead of 1, and all 11 trunk grids
-        ' then take DataGrid31's width.
-        Arg4 = 0
-        Arg5 = DataGrid31.TableStyles.Item(0).GridColumnStyles.Count - 1
-        For Arg6 = 0 To Arg5
-            If DataGrid31.TableStyles.Item(0).GridColumnStyles.Item(Arg6).MappingName <> String.Empty Then Arg4 = Arg4 + DataGrid31.TableStyles.Item(0).GridColumnStyles.Item(Arg6).Width + 3
+        ' Trunk list columns add 3 pixels each instead of 1, and all 11 trunk grids then take
+        ' DataGrid31's width.
+        LastTrunkColumn = DataGrid31.TableStyles.Item(0).GridColumnStyles.Count - 1
+        For TrunkColumn = 0 To LastTrunkColumn
+            If DataGrid31.TableStyles.Item(0).GridColumnStyles.Item(TrunkColumn).MappingName <> String.Empty Then TrunkGridWidth = TrunkGridWidth + DataGrid31.TableStyles.Item(0).GridColumnStyles.Item(TrunkColumn).Width + 3
         Next
 
-        Dim Arg7 As Integer
-        Arg7 = DataGrid31.RowHeaderWidth
-        Arg4 = Arg4 + Arg7
-        DataGrid31.Width = Arg4
-        DataGrid32.Width = Arg4
-        DataGrid33.Width = Arg4
-        DataGrid34.Width = Arg4
-        DataGrid35.Width = Arg4
-        DataGrid36.Width = Arg4
-        DataGrid37.Width = Arg4
-        DataGrid38.Width = Arg4
-        DataGrid39.Width = Arg4
-        DataGrid40.Width = Arg4
-        DataGrid41.Width = Arg4
+        TrunkGridWidth = TrunkGridWidth + DataGrid31.RowHeaderWidth
+        DataGrid31.Width = TrunkGridWidth
+        DataGrid32.Width = TrunkGridWidth
+        DataGrid33.Width = TrunkGridWidth
+        DataGrid34.Width = TrunkGridWidth
+        DataGrid35.Width = TrunkGridWidth
+        DataGrid36.Width = TrunkGridWidth
+        DataGrid37.Width = TrunkGridWidth
+        DataGrid38.Width = TrunkGridWidth
+        DataGrid39.Width = TrunkGridWidth
+        DataGrid40.Width = TrunkGridWidth
+        DataGrid41.Width = TrunkGridWidth
     End Sub
 
     ''' <summary>
