@@ -150,11 +150,11 @@ Partial Public Class AudioControl
     End Sub
 
     ''' <summary>
-    ''' Draws the capture arrows and lines up to the ellipse. Bool1 only changes how far stereo
+    ''' Draws the capture arrows and lines up to the ellipse. ReachEllipse only changes how far stereo
     ''' lines reach. ShortLine leaves a gap before the ellipse. DrawMono replaces both channels with
     ''' one line at y 100.
     ''' </summary>
-    Private Sub DrawCaptureSide1(g As Graphics, Channels As String, Bool1 As Boolean, ShortLine As Boolean, DrawMono As Boolean)
+    Private Sub DrawCaptureSide1(g As Graphics, Channels As String, ReachEllipse As Boolean, ShortLine As Boolean, DrawMono As Boolean)
         Using p As New Pen(If(IsDarkMode, DMColors.Text, Color.Black))
 
             ' Two channels, with an arrowhead at x 22 to 32 on each line at y 70 and y 130.
@@ -175,7 +175,7 @@ Partial Public Class AudioControl
                 ' "Stereo" is the only value that keeps two lines. Any other text merges the
                 ' channels into one.
                 If Channels = "Stereo" Then
-                    If Bool1 Then
+                    If ReachEllipse Then
                         ' The ellipse has centre (420,100) and radii 40 and 50. At y 70 its left
                         ' edge is 420 − 40·√(1 − 0.36) ≈ 388, so 387 just meets the curve.
                         g.DrawLine(p, 320, 70, 387, 70)

@@ -2,7 +2,7 @@ Option Compare Text
 Partial Public Class Display
     Inherits System.Windows.Forms.UserControl
 
-    Private ty As Boolean
+    Private SpacerDotPending As Boolean
 
     ''' <summary>
     ''' Draws a right-pointing block arrow turned by Degrees. Adding 270 turns the rightward shape
@@ -311,9 +311,9 @@ Partial Public Class Display
                     .Location = New Point(x * 3 + 7, y * 3 + 7)
                 End With
                 If (inverse) Then g.FillRectangle(_ForeBrush, _rcPixel780_796)
-                ' ty is a field, so it outlives the call. It is set on every dot of an "L" in cell
+                ' SpacerDotPending is a field, so it outlives the call. It is set on every dot of an "L" in cell
                 ' 14 and cleared at the next dot in columns 85 to 89.
-                If ar = &H4C AndAlso pos = 14 Then ty = True
+                If ar = &H4C AndAlso pos = 14 Then SpacerDotPending = True
                 ' Code &H17 lights dot column xStart on in-cell rows 1 to 7; pos 3 gives x = 61.
                 If (ar = &H17 AndAlso Width1 <> 0 AndAlso Width1 <> 8) Then
                     With _extraPixel796
@@ -355,8 +355,8 @@ Partial Public Class Display
                         WritePixels796(g, x - 79, Width1, mycells, inverse)
                     Case 85 To 89
                         WritePixels796(g, x - 85, Width1, mycells, inverse)
-                        If ty Then
-                            ty = False
+                        If SpacerDotPending Then
+                            SpacerDotPending = False
                             ' (277, 19) is dot (90, 4): the spacer column to the right of cell 14,
                             ' in the top text row.
                             _extraPixel796.Location = New Point(277, 19)

@@ -6,7 +6,7 @@ Imports System.Text
 Partial Public Class FrmImportTree_B
     Inherits System.Windows.Forms.Form
 
-    Private iu As Integer
+    Private LastSelectedNodeHash As Integer
     Public WithEvents Button509 As System.Windows.Forms.Button
     Public WithEvents TreeView101 As MyTreeView_B
 
@@ -359,11 +359,11 @@ Partial Public Class FrmImportTree_B
 
         If Not tn Is Nothing Then
             ' Selection only changes for clicks no more than 14 pixels left of the node text, not
-            ' further left in the indent. iu holds the hash of the last node selected, so a second
+            ' further left in the indent. LastSelectedNodeHash holds the hash of the last node selected, so a second
             ' click on the same node does not set SelectedNode again.
             If e.X > (tn.Bounds.X - 14) Then
-                If iu <> tn.GetHashCode Then TreeView101.SelectedNode = tn
-                iu = tn.GetHashCode
+                If LastSelectedNodeHash <> tn.GetHashCode Then TreeView101.SelectedNode = tn
+                LastSelectedNodeHash = tn.GetHashCode
             End If
         End If
     End Sub

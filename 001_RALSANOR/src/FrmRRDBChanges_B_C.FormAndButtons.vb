@@ -120,7 +120,7 @@ Partial Public Class FrmRRDBChanges_B_C
         Main.FrmRRDBChanges1 = Nothing
     End Sub
 
-    Private fg As Boolean
+    Private Reloading As Boolean
 
     Private Sub ComboBox1_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.DropDownClosed
         _TestMode = ComboBox1.SelectedIndex
@@ -186,8 +186,8 @@ Partial Public Class FrmRRDBChanges_B_C
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' DoEvents below can deliver another click while the reload runs; the flag ignores it
         ' until this one finishes.
-        If fg Then Return
-        fg = True
+        If Reloading Then Return
+        Reloading = True
 
         ' The details window shows the old comparison, so it is dropped before reloading.
         If FrmRTB1 IsNot Nothing Then
@@ -204,7 +204,7 @@ Partial Public Class FrmRRDBChanges_B_C
         Call GetRRData1()
 
         Me.Cursor = Cursors.Arrow
-        fg = False
+        Reloading = False
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
