@@ -1357,8 +1357,7 @@ Public Class DynamicDatabase_B
         Get_ULDLRRDB_BeforeULDL_B(Systems.Select(Function(n) n.Text.ReplaceNoSpacesToLower).ToList, "UL")
         If Not frmDLUL.ULRadioButton3.Checked Then
             ' Systems already in the scanner go first: all of them, or those with the same name.
-            Dim InScanner As Dictionary(Of String, String) = GetSystemsFromScanner
-            For Each Pair As KeyValuePair(Of String, String) In InScanner
+            For Each Pair As KeyValuePair(Of String, String) In GetSystemsFromScanner
                 If frmDLUL.ULRadioButton1.Checked OrElse Systems.Any(Function(n) n.Text = Pair.Value) Then Send("DSY," & Pair.Key)
             Next
         End If

@@ -746,8 +746,7 @@ Partial Public NotInheritable Class General
     ''' bank 10 and item 10 are written "0". -1 for text that names no position.
     ''' </summary>
     Public Shared Function ConvertXYtoNumber_1(Position As String) As Integer
-        Dim s As String = If(Position, String.Empty).Replace(" ", String.Empty)
-        Return ConvertXYtoNumber_2(s)
+        Return ConvertXYtoNumber_2(If(Position, String.Empty).Replace(" ", String.Empty))
     End Function
 
     ''' <summary>As ConvertXYtoNumber_1 for the three characters without the space ("2C4").</summary>
