@@ -1340,10 +1340,10 @@ Public Class DynamicDatabase_B
     End Function
 
     ''' <summary>
-    ''' Asks the scanner for a new record index with Command,Parent and returns it.
+    ''' Asks the scanner for a new record index with Command,ParentIndex and returns it.
     ''' </summary>
-    Private Function Create(Command As String, Parameter As String) As String
-        Dim Reply As String = Send(Command & "," & Parameter)
+    Private Function Create(Command As String, ParentIndex As String) As String
+        Dim Reply As String = Send(Command & "," & ParentIndex)
         Dim Index As String = GetField(Reply, 1)
         Return If(Reply.StartsWith(Command & ",") AndAlso IsNumericStr(Index), Index, String.Empty)
     End Function

@@ -26,8 +26,8 @@ Public Class FrmColorTest1
                 Using b As New SolidBrush(Colors(i))
                     g.FillRectangle(b, r)
                 End Using
-                Dim Text As Color = If(Colors(i).GetBrightness > 0.5, Color.Black, Color.White)
-                TextRenderer.DrawText(g, If(Colors(i).IsNamedColor, Colors(i).Name, "#" & (Colors(i).ToArgb And &HFFFFFF).ToString("X6")), F, r, Text, TextFormatFlags.VerticalCenter)
+                Dim TextColor As Color = If(Colors(i).GetBrightness > 0.5, Color.Black, Color.White)
+                TextRenderer.DrawText(g, If(Colors(i).IsNamedColor, Colors(i).Name, "#" & (Colors(i).ToArgb And &HFFFFFF).ToString("X6")), F, r, TextColor, TextFormatFlags.VerticalCenter)
             Next
         End Using
     End Sub

@@ -13,19 +13,19 @@ Public Class MyComboBoxSpecial
         If e.Index < 0 OrElse e.Index >= Items.Count Then Exit Sub
         e.DrawBackground()
         Dim Pair() As String = TryCast(Items(e.Index), String())
-        Dim Text1 As String = If(Pair Is Nothing, CStr(Items(e.Index)), Pair(0))
-        Dim Left As Integer = e.Bounds.X + 2
+        Dim ItemText As String = If(Pair Is Nothing, CStr(Items(e.Index)), Pair(0))
+        Dim TextLeft As Integer = e.Bounds.X + 2
         If Pair IsNot Nothing AndAlso Pair.Length > 1 Then
             Dim Box As New Rectangle(e.Bounds.X + 2, e.Bounds.Y + 2, 20, e.Bounds.Height - 4)
             Using b As New SolidBrush(Color.FromName(Pair(1)))
                 e.Graphics.FillRectangle(b, Box)
             End Using
             e.Graphics.DrawRectangle(Pens.Black, Box)
-            Left = Box.Right + 4
-            Text1 &= "  (" & Pair(1) & ")"
+            TextLeft = Box.Right + 4
+            ItemText &= "  (" & Pair(1) & ")"
         End If
         Using b As New SolidBrush(If(Enabled, e.ForeColor, SystemColors.GrayText))
-            e.Graphics.DrawString(Text1, e.Font, b, Left, e.Bounds.Y + 1)
+            e.Graphics.DrawString(ItemText, e.Font, b, TextLeft, e.Bounds.Y + 1)
         End Using
         e.DrawFocusRectangle()
     End Sub
