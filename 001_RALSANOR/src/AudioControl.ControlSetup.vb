@@ -285,7 +285,7 @@ Partial Public Class AudioControl
         Dim B As Boolean
         ' When the recorder input is "URL" and the rate is above 8000, MP3 is forced. The notice
         ' appears only if the format had been WAV, so reapplying MP3 stays silent.
-        If Not SOIPClientSomething AndAlso ComboBox101.Text = "URL" AndAlso SampleRateREC > 8000 Then
+        If Not SOIPClientRunning AndAlso ComboBox101.Text = "URL" AndAlso SampleRateREC > 8000 Then
             If ComboBox104.Text = "WAV" Then B = True
             ComboBox104.Enabled = False
             ComboBox104.Text = "MP3"

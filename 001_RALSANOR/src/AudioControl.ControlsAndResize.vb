@@ -84,11 +84,11 @@ Partial Public Class AudioControl
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         DrawCapturePlaybackString(e.Graphics, False)
         'Draw depending on if SOIP client is running
-        If SOIPClientSomething = False Then ' SOIP client NOT running
-            ' Inside this branch SOIPClientSomething is already False, so the last argument is
+        If SOIPClientRunning = False Then ' SOIP client NOT running
+            ' Inside this branch SOIPClientRunning is already False, so the last argument is
             ' True only when ComboBox101 reads "URL". Under Option Compare Text, "url" and "Url"
             ' match too.
-            DrawCaptureSide1(e.Graphics, ChannelsRecord, False, False, IIf(SOIPClientSomething = False AndAlso ComboBox101.Text = "URL", True, False))
+            DrawCaptureSide1(e.Graphics, ChannelsRecord, False, False, IIf(SOIPClientRunning = False AndAlso ComboBox101.Text = "URL", True, False))
             DrawRecorder(e.Graphics, ChannelsRecord)
         Else 'SOIP client IS running
             DrawInternet(e.Graphics, 10)

@@ -103,8 +103,8 @@ Partial Public Class AudioControl
     End Sub
 
     Public Sub ComboBox101_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox101.SelectedIndexChanged
-        ' Nothing here applies while Main.SOIPClientSomething is set.
-        If Main.SOIPClientSomething Then Exit Sub
+        ' Nothing here applies while Main.SOIPClientRunning is set.
+        If Main.SOIPClientRunning Then Exit Sub
         ' A URL input has one channel, so the channel box is locked to Mono and the URL-only
         ' button and check box are shown.
         If ComboBox101.Text = "URL" Then
@@ -134,7 +134,7 @@ Partial Public Class AudioControl
     ''' </summary>
     Public Sub SetRecordModeControls(ByVal InternetMode As String)
         Dim IsNotSOIPClient As Boolean = True
-        If Main.SOIPClientSomething Then IsNotSOIPClient = False
+        If Main.SOIPClientRunning Then IsNotSOIPClient = False
         If IsNotSOIPClient Then
             If ComboBox101.Text = "URL" Then
                 ' URL layout: only the left slider and meter show, set 30 pixels lower than in the
@@ -651,7 +651,7 @@ Partial Public Class AudioControl
                 .CheckBox16.Visible = False
                 .ButtonWinMixer.Visible = False
                 AudioScope601.ClearScope()
-            ElseIf TabControl1.SelectedTab Is TabPage1 AndAlso Main.SOIPClientSomething Then
+            ElseIf TabControl1.SelectedTab Is TabPage1 AndAlso Main.SOIPClientRunning Then
                 .CheckBox16.Visible = False
                 .ButtonWinMixer.Visible = True
                 .ButtonWinMixer.Location = New System.Drawing.Point(395, 354)

@@ -50,8 +50,8 @@ Partial Public Class AudioControl
         Select Case AudioTestService
             Case "Recorder"
                 ' ShortLine is always True for the recorder. Mono is drawn only when
-                ' SOIPClientSomething is False and ComboBox101 reads "URL".
-                DrawCaptureSide1(e.Graphics, ChannelsRecord, True, True, If(SOIPClientSomething OrElse ComboBox101.Text <> "URL", 0, 1))
+                ' SOIPClientRunning is False and ComboBox101 reads "URL".
+                DrawCaptureSide1(e.Graphics, ChannelsRecord, True, True, If(SOIPClientRunning OrElse ComboBox101.Text <> "URL", 0, 1))
                 RecChannels = ChannelsRecord
             Case "Source Client"
                 DrawCaptureSide1(e.Graphics, ChannelsSC, True, If(fMain.SourceClient1 Is Nothing, 1, 0), If(ComboBox401.Text = "URL", 1, 0))

@@ -831,9 +831,9 @@ Partial Public NotInheritable Class General
     ''' <summary>Switches to the download/upload mode of the link the program uses: 7 through a remote server, 3 while serving clients, else 1 on the serial port.</summary>
     Public Shared Sub ChangeOperationModeDLUL()
         If Main.fMain IsNot Nothing Then Main.fMain.TimerPoll.Stop()
-        If Main.SOIPClientSomething Then
+        If Main.SOIPClientRunning Then
             Main.OperationMode = DLULMode.UL
-        ElseIf Main.SOIPServerSomething Then
+        ElseIf Main.SOIPServerRunning Then
             Main.OperationMode = DLULMode.DLC
         Else
             Main.OperationMode = DLULMode.DL

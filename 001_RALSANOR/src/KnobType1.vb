@@ -54,7 +54,7 @@ Public Class KnobType1
     End Sub
 
     Private Sub KnobType1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
-        If Main.SOIPClientSomething = True AndAlso Main.OperationMode = 5 Then Exit Sub
+        If Main.SOIPClientRunning = True AndAlso Main.OperationMode = 5 Then Exit Sub
         ' Focus is only taken when the press lands inside _KnobRect. The mouse-move and key
         ' handlers do nothing without it.
         _SetFocus = General.IsPointinRectangle(New Point(e.X, e.Y), _KnobRect)

@@ -90,7 +90,7 @@ Public Class KnobType2
     End Sub
 
     Private Sub KnobType2_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
-        If (Main.SOIPClientSomething AndAlso Main.OperationMode = Enums.State.SOIP) OrElse Not IsPointinRectangle(New Point(e.X, e.Y), _KnobRect) Then Exit Sub
+        If (Main.SOIPClientRunning AndAlso Main.OperationMode = Enums.State.SOIP) OrElse Not IsPointinRectangle(New Point(e.X, e.Y), _KnobRect) Then Exit Sub
 
         _SetFocus = True
         _KnobisMoving = True

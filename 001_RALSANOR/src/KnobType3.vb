@@ -99,7 +99,7 @@ Public Class KnobType3
     End Sub
 
     Private Sub KnobType3_MouseDown(sender As Object, e As MouseEventArgs) Handles Me.MouseDown
-        If Main.SOIPClientSomething AndAlso Main.OperationMode = 5 Then Exit Sub
+        If Main.SOIPClientRunning AndAlso Main.OperationMode = 5 Then Exit Sub
         If Not General.IsPointinRectangle(New Point(e.X, e.Y), _KnobRect) Then Exit Sub
         _SetFocus = True
         ' The reference angle is taken only when a drag starts, so a second press during a drag

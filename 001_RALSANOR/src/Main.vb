@@ -316,9 +316,9 @@ Public Module Main
     Public ShowScrollBars As Boolean
     Public SOIP_C_AutoStart As Boolean
     Public SOIP_S_AutoStart As Boolean
-    Public SOIPClientSomething As Boolean
-    Public SOIPServerSomething As Boolean
-    Public SourceClientSomething As Boolean
+    Public SOIPClientRunning As Boolean
+    Public SOIPServerRunning As Boolean
+    Public SourceClientRunning As Boolean
     Public StartTimeWS As Date
     Public TBS As TBS_A() = Enumerable.Range(0, 10).Select(Function(i) New TBS_A).ToArray
     Public TestToneFrequency As Integer = 1000
@@ -358,7 +358,7 @@ Public Module Main
     Public WaveOutID As String = String.Empty
     Public WebhookEnable As Boolean
     Public WebhookURL As String = String.Empty
-    Public WebServerSomething As Boolean
+    Public WebServerRunning As Boolean
     Public WriteChannelInfo As Boolean
     Public WriteScannerDataToFile As Integer
     Public WriteToneBegingRecording As Boolean

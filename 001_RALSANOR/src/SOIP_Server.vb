@@ -31,7 +31,7 @@ Public Class SOIP_Server
     Public Event DataReceivedDLUL(ByVal Data As String)
 
     Public Sub New(ByVal ServerPort As Integer, ByVal Password As String, ByVal MaxConn As Integer)
-        Main.SOIPServerSomething = True
+        Main.SOIPServerRunning = True
         _ServerPort = ServerPort
         _Password = Password
         _MaxConn = MaxConn
@@ -288,7 +288,7 @@ Public Class SOIP_Server
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             On Error Resume Next
-            Main.SOIPServerSomething = False
+            Main.SOIPServerRunning = False
             Dim cUserConnection As SOIP_Server_UserConnection
             For Each m_clientObject As Object In ClientSnapshot()
                 cUserConnection = CType(m_clientObject, SOIP_Server_UserConnection)

@@ -34,7 +34,7 @@ Public Class SourceClient
                    Port As String, Pass As String, Mount As String, FeedID As String, MetaDataInBand As Boolean, mp3BitRate As Integer, Channels As String,
                    SampleRate As Integer, CombineBytes As Boolean)
         ' This flag is set while a client exists and is cleared in Dispose.
-        Main.SourceClientSomething = True
+        Main.SourceClientRunning = True
         _ServerType = ServerType
         _Address = Address
         ' Bare IPv6 literals are wrapped in brackets. An address that is already bracketed also
@@ -541,7 +541,7 @@ Public Class SourceClient
                 RemoveHandler _PollServerTimer.Elapsed, AddressOf PollServerTimerEvent
             End If
 
-            SourceClientSomething = False
+            SourceClientRunning = False
         End If
         Me.disposedValue = True
     End Sub

@@ -260,7 +260,7 @@ Partial Public Class WebServer
             ' Each cleanup step runs even if an earlier one throws.
             On Error Resume Next
 
-            WebServerSomething = False
+            WebServerRunning = False
 
             ' The timer is stopped and unhooked before the clients are disposed, so no tick runs
             ' against the connections being removed.

@@ -69,7 +69,7 @@ Partial Public Class WebServer
             HtmlHeadTitle As String, ReverseProxyHostName As String, ByRef Error0 As String)
         MyBase.New()
 
-        Main.WebServerSomething = True
+        Main.WebServerRunning = True
 
         _ServerPort = ServerPort
         UseSSL = SecureConnection
