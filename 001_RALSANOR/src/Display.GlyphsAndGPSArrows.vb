@@ -311,8 +311,8 @@ Partial Public Class Display
                     .Location = New Point(x * 3 + 7, y * 3 + 7)
                 End With
                 If (inverse) Then g.FillRectangle(_ForeBrush, _rcPixel780_796)
-                ' SpacerDotPending is a field, so it outlives the call. It is set on every dot of an "L" in cell
-                ' 14 and cleared at the next dot in columns 85 to 89.
+                ' SpacerDotPending is a field, so it outlives the call. It is set on every dot of an
+                ' "L" in cell 14 and cleared at the next dot in columns 85 to 89.
                 If ar = &H4C AndAlso pos = 14 Then SpacerDotPending = True
                 ' Code &H17 lights dot column xStart on in-cell rows 1 to 7; pos 3 gives x = 61.
                 If (ar = &H17 AndAlso Width1 <> 0 AndAlso Width1 <> 8) Then

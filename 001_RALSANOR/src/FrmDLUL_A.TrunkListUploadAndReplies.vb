@@ -205,9 +205,9 @@ Partial Public Class FrmDLUL_A
                 index = CInt(Mid(instr1, 2, 3).Replace("000", "1000")) - 1
                 If index > -1 AndAlso index < Main.GDVChannels_A.Table.Rows.Count Then
                     s = instr1.Split(vbCr.ToCharArray)
-                    ' PriorityChannel keeps the priority channel number across calls. Responses without a
-                    ' seventh line compare against the last one seen. It starts at 0, which
-                    ' matches no channel.
+                    ' PriorityChannel keeps the priority channel number across calls. Responses
+                    ' without a seventh line compare against the last one seen. It starts at 0,
+                    ' which matches no channel.
                     If s.Length = 7 AndAlso s(6) <> String.Empty Then PriorityChannel = CInt(Mid(s(6), 5, 3).Replace("000", "1000"))
                     Main.GDVChannels_A.Table.Rows(index).BeginEdit()
                     ' Eight digits get a point after the fourth, so "01234567" becomes

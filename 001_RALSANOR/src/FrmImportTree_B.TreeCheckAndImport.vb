@@ -359,8 +359,8 @@ Partial Public Class FrmImportTree_B
 
         If Not tn Is Nothing Then
             ' Selection only changes for clicks no more than 14 pixels left of the node text, not
-            ' further left in the indent. LastSelectedNodeHash holds the hash of the last node selected, so a second
-            ' click on the same node does not set SelectedNode again.
+            ' further left in the indent. LastSelectedNodeHash holds the hash of the last node
+            ' selected, so a second click on the same node does not set SelectedNode again.
             If e.X > (tn.Bounds.X - 14) Then
                 If LastSelectedNodeHash <> tn.GetHashCode Then TreeView101.SelectedNode = tn
                 LastSelectedNodeHash = tn.GetHashCode
