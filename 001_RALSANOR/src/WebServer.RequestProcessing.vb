@@ -32,10 +32,10 @@ Partial Public Class WebServer
 
                         Select Case s(0)
                             Case "T" 'client requested a ping. This mechanism keeps the connection open for older versions of IE.
-                                'sData = continue appending the letter A to the data
-                                If s.Length > 1 Then
+                                'sData = continue appending the letter A to the data, up to a 16-bit frame's length
+                                Dim NumTimes As Integer
+                                If s.Length > 1 AndAlso Integer.TryParse(s(1), NumTimes) AndAlso NumTimes <= UShort.MaxValue Then
                                     Dim StringB As New StringBuilder
-                                    Dim NumTimes As Integer = CInt(s(1))
                                     For count = 1 To NumTimes
                                         StringB.Append("A")
                                     Next

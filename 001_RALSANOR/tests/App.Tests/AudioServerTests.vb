@@ -493,6 +493,26 @@ Public Class AudioServerTests
             Dim Accept As String = Convert.ToBase64String(System.Security.Cryptography.SHA1.Create.ComputeHash(Encoding.ASCII.GetBytes(Key & "258EAFA5-E914-47DA-95CA-C5AB0DC85B11")))
             Assert.Contains("Sec-WebSocket-Accept: " & Accept & vbCrLf, Exchange(Port, "GET / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Upgrade: websocket" & vbCrLf & "Connection: Upgrade" & vbCrLf & "Sec-WebSocket-Key: " & Key & vbCrLf & vbCrLf))
 
+            ' On the open socket a ping whose count is no number gets no answer, and the next ping
+            ' is answered with its count of A's.
+            Using Client As New TcpClient
+                Client.Connect(IPAddress.Loopback, Port)
+                Client.ReceiveTimeout = 1000
+                Dim Socket As NetworkStream = Client.GetStream
+                Dim Upgrade() As Byte = Encoding.ASCII.GetBytes("GET / HTTP/1.1" & vbCrLf & "Host: localhost" & vbCrLf & "Upgrade: websocket" & vbCrLf & "Connection: Upgrade" & vbCrLf & "Sec-WebSocket-Key: " & Key & vbCrLf & vbCrLf)
+                Socket.Write(Upgrade, 0, Upgrade.Length)
+                Dim Buffer(8191) As Byte
+                Socket.Read(Buffer, 0, Buffer.Length)
+                For Each Ping As String In {"T,x", "T,3"}
+                    ' A client frame: text, masked with a zero key.
+                    Dim Frame() As Byte = New Byte() {&H81, CByte(&H80 Or Ping.Length), 0, 0, 0, 0}.Concat(Encoding.ASCII.GetBytes(Ping)).ToArray
+                    Socket.Write(Frame, 0, Frame.Length)
+                    Threading.Thread.Sleep(300)
+                Next
+                Dim Replies As String = Encoding.GetEncoding(28591).GetString(Buffer, 0, Socket.Read(Buffer, 0, Buffer.Length))
+                Assert.Equal(Chr(&H81) & Chr(5) & "T,AAA", Replies)
+            End Using
+
             Server.StopServer(String.Empty)
         End Using
     End Sub
