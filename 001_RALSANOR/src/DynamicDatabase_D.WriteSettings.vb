@@ -208,10 +208,10 @@ Partial Public Class DynamicDatabase_D
                 tmpString = String.Empty
                 For Each row As DataGridViewRow In DataGridViewSearchBanks.Rows
                     ' In the step mapping, labels that contain a shorter label are replaced first:
-                    ' "6.25K" before "25K" and "12.5K" before "5K". Moving a shorter one earlier
-                    ' would rewrite part of the longer label.
+                    ' "6.25K" and "3.125K" before "25K", "12.5K" before "2.5K" and "5K". Moving a
+                    ' shorter one earlier would rewrite part of the longer label.
                     sb.Append("CSP" + Comma + row.Cells("Index").Value.ToString + Comma + row.Cells("SearchName").Value.ToString + Comma + FormatFreq2(row.Cells("LowerFrequency").Value.ToString) + Comma + FormatFreq2(row.Cells("UpperFrequency").Value.ToString) + Comma + _
-                              row.Cells("Step").Value.ToString.Replace("Auto", "AUTO").Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("9K", "900").Replace("10K", "1000").Replace("12.5K", "1250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500").Replace("2.5K", "250").Replace("3.125K", "312") + Comma + _
+                              row.Cells("Step").Value.ToString.Replace("Auto", "AUTO").Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("9K", "900").Replace("10K", "1000").Replace("12.5K", "1250").Replace("3.125K", "312").Replace("2.5K", "250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500") + Comma + _
                               row.Cells("Modulation").Value.ToString.Replace("Auto", "AUTO") + Comma + ToBoolString(row.Cells("Att").Value.ToString) + Comma + row.Cells("Delay").Value.ToString.Replace(" Sec.", String.Empty) + Comma + ToBoolString(row.Cells("Record").Value.ToString) + Comma + row.Cells("D_WAITING").Value.ToString.Replace(" ms", String.Empty) + CRLF)
                     tmpString = tmpString + ToBoolString(Not ToBool(row.Cells("Status").Value))
                 Next
@@ -304,7 +304,7 @@ Partial Public Class DynamicDatabase_D
                 For Each row As DataGridViewRow In DataGridViewBandDefaults.Rows
                     ' Unlike CSP, no "Auto" step is mapped here.
                     sb.Append("DBC" + Comma + row.Cells("Index").Value.ToString + _
-                              Comma + row.Cells("Step").Value.ToString.Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("9K", "900").Replace("10K", "1000").Replace("12.5K", "1250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500").Replace("2.5K", "250").Replace("3.125K", "312") + _
+                              Comma + row.Cells("Step").Value.ToString.Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("9K", "900").Replace("10K", "1000").Replace("12.5K", "1250").Replace("3.125K", "312").Replace("2.5K", "250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500") + _
                               Comma + row.Cells("Modulation").Value.ToString + CRLF)
                 Next
 

@@ -80,9 +80,11 @@ Public Class ExitAndEditorsTests
             Assert.Equal(14, Lists.Rows.Count)
             Lists.Rows(11).Cells("Bank1").Value = "Racing"
             Lists.Rows(12).Cells("Status").Value = False
+            Editor.DataGridViewSearchBanks.Rows(0).Cells("Step").Value = "2.5K"
             Editor.SaveDBFile(FileName)
             ' Racing is the 22nd service, sent as 23; a bank left unassigned as 1.
             Assert.Contains("SLS,12,Custom 1,23,1,1,1,1,1,1,1,1,1", File.ReadAllLines(FileName))
+            Assert.Equal("250", File.ReadAllLines(FileName).First(Function(l) l.StartsWith("CSP,")).Split(","c)(5))
 
             MenuItem(Editor, "NewMenuItem").PerformClick()
             Editor.OpenDBFile(FileName)
