@@ -67,7 +67,7 @@ Partial Public Class FrmImportRR_A_B_C_D
         e.Handled = General.TextBoxNumbersAndDashPeriodPlusOnly(e)
     End Sub
 
-    Private Sub TextBox2004_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2004.KeyPress, TextBox2002.KeyPress
+    Private Sub TextBox2004_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2004.KeyPress
         e.Handled = General.TextBoxNumbersAndPeriodOnly(e)
     End Sub
 

@@ -134,6 +134,12 @@ Public Class OptionsLocationTests
             Assert.Contains("License: Franklin County Board of Commissioners", Results.Text)
             Assert.Contains("Radio Service: PW - Public Safety Pool, Conventional", Results.Text)
             Assert.True(Find(Of Button)(Import, "Button2002").Enabled)
+
+            ' Searching by coordinates, the latitude box takes a minus sign.
+            Find(Of RadioButton)(Import, "RadioButton2003").Checked = True
+            Dim Minus As New KeyPressEventArgs("-"c)
+            GetType(TextBox).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find(Of TextBox)(Import, "TextBox2002"), {Minus})
+            Assert.False(Minus.Handled)
             Import.Close()
             Main.DynDB_C.Close()
         Finally
