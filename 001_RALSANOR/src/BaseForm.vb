@@ -104,10 +104,11 @@ Public Class BaseForm
                 ' base handler.
                 fMain.WindowsShutdown()
         End Select
-        ' Any exception from the base handler is discarded here and does not propagate further.
+        ' An exception from the base handler goes to the application's thread exception handling.
         Try
             MyBase.WndProc(m)
         Catch ex As Exception
+            Application.OnThreadException(ex)
         End Try
     End Sub
 

@@ -70,4 +70,21 @@ Public Class FrmMainTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnErrorWhileAWindowHandlesAMessageReachesTheThreadExceptionHandler()
+        Dim Failure As Exception = Nothing
+        Dim Catcher As Threading.ThreadExceptionEventHandler = Sub(s, e) Failure = e.Exception
+        AddHandler Application.ThreadException, Catcher
+        Try
+            Using Window As New BaseForm
+                AddHandler Window.Paint, Sub() Throw New InvalidOperationException("Paint failed")
+                Window.Show()
+                Window.Refresh()
+            End Using
+        Finally
+            RemoveHandler Application.ThreadException, Catcher
+        End Try
+        Assert.Equal("Paint failed", Failure?.Message)
+    End Sub
+
 End Class
