@@ -283,7 +283,7 @@ Public Class FrmImportCSV
         Try
             Dim IData As IDataObject = Clipboard.GetDataObject
             If IData.GetDataPresent(DataFormats.Text) Then
-                Dim Data() As String = CType(IData.GetData(DataFormats.Text), String).Split(ControlChars.CrLf)
+                Dim Data() As String = CType(IData.GetData(DataFormats.Text), String).Split({ControlChars.CrLf}, StringSplitOptions.None)
                 ProcessData(Data)
             End If
 
@@ -332,8 +332,9 @@ Public Class FrmImportCSV
             ' Lines that are empty or only whitespace add no row.
             If Data(LineNum).Trim <> String.Empty Then
                 Dim TextLine() As String = Data(LineNum).Split(Ch)
-                ' Fields fill the columns by index, starting at Col0.
-                DataGridView14.Rows.Add(TextLine)
+                ' Fields fill the columns by index, starting at Col0. Only the first nine are kept,
+                ' as the tenth column is the Ignore box.
+                DataGridView14.Rows.Add(TextLine.Take(9).ToArray)
             End If
         Next
 

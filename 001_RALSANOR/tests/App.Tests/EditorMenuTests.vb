@@ -96,6 +96,13 @@ Public Class EditorMenuTests
             Editor.TreeView101.SelectedNode = Nothing
             Import.Button5.PerformClick()
             Assert.Equal("County Fire Disp", Editor.TreeView101.Nodes(1).Nodes(0).Nodes(0).Text)
+
+            ' A later line starts at its first field, and a line of ten fields leaves Ignore unticked.
+            Assert.Equal("460.0250", Import.DataGridView14.Rows(1).Cells(0).Value)
+            Clipboard.SetDataObject("1,2,3,4,5,6,7,8,9,10", False)
+            Import.Button3.PerformClick()
+            Assert.Equal("9", Import.DataGridView14.Rows(0).Cells(8).Value)
+            Assert.Null(Import.DataGridView14.Rows(0).Cells(9).Value)
         Finally
             If Import IsNot Nothing Then Import.Dispose()
             DatabaseDTests.EndMain()
