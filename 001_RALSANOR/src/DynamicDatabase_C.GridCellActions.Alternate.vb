@@ -65,10 +65,7 @@ Partial Public Class DynamicDatabase_C
                             ' Read-only cells are neither copied nor cleared, so the clipboard
                             ' holds only the editable cells.
                             If Not Dgv.Item(ColumnIndex, RowLoop).ReadOnly Then
-                                ' The cell value must not be Nothing. ToString would throw, and
-                                ' the catch would end the whole operation with the clipboard
-                                ' unchanged.
-                                Dim Appendme As String = Dgv.Item(ColumnIndex, RowLoop).Value.ToString
+                                Dim Appendme As String = Convert.ToString(Dgv.Item(ColumnIndex, RowLoop).Value)
                                 If sb Is Nothing Then sb = New System.Text.StringBuilder
                                 sb.Append(Appendme & Chr(13)) 'CR2LF was replaced with CR earlier in processing before tokens were added
                                 If Dgv.Columns(ColumnIndex).ValueType.ToString = "System.Boolean" Then
@@ -135,7 +132,7 @@ Partial Public Class DynamicDatabase_C
                             End If
                         Case "Copy" 'append cells contents, save the entire row as we copy to the clipboard
                             ' Copy includes read-only cells, unlike Cut.
-                            Dim Appendme As String = Dgv.Item(ColumnIndex, RowLoop).Value.ToString
+                            Dim Appendme As String = Convert.ToString(Dgv.Item(ColumnIndex, RowLoop).Value)
                             If sb Is Nothing Then sb = New System.Text.StringBuilder
                             sb.Append(Appendme & Chr(13)) 'CR2LF was replaced with CR earlier in processing before tokens were added
                         Case "Paste" 'apply contents of special list to clipboard
@@ -338,7 +335,7 @@ Partial Public Class DynamicDatabase_C
                                             ' No check is made beyond keeping the first 10
                                             ' characters of the quote-stripped text.
                                             Dgv.Item(ColumnIndex, RowLoop).Value = Mid(MyNewText, 1, 10)
-                                        ElseIf Dgv.Columns(ColumnIndex).Name.Equals("AudioType") Then
+                                        ElseIf Dgv.Name = "MyDataGridView_C_TP14_1" AndAlso Dgv.Columns(ColumnIndex).Name.Equals("AudioType") Then
                                             MyNewText = ClipBoardRows(ClipBoardRowIdx).Replace(Chr(34), [String].Empty)
                                             MyNewText = StrConv(MyNewText.Trim, VbStrConv.ProperCase)
                                             ' String.Contains is case-sensitive, so the ProperCase
@@ -452,7 +449,7 @@ Partial Public Class DynamicDatabase_C
                                     NumbersStartAt = -1
                                     ' Trailing spaces are trimmed so that "Unit 7 " still ends in
                                     ' digits.
-                                    MyNewText = Dgv.Item(ColumnIndex, RowIndex).Value.ToString.TrimEnd()
+                                    MyNewText = Convert.ToString(Dgv.Item(ColumnIndex, RowIndex).Value).TrimEnd()
                                     ' Collects the run of trailing digits. Example: "Fire 07"
                                     ' gives prefix "Fire ", digits "07", start 7, width 2. The
                                     ' rows then read "Fire 07", "Fire 08" and so on up to "Fire
@@ -485,19 +482,19 @@ Partial Public Class DynamicDatabase_C
                             End If
                         Case "Proper Case"
                             If Not Dgv.Item(ColumnIndex, RowLoop).ReadOnly Then
-                                Dim s As String = Dgv.Item(ColumnIndex, RowLoop).Value.ToString
+                                Dim s As String = Convert.ToString(Dgv.Item(ColumnIndex, RowLoop).Value)
                                 ' ProperCase capitalises the first letter of each word and
                                 ' lowercases the rest. Example: "FIRE DEPT" becomes "Fire Dept".
                                 Dgv.Item(ColumnIndex, RowLoop).Value = StrConv(s, VbStrConv.ProperCase)
                             End If
                         Case "Upper Case"
                             If Not Dgv.Item(ColumnIndex, RowLoop).ReadOnly Then
-                                Dim s As String = Dgv.Item(ColumnIndex, RowLoop).Value.ToString
+                                Dim s As String = Convert.ToString(Dgv.Item(ColumnIndex, RowLoop).Value)
                                 Dgv.Item(ColumnIndex, RowLoop).Value = s.ToUpper
                             End If
                         Case "Lower Case"
                             If Not Dgv.Item(ColumnIndex, RowLoop).ReadOnly Then
-                                Dim s As String = Dgv.Item(ColumnIndex, RowLoop).Value.ToString
+                                Dim s As String = Convert.ToString(Dgv.Item(ColumnIndex, RowLoop).Value)
                                 Dgv.Item(ColumnIndex, RowLoop).Value = s.ToLower
                             End If
                     End Select
