@@ -430,7 +430,7 @@ Public Class FrmBandScopeCustomSearch
             Case Main.RadioType.BR330T, Main.RadioType.BCD396T
                 For Each lRow As DataGridViewRow In DataGridView12.Rows
                     fMain.TxrxSerialPortDLULModes("CSP," & CStr(lRow.Cells(0).Value).Replace("10", "0") & "," & CStr(lRow.Cells(1).Value) & "," & FormatFreq2(lRow.Cells(3).Value) & "," & FormatFreq2(lRow.Cells(4).Value) & "," _
-                                  & CStr(lRow.Cells(5).Value).Replace("Auto", "AUTO").Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("10K", "1000").Replace("12.5K", "1250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500") & "," _
+                                  & CStr(lRow.Cells(5).Value).Replace("Auto", "AUTO").Replace("6.25K", "625").Replace("7.5K", "750").Replace("8.33K", "833").Replace("9K", "900").Replace("10K", "1000").Replace("12.5K", "1250").Replace("15K", "1500").Replace("20K", "2000").Replace("25K", "2500").Replace("50K", "5000").Replace("100K", "10000").Replace("5K", "500") & "," _
                                   & CStr(lRow.Cells(6).Value).Replace("Auto", "AUTO") & "," _
                                   & ToBoolString(lRow.Cells(7).Value) & "," _
                                   & CStr(lRow.Cells(8).Value).Replace(" Sec.", String.Empty) & "," _
