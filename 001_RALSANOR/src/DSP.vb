@@ -206,9 +206,9 @@ Public Class DSP
 
     Public Shared Function DynamicRangeCompressor(ByVal Input As Short) As Short
 
-        ' Square-root curve: 8192 becomes 16384; a negative input yields NaN, which CShort cannot
-        ' convert.
-        DynamicRangeCompressor = CShort(32767 * (Input / 32767) ^ CDbl(0.5))
+        ' Square-root curve on the magnitude, keeping the sign: 8192 becomes 16384 and -8192
+        ' becomes -16384.
+        DynamicRangeCompressor = CShort(Math.Sign(Input) * 32767 * Math.Abs(Input / 32767) ^ CDbl(0.5))
 
     End Function
 
