@@ -570,7 +570,12 @@ Partial Public Class FrmRRImport
             End If
 
             bank1z = GetEndingChannel_A_D(bank1a)
-            If bank1z = 0 Then Exit Sub
+            If bank1z = 0 Then
+                Button512.Enabled = True
+                fMain.Cursor = Cursors.Arrow
+                Me.Cursor = Cursors.Arrow
+                Exit Sub
+            End If
 
             ' Room left is from the start channel to the end of its bank. For example, starting at
             ' 5 in a bank ending at 50 leaves 46 channels, so selecting 60 warns that 46 will be
@@ -592,6 +597,7 @@ Partial Public Class FrmRRImport
                 startbank = (bank1a - 1) * 100 + SingleNarrowBand
                 endbank = 100 * bank1a
                 If endbank = 0 Then
+                    Button512.Enabled = True
                     fMain.Cursor = Cursors.Arrow
                     Me.Cursor = Cursors.Arrow
                     Exit Sub
