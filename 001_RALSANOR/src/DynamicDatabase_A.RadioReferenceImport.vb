@@ -318,9 +318,9 @@ Partial Public Class DynamicDatabase_A
                                     txt1(3) = parts(2)
                                     txt1(4) = "False"
                                     txt1(5) = "False"
-                                    ' On a line with fewer than 15 fields this errors, and under
-                                    ' On Error Resume Next the field stays "False".
-                                    If parts(14) = "1" Then txt1(5) = "True"
+                                    ' A line with fewer than 15 fields has no encryption flag and
+                                    ' the field stays "False".
+                                    If parts.Length > 14 AndAlso parts(14) = "1" Then txt1(5) = "True"
                                     txt1(6) = "False"
                                     txt1(7) = "False"
                                     txt1(8) = "False"

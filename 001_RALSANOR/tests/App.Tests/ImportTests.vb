@@ -156,6 +156,9 @@ Public Class ImportTests
             Dim Imported As Data.DataRow = Rows.Cast(Of Data.DataRow).First(Function(r) Not IsDBNull(r("Frequency")) AndAlso CDec(r("Frequency")) = 154.905D)
             Assert.Equal(1, CInt(Imported("Channel")))
             Assert.Equal("OSP Disp", Imported("Text Tag").ToString)
+            ' A channel line without the encryption field imports unlocked.
+            Main.DynDB_A.Import(3, Nothing, New List(Of String) From {"CIN,OSP Disp,District Dispatch,154.905,CSQ,KSB471,FM,Base Mobile"}, 2, 100, 1, 1, 100)
+            Assert.False(CBool(Rows(1)("LO")))
             Import.Close()
         Finally
             If Main.fMain IsNot Nothing Then DatabaseDTests.EndMain()
