@@ -241,8 +241,8 @@ Partial Public Class FrmRRDBChanges_B_C
 
 
     Private Sub GetRRSystem(ByRef List As List(Of String))
-        ' Any failing statement, including a web call, is skipped and the next one runs. This can
-        ' leave List partial or empty with no error shown.
+        ' A failing statement is skipped and the next one runs. A failed web call is shown
+        ' instead and leaves List empty, so nothing is compared.
         On Error Resume Next
         Dim TV As New TreeView
         Dim GroupSiteList As New List(Of String)
@@ -271,6 +271,7 @@ Partial Public Class FrmRRDBChanges_B_C
                 GroupSiteList.Add(el.Remove(0, 2))
             End If
         Next
+        On Error GoTo ServiceFailed
         Select Case _RRtype
             Case "1", "2", "4"
                 Dim agencyinfo As com.radioreference.api.AgencyInfo = GetAgencyInfo(_aid)
@@ -290,7 +291,11 @@ Partial Public Class FrmRRDBChanges_B_C
                 If Not IsNumericStr(_sid) Then Exit Sub
                 RetriveDataTrunking(TV, _RRtype, _sid, GroupSiteList)
         End Select
+        On Error Resume Next
         EnumerateTreeImport(TV.Nodes, List)
+        Exit Sub
+ServiceFailed:
+        Message(Me, Err.Description, False)
     End Sub
 
     Private Sub GetRR_DMROneFreq()
@@ -425,9 +430,11 @@ Partial Public Class FrmRRDBChanges_B_C
                 TN1.Tag = "SIN," & cat(0).cid & ",CNV," & ch1 & "," & TextToFilter & ",RR=" & RRType & ",aid=" & agencyinfo.aid.ToString & ",ctid=" & ct & ",cid=" & cat(0).cid.ToString
                 TreeNodeText(ch1, TN1)
                 TV.Nodes.Add(TN1)
+                On Error GoTo 0
                 For G = 0 To cat.Length - 1
                     RetriveDataConventionalGroups(RRType, cat, agencyinfo, G, TN1)
                 Next
+                On Error Resume Next
             End If
         Else
             For G = 0 To cat.Length - 1 'State and County
@@ -442,10 +449,13 @@ Partial Public Class FrmRRDBChanges_B_C
                     TN1.Tag = "SIN," & cat(G).cid & ",CNV," & ch1 & "," & TextToFilter & ",RR=" & RRType & ",aid=" & String.Empty & ",ctid=" & ct & ",cid=" & cat(G).cid.ToString
                     TreeNodeText(ch1, TN1)
                     TV.Nodes.Add(TN1)
+                    On Error GoTo 0
                     RetriveDataConventionalGroups(RRType, cat, Nothing, G, TN1)
+                    On Error Resume Next
                 End If
             Next
         End If
+        On Error GoTo 0
         If TV.Nodes.Count > 0 Then EnumerateTreeViewGetFrequencies(TV.Nodes)
     End Sub
 
@@ -486,9 +496,8 @@ Partial Public Class FrmRRDBChanges_B_C
                 rang = agencyinfo.range.ToString
             End If
             If lat = "0" AndAlso lon = "0" Then
-                ' Needs a numeric _ctid. An error here is not handled in this method. It returns
-                ' to the caller's On Error Resume Next, which carries on after the call, so this
-                ' category's remaining subcategories are not added. The county lookup runs once
+                ' Needs a numeric _ctid. An error here is not handled in this method or its
+                ' caller: GetRRSystem shows it and compares nothing. The county lookup runs once
                 ' for every subcategory that reaches it.
                 Dim CountyInfo As com.radioreference.api.CountyInfo = _rr.getCountyInfo(CInt(_ctid), _AuthInfo1)
                 If CountyInfo IsNot Nothing Then

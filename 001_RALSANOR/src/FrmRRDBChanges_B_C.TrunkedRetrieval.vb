@@ -14,7 +14,8 @@ Partial Public Class FrmRRDBChanges_B_C
 
     Private Sub EnumerateTreeViewGetFrequencies(nodecollection As TreeNodeCollection)
         ' A failing statement is skipped and execution continues with the next one. One bad
-        ' channel does not stop the rest of the tree.
+        ' channel does not stop the rest of the tree; a failed web service call stops it and
+        ' raises its error to the caller.
         On Error Resume Next
         ' Without credentials no web service call is made and the tree is left as it is.
         If _AuthInfo1 Is Nothing Then
@@ -36,7 +37,9 @@ Partial Public Class FrmRRDBChanges_B_C
                     If Values IsNot Nothing Then
                         If Values.Length > 3 Then
                             Dim fq As com.radioreference.api.freq() = Nothing
+                            On Error GoTo 0
                             fq = _rr.getSubcatFreqs(CInt(Values(1)), _AuthInfo1)
+                            On Error Resume Next
                             If fq IsNot Nothing Then
                                 For n = 0 To fq.Length - 1
                                     ' enc = 2 marks an encrypted channel. It is dropped only when
@@ -84,7 +87,9 @@ Partial Public Class FrmRRDBChanges_B_C
                 End If
             End If
             If DropDown.Nodes.Count > 0 Then
+                On Error GoTo 0
                 EnumerateTreeViewGetFrequencies(DropDown.Nodes)
+                On Error Resume Next
             End If
         Next
     End Sub
@@ -160,13 +165,16 @@ Partial Public Class FrmRRDBChanges_B_C
     ''' <param name="RRType">RadioReference.com Database Origin.</param>
     ''' <param name="sid">SID of system to download</param>
     Private Sub RetriveDataTrunking(ByVal TV As TreeView, ByVal RRType As String, ByVal sid As String, ByVal groupsiteList As List(Of String))
-        ' Only errors from getTrsDetails or the call itself are shown to the user.
+        ' Errors from the web service calls are shown to the user, and a tree left partly
+        ' filled is emptied so that it is not compared.
         Try
             Dim trs As com.radioreference.api.Trs = _rr.getTrsDetails(CInt(sid), _AuthInfo1)
             RetriveDataTrunking1(TV, 5, sid, trs, groupsiteList)
         Catch soapEx As SoapException
+            TV.Nodes.Clear()
             Common_PS_RF.Message(Me, soapEx.Message, False)
         Catch ex As Exception
+            TV.Nodes.Clear()
             Common_PS_RF.Message(Me, ex.Message, False)
         End Try
     End Sub
@@ -178,8 +186,8 @@ Partial Public Class FrmRRDBChanges_B_C
     ''' <param name="sid">SID of system to download</param>
     ''' <param name="trs">The download data from WS</param>
     Private Sub RetriveDataTrunking1(ByVal TV As TreeView, ByVal RRType As Integer, ByVal sid As String, ByVal trs As com.radioreference.api.Trs, ByVal groupsiteList As List(Of String))
-        ' A failing statement is skipped and the next one runs, so web service errors here never
-        ' reach the handlers in RetriveDataTrunking.
+        ' A failing statement is skipped and the next one runs. The web service calls alone
+        ' raise their errors to the handlers in RetriveDataTrunking.
         On Error Resume Next
         If trs IsNot Nothing Then
             With trs
@@ -260,7 +268,9 @@ Partial Public Class FrmRRDBChanges_B_C
                 NewTreeView.Tag = "SIN," & sid & "," & "," & TempIn & "," & .sType & "," & .sFlavor & "," & .sVoice & "," & fleetmap1 & "," & FrqRange1 & "," & FrqRange2 & "," & FrqRange3 & "," & FrqRange4 & "," & FrqRange5 & "," & FrqRange6 & "," & FormatLocation(.lat.ToString) & "," & FormatLocation(.lon.ToString) & "," & .range & "," & TNE & ",RR=" & RRType & ",sid=" & sid
                 TreeNodeText(TempIn, NewTreeView)
                 TV.Nodes.Add(NewTreeView)
+                On Error GoTo 0
                 Dim Site As com.radioreference.api.TrsSite() = _rr.getTrsSites(CInt(sid), _AuthInfo1)
+                On Error Resume Next
                 Dim SystemRanges As String() = {FrqRange1, FrqRange2, FrqRange3, FrqRange4, FrqRange5, FrqRange6}
                 If Site IsNot Nothing Then
                     Dim NewName As String = String.Empty
@@ -345,7 +355,9 @@ jmp2:
                         ' When both coordinates format to "0", the site's county position and
                         ' range are used instead.
                         If sitelat = "0" AndAlso sitlon = "0" Then
+                            On Error GoTo 0
                             Dim CountyInfo As com.radioreference.api.CountyInfo = _rr.getCountyInfo(Site(n).siteCtid, _AuthInfo1)
+                            On Error Resume Next
                             If CountyInfo IsNot Nothing Then
                                 sitelat = FormatLocation(CountyInfo.lat.ToString)
                                 sitlon = FormatLocation(CountyInfo.lon.ToString)
@@ -407,7 +419,9 @@ jmp:
 jmp1:
                     Next
                 End If
+                On Error GoTo 0
                 Dim Tgc As com.radioreference.api.TalkgroupCat() = _rr.getTrsTalkgroupCats(CInt(sid), _AuthInfo1) 'getting all talk groups for system.
+                On Error Resume Next
                 If Tgc IsNot Nothing Then
                     Dim Temp As String
                     For g1 = 0 To Tgc.Length - 1
@@ -427,7 +441,9 @@ jmp1:
                             NewTreeView.Nodes.Add(NT1)
                             ' Uses the category's own sid, not the sid argument.
                             Dim Talkgroup As com.radioreference.api.Talkgroup() = Nothing
+                            On Error GoTo 0
                             Talkgroup = _rr.getTrsTalkgroups(Tgc(g1).sid, Tgc(g1).tgCid, 0, 0, _AuthInfo1) 'Add all talk groups to the specified group in TIN.
+                            On Error Resume Next
                             If Talkgroup IsNot Nothing Then
                                 For i = 0 To Talkgroup.Length - 1
                                     If (CheckBox512.Checked = True AndAlso Talkgroup(i).enc = 2) = False Then

@@ -120,6 +120,18 @@ Public Class ImportTests
         Return Server
     End Function
 
+    ''' <summary>Stops the RadioReference stand-in once it has given Answers more answers.</summary>
+    Private Class ServiceStopper
+        Implements IWebRequestCreate
+        Public Server As Process, Answers As Integer
+
+        Public Function Create(Address As Uri) As WebRequest Implements IWebRequestCreate.Create
+            If Answers = 0 Then Server.Kill() : Server.WaitForExit()
+            Answers -= 1
+            Return WebRequest.CreateDefault(Address)
+        End Function
+    End Class
+
     <Fact>
     Public Sub RadioReferenceSystemImportsIntoTheChannelTable()
         Dim Server As Process = StartRadioReference()
@@ -209,10 +221,18 @@ Public Class ImportTests
             Dim Combined As TreeView = Find(Of TreeView)(Frm, "TreeViewCombined")
             Dim Missing As List(Of String) = Combined.Nodes(0).Nodes.Cast(Of DropDownTreeNode).Where(Function(n) n.Type = DropDownTreeNode.NodeType.MissingPS).Select(Function(n) n.Text).ToList
             Assert.Equal({"Franklin County", "Highway Patrol"}, Missing.OrderBy(Function(n) n).ToArray)
+
+            ' The service stops answering once the system's details have come: Get RR Data says
+            ' so and compares nothing.
+            WebRequest.RegisterPrefix("http://127.0.0.1:" & Server.StartInfo.Arguments.Split(" "c).Last & "/", New ServiceStopper With {.Server = Server, .Answers = 1})
+            Dim Texts As List(Of String) = AnswerMessages()
+            Find(Of Button)(Frm, "Button3").PerformClick()
+            Assert.NotEmpty(Texts)
+            Assert.Empty(Combined.Nodes)
             Frm.Close()
         Finally
             If Main.fMain IsNot Nothing Then DatabaseDTests.EndMain()
-            Server.Kill()
+            If Not Server.HasExited Then Server.Kill()
         End Try
     End Sub
 
@@ -309,10 +329,18 @@ Public Class ImportTests
             Assert.Equal({"FC Fire Disp,01544300,NFM,93", "Fire MA,01542800,NFM,89"}, Channels(Group))
             Assert.Equal({"FG 1,01538300,NFM,0"}, Channels(Editor.TreeView101.Nodes(0).Nodes(1)))
             Assert.Equal("No Differences Found", Find(Of Label)(Frm, "Label3").Text)
+
+            ' The service stops answering once the county has come: Get RR Data says so and
+            ' compares nothing.
+            WebRequest.RegisterPrefix("http://127.0.0.1:" & Server.StartInfo.Arguments.Split(" "c).Last & "/", New ServiceStopper With {.Server = Server, .Answers = 1})
+            Dim Texts As List(Of String) = AnswerMessages()
+            Find(Of Button)(Frm, "Button3").PerformClick()
+            Assert.NotEmpty(Texts)
+            Assert.Empty(Frm.TreeViewCombined.Nodes)
             Frm.Close()
             DatabaseDTests.EndMain()
         Finally
-            Server.Kill()
+            If Not Server.HasExited Then Server.Kill()
         End Try
     End Sub
 
