@@ -304,8 +304,13 @@ ServiceFailed:
         ' database.
         Dim SysName = TreeViewPS.Nodes(0).Tag.ToString.Split(New String() {",", vbTab}, StringSplitOptions.None)(3)
         Dim ChName As String = String.Empty
-        ' _scid must be numeric, since CInt throws otherwise and nothing here catches it.
-        Dim f = _rr.getSubcatFreqs(CInt(_scid), _AuthInfo1)
+        ' A failed call, or a _scid that is not numeric, is shown and adds nothing.
+        Dim f As com.radioreference.api.freq() = Nothing
+        Try
+            f = _rr.getSubcatFreqs(CInt(_scid), _AuthInfo1)
+        Catch ex As Exception
+            Message(Me, ex.Message, False)
+        End Try
         If f IsNot Nothing Then
             For i = 0 To f.Length - 1
                 If f(i).fid.ToString = _fid Then
